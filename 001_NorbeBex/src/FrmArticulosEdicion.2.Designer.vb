@@ -1,0 +1,57 @@
+Partial Class FrmArticulosEdicion
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabCodArtTitulo As System.Windows.Forms.Label
+    Friend WithEvents CheObsoleto As System.Windows.Forms.CheckBox
+    Friend WithEvents TexCodArt As System.Windows.Forms.TextBox
+    Friend WithEvents LisCB As System.Windows.Forms.ListBox
+    Friend WithEvents TexDescripcion As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TexFamilia As System.Windows.Forms.TextBox
+    Friend WithEvents TexSubFamilia As System.Windows.Forms.TextBox
+    Friend WithEvents TexDetalles As System.Windows.Forms.TextBox
+    Friend WithEvents TexUbicacion As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TexMarca As System.Windows.Forms.TextBox
+    Friend WithEvents TexImagen As System.Windows.Forms.TextBox
+    Friend WithEvents TexHttp As System.Windows.Forms.TextBox
+    Friend WithEvents TexCodArtPro As System.Windows.Forms.TextBox
+    Friend WithEvents TexSimilares As System.Windows.Forms.TextBox
+    Friend WithEvents LabMarca As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents LabId_articulo As System.Windows.Forms.Label
+    Friend WithEvents TexPVP As System.Windows.Forms.TextBox
+    Friend WithEvents TexPC As System.Windows.Forms.TextBox
+    Friend WithEvents TexIGIC As System.Windows.Forms.TextBox
+    Friend WithEvents TexIGICcompra As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents LabPCdesc As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents LabF_Modificado As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents LabBeneficioTanto As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents LabID_Cuenta As System.Windows.Forms.Label
+    Friend WithEvents LabProveedor As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents PicImagen As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupCB As System.Windows.Forms.GroupBox
+    Friend WithEvents TexCB As System.Windows.Forms.TextBox
+    Friend WithEvents BtnNuevoCB As System.Windows.Forms.Button
+    Friend WithEvents BtnBorrarCB As System.Windows.Forms.Button
+    Friend WithEvents BtnProveedores As System.Windows.Forms.Button
+    Friend WithEvents BtnHttp As System.Windows.Forms.Button
+    Friend WithEvents BtnMarca As System.Windows.Forms.Button
+    Friend WithEvents BtnUbicacion As System.Windows.Forms.Button
+    Friend WithEvents BtnSubFamilia As System.Windows.Forms.Button
+    Friend WithEvents BtnFamilia As System.Windows.Forms.Button
+    Friend WithEvents BtnDescripcion As System.Windows.Forms.Button
+    Friend WithEvents BtnImagen As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmCobrosPagos
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,49 @@
+Imports System.Data.OleDb
+
+Public Class FrmConfig
+
+    Private Sub FrmConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        LabGrupo.Text = My.Resources.Idioma.RutabaseDatos
+        TexRutaBD.Text = pRutaBD
+        ' Set first so that saving without touching the list keeps the stored doctor.
+        LabC_Usuario.Text = pC_UsuarioPorDefectoPrograma
+
+        Dim Cnx As New OleDbConnection(pCadenaConexion)
+        Dim Dap As New OleDbDataAdapter("SELECT c_medico, nombre FROM Agenda_medicos", Cnx)
+        Dim Dt As New DataTable
+        Try
+            Cnx.Open()
+            Dap.Fill(Dt)
+            CmbMedicos_Agenda.DataSource = Dt
+            CmbMedicos_Agenda.DisplayMember = "nombre"
+            CmbMedicos_Agenda.ValueMember = "c_medico"
+        Catch ex As Exception
+        End Try
+
+        Try
+            ' Binding the table already moved the selection to the first doctor; this puts back
+            ' the stored default.
+            CmbMedicos_Agenda.SelectedValue = pC_UsuarioPorDefectoPrograma
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    Private Sub BtnCancelar_Click(sender As Object, e As EventArgs) Handles BtnCancelar.Click
+        Me.Close()
+    End Sub
+
+    Private Sub BtnSalvar_Click_1(sender As Object, e As EventArgs) Handles BtnSalvar.Click
+        SalvarSetupPuestoXml(TexRutaBD.Text, LabC_Usuario.Text)
+        MsgBox(My.Resources.Idioma.ValoresSalvadosOK, MsgBoxStyle.Information, My.Resources.Idioma.Atencion)
+        Me.Close()
+        End
+    End Sub
+
+    Private Sub CmbMedicos_Agenda_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbMedicos_Agenda.SelectedIndexChanged
+        ' The label holds the chosen doctor's code, and saving reads it from here, not from the
+        ' combo.
+        LabC_Usuario.Text = CmbMedicos_Agenda.SelectedValue
+    End Sub
+End Class

@@ -1,0 +1,63 @@
+Partial Class MDI
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents HelpMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenAcercaDe As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ArrangeIconsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WindowsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CascadeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TileVerticalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TileHorizontalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents StatusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents EditMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UndoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RedoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SelectAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenHerramientas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButtonBuscar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ConfiguracionLocalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConfiguraciónVerticalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CadenaDeConexiónToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UsuariosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripBtnMedicamentos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripStatusLabMedico As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripBtnRecetas As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ConfiguracionHorizontalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripBtnPaciente As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparatorEcografia As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenSAT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabelNombreCorto As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MenuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenAgendas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenListaEspera As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenBuscar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenPaciente As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenMedicamentos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenRecetas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenRenumeraNHistoriaClinica As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripSeparatorPsiquiatria As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PacientesDuplicadosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenMensajeria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BorrarCitasAgendaAntiguasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer400 As System.Windows.Forms.Timer
+    Friend WithEvents BorrarBaseDeDatosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButtonPsiquiatria As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonEcografia As System.Windows.Forms.ToolStripButton
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmOdon
+    Inherits System.Windows.Forms.Form
+
+End Class

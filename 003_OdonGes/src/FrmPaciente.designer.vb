@@ -1,0 +1,52 @@
+Partial Class FrmPaciente
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TexNombre As System.Windows.Forms.TextBox
+    Friend WithEvents TexAntecedentes As System.Windows.Forms.TextBox
+    Friend WithEvents LabPaciente As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents LabEdad As System.Windows.Forms.Label
+    Friend WithEvents TexNIF As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TexHC As System.Windows.Forms.TextBox
+    Friend WithEvents LabHC As System.Windows.Forms.Label
+    Friend WithEvents LabAntecedentes As System.Windows.Forms.Label
+    Friend WithEvents Texdireccion As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TexCpostal As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TexProvincia As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TexLocalidad As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TexTelefono As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TexCorreoE As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TexProfesion As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TexAseguradora As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TexNotas As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents BtnVisitas As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BtnLista As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents BtnHoy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BtnDeshacer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BtnDinero As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DGV As System.Windows.Forms.DataGridView
+    Friend WithEvents PanCobrado As System.Windows.Forms.Panel
+    Friend WithEvents BtnAceptar As System.Windows.Forms.Button
+    Friend WithEvents LabTotal As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+End Class
