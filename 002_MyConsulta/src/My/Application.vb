@@ -1,0 +1,8 @@
+Namespace My
+    ' The start of the program: the main window is the MDI default instance.
+    Partial Friend Class MyApplication
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.MyConsulta.MDI
+        End Sub
+    End Class
+End Namespace
