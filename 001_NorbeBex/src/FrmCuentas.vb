@@ -783,7 +783,7 @@ Public Class FrmCuentas
         Try
             ' The selected description is the lookup key. An empty result means no path is stored
             ' for it.
-            Dim ruta As String = EstaCuenta.Item(Me.LisAsociados.Text)
+            Dim ruta As String = EstaCuenta(Me.LisAsociados.Text)
 
             If ruta <> "" Then
                 Process.Start(ruta)

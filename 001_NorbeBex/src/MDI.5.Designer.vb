@@ -42,7 +42,7 @@ Partial Class MDI
     Friend WithEvents BtnAcercaDe As System.Windows.Forms.Button
     Friend WithEvents BtnCancelarListadoFacturas As System.Windows.Forms.Button
     Friend WithEvents Button4 As System.Windows.Forms.Button
-    Friend WithEvents ModuloSollelixToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ModuloMontoroToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Button2 As System.Windows.Forms.Button
 
 End Class

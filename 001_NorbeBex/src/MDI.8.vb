@@ -72,7 +72,7 @@ Partial Public Class MDI
         FrmDatosIniciales.Show()
     End Sub
 
-    Private Sub ModuloSollelixToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModuloSollelixToolStripMenuItem.Click
+    Private Sub ModuloSollelixToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModuloMontoroToolStripMenuItem.Click
         Dim StReintento As String = ""
         Dim StEjercicio As String
         Try
