@@ -147,6 +147,13 @@ Public Class ClasePaciente
         End Set
     End Property
 
+    ''' <summary>Year of birth, as OdonGes's prescription forms print it.</summary>
+    Public ReadOnly Property AñoNacimiento() As String
+        Get
+            Return _fechaN.Year.ToString
+        End Get
+    End Property
+
     Public Property FechaNacimiento() As String
         Get
             Return _fechaN.ToShortDateString

@@ -171,4 +171,21 @@ Public Class ClaseSetup
         End Get
     End Property
 
+    ''' <summary>
+    ''' A column of this PC's Confi_Horizontal row (estacion = the computer's name), as the forms
+    ''' taken from OdonGes read it (FrmReceta's printer); DBNull when there is none.
+    ''' </summary>
+    ReadOnly Property Horizontal(ByVal NombreCampo As String) As Object
+        Get
+            Dim cn As New OleDb.OleDbConnection(pCadenaConexion)
+            Dim da As New OleDb.OleDbDataAdapter("SELECT * FROM Confi_Horizontal WHERE estacion=?", cn)
+            da.SelectCommand.Parameters.AddWithValue("@estacion", My.Computer.Name)
+            Dim dt As New DataTable
+            da.Fill(dt)
+            cn.Close()
+            If dt.Rows.Count = 0 OrElse Not dt.Columns.Contains(NombreCampo) Then Return DBNull.Value
+            Return dt.Rows(0)(NombreCampo)
+        End Get
+    End Property
+
 End Class

@@ -10,12 +10,12 @@ Partial Public Class FrmAgenda
         Dim NumeroHuecos As UShort
         ' Slot count is the session length divided by the interval. For example, 09:00 to 14:00 at
         ' 15 minutes gives 300 / 15 = 20 slots. A non-exact division is rounded by CUShort.
-        NumeroHuecos = CUShort(DateDiff(DateInterval.Minute, HoraC1, HoraF1) / Intervalo1)
+        NumeroHuecos = CUShort(DateDiff(DateInterval.Minute, CDate(HoraC1), CDate(HoraF1)) / Intervalo1)
         HuecosTotales = NumeroHuecos
         For i = 1 To NumeroHuecos
             DGV.Rows.Add()
             DGV.Rows(fil).Cells("idCita").Value = 0
-            DGV.Rows(fil).Cells(0).Value = Format(DateAdd(DateInterval.Minute, Intervalo1 * (i - 1), HoraC1), "HH:mm")
+            DGV.Rows(fil).Cells(0).Value = Format(DateAdd(DateInterval.Minute, Intervalo1 * (i - 1), CDate(HoraC1)), "HH:mm")
             ' HThoras maps the "HH:mm" text to its row index. Hashtable.Add throws on a duplicate
             ' key, so the two sessions must not produce the same hour.
             HThoras.Add(DGV.Rows(fil).Cells(0).Value, fil)
@@ -47,12 +47,12 @@ Partial Public Class FrmAgenda
             DGV.Rows(fil).ReadOnly = True
             fil += 1
             Dim l As UShort = fil
-            NumeroHuecos = CUShort(DateDiff(DateInterval.Minute, HoraC2, HoraF2) / Intervalo2)
+            NumeroHuecos = CUShort(DateDiff(DateInterval.Minute, CDate(HoraC2), CDate(HoraF2)) / Intervalo2)
             HuecosTotales += NumeroHuecos
             For i = 1 To NumeroHuecos
                 DGV.Rows.Add()
                 DGV.Rows(fil).Cells("idCita").Value = 0
-                DGV.Rows(fil).Cells(0).Value = Format(DateAdd(DateInterval.Minute, Intervalo2 * (i - 1), HoraC2), "HH:mm")
+                DGV.Rows(fil).Cells(0).Value = Format(DateAdd(DateInterval.Minute, Intervalo2 * (i - 1), CDate(HoraC2)), "HH:mm")
                 HThoras.Add(DGV.Rows(fil).Cells(0).Value, fil)
                 fil += 1
             Next

@@ -104,7 +104,7 @@ Partial Public Class FrmAgenda
                 End If
                 ' EN BASE DE DATOS
                 ' SALVAMOS o crea cita NUEVO que se cita
-                If _SalvarCitaBaseDatos(_vFechaSel, CStr(iRow.Cells("hora").Value), idCita, idDocumento, C_Medico, C_Agenda, TexMarcarComo.Text, TexMarcarComoMotivo.Text, "NOTA") Then
+                If _SalvarCitaBaseDatos(_vFechaSel, CStr(iRow.Cells("hora").Value), idCita, idDocumento, C_Medico, C_Agenda, TexMarcarComo.Text, TexMarcarComoMotivo.Text, "NOTA", 0, "", "", "", "", "") Then
                     ' y en VENTANA
                     If InStr(CStr(iRow.Cells("paciente").Value), "''") = 0 Then
                         ' Names containing two single quotes are not given the delete icon. The
@@ -196,7 +196,7 @@ Partial Public Class FrmAgenda
             ' SI LLegó, lo quito de la base de datos
             _BorrarCitaBaseDatos(iRow)
             ' Y luego limpia la celda
-            _BorrarCitaDBG(iRow)
+            _BorrarCitaDBG(iRow, False)
 
         Next ii
         '---------------------------------------------------
@@ -343,7 +343,7 @@ Partial Public Class FrmAgenda
         ' SI LLegó, lo quito de la base de datos
         _BorrarCitaBaseDatos(DGV.CurrentRow)
         ' Y luego limpia la celda:
-        _BorrarCitaDBG(DGV.CurrentRow)
+        _BorrarCitaDBG(DGV.CurrentRow, False)
 
         Application.DoEvents()
 
@@ -415,7 +415,7 @@ Partial Public Class FrmAgenda
     Private Sub BtnVisitas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnVisitas.Click
 
         MDI.mdiPaciente.CP = CLng(DGV.CurrentRow.Cells("cp").Value)
-        MDI.PacienteEnPantalla(MDI.mdiPaciente.CP)
+        MDI.PacienteEnPantalla(MDI.mdiPaciente.CP, "")
 
         Dim CMM As New OleDb.OleDbCommand("SELECT COUNT(CP) AS cuenta FROM medicinag WHERE CP = ?", BasMyConsulta.pConexion)
         CMM.Parameters.Add("@cp", OleDbType.Integer).Value = MDI.mdiPaciente.CP

@@ -45,7 +45,7 @@ Public Class FrmEspecialidad_ListaConsulta
         End Try
         ' The colour comes from the configuration key "COLOR FONDO " plus the upper-case table
         ' name, so NombreTabla must not be Nothing here.
-        Me.BackColor = Color.FromArgb(pConfiguracion.VerticalClave("COLOR FONDO " & NombreTabla.ToUpper))
+        Me.BackColor = Color.FromArgb(pConfiguracion.VerticalClave("COLOR FONDO " & NombreTabla.ToUpper, "-4144960"))
 
         PanFondo.BackColor = Me.BackColor
         PanFondo.Left = 0

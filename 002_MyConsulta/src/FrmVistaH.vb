@@ -44,6 +44,7 @@ Public Class FrmVistaH
     Public EstilosColumnas As Hashtable
     Public TextoAbuscar As String = "" 'una vez cargado el formulario busca lo que se escribe aqui
     Public NoBuscarSiTextoAbuscarVacio As Boolean
+    Public AlineacionBotonesDerecha As Boolean = False 'lo fija FrmReceta (OdonGes); aquí el diseñador coloca los botones
     Public CamposEnLosQueBuscar As String 'si no se busca en todos, los campos que pones aqui
     'Botones de retorno
     Public BotonRetornaFila As Button 'el que pondremos en la caja de herramientas del formulario retorno

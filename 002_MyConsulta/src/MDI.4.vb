@@ -414,7 +414,7 @@ Repite:         FrmDatosIniciales.ShowDialog()
                     Dim FECHAI As String = Format(DateAdd(DateInterval.Day, -1, Now), "ddMMyyyyHHmmss")
                     Dim CADENA As String
                     CADENA = r.Encriptar(FECHAI)
-                    pConfiguracion.VerticalSet("CLAVE PRIMARIA", "_OCULTO", CADENA)
+                    pConfiguracion.VerticalSet("CLAVE PRIMARIA", "_OCULTO") = CADENA
                     Indice = CADENA
                     pConfiguracion = New ClaseSetup
                 Else
@@ -534,7 +534,7 @@ Repite:         FrmDatosIniciales.ShowDialog()
             Dim miNombre As String = ""
             miNombre = InputBox(My.Resources.Idioma.QueNombreDeseaDarEspecialidad)
             If Not miNombre = "" Then
-                pConfiguracion.VerticalSet("NOMBRE DADO BOTON MEDICINA GENERAL", "", miNombre)
+                pConfiguracion.VerticalSet("NOMBRE DADO BOTON MEDICINA GENERAL", "") = miNombre
                 ToolStripButtonMedicinaGeneral.Text = miNombre
             End If
         Else
@@ -592,7 +592,7 @@ Repite:         FrmDatosIniciales.ShowDialog()
             cmdW = New OleDbCommand(SQLstring1, pConexion)
             cmdW.ExecuteNonQuery()
 
-            pConfiguracion.VerticalSet("COLOR FONDO " & miNombre.ToUpper, "", miColor.ToArgb.ToString)
+            pConfiguracion.VerticalSet("COLOR FONDO " & miNombre.ToUpper, "") = miColor.ToArgb.ToString
         End If
     End Sub
 

@@ -171,7 +171,7 @@ Partial Class FrmReceta
         'PictureBox1
         '
         Me.PictureBox1.BackColor = System.Drawing.Color.GreenYellow
-        Me.PictureBox1.Image = My.Resources.Resources.ManoCoger
+        Me.PictureBox1.Image = If(TypeOf CObj(My.Resources.Resources.ManoCoger) Is Icon, CObj(My.Resources.Resources.ManoCoger).ToBitmap, My.Resources.Resources.ManoCoger)
         Me.PictureBox1.Location = New System.Drawing.Point(16, 9)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(100, 34)

@@ -5,6 +5,7 @@ Public Class FrmReceta
     Public RetortoMedicamentos As String = ""
     Public RetornoMedicamentosYposologia As String = ""
     Public Presente As Boolean
+    Public Nombre As String 'el paciente, cuando lo da quien abre la receta (MyConsulta)
     Private PD As New PrintDocument
     Private PDvisor As New PrintDocument
     Private WithEvents DocumentoVisor As New PrintDocument
@@ -273,6 +274,7 @@ Public Class FrmReceta
     Private Sub FrmReceta_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Presente is true from Load until the form starts closing.
         Presente = False
+        If Not Escape Then RetortoMedicamentos = TextBox1.Text.Trim
     End Sub
 
     Private Sub FrmReceta_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -529,7 +531,7 @@ Public Class FrmReceta
     End Sub
     Private Sub FrmReceta_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim Lienzo As Graphics = e.Graphics
-        Dim Texto As String = "Recetas " & BasOdonGes.pPaciente.Nombre
+        Dim Texto As String = "Recetas " & If(Nombre, BasOdonGes.pPaciente.Nombre)
         Dim Fuente As New Font(Me.Font.Name, 18, FontStyle.Bold)
         Dim Pincel As Brush = Brushes.White
         Dim Posicion As New Point(8, 8)
