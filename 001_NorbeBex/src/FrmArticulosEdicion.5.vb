@@ -2,6 +2,17 @@ Imports System.Drawing.Printing
 Partial Public Class FrmArticulosEdicion
     Inherits System.Windows.Forms.Form
 
+    Private Sub FrmArticulosEdicion_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Me.BackColor = pCOLOR_ALMACEN
+        rectanguloImagen = New Rectangle(PicImagen.Location, PicImagen.Size)
+        CargarComboAlmacenes()
+        PermitirModificarExistenciasAlmacen = pConfiguracion.VerticalClave("PERMITIR MODIFICAR EXISTENCIAS ALMACEN", "0") = "1"
+        IGICincluidoEnPrecio = pConfiguracion.VerticalClave("IGIC INCLUIDO EN PRECIO", "0") = "1"
+        ' El precio de costo bloqueado al cerrar (FormClosing): 0 TexPC, 1 TexPCconIGIC.
+        If pRecordarPCconOsin = 0 Then LabPCdesc_Click(Nothing, Nothing)
+        If pRecordarPCconOsin = 1 Then LabPCconIGICdesc_Click(Nothing, Nothing)
+    End Sub
+
     Private Sub FrmArticulosEdicion_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If Id_articulo = 0 Then
             ' When Id_articulo was not set, a positive Tag is taken as the id of the article to

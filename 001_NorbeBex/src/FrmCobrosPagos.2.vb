@@ -329,7 +329,7 @@ Partial Public Class FrmCobrosPagos
         sTicketDevolucion += sLinea & sLinea & vbCrLf
         Dim Frase As DataRow()
         ' Each returned row's valor1 becomes one closing line of the ticket.
-        Frase = pConfiguracion.VerticalClave("FRASE FINAL IMPRESORA VALES", "CADUCA A LOS 60 DIAS")
+        Frase = pConfiguracion.VerticalGrupo("FRASE FINAL IMPRESORA VALES")
         Dim F As Integer
         For F = 0 To Frase.Length - 1
             sTicketDevolucion += Frase(F)("valor1") & vbCrLf

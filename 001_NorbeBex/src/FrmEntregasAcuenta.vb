@@ -186,7 +186,7 @@ Public Class FrmEntregasAcuenta
 
         sTicket = sTicket & Linea & Linea & vbCrLf 'Dos lineas
 
-        Dim ValoresFrasePie As DataRow() = pConfiguracion.VerticalClave("FRASE FINAL IMPRESORA ENTREGAS", "") ' posicion1 al nbumero de lineas
+        Dim ValoresFrasePie As DataRow() = pConfiguracion.VerticalGrupo("FRASE FINAL IMPRESORA ENTREGAS") ' posicion1 al nbumero de lineas
         For a As Integer = 0 To ValoresFrasePie.Length - 1
             sTicket = sTicket & ValoresFrasePie(a).Item("valor1") & vbCrLf
         Next

@@ -128,7 +128,7 @@ Public Class FrmImprimeCB
             ' OleDb parameters are positional, so the "?" gets the one value added below, whatever
             ' its name. Typing "tor" searches LIKE "tor%". An empty box becomes "%", which matches
             ' every description.
-            Sql = "SELECT Descripcion, PVP FROM v_articulos_alta WHERE descripcion LIKE ?"
+            Sql = "SELECT F_modificado AS fecha, Descripcion, Detalles AS detalles, cantidad, PVP, CodArt AS CodArticulo, 0 AS ImpresoCB FROM v_articulos_alta WHERE descripcion LIKE ?"
         End If
 
         Dim oConexion As New OleDbConnection(pCadenaConexion)

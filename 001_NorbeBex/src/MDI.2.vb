@@ -217,7 +217,7 @@ Partial Public Class MDI
 
     OcultarCamposCuentaImpresion = pConfiguracion.VerticalClave("LISTA DE CAMPOS DE LA CUENTA OCULTOS EN IMPRESION", "") : '* 24 Ago 2015
 
-    Dim frm As New FrmImagenes() : frm.Show() : System.Windows.Forms.Application.DoEvents() ': Que deje de bloquear los procesos del Windows para pintar esta nueva ventana
+    FrmImagenes.Show() : System.Windows.Forms.Application.DoEvents() ': Que deje de bloquear los procesos del Windows para pintar esta nueva ventana
 
     PanTipoDoc.Left = PanelLeft.Width + 4
     PanCliente.Left = PanelLeft.Width + 4

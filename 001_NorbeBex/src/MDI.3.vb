@@ -142,6 +142,10 @@ Partial Public Class MDI
 
                     IDcita = parametro.Remove(0, Left.Length)
 
+                Case "/cp=" ' código del paciente en el programa que llama (MyConsulta, OdonGes)
+
+                    Codigo_Externo = parametro.Remove(0, Left.Length)
+
                 Case "/nombre="
 
                     Nombre = parametro.Remove(0, Left.Length)

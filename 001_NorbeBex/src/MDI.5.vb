@@ -121,6 +121,22 @@ Partial Public Class MDI
         End If
     End Sub
 
+    ''' <summary>
+    ''' Copia de seguridad de la base de datos (carpeta Copias junto a ella, con la fecha y la hora
+    ''' en el nombre) y después la compactación, como Herramientas › Compactar.
+    ''' </summary>
+    Private Sub BtnPanic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPanic.Click
+        Dim Copia As String = pRutaBD & "Copias\" & Format(Now, "yyyyMMdd_HHmmss") & "_" & pNombreBD
+        Try
+            My.Computer.FileSystem.CopyFile(pRutaBD & pNombreBD, Copia)
+            MsgBox("Copia de seguridad guardada en " & Copia, MsgBoxStyle.Information)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
+        MenCompactarLaBaseDeDatos_Click(sender, e)
+    End Sub
+
     Private Sub EliminarCitasDermaGes()
 
     End Sub
@@ -357,8 +373,8 @@ Partial Public Class MDI
             ClavPrimEncript = LaClase.Desencriptar(ClavPrimEncript)
             DiasDegracia = LaClase.DiasTrascurridosDesdeFecha(ClavPrimEncript)
             RegistradoOK = False
+            DiasQuedan = LaClase.DiasCaducidad - DiasDegracia
             If DiasDegracia > LaClase.DiasAviso Then
-                DiasQuedan = LaClase.DiasCaducidad - DiasDegracia
                 If DiasDegracia >= LaClase.DiasCaducidad Then
                     MsgBox("El perido de pruebas ha finalizdo. Si desea continuar usando esta aplicación, debe aquirir una licencia.", MsgBoxStyle.Critical)
                     FrmRegistro.valorAcodificar = CIFEncriptado

@@ -61,6 +61,7 @@ Partial Public Class MDI
     Private Sub BtnAcercaDe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAcercaDe.Click
         ' Passes the registration state to the about box before it is shown.
         FrmAcercaDe.RegistradoOK = RegistradoOK
+        FrmAcercaDe.DiasQuedan = DiasQuedan
         FrmAcercaDe.Show()
     End Sub
 

@@ -30,7 +30,7 @@ Public Module ModuleBas
     Public Codigo_Externo As String = ""
     Public IDcita As Long = 0
     Public pRefrescar As Boolean = False
-    Public pRecordarPCconOsin As Integer = 0
+    Public pRecordarPCconOsin As Integer = -1
     Public pFrmTPVxy As Boolean = False
     Public pArriba As Integer = 0
     Public pIzquierda As Integer = 0

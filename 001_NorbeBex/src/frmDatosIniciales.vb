@@ -67,7 +67,7 @@ Public Class FrmDatosIniciales
 
         pConfiguracion.VerticalSet("DIRECCION", "DATOS EMPRESA") = TexDireccion.Text
         pConfiguracion.VerticalSet("LOCALIDAD", "DATOS EMPRESA") = TexLocalidad.Text
-        pConfiguracion.VerticalSet("CP", "DATOS EMPRESA") = TexCP.Text
+        pConfiguracion.VerticalSet("CPOSTAL", "DATOS EMPRESA") = TexCP.Text
         pConfiguracion.VerticalSet("TELEFONO", "DATOS EMPRESA") = TexTelefono.Text
 
         pConfiguracion.VerticalSet("ORDEN1", "DATOS EMPRESA FACTURA DINA4") = TexEmpresa.Text
