@@ -42,6 +42,8 @@ Public Class FrmCuentas
 
     Private Sub FrmClientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         BorrarCajasTexto()
+        ' Los pacientes de OdonGes se muestran donde MDI muestra el botón Pacientes.
+        BtnPacientesAsociados.Visible = pConfiguracion.VerticalClave("OCULTAR MENU EXPLOTACION PACIENTES", "1") <> "1"
 
         LabMsg.Width = Me.Width
         LabMsg.Top = 0
@@ -831,5 +833,11 @@ Public Class FrmCuentas
 
         HayCambios = True
 
+    End Sub
+
+    Private Sub BtnPacientesAsociados_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPacientesAsociados.Click
+        Dim f As New FrmPacientesAsociados
+        f.Id_cuenta = Id_cuenta
+        f.ShowDialog()
     End Sub
 End Class

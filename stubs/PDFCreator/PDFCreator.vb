@@ -11,12 +11,11 @@ Namespace PDFCreator
 
     Public Class clsPDFCreator
         Private ReadOnly Opciones As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
-        Private Inicio As Date
         Private Vigilante As Thread
+        Private TrabajoAnterior As Integer
         Public cDefaultPrinter As String = "PDFCreator"
 
         Public Function cStart(ByVal Parametros As String, ByVal ForzarNuevaInstancia As Boolean) As Boolean
-            Inicio = Now
             If Ejecutar("lpstat", "-p PDFCreator") <> 0 Then
                 Ejecutar("lpadmin", "-p PDFCreator -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd")
             End If
@@ -39,6 +38,7 @@ Namespace PDFCreator
         Public WriteOnly Property cPrinterStop As Boolean
             Set(ByVal value As Boolean)
                 If value Or (Vigilante IsNot Nothing AndAlso Vigilante.IsAlive) Then Exit Property
+                TrabajoAnterior = UltimoTrabajo()
                 Vigilante = New Thread(AddressOf RecogerPdf) With {.IsBackground = True}
                 Vigilante.Start()
             End Set
@@ -53,23 +53,37 @@ Namespace PDFCreator
         Public Sub cClose()
         End Sub
 
-        ' Waits up to a minute for the cups-pdf file of the job and moves it to the autosave path.
+        ' Waits up to a minute for the next job of the PDFCreator queue (cups-pdf names its file
+        ' "…job_<id>.pdf") and moves that file to the autosave path.
         Private Sub RecogerPdf()
             Dim salida As String = CarpetaCupsPdf()
             Dim destino As String = Path.Combine("" & cOption("AutosaveDirectory"), cOption("AutosaveFilename") & ".pdf")
             For i As Integer = 1 To 120
                 Thread.Sleep(500)
-                If Not Directory.Exists(salida) Then Continue For
-                For Each f As FileInfo In New DirectoryInfo(salida).GetFiles("*.pdf")
-                    If f.LastWriteTime >= Inicio.AddSeconds(-1) Then
-                        Thread.Sleep(1000) ' cups-pdf ha terminado de escribir
-                        If File.Exists(destino) Then File.Delete(destino)
-                        File.Move(f.FullName, destino)
-                        Exit Sub
-                    End If
-                Next
+                Dim trabajo As Integer = UltimoTrabajo()
+                If trabajo <= TrabajoAnterior OrElse Not Directory.Exists(salida) Then Continue For
+                Dim f() As String = Directory.GetFiles(salida, "*job_" & trabajo & ".pdf")
+                If f.Length = 0 Then Continue For
+                Thread.Sleep(1000) ' cups-pdf ha terminado de escribir
+                If File.Exists(destino) Then File.Delete(destino)
+                File.Move(f(0), destino)
+                Exit Sub
             Next
         End Sub
+
+        ' The highest job id of the PDFCreator queue, from "lpstat -W all -o PDFCreator".
+        Private Shared Function UltimoTrabajo() As Integer
+            Dim mayor As Integer = 0
+            Dim info As New ProcessStartInfo("lpstat", "-W all -o PDFCreator") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            Using p As Process = Process.Start(info)
+                For Each linea As String In p.StandardOutput.ReadToEnd.Split(ControlChars.Lf)
+                    Dim m = Text.RegularExpressions.Regex.Match(linea, "^PDFCreator-(\d+)\s")
+                    If m.Success Then mayor = Math.Max(mayor, CInt(m.Groups(1).Value))
+                Next
+                p.WaitForExit()
+            End Using
+            Return mayor
+        End Function
 
         Private Shared Function CarpetaCupsPdf() As String
             Dim home As String = Environment.GetEnvironmentVariable("HOME")
