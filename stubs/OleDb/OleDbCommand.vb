@@ -1,0 +1,606 @@
+' Stand-in for the Access database engine (OLE DB provider Microsoft.ACE.OLEDB.12.0): commands, parameters, data
+' adapter and reader hand on to SQLite (Mono.Data.Sqlite) through the translation in AccessSql.vb, and give back
+' the .NET types Access gives (Long -> Int32, Yes/No -> Boolean, Date/Time -> DateTime, Currency -> Decimal).
+Imports System.Data.Common
+Imports Mono.Data.Sqlite
+
+Namespace Global.System.Data.OleDb
+
+    Public NotInheritable Class OleDbCommand
+        Inherits DbCommand
+
+        Private _conexion As OleDbConnection
+        Private _transaccion As OleDbTransaction
+        Private ReadOnly _parametros As New OleDbParameterCollection
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(cmdText As String)
+            CommandText = cmdText
+        End Sub
+
+        Public Sub New(cmdText As String, connection As OleDbConnection)
+            CommandText = cmdText
+            _conexion = connection
+        End Sub
+
+        Public Sub New(cmdText As String, connection As OleDbConnection, transaction As OleDbTransaction)
+            Me.New(cmdText, connection)
+            _transaccion = transaction
+        End Sub
+
+        Public Overrides Property CommandText As String = ""
+        Public Overrides Property CommandTimeout As Integer = 30
+        Public Overrides Property CommandType As CommandType = CommandType.Text
+        Public Overrides Property DesignTimeVisible As Boolean
+        Public Overrides Property UpdatedRowSource As UpdateRowSource = UpdateRowSource.None
+
+        Public Shadows Property Connection As OleDbConnection
+            Get
+                Return _conexion
+            End Get
+            Set(value As OleDbConnection)
+                _conexion = value
+            End Set
+        End Property
+
+        Protected Overrides Property DbConnection As DbConnection
+            Get
+                Return _conexion
+            End Get
+            Set(value As DbConnection)
+                _conexion = CType(value, OleDbConnection)
+            End Set
+        End Property
+
+        Public Shadows Property Transaction As OleDbTransaction
+            Get
+                Return _transaccion
+            End Get
+            Set(value As OleDbTransaction)
+                _transaccion = value
+            End Set
+        End Property
+
+        Protected Overrides Property DbTransaction As DbTransaction
+            Get
+                Return _transaccion
+            End Get
+            Set(value As DbTransaction)
+                _transaccion = CType(value, OleDbTransaction)
+            End Set
+        End Property
+
+        Public Shadows ReadOnly Property Parameters As OleDbParameterCollection
+            Get
+                Return _parametros
+            End Get
+        End Property
+
+        Protected Overrides ReadOnly Property DbParameterCollection As DbParameterCollection
+            Get
+                Return _parametros
+            End Get
+        End Property
+
+        Protected Overrides Function CreateDbParameter() As DbParameter
+            Return New OleDbParameter
+        End Function
+
+        Public Overrides Sub Prepare()
+        End Sub
+
+        Public Overrides Sub Cancel()
+        End Sub
+
+        ''' <summary>The SQLite commands of the text, with the Nth placeholder bound to the Nth parameter.</summary>
+        Private Function Preparar() As List(Of SqliteCommand)
+            If _conexion Is Nothing OrElse _conexion.State <> ConnectionState.Open Then
+                Throw New InvalidOperationException("La conexión no está abierta.")
+            End If
+            Dim usados As New List(Of List(Of Integer))
+            Dim sentencias = AccessSql.Traducir(CommandText, usados)
+            Dim lista As New List(Of SqliteCommand)
+            For s = 0 To sentencias.Count - 1
+                Dim cm = _conexion.Sqlite.CreateCommand()
+                cm.CommandText = sentencias(s)
+                cm.CommandTimeout = CommandTimeout
+                For Each n In usados(s)
+                    If n >= _parametros.Count Then Throw New OleDbException("No se ha especificado valor para algunos de los parámetros requeridos.")
+                    Dim p = CType(_parametros(n), OleDbParameter)
+                    Dim esFecha = p.OleDbType = OleDbType.Date OrElse p.DbType = DbType.Date OrElse p.DbType = DbType.DateTime
+                    cm.Parameters.Add(New SqliteParameter("@p" & n, AccessSql.ValorSqlite(p.Value, esFecha)))
+                Next
+                lista.Add(cm)
+            Next
+            Return lista
+        End Function
+
+        Public Overrides Function ExecuteNonQuery() As Integer
+            Dim total = 0
+            Try
+                For Each cm In Preparar()
+                    Using cm
+                        Dim n = cm.ExecuteNonQuery()
+                        If n > 0 Then total += n
+                    End Using
+                Next
+            Catch ex As SqliteException
+                Throw New OleDbException(ex.Message & " [" & CommandText & "]", ex)
+            End Try
+            Return total
+        End Function
+
+        Public Overrides Function ExecuteScalar() As Object
+            Using r = ExecuteReader()
+                If r.Read() AndAlso r.FieldCount > 0 Then Return r.GetValue(0)
+            End Using
+            Return Nothing
+        End Function
+
+        Public Shadows Function ExecuteReader() As OleDbDataReader
+            Return ExecuteReader(CommandBehavior.Default)
+        End Function
+
+        Public Shadows Function ExecuteReader(behavior As CommandBehavior) As OleDbDataReader
+            Try
+                Dim lista = Preparar()
+                For k = 0 To lista.Count - 2
+                    lista(k).ExecuteNonQuery() : lista(k).Dispose()
+                Next
+                If lista.Count = 0 Then Throw New OleDbException("La instrucción SQL está vacía.")
+                Dim r = lista(lista.Count - 1).ExecuteReader(behavior And Not CommandBehavior.CloseConnection)
+                Return New OleDbDataReader(r, If((behavior And CommandBehavior.CloseConnection) <> 0, _conexion, Nothing))
+            Catch ex As SqliteException
+                Throw New OleDbException(ex.Message & " [" & CommandText & "]", ex)
+            End Try
+        End Function
+
+        Protected Overrides Function ExecuteDbDataReader(behavior As CommandBehavior) As DbDataReader
+            Return ExecuteReader(behavior)
+        End Function
+    End Class
+
+    Public NotInheritable Class OleDbParameter
+        Inherits DbParameter
+
+        Private _oleDbType As OleDbType = OleDbType.VarWChar
+        Private _dbType As DbType = DbType.String
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(name As String, value As Object)
+            ParameterName = name
+            Me.Value = value
+        End Sub
+
+        Public Sub New(name As String, dataType As OleDbType, Optional size As Integer = 0, Optional srcColumn As String = Nothing)
+            ParameterName = name
+            OleDbType = dataType
+            Me.Size = size
+            SourceColumn = srcColumn
+        End Sub
+
+        Public Property OleDbType As OleDbType
+            Get
+                Return _oleDbType
+            End Get
+            Set(value As OleDbType)
+                _oleDbType = value
+                _dbType = If(value = OleDbType.Date, DbType.Date, If(value = OleDbType.Integer, DbType.Int32, If(value = OleDbType.BigInt, DbType.Int64, DbType.String)))
+            End Set
+        End Property
+
+        Public Overrides Property DbType As DbType
+            Get
+                Return _dbType
+            End Get
+            Set(value As DbType)
+                _dbType = value
+            End Set
+        End Property
+
+        Public Overrides Sub ResetDbType()
+            OleDbType = OleDbType.VarWChar
+        End Sub
+
+        Public Overrides Property Direction As ParameterDirection = ParameterDirection.Input
+        Public Overrides Property IsNullable As Boolean
+        Public Overrides Property ParameterName As String = ""
+        Public Overrides Property Size As Integer
+        Public Overrides Property SourceColumn As String = ""
+        Public Overrides Property SourceColumnNullMapping As Boolean
+        Public Overrides Property SourceVersion As DataRowVersion = DataRowVersion.Current
+        Public Overrides Property Value As Object
+    End Class
+
+    Public NotInheritable Class OleDbParameterCollection
+        Inherits DbParameterCollection
+
+        Private ReadOnly _lista As New List(Of OleDbParameter)
+
+        Public Overloads Function Add(value As OleDbParameter) As OleDbParameter
+            _lista.Add(value)
+            Return value
+        End Function
+
+        Public Overloads Function Add(name As String, dataType As OleDbType) As OleDbParameter
+            Return Add(New OleDbParameter(name, dataType))
+        End Function
+
+        Public Overloads Function Add(name As String, dataType As OleDbType, size As Integer) As OleDbParameter
+            Return Add(New OleDbParameter(name, dataType, size))
+        End Function
+
+        Public Overloads Function Add(name As String, dataType As OleDbType, size As Integer, sourceColumn As String) As OleDbParameter
+            Return Add(New OleDbParameter(name, dataType, size, sourceColumn))
+        End Function
+
+        Public Function AddWithValue(name As String, value As Object) As OleDbParameter
+            Return Add(New OleDbParameter(name, value))
+        End Function
+
+        Public Overloads Overrides Function Add(value As Object) As Integer
+            _lista.Add(CType(value, OleDbParameter))
+            Return _lista.Count - 1
+        End Function
+
+        Public Overrides Sub AddRange(values As Array)
+            For Each v In values
+                Add(v)
+            Next
+        End Sub
+
+        Public Overrides ReadOnly Property Count As Integer
+            Get
+                Return _lista.Count
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property SyncRoot As Object
+            Get
+                Return _lista
+            End Get
+        End Property
+
+        Public Overrides Sub Clear()
+            _lista.Clear()
+        End Sub
+
+        Public Overrides Function Contains(value As Object) As Boolean
+            Return _lista.Contains(TryCast(value, OleDbParameter))
+        End Function
+
+        Public Overrides Function Contains(value As String) As Boolean
+            Return IndexOf(value) >= 0
+        End Function
+
+        Public Overrides Sub CopyTo(array As Array, index As Integer)
+            CType(_lista, ICollection).CopyTo(array, index)
+        End Sub
+
+        Public Overrides Function GetEnumerator() As IEnumerator
+            Return _lista.GetEnumerator()
+        End Function
+
+        Public Overrides Function IndexOf(value As Object) As Integer
+            Return _lista.IndexOf(TryCast(value, OleDbParameter))
+        End Function
+
+        ''' <summary>By name, with or without the leading @, in any case.</summary>
+        Public Overrides Function IndexOf(parameterName As String) As Integer
+            Return _lista.FindIndex(Function(p) String.Equals(p.ParameterName.TrimStart("@"c), parameterName.TrimStart("@"c), StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        Public Overrides Sub Insert(index As Integer, value As Object)
+            _lista.Insert(index, CType(value, OleDbParameter))
+        End Sub
+
+        Public Overrides Sub Remove(value As Object)
+            _lista.Remove(CType(value, OleDbParameter))
+        End Sub
+
+        Public Overrides Sub RemoveAt(index As Integer)
+            _lista.RemoveAt(index)
+        End Sub
+
+        Public Overrides Sub RemoveAt(parameterName As String)
+            _lista.RemoveAt(IndexOf(parameterName))
+        End Sub
+
+        Protected Overrides Function GetParameter(index As Integer) As DbParameter
+            Return _lista(index)
+        End Function
+
+        Protected Overrides Function GetParameter(parameterName As String) As DbParameter
+            Dim i = IndexOf(parameterName)
+            If i < 0 Then Throw New IndexOutOfRangeException(parameterName)
+            Return _lista(i)
+        End Function
+
+        Protected Overrides Sub SetParameter(index As Integer, value As DbParameter)
+            _lista(index) = CType(value, OleDbParameter)
+        End Sub
+
+        Protected Overrides Sub SetParameter(parameterName As String, value As DbParameter)
+            _lista(IndexOf(parameterName)) = CType(value, OleDbParameter)
+        End Sub
+    End Class
+
+    Public NotInheritable Class OleDbDataAdapter
+        Inherits DbDataAdapter
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(selectCommand As OleDbCommand)
+            Me.SelectCommand = selectCommand
+        End Sub
+
+        Public Sub New(selectCommandText As String, selectConnection As OleDbConnection)
+            Me.New(New OleDbCommand(selectCommandText, selectConnection))
+        End Sub
+
+        Public Sub New(selectCommandText As String, selectConnectionString As String)
+            Me.New(New OleDbCommand(selectCommandText, New OleDbConnection(selectConnectionString)))
+        End Sub
+
+        Public Shadows Property SelectCommand As OleDbCommand
+            Get
+                Return CType(MyBase.SelectCommand, OleDbCommand)
+            End Get
+            Set(value As OleDbCommand)
+                MyBase.SelectCommand = value
+            End Set
+        End Property
+
+        Public Shadows Property InsertCommand As OleDbCommand
+            Get
+                Return CType(MyBase.InsertCommand, OleDbCommand)
+            End Get
+            Set(value As OleDbCommand)
+                MyBase.InsertCommand = value
+            End Set
+        End Property
+
+        Public Shadows Property UpdateCommand As OleDbCommand
+            Get
+                Return CType(MyBase.UpdateCommand, OleDbCommand)
+            End Get
+            Set(value As OleDbCommand)
+                MyBase.UpdateCommand = value
+            End Set
+        End Property
+
+        Public Shadows Property DeleteCommand As OleDbCommand
+            Get
+                Return CType(MyBase.DeleteCommand, OleDbCommand)
+            End Get
+            Set(value As OleDbCommand)
+                MyBase.DeleteCommand = value
+            End Set
+        End Property
+    End Class
+
+    ''' <summary>Reads through a SQLite reader and gives each column the .NET type Access gives it, from the column's
+    ''' declared type (a computed column: by its value; whole numbers as Int32, stored dates as DateTime).</summary>
+    Public NotInheritable Class OleDbDataReader
+        Inherits DbDataReader
+
+        Private ReadOnly _r As SqliteDataReader
+        Private _conexion As OleDbConnection
+        Private ReadOnly _tipos As Type()
+
+        Friend Sub New(r As SqliteDataReader, cerrarConexion As OleDbConnection)
+            _r = r
+            _conexion = cerrarConexion
+            ReDim _tipos(r.FieldCount - 1)
+            For i = 0 To r.FieldCount - 1
+                Dim d = If(r.GetDataTypeName(i), "").ToUpperInvariant
+                If d.Contains("(") Then d = d.Substring(0, d.IndexOf("("c)).Trim
+                Select Case d
+                    Case "INTEGER", "INT", "LONG", "COUNTER", "AUTOINCREMENT" : _tipos(i) = GetType(Integer)
+                    Case "SMALLINT", "SHORT" : _tipos(i) = GetType(Short)
+                    Case "TINYINT", "BYTE" : _tipos(i) = GetType(Byte)
+                    Case "BIGINT" : _tipos(i) = GetType(Long)
+                    Case "DOUBLE", "FLOAT", "REAL", "SINGLE" : _tipos(i) = GetType(Double)
+                    Case "CURRENCY", "MONEY", "DECIMAL", "NUMERIC" : _tipos(i) = GetType(Decimal)
+                    Case "DATETIME", "DATE", "TIME" : _tipos(i) = GetType(DateTime)
+                    Case "YESNO", "BIT", "BOOLEAN", "LOGICAL" : _tipos(i) = GetType(Boolean)
+                    Case "" : _tipos(i) = Nothing
+                    Case Else : _tipos(i) = GetType(String)
+                End Select
+            Next
+        End Sub
+
+        Public Overrides Function GetFieldType(ordinal As Integer) As Type
+            If _tipos(ordinal) IsNot Nothing Then Return _tipos(ordinal)
+            Dim t = _r.GetFieldType(ordinal)
+            Return If(t Is GetType(Long), GetType(Integer), t)
+        End Function
+
+        Public Overrides Function GetValue(ordinal As Integer) As Object
+            If _r.IsDBNull(ordinal) Then Return DBNull.Value
+            Dim v As Object
+            Try
+                v = _r.GetValue(ordinal)
+            Catch ex As FormatException
+                v = _r.GetString(ordinal)
+            End Try
+            Dim t = _tipos(ordinal)
+            Try
+                If t Is GetType(DateTime) Then
+                    Return If(AccessSql.LeerFecha(v), DBNull.Value)
+                ElseIf t Is GetType(Boolean) Then
+                    Return If(TypeOf v Is String, CBool(v), Convert.ToDouble(v) <> 0)
+                ElseIf t IsNot Nothing Then
+                    Return Convert.ChangeType(v, t)
+                ElseIf TypeOf v Is Long AndAlso CLng(v) >= Integer.MinValue AndAlso CLng(v) <= Integer.MaxValue Then
+                    Return CInt(v)
+                ElseIf TypeOf v Is String AndAlso System.Text.RegularExpressions.Regex.IsMatch(CStr(v), "^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d$") Then
+                    Return AccessSql.LeerFecha(v)
+                End If
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException
+            End Try
+            Return v
+        End Function
+
+        Public Overrides Function GetSchemaTable() As DataTable
+            Dim st = _r.GetSchemaTable()
+            For Each fila As DataRow In st.Rows
+                Dim i = CInt(fila("ColumnOrdinal"))
+                If i < _tipos.Length AndAlso _tipos(i) IsNot Nothing Then fila("DataType") = _tipos(i)
+                If Not IsDBNull(fila("DataType")) AndAlso fila("DataType") Is GetType(Long) Then fila("DataType") = GetType(Integer)
+            Next
+            Return st
+        End Function
+
+        Public Overrides Function GetValues(values As Object()) As Integer
+            Dim n = Math.Min(values.Length, FieldCount)
+            For i = 0 To n - 1
+                values(i) = GetValue(i)
+            Next
+            Return n
+        End Function
+
+        Default Public Overrides ReadOnly Property Item(ordinal As Integer) As Object
+            Get
+                Return GetValue(ordinal)
+            End Get
+        End Property
+
+        Default Public Overrides ReadOnly Property Item(name As String) As Object
+            Get
+                Return GetValue(GetOrdinal(name))
+            End Get
+        End Property
+
+        Public Overrides Function Read() As Boolean
+            Return _r.Read()
+        End Function
+
+        Public Overrides Function NextResult() As Boolean
+            Return _r.NextResult()
+        End Function
+
+        Public Overrides Sub Close()
+            _r.Close()
+            If _conexion IsNot Nothing Then _conexion.Close() : _conexion = Nothing
+        End Sub
+
+        Public Overrides ReadOnly Property FieldCount As Integer
+            Get
+                Return _r.FieldCount
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property VisibleFieldCount As Integer
+            Get
+                Return _r.VisibleFieldCount
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property HasRows As Boolean
+            Get
+                Return _r.HasRows
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsClosed As Boolean
+            Get
+                Return _r.IsClosed
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property RecordsAffected As Integer
+            Get
+                Return _r.RecordsAffected
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property Depth As Integer
+            Get
+                Return 0
+            End Get
+        End Property
+
+        Public Overrides Function GetName(ordinal As Integer) As String
+            Return _r.GetName(ordinal)
+        End Function
+
+        Public Overrides Function GetOrdinal(name As String) As Integer
+            Return _r.GetOrdinal(name)
+        End Function
+
+        Public Overrides Function GetDataTypeName(ordinal As Integer) As String
+            Return GetFieldType(ordinal).Name
+        End Function
+
+        Public Overrides Function IsDBNull(ordinal As Integer) As Boolean
+            Return TypeOf GetValue(ordinal) Is DBNull
+        End Function
+
+        Public Overrides Function GetEnumerator() As IEnumerator
+            Return New DbEnumerator(Me)
+        End Function
+
+        Public Overrides Function GetBoolean(ordinal As Integer) As Boolean
+            Return CBool(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetByte(ordinal As Integer) As Byte
+            Return CByte(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetChar(ordinal As Integer) As Char
+            Return CChar(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetDateTime(ordinal As Integer) As DateTime
+            Return CDate(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetDecimal(ordinal As Integer) As Decimal
+            Return CDec(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetDouble(ordinal As Integer) As Double
+            Return CDbl(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetFloat(ordinal As Integer) As Single
+            Return CSng(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetGuid(ordinal As Integer) As Guid
+            Return _r.GetGuid(ordinal)
+        End Function
+
+        Public Overrides Function GetInt16(ordinal As Integer) As Short
+            Return CShort(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetInt32(ordinal As Integer) As Integer
+            Return CInt(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetInt64(ordinal As Integer) As Long
+            Return CLng(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetString(ordinal As Integer) As String
+            Return CStr(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetBytes(ordinal As Integer, dataOffset As Long, buffer As Byte(), bufferOffset As Integer, length As Integer) As Long
+            Return _r.GetBytes(ordinal, dataOffset, buffer, bufferOffset, length)
+        End Function
+
+        Public Overrides Function GetChars(ordinal As Integer, dataOffset As Long, buffer As Char(), bufferOffset As Integer, length As Integer) As Long
+            Return _r.GetChars(ordinal, dataOffset, buffer, bufferOffset, length)
+        End Function
+    End Class
+
+End Namespace
