@@ -502,8 +502,8 @@ Public Class FrmVistaV
         ' panel.
         Me.Height = PanDatos.Height + 140 + 24
         If IsMdiChild Then
-            If Me.Height > MDI.ClientRectangle.Height - (MDI.MenuStrip.Height + 4) Then
-                Me.Height = MDI.ClientRectangle.Height - (MDI.MenuStrip.Height + 4)
+            If Me.Height > MDI.ClientRectangle.Height - (MDI.MainMenuStrip.Height + 4) Then
+                Me.Height = MDI.ClientRectangle.Height - (MDI.MainMenuStrip.Height + 4)
                 Me.Left = (MDI.Width - Me.Width) / 2
                 Me.Top = 0
             Else

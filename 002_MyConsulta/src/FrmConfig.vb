@@ -10,7 +10,11 @@ Public Class FrmConfig
         LabC_Usuario.Text = pC_UsuarioPorDefectoPrograma
 
         Dim Cnx As New OleDbConnection(pCadenaConexion)
+#If ODONGES Then
+        Dim Dap As New OleDbDataAdapter("SELECT c_medico, nombre FROM Agenda_Usuarios", Cnx)
+#Else
         Dim Dap As New OleDbDataAdapter("SELECT c_medico, nombre FROM Agenda_medicos", Cnx)
+#End If
         Dim Dt As New DataTable
         Try
             Cnx.Open()

@@ -141,7 +141,7 @@ Public Class FrmSMSmensarioEnvioMasivo
         n = 0
         Me.Cursor = Cursors.WaitCursor
         Enviando = True
-        Dim pMensario As New ClaseMensario(Ususario, Clave, Licencia)
+        Dim pMensario As New ClaseMensario(Ususario, Clave, Licencia, Remitente)
         Dim r As DataGridViewRow
         For Each r In DGV.Rows
 
@@ -233,7 +233,7 @@ Public Class FrmSMSmensarioEnvioMasivo
     Private Sub LabSaldoSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabSaldoSMS.Click
         PicWait.Visible = True
         Application.DoEvents()
-        Dim pMensario As New ClaseMensario(Ususario, Clave, Licencia)
+        Dim pMensario As New ClaseMensario(Ususario, Clave, Licencia, Remitente)
         Dim Saldo As Integer = pMensario.Saldo
         ' A negative credit signals a failed query, so the raw response is shown instead.
         If Saldo < 0 Then

@@ -13,7 +13,8 @@ Public Class ClaseMensario
     Dim _usuario, _clave, _licencia, _servidor As String
     Public RespuestaHTTP As String
 
-    Sub New(ByVal usuario As String, ByVal clave As String, ByVal Licencia As String)
+    Sub New(ByVal usuario As String, ByVal clave As String, ByVal Licencia As String, Optional ByVal Remitente As String = "")
+        If Remitente <> "" Then Me.Remitente = Remitente
         _servidor = "https://es.servicios.mensario.com:443/sem/api/api.do"
         _usuario = usuario
         _clave = clave

@@ -348,7 +348,7 @@ Partial Public Class FrmCalendar
         ' The label texts are converted to times and compared in minutes. An end before the start
         ' is rejected here; equal times are rejected by the next check, because a difference of 0
         ' passes this one.
-        If DateDiff(DateInterval.Minute, LabHoraI.Text, LabHoraF.Text) < 0 Then
+        If DateDiff(DateInterval.Minute, CDate(LabHoraI.Text), CDate(LabHoraF.Text)) < 0 Then
             Beep()
             MsgBox("La hora inicial de la cita debe se menor que la hora final", MsgBoxStyle.Critical)
             Return False

@@ -339,7 +339,7 @@ Partial Public Class FrmPaciente
     End Function
 
     Private Sub CargarFoto()
-        Dim rutaimagenes As String = pConfiguracion.VerticalClave("RUTA IMAGENES PACIENTES")
+        Dim rutaimagenes As String = pConfiguracion.VerticalClave("RUTA IMAGENES PACIENTES", Application.StartupPath & "\odontograma\FotosFiliacion\")
 
         If Dir(rutaimagenes & pPaciente.CP & ".png") <> "" Then
             Dim rutatemporal As String = System.IO.Path.GetTempPath

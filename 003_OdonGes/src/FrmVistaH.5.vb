@@ -323,6 +323,18 @@ Partial Public Class FrmVistaH
         DGV_RowEnterDGVfrmVistaH(DGV.CurrentRow)
     End Sub
 
+    ''' <summary>
+    ''' The navigation buttons follow the current row: first/previous off on the first row,
+    ''' next/last off on the last one.
+    ''' </summary>
+    Private Sub DGV_RowEnterDGVfrmVistaH(ByVal Fila As DataGridViewRow)
+        Dim n As Integer = If(Fila Is Nothing, -1, Fila.Index)
+        BtnPrimero.Enabled = n > 0
+        BtnPrevio.Enabled = n > 0
+        BtnSiguiente.Enabled = n >= 0 And n < DGV.RowCount - 1
+        BtnUltimo.Enabled = BtnSiguiente.Enabled
+    End Sub
+
     Private Sub BtnCajaRetorno_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnRetornaTexto.Click
         'si hay mas de uno
         If DGV.SelectedRows.Count > 0 Then

@@ -632,6 +632,17 @@ PreguntarOtroUsuario:
       BtnPacientes.Invalidate()
    End Sub
 
+   Private AlertaEncendida As Boolean
+   ' Mientras el paciente tiene alertas (TimerAlertas activo) parpadea un aviso rojo en la esquina del botón.
+   Private Sub BtnPacientes_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+      If Not TimerAlertas.Enabled Then Exit Sub
+      AlertaEncendida = Not AlertaEncendida
+      If AlertaEncendida Then
+         e.Graphics.FillEllipse(Brushes.Red, 2, 2, 14, 14)
+         e.Graphics.DrawString("!", New Font("Tahoma", 8, FontStyle.Bold), Brushes.White, 5, 2)
+      End If
+   End Sub
+
    Private Sub BtnPacientes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnPacientes.Click
       If Val(pPaciente.CP) = 0 Then
          BuscarPacientes("FrmPaciente")
