@@ -19,6 +19,7 @@ CREATE TABLE asociados (id_asociado COUNTER PRIMARY KEY, fecha DATETIME, ruta TE
 CREATE TABLE imagenes (id_imagen COUNTER PRIMARY KEY, cp LONG, c_vg LONG DEFAULT 0, nombre TEXT, tabla TEXT, observaciones MEMO);
 CREATE TABLE medidas (id_Medida COUNTER PRIMARY KEY, cp LONG, fecha DATETIME, medida CURRENCY DEFAULT 0, id_documento LONG DEFAULT 0);
 CREATE TABLE medicamentos (Id_medicamento COUNTER PRIMARY KEY, [Nombre Comercial] TEXT, Posologia TEXT, [Otras Caracteristicas] TEXT, [Datos Tecnicos] MEMO, Multibusqueda TEXT, RMO INTEGER DEFAULT 0, [modo de empleo] TEXT);
+CREATE TABLE recetas (id COUNTER PRIMARY KEY, medicamento TEXT, numEnvases TEXT(2), duraciontratamiento TEXT(20), psologia TEXT(20), unidades TEXT(2), pauta TEXT(20), informacionalfarmaceutico TEXT, instruccionesPaciente TEXT, diagnostico TEXT, notas TEXT, ro INTEGER DEFAULT 0);
 CREATE TABLE medicamentos_recetados (id COUNTER PRIMARY KEY, cp LONG, fecha DATETIME, medicamento TEXT);
 CREATE TABLE opciones_predefinidas (Id COUNTER PRIMARY KEY, ventana TEXT, campo TEXT, descripcion TEXT, grupo TEXT);
 CREATE TABLE t_ats (id COUNTER PRIMARY KEY, cp LONG);
