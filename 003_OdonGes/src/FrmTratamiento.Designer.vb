@@ -42,6 +42,7 @@ Partial Class FrmTratamiento
         'DGV
         '
         Me.DGV.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DGV.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.DGV.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.RowHeaderSelect
         Me.DGV.Location = New System.Drawing.Point(12, 36)
