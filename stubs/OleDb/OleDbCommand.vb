@@ -452,7 +452,7 @@ Namespace Global.System.Data.OleDb
             For Each fila As DataRow In st.Rows
                 Dim i = CInt(fila("ColumnOrdinal"))
                 If i < _tipos.Length AndAlso _tipos(i) IsNot Nothing Then fila("DataType") = _tipos(i)
-                If Not IsDBNull(fila("DataType")) AndAlso fila("DataType") Is GetType(Long) Then fila("DataType") = GetType(Integer)
+                If fila("DataType") Is GetType(Long) Then fila("DataType") = GetType(Integer)
             Next
             Return st
         End Function

@@ -81,12 +81,16 @@ Namespace Global.System.Data.OleDb
             SyncLock Abiertas
                 Dim c As Compartida = Nothing
                 If Not Abiertas.TryGetValue(ruta, c) Then
-                    c = New Compartida With {.Sqlite = New SqliteConnection("Data Source=" & ruta)}
+                    c = New Compartida With {.Sqlite = New SqliteConnection("Data Source=" & ruta & ";Journal Mode=Wal;Default Timeout=20")}
                     c.Sqlite.Open()
-                    Using cm = c.Sqlite.CreateCommand()
-                        cm.CommandText = "PRAGMA busy_timeout = 20000"
-                        cm.ExecuteNonQuery()
-                    End Using
+                    ' Other programs write into this file too: WAL lets them write while a reader of ours is open,
+                    ' and a checkpoint after each commit keeps the file itself current (for copies of it).
+                    For Each pragma In {"busy_timeout = 20000", "wal_autocheckpoint = 1"}
+                        Using cm = c.Sqlite.CreateCommand()
+                            cm.CommandText = "PRAGMA " & pragma
+                            cm.ExecuteNonQuery()
+                        End Using
+                    Next
                     Abiertas(ruta) = c
                 End If
                 c.Usos += 1
