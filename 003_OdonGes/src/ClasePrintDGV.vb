@@ -81,7 +81,7 @@ Public Class ClasePrintDGV
             End If
         Next
         _dgv = dgv
-        _titulo = titulo
+        _titulo = "" & titulo
         _columnas = cols
         _fila = 0
         _pagina = 0
