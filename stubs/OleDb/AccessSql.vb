@@ -187,6 +187,8 @@ Namespace Global.System.Data.OleDb
                 p = Regex.Replace(p, "\bMONEY\b", "CURRENCY", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\b(?:DATE|TIME|TIMESTAMP)\b", "DATETIME", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\bWITH\s+COMP(?:RESSION)?\b", "", RegexOptions.IgnoreCase)
+                ' Access compares text without regard to case
+                p = Regex.Replace(p, "\b((?:N?VAR)?CHAR|TEXT)\b(\s*\(\s*\d+\s*\))?(?!\s*COLLATE)", "$1$2 COLLATE NOCASE", RegexOptions.IgnoreCase)
                 partes(k) = p
             Next
             s = String.Concat(partes)
