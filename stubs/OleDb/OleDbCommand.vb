@@ -443,6 +443,7 @@ Namespace Global.System.Data.OleDb
                     Return AccessSql.LeerFecha(v)
                 End If
             Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException
+                If TypeOf v Is String AndAlso CStr(v).Trim = "" Then Return DBNull.Value
             End Try
             Return v
         End Function
