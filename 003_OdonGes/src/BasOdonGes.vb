@@ -53,7 +53,7 @@ Public Module BasOdonGes
         b.TryGetValue("Data Source", archivo)
         pRutaBD = Left(archivo, Math.Max(InStrRev(archivo, "\"), InStrRev(archivo, "/")))
         If archivo <> "" AndAlso Not File.Exists(archivo) Then
-            CrearBaseDeDatos(pCadenaConexion, Application.StartupPath & "\OdonGes.sql")
+            CrearBaseDeDatos(pCadenaConexion, archivo, Application.StartupPath & "\OdonGes.sql")
         End If
         pConexion = New OleDbConnection(pCadenaConexion)
         Try
@@ -96,10 +96,10 @@ Public Module BasOdonGes
     ''' <summary>La base de datos de BrinoLix (NorbeBex): la que nombran sus ajustes, creada desde NorbeBex.sql si falta.</summary>
     Public Sub CargarSetUpBrinoLixXml()
         Dim ruta As String = Application.StartupPath & "\"
-        If File.Exists("SetupNorbeBex.xml") Then
+        If File.Exists("Setup_NorbeBex.xml") Then
             Dim doc As New Xml.XmlDocument
             doc.XmlResolver = Nothing
-            doc.Load("SetupNorbeBex.xml")
+            doc.Load("Setup_NorbeBex.xml")
             Dim nodo As Xml.XmlNode = doc.SelectSingleNode("configuracion/ruta")
             If nodo IsNot Nothing AndAlso nodo.InnerText.Trim <> "" Then ruta = nodo.InnerText.Trim
             If Not ruta.EndsWith("\") Then ruta &= "\"
@@ -107,27 +107,34 @@ Public Module BasOdonGes
         pRutaBrinolix = ruta
         pCadenaConexionBrinoLix = ProveedorAccess & ruta & "NorbeBex.accdb;Persist Security Info=False;"
         If Not File.Exists(ruta & "NorbeBex.accdb") Then
-            CrearBaseDeDatos(pCadenaConexionBrinoLix, Application.StartupPath & "\NorbeBex.sql")
+            CrearBaseDeDatos(pCadenaConexionBrinoLix, ruta & "NorbeBex.accdb", Application.StartupPath & "\NorbeBex.sql")
         End If
     End Sub
 
-    ''' <summary>Crea la base de datos ejecutando el guion: cada orden acaba en ";" a final de línea; "--" empieza un comentario.</summary>
-    Private Sub CrearBaseDeDatos(ByVal cadena As String, ByVal guion As String)
-        If Not File.Exists(guion) Then Exit Sub
-        Using cn As New OleDbConnection(cadena)
-            cn.Open()
-            Dim orden As String = ""
-            For Each linea As String In File.ReadAllLines(guion)
-                If linea.TrimStart.StartsWith("--") Then Continue For
-                orden &= linea & vbLf
-                If linea.TrimEnd.EndsWith(";") Then
-                    Using cm As New OleDbCommand(orden.TrimEnd.TrimEnd(";"c), cn)
-                        cm.ExecuteNonQuery()
-                    End Using
-                    orden = ""
-                End If
-            Next
-        End Using
+    ''' <summary>Crea el fichero de la base de datos y ejecuta el guion: cada orden acaba en ";" a final de línea; "--" empieza un comentario.</summary>
+    Private Sub CrearBaseDeDatos(ByVal cadena As String, ByVal archivo As String, ByVal guion As String)
+        Try
+            File.WriteAllBytes(archivo, New Byte() {}) ' el fichero vacío que se abre y llena
+            Using cn As New OleDbConnection(cadena)
+                cn.Open()
+                Dim orden As String = ""
+                For Each linea As String In File.ReadAllLines(guion)
+                    If linea.TrimStart.StartsWith("--") Then Continue For
+                    orden &= linea & vbLf
+                    If linea.TrimEnd.EndsWith(";") Then
+                        Using cm As New OleDbCommand(orden, cn)
+                            cm.ExecuteNonQuery()
+                        End Using
+                        orden = ""
+                    End If
+                Next
+            End Using
+        Catch ex As Exception
+            ' Una base de datos a medio crear no sirve: se borra para crearla de nuevo al arrancar.
+            If File.Exists(archivo) Then File.Delete(archivo)
+            SalvarError(ex, "Crear base de datos " & archivo)
+            MsgBox("No se ha podido crear la base de datos " & archivo & ": " & ex.Message, MsgBoxStyle.Critical)
+        End Try
     End Sub
 
     '---------------------------------------------------------------- errores

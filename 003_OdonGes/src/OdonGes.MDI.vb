@@ -788,7 +788,7 @@ PreguntarOtroUsuario:
       While FVH.Presente
          Application.DoEvents()
       End While
-      Dim Comando As New OleDb.OleDbCommand("SELECT c_medico,nombre,tanto FROM agenda_usuarios WHERE agendaCitas =1;", pConexion)
+      Dim Comando As New OleDb.OleDbCommand("SELECT c_medico,nombre,tanto FROM agenda_usuarios WHERE agendaCitas <> 0;", pConexion)
       Dim Adaptador As New OleDb.OleDbDataAdapter(Comando)
       Dim dt As New DataTable
 
@@ -935,7 +935,7 @@ PreguntarOtroUsuario:
 
             End If
          Next
-         NvisitaV = CType(pConfiguracion.VerticalGrupo("TRATAMIENTOS"), DataRow)
+         NvisitaV = Array.Find(CType(pConfiguracion.VerticalGrupo("TRATAMIENTOS"), DataRow()), Function(r) ("" & r("clave")).ToLower = PrimeraTabla)
 
          Dim FTRA As New FrmTratamiento
          FTRA.Name = "Frm" & PrimeraTabla
