@@ -238,8 +238,11 @@ Namespace Global.System.Data.OleDb
             If nombre = "NOW" Then Return DateTime.Now.ToString(AccessSql.FormatoFecha)
             If nombre = "ACCDATE" Then Return DateTime.Today.ToString(AccessSql.FormatoFecha)
             If x Is Nothing OrElse IsDBNull(x) Then Return DBNull.Value
-            Dim f = AccessSql.LeerFecha(x), s = x.ToString
-            If f Is Nothing AndAlso "YEAR MONTH DAY HOUR MINUTE DATEVALUE".Contains(nombre) Then Return DBNull.Value
+            Dim s = x.ToString, f As Object = Nothing
+            If {"YEAR", "MONTH", "DAY", "HOUR", "MINUTE", "DATEVALUE", "FORMAT"}.Contains(nombre) Then
+                f = AccessSql.LeerFecha(x)
+                If f Is Nothing AndAlso nombre <> "FORMAT" Then Return DBNull.Value
+            End If
             Select Case nombre
                 Case "YEAR" : Return CDate(f).Year
                 Case "MONTH" : Return CDate(f).Month
