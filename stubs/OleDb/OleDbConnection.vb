@@ -78,9 +78,16 @@ Namespace Global.System.Data.OleDb
             Dim ruta = RutaLocal(_ruta)
             If Not File.Exists(ruta) Then Throw New OleDbException("No se encuentra el archivo '" & _ruta & "'.")
             AccessSql.RegistrarFunciones()
+            ' An empty file is a new database: no connection or journal of an earlier file of that name is its own.
+            Dim nueva = New FileInfo(ruta).Length = 0
             SyncLock Abiertas
                 Dim c As Compartida = Nothing
-                If Not Abiertas.TryGetValue(ruta, c) Then
+                If nueva OrElse Not Abiertas.TryGetValue(ruta, c) Then
+                    If nueva Then
+                        For Each resto In {"-wal", "-shm"}
+                            If File.Exists(ruta & resto) Then File.Delete(ruta & resto)
+                        Next
+                    End If
                     c = New Compartida With {.Sqlite = New SqliteConnection("Data Source=" & ruta & ";Journal Mode=Wal;Default Timeout=20")}
                     c.Sqlite.Open()
                     ' Other programs write into this file too: WAL lets them write while a reader of ours is open,
@@ -105,7 +112,8 @@ Namespace Global.System.Data.OleDb
             SyncLock Abiertas
                 _compartida.Usos -= 1
                 If _compartida.Usos = 0 Then
-                    Abiertas.Remove(_rutaAbierta)
+                    Dim actual As Compartida = Nothing
+                    If Abiertas.TryGetValue(_rutaAbierta, actual) AndAlso actual Is _compartida Then Abiertas.Remove(_rutaAbierta)
                     Try
                         _compartida.Sqlite.Close()
                     Catch
