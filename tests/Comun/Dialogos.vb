@@ -1,0 +1,46 @@
+''' <summary>
+''' Contesta, en orden, los diálogos modales (MsgBox, InputBox, ShowDialog) que abre el código probado,
+''' como lo haría el usuario: un temporizador del hilo de la interfaz busca el formulario modal abierto.
+''' </summary>
+Public Module Dialogos
+    Private ReadOnly Pendientes As New Queue(Of Action(Of Form))
+    Private ReadOnly Contestados As New HashSet(Of Form)
+    Private WithEvents Reloj As New Timer With {.Interval = 150}
+    ''' <summary>Título y textos de cada diálogo contestado, en orden.</summary>
+    Public ReadOnly Vistos As New List(Of String)
+
+    Public Sub Contestar(ParamArray acciones() As Action(Of Form))
+        Pendientes.Clear() : Vistos.Clear() : Contestados.Clear()
+        For Each a In acciones : Pendientes.Enqueue(a) : Next
+        Reloj.Start()
+    End Sub
+
+    ''' <summary>Cierra el diálogo con ese resultado (Sí, No, Aceptar…).</summary>
+    Public Function Resultado(ByVal r As DialogResult) As Action(Of Form)
+        Return Sub(f) f.DialogResult = r
+    End Function
+
+    ''' <summary>Escribe en la primera caja de texto del diálogo (InputBox) y acepta.</summary>
+    Public Function Escribir(ByVal texto As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim caja = Controles(f).OfType(Of TextBox).First
+                   caja.Text = texto
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    Public Function Controles(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Controles(h)))
+    End Function
+
+    Private Sub Reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Reloj.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If Not f.Modal OrElse Not f.Visible OrElse Contestados.Contains(f) Then Continue For
+            Contestados.Add(f)
+            Vistos.Add(f.Text & ": " & String.Join(" | ", Controles(f).Select(Function(c) c.Text).Where(Function(t) t <> "")))
+            If Pendientes.Count = 0 Then Reloj.Stop() : f.DialogResult = DialogResult.Cancel : Exit Sub
+            Pendientes.Dequeue()(f)
+            Exit Sub
+        Next
+    End Sub
+End Module
