@@ -302,9 +302,7 @@ Namespace Global.System.Data.OleDb
         Empty = 0
         [Integer] = 3
         [Date] = 7
-        [Boolean] = 11
         BigInt = 20
-        VarChar = 200
         LongVarChar = 201
         VarWChar = 202
         LongVarWChar = 203
