@@ -68,7 +68,7 @@ Public Class ClasePaciente
             _DNI = Value
             ' Each assignment is written at once to the row of the current CP. The other setters
             ' change memory only.
-            _SalvarCampo("cif", _DNI)
+            _SalvarCampo("nif", _DNI)
         End Set
     End Property
 

@@ -172,14 +172,14 @@ Public Class ClaseSetup
     End Property
 
     ''' <summary>
-    ''' A column of this PC's Confi_Horizontal row (estacion = the computer's name), as the forms
+    ''' A column of this PC's Confi_Horizontal row (NombrePC = the computer's name), as the forms
     ''' taken from OdonGes read it (FrmReceta's printer); DBNull when there is none.
     ''' </summary>
     ReadOnly Property Horizontal(ByVal NombreCampo As String) As Object
         Get
             Dim cn As New OleDb.OleDbConnection(pCadenaConexion)
-            Dim da As New OleDb.OleDbDataAdapter("SELECT * FROM Confi_Horizontal WHERE estacion=?", cn)
-            da.SelectCommand.Parameters.AddWithValue("@estacion", My.Computer.Name)
+            Dim da As New OleDb.OleDbDataAdapter("SELECT * FROM Confi_Horizontal WHERE NombrePC=?", cn)
+            da.SelectCommand.Parameters.AddWithValue("@NombrePC", My.Computer.Name)
             Dim dt As New DataTable
             da.Fill(dt)
             cn.Close()

@@ -32,7 +32,7 @@ Public Class FrmFacturar
         End If
         StrParam &= " /telefono=" & ValorArgumento(TexTelefono.Text)
         If Texdireccion.Text <> "" Then StrParam &= " /direccion=" & ValorArgumento(Texdireccion.Text)
-        If TexLocalidad.Text <> "" Then StrParam &= " / localidad=" & ValorArgumento(TexLocalidad.Text)
+        If TexLocalidad.Text <> "" Then StrParam &= " /localidad=" & ValorArgumento(TexLocalidad.Text)
         If TexCpostal.Text <> "" Then StrParam &= " /cpostal=" & ValorArgumento(TexCpostal.Text)
 
         If TexProvincia.Text <> "" Then StrParam &= " /provincia=" & ValorArgumento(TexProvincia.Text)

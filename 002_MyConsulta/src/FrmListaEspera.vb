@@ -362,6 +362,16 @@ Public Class FrmListaEspera
     End Sub
 
     ''' <summary>
+    ''' Holds the booking in ppAgenda, with Accion "copiar", and leaves it in the list.
+    ''' </summary>
+    Private Sub CopiarCitaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopiarCitaToolStripMenuItem.Click
+        ppAgenda.Paciente = DGV.CurrentRow.Cells("nombre").Value
+        ppAgenda.MotivoC = DGV.CurrentRow.Cells("MotivoC").Value
+        ppAgenda.IDcita = 0
+        ppAgenda.Accion = "copiar"
+    End Sub
+
+    ''' <summary>
     ''' Pasting onto an unsaved row inserts a new entry, while pasting onto a stored row overwrites
     ''' it.
     ''' </summary>

@@ -426,4 +426,17 @@ Public Class FrmRadiologia_Consulta
         FrmAsociados.ShowDialog()
         MVcursor(Me, Cursors.Default)
     End Sub
+
+    ' Appends today's date and the user, as BtnHoy_Click does in the other consultation forms.
+    Private Sub BtnHoy_Click(sender As System.Object, e As System.EventArgs) Handles BtnHoyMotivo_Consulta.Click, BtnHoyExploracion.Click, BtnHoyConclusion.Click
+        Dim Texto As TextBox = Nothing
+        Select Case sender.name
+            Case "BtnHoyMotivo_Consulta" : Texto = TexMotivo_Consulta
+            Case "BtnHoyExploracion" : Texto = TexExploracion
+            Case "BtnHoyConclusion" : Texto = TexConclusion
+        End Select
+        Texto.Text = Texto.Text & Now.ToShortDateString & ": " & MDI.ToolStripStatusLabelNombreCorto.Text & ": "
+        Texto.SelectionStart = Texto.Text.Length + 1
+        Texto.Focus()
+    End Sub
 End Class

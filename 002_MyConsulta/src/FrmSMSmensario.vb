@@ -27,7 +27,7 @@ Public Class FrmSMSmensario
     Me.Cursor = Cursors.WaitCursor
 
     Dim cSMS As New ClaseMensario(Ususario, Clave, Licencia)
-    TexRespuesta.Text = cSMS.EnviarSMS(CodigoPais, TexTfn.Text, TexMsg.Text, "00000000000000")
+    cSMS.EnviarSMS(CodigoPais, TexTfn.Text, TexMsg.Text, "00000000000000") : TexRespuesta.Text = "" & cSMS.RespuestaHTTP
     ' Only a reply containing <result>OK</result> counts as sent. Any other reply stays visible as
     ' received, and EnvioOK stays False.
     If InStr(TexRespuesta.Text, "<result>OK</result>") > 0 Then TexRespuesta.Text = "SMS ENVIO OK" : EnvioOK = True
