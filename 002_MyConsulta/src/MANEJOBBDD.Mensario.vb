@@ -15,7 +15,7 @@ Public Class ClaseMensario
 
     Sub New(ByVal usuario As String, ByVal clave As String, ByVal Licencia As String, Optional ByVal Remitente As String = "")
         If Remitente <> "" Then Me.Remitente = Remitente
-        _servidor = "https://es.servicios.mensario.com:443/sem/api/api.do"
+        _servidor = pConfiguracion.VerticalClave("SMS SERVIDOR PLATAFORMA MENSARIO", "https://es.servicios.mensario.com:443/sem/api/api.do")
         _usuario = usuario
         _clave = clave
         _licencia = Licencia

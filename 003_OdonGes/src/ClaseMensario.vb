@@ -12,7 +12,7 @@ Public Class ClaseMensario
     Private _usuario As String
     Private _clave As String
     Private _licencia As String
-    Private _servidor As String = "https://es.servicios.mensario.com:443/sem/api/api.do"
+    Private _servidor As String = pConfiguracion.VerticalClave("SMS SERVIDOR PLATAFORMA MENSARIO", "https://es.servicios.mensario.com:443/sem/api/api.do")
 
 
     'campos de la RespuestaHTTP a la hora de enviar el SMS:
