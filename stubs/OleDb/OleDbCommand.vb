@@ -417,8 +417,15 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Function GetFieldType(ordinal As Integer) As Type
             If _tipos(ordinal) IsNot Nothing Then Return _tipos(ordinal)
+            ' A computed column: a number as Double (so that later rows with decimals keep them), a stored date
+            ' as DateTime, judged by the row at hand.
             Dim t = _r.GetFieldType(ordinal)
-            Return If(t Is GetType(Long), GetType(Integer), t)
+            If t Is GetType(Long) Then Return GetType(Double)
+            Try
+                If t Is GetType(String) AndAlso TypeOf GetValue(ordinal) Is DateTime Then Return GetType(DateTime)
+            Catch
+            End Try
+            Return t
         End Function
 
         Public Overrides Function GetValue(ordinal As Integer) As Object
@@ -453,7 +460,7 @@ Namespace Global.System.Data.OleDb
             For Each fila As DataRow In st.Rows
                 Dim i = CInt(fila("ColumnOrdinal"))
                 If i < _tipos.Length AndAlso _tipos(i) IsNot Nothing Then fila("DataType") = _tipos(i)
-                If fila("DataType") Is GetType(Long) Then fila("DataType") = GetType(Integer)
+                If fila("DataType") Is GetType(Long) Then fila("DataType") = GetType(Double)
             Next
             Return st
         End Function
