@@ -25,7 +25,7 @@ Namespace Global.System.Data.OleDb
             Dim m = ReIso.Match(texto), a, b, y As Integer
             If m.Success Then
                 y = CInt(m.Groups(1).Value) : a = CInt(m.Groups(2).Value) : b = CInt(m.Groups(3).Value)
-                Return Componer(y, a, b, m, 4)
+                Return Componer(y, a, b, m)
             End If
             m = ReFecha.Match(texto)
             If Not m.Success OrElse (m.Groups(3).Length = 2 AndAlso Not añoCorto) Then Return Nothing
@@ -33,10 +33,11 @@ Namespace Global.System.Data.OleDb
             If m.Groups(3).Length = 2 Then y += If(y < 30, 2000, 1900)
             Dim mes = If(mesPrimero, a, b), dia = If(mesPrimero, b, a)
             ' Access rule: the first reading that makes a valid date wins.
-            Return If(Componer(y, mes, dia, m, 4), Componer(y, dia, mes, m, 4))
+            Return If(Componer(y, mes, dia, m), Componer(y, dia, mes, m))
         End Function
 
-        Private Function Componer(y As Integer, mes As Integer, dia As Integer, m As Match, g As Integer) As String
+        Private Function Componer(y As Integer, mes As Integer, dia As Integer, m As Match) As String
+            Const g = 4 ' hour, minute, second groups
             If mes < 1 OrElse mes > 12 OrElse dia < 1 OrElse y < 1 OrElse dia > DateTime.DaysInMonth(y, mes) Then Return Nothing
             Dim h = If(m.Groups(g).Success, CInt(m.Groups(g).Value), 0)
             Dim ampm = If(m.Groups.Count > 7, m.Groups(7).Value.ToUpper, "")
@@ -102,11 +103,6 @@ Namespace Global.System.Data.OleDb
                     Dim j = texto.IndexOf("]"c, i)
                     If j < 0 Then j = L - 1
                     sb.Append(texto, i, j - i + 1) : i = j + 1
-                ElseIf c = "#"c AndAlso texto.IndexOf("#"c, i + 1) > 0 AndAlso
-                       TextoAFecha(texto.Substring(i + 1, texto.IndexOf("#"c, i + 1) - i - 1), True, True) IsNot Nothing Then
-                    Dim j = texto.IndexOf("#"c, i + 1)
-                    sb.Append("'"c).Append(TextoAFecha(texto.Substring(i + 1, j - i - 1), True, True)).Append("'"c)
-                    i = j + 1
                 ElseIf c = "-"c AndAlso i + 1 < L AndAlso texto(i + 1) = "-"c Then
                     While i < L AndAlso texto(i) <> vbLf : i += 1 : End While
                 ElseIf c = "/"c AndAlso i + 1 < L AndAlso texto(i + 1) = "*"c Then
@@ -147,7 +143,14 @@ Namespace Global.System.Data.OleDb
                     End If
                     i += 1
                 Else
-                    sb.Append(c) : i += 1
+                    ' #m/d/yyyy [h:mm:ss]# is a date (month first)
+                    Dim j = If(c = "#"c, texto.IndexOf("#"c, i + 1), -1)
+                    Dim f = If(j > 0, TextoAFecha(texto.Substring(i + 1, j - i - 1), True, True), Nothing)
+                    If f IsNot Nothing Then
+                        sb.Append("'"c).Append(f).Append("'"c) : i = j + 1
+                    Else
+                        sb.Append(c) : i += 1
+                    End If
                 End If
             End While
             Cerrar(sb, marcas, sentencias, usados)
