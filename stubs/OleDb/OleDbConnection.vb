@@ -75,6 +75,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Sub Open()
             If _compartida IsNot Nothing Then Throw New InvalidOperationException("La conexión ya está abierta.")
+            If _ruta.Trim = "" Then Throw New InvalidOperationException("La propiedad ConnectionString no se ha inicializado.")
             Dim ruta = RutaLocal(_ruta)
             If Not File.Exists(ruta) Then Throw New OleDbException("No se encuentra el archivo '" & _ruta & "'.")
             AccessSql.RegistrarFunciones()
