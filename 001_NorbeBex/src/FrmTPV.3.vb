@@ -77,7 +77,7 @@ Partial Public Class FrmTPV
         DGV.Columns("precio").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         DGV.Columns("precio").DefaultCellStyle.Format = "N2"
         ' Column lookup by name ignores case, so preciotag finds precioTag.
-        DGV.Columns("preciotag").Visible = False
+        DGV.Columns("precioTag").Visible = False
 
         DGV.Columns("importe").HeaderText = "IMPORTE"
         DGV.Columns("importe").Width = 80
@@ -85,7 +85,7 @@ Partial Public Class FrmTPV
         DGV.Columns("importe").DefaultCellStyle.BackColor = Color.LightBlue
         DGV.Columns("importe").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         DGV.Columns("importe").DefaultCellStyle.Format = "N2"
-        DGV.Columns("importetag").Visible = False
+        DGV.Columns("importeTag").Visible = False
 
         'le añado el campo para mostrar la imagen de los detalles de la linea 
         Dim ColumnaDetalles As New DataGridViewImageColumn()
@@ -94,10 +94,10 @@ Partial Public Class FrmTPV
             .HeaderText = "D"
             .Name = "ColumnaImgDetalles"
             .ToolTipText = "Detalles de la línea. Tecla F3"
-            .AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
         End With
         'cargamos la columna en el Data Grid View
         DGV.Columns.Add(ColumnaDetalles)
+        ColumnaDetalles.AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells ' tras añadirla (Mono)
 
         Dim C_Borrar As New DataGridViewImageColumn()
         With C_Borrar
@@ -106,9 +106,9 @@ Partial Public Class FrmTPV
             .Name = "ColumnaImgBorrar"
             .ToolTipText = "Borrar la línea. Tecla (DEL)."
             .Tag = "esta tag"
-            .AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
         End With
         DGV.Columns.Add(C_Borrar)
+        C_Borrar.AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
 
         '########################################################################
         ActualizarFechaDocumento() ' ponemos la fecha actual en LabFecha
@@ -219,8 +219,8 @@ Partial Public Class FrmTPV
 
 
         DGV.Columns("DETALLES").Visible = False
-        DGV.Columns("borrada").Visible = False
-        DGV.Columns("numLinea").Visible = False
+        DGV.Columns("Borrada").Visible = False
+        DGV.Columns("NumLinea").Visible = False
         DGV.Columns("Id_Articulo").Visible = False
         DGV.Columns("Id_linea").Visible = False
         ' The starting amount becomes one line of quantity 1. AcceptChanges marks that row as
@@ -405,7 +405,7 @@ Partial Public Class FrmTPV
         For Each Item In DGV.Rows
             ' Rows painted DarkGray are left out of every total, and their cells are not filled
             ' in.
-            If Item.DefaultCellStyle.BackColor <> Color.DarkGray Then
+            If Not Item.IsNewRow AndAlso Item.DefaultCellStyle.BackColor <> Color.DarkGray Then
                 ' Empty cells get defaults here: quantity 1, price 0 and discount 0. This happens
                 ' before the arithmetic below.
                 If IsDBNull(Item.Cells("cantidad").Value) Then

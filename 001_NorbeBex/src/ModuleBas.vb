@@ -94,6 +94,7 @@ Public Module ModuleBas
         Dim script As String = Application.StartupPath & "\NorbeBex.sql"
         Dim cn As DbConnection = pFabrica.CreateConnection
         Try
+            File.WriteAllBytes(pRutaBD & pNombreBD, New Byte() {}) ' el fichero vacío que se abre y llena
             cn.ConnectionString = pCadenaConexion
             cn.Open()
             Dim cmd As DbCommand = cn.CreateCommand
