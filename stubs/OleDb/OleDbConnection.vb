@@ -319,8 +319,14 @@ Namespace Global.System.Data.Common
     Public NotInheritable Class DbProviderFactories
 
         Public Shared Function GetFactory(providerInvariantName As String) As DbProviderFactory
-            For Each t In GetType(DbProviderFactories).Assembly.GetTypes()
-                If t.Namespace = providerInvariantName AndAlso GetType(DbProviderFactory).IsAssignableFrom(t) Then
+            Dim tipos As Type()
+            Try
+                tipos = GetType(DbProviderFactories).Assembly.GetTypes()
+            Catch ex As Reflection.ReflectionTypeLoadException
+                tipos = ex.Types
+            End Try
+            For Each t In tipos
+                If t IsNot Nothing AndAlso t.Namespace = providerInvariantName AndAlso GetType(DbProviderFactory).IsAssignableFrom(t) Then
                     Return CType(t.GetField("Instance").GetValue(Nothing), DbProviderFactory)
                 End If
             Next
