@@ -152,7 +152,7 @@ Public Module BasOdonGes
     End Sub
 
     Public Sub Application_ThreadException(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
-        SalvarError(e.Exception, "Application_ThreadException")
+        SalvarError("Application_ThreadException: " & e.Exception.ToString)
         MsgBox(e.Exception.Message, MsgBoxStyle.Critical)
     End Sub
 

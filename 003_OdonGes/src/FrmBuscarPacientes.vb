@@ -86,12 +86,12 @@ Public Class FrmBuscarPacientes
         ' width assignment throws.
         DGV.Columns("nombre").Width = 300
         DGV.Columns("telefono").Width = 110
-        DGV.Columns("fechan").Width = 90
+        DGV.Columns("fechaN").Width = 90
         DGV.Columns("cp").Width = 60
         DGV.Columns("movil").Width = 90
         DGV.Columns("cp").HeaderText = "Codigo"
-        DGV.Columns("id_cuenta").HeaderText = "CC"
-        DGV.Columns("id_cuenta").Width = 60
+        DGV.Columns("ID_cuenta").HeaderText = "CC"
+        DGV.Columns("ID_cuenta").Width = 60
 
         ' A single hit is accepted at once only for searches typed here. A search passed in
         ' through CadenaBusquedaPrevia always shows the list.

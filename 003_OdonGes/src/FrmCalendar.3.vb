@@ -238,7 +238,7 @@ Partial Public Class FrmCalendar
         DGVmes.Columns.Add("Fecha", "Fecha")
         DGVmes.Columns.Add("dia", "D")
         DGVmes.Columns.Add("tanto", "%")
-        DGVmes.Columns("fecha").Width = 120
+        DGVmes.Columns("Fecha").Width = 120
         DGVmes.Columns("tanto").Width = 50
         DGVmes.Columns("dia").Width = 30
         DGVmes.Columns("tanto").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

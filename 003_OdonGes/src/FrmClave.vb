@@ -91,6 +91,7 @@ Public Class FrmClave
                 'comvertimos texclave en minisculals y lo comparamos
                 If cadena = Texclave.Text.ToLower Then
                     pConfiguracion.CodigoOperario = HTmedicos(TexUsuario.Text)
+                    pMedicos.EstablecerMedicoSeleccionado = pC_UsuarioPorDefectoPrograma
                     ClaveOK = True
                     Me.Close()
                     MDI.PanLeft.Visible = True

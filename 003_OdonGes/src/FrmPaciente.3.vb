@@ -147,7 +147,7 @@ Partial Public Class FrmPaciente
     End Property
 
 
-    Private Sub FrmPaciente_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub FrmPaciente_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' The timer is stopped first so it cannot tick against a closed form.
         Me.Timer400.Enabled = False
@@ -157,7 +157,7 @@ Partial Public Class FrmPaciente
     End Sub
 
 
-    Private Sub Formulario_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Formulario_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
 
         If e.Button = MouseButtons.Left Then
             Dim f As Form = DirectCast(sender, Form)
@@ -168,7 +168,7 @@ Partial Public Class FrmPaciente
 
     End Sub
 
-    Private Sub Formulario_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Formulario_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
 
         If e.Button = MouseButtons.Left Then
 

@@ -5,7 +5,7 @@ Imports System.Data.Common
 Partial Public Class FrmPaciente
     Inherits System.Windows.Forms.Form
 
-    Private Sub Formulario_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Formulario_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         ' Pulls the form back into the MDI client area when it is dropped past the left or right
         ' edge, and stretches it to the client height minus 4 px.
         If Me.Left < 0 Then
@@ -99,7 +99,7 @@ Partial Public Class FrmPaciente
     ''' after Yes and a passing check. An edited patient is saved silently unless the close came
     ''' from Escape.
     ''' </summary>
-    Private Sub FrmPaciente_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub FrmPaciente_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.PacienteBorrado Then
             Exit Sub
         End If
@@ -143,7 +143,7 @@ Partial Public Class FrmPaciente
 
     End Sub
 
-    Private Sub FrmPaciente_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub FrmPaciente_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
         Select Case e.KeyCode
             Case Keys.F1
@@ -201,7 +201,7 @@ Partial Public Class FrmPaciente
         LabMsg.Visible = False
     End Sub
 
-    Private Sub FrmPaciente_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmPaciente_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Cursor = Cursors.AppStarting
 
         PanCobrado.Location = New System.Drawing.Point(101, 29)

@@ -54,7 +54,7 @@ Partial Public Class FrmPaciente
     ''' <summary>
     ''' If loading failed, the form closes before touching any field.
     ''' </summary>
-    Private Sub FrmPaciente_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FrmPaciente_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If ErrorAlCargarPaciente Then
             Me.Close()
             Exit Sub
@@ -95,6 +95,14 @@ Partial Public Class FrmPaciente
         Tto.NombreTabla = Boton.Tag
         Tto.ValorCampoClave = TexCP.Text
         Tto.Show()
+    End Sub
+    ''' <summary>
+    ''' F2: appends today's date and ": " to the box that has the focus, as the other forms' BtnHoy do.
+    ''' </summary>
+    Private Sub BtnHoy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnHoy.Click
+        If IsNothing(CajaTextoConFoco) Then Exit Sub
+        CajaTextoConFoco.Text = CajaTextoConFoco.Text & Now.ToShortDateString & ": "
+        CajaTextoConFoco.SelectionStart = CajaTextoConFoco.Text.Length + 1
     End Sub
     Private Sub BtnLista_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLista.Click
         Dim F_Frm As Form = Me
@@ -461,7 +469,7 @@ Partial Public Class FrmPaciente
 
     End Sub
 
-    Private Sub FrmPaciente_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub FrmPaciente_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         e.Graphics.Clear(Me.BackColor)
         Dim Rct As New Rectangle(0, 0, _
                                  Me.ClientRectangle.Width, _
