@@ -97,7 +97,7 @@ Public Module BasMyConsulta
     End Sub
 
     Public Sub Application_ThreadException(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
-        SalvarError(e.Exception, "ThreadException")
+        SalvarError("ThreadException: " & e.Exception.ToString)
         MsgBox(e.Exception.Message, MsgBoxStyle.Critical)
     End Sub
 

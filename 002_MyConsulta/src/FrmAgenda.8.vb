@@ -131,4 +131,13 @@ Partial Public Class FrmAgenda
         e.Graphics.DrawLine(Pens.Blue, CInt(xBorra), rr.Top, CInt(xBorra), rr.Bottom)
     End Sub
 
+    ' The state columns get icons (My.Resources) as well as images (ImageList1): Mono's image
+    ' cell draws only images, so an icon is handed over as a bitmap.
+    Private Sub DGV_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DGV.CellFormatting
+        If TypeOf e.Value Is Icon Then
+            e.Value = DirectCast(e.Value, Icon).ToBitmap
+            e.FormattingApplied = True
+        End If
+    End Sub
+
 End Class
