@@ -63,7 +63,7 @@ Public Class ClasePaciente
         End Get
         Set(ByVal Value As String)
             _DNI = Value
-            _SalvarCampo("cif", _DNI)
+            _SalvarCampo("nif", _DNI)
         End Set
     End Property
 
@@ -208,6 +208,9 @@ Public Class ClasePaciente
             ' into empty slots, so only alerta1 set gives "x@@@".
             _Alertas = "" & _dr.Item("alerta1") & "@" & _dr.Item("alerta2") & "@" & _dr.Item("alerta3") & "@" & _dr.Item("alerta4")
             _Antecedentes = "" & _dr.Item("antecedentes")
+            _Movil = "" & _dr.Item("movil")
+            _Telefono = "" & _dr.Item("telefono")
+            _Direccion = "" & _dr.Item("direccion")
             If IsDBNull(_dr.Item("ID_cuenta")) Then
                 _ID_cuenta = 0
             Else

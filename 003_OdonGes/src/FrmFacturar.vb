@@ -71,7 +71,7 @@ Public Class FrmFacturar
         ' Pedir confirmacion
         If Trim(TexTelefono.Text) = "" Then
             TexTelefono.Text = "0"
-        Else
+        End If
             If TipoDocumento = "F" Then
                 If MsgBox("¿Facturar a nombre de " & TexNombre.Text & " (CC=" & ID_cuenta & ") por un importe de " & labTotal.Text & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = vbNo Then
                     Exit Sub
@@ -342,7 +342,6 @@ Public Class FrmFacturar
             LabUnMomento.Visible = False
             SeleccionOK = True
             Me.Close()
-        End If
 
     End Sub
 

@@ -112,4 +112,23 @@ Partial Public Class FrmOdon
         PicD3X.Image = pBM
     End Sub
 
+    ''' <summary>
+    ''' "Ausente" e "Implante" del menú de la pieza: anotan en ella, en la fase actual, el tratamiento
+    ''' del catálogo que se dibuja con esa imagen (ausente.png, implante.png; modo 1), como uno de PIEZA.
+    ''' </summary>
+    Private Sub AusenteImplante_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AusenteToolStripMenuItem.Click, ImplanteToolStripMenuItem.Click
+        Dim imagen As String = If(sender Is AusenteToolStripMenuItem, "ausente.png", "implante.png")
+        Dim dt As New DataTable
+        Dim da As New OleDb.OleDbDataAdapter("SELECT * FROM o_tratamientos_subgrupos WHERE c_imagen=?", pConexion)
+        da.SelectCommand.Parameters.AddWithValue("@c_imagen", imagen)
+        da.Fill(dt)
+        If dt.Rows.Count = 0 Then
+            MsgBox("No hay en el catálogo ningún tratamiento con la imagen " & imagen, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        pDrTrataSel = dt.Rows(0)
+        LabTratamientoBis.Text = (dt.Rows(0)("subgrupo") & " - " & dt.Rows(0)("c_subgrupo")).ToString.ToUpper
+        _TratamientoPIEZA()
+    End Sub
+
 End Class

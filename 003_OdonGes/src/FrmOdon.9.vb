@@ -322,7 +322,7 @@ Partial Public Class FrmOdon
     End Sub
 
     Private Sub BtnFacturar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnFacturar.Click
-        If pPaciente.ID_cuenta = 0 Then
+        If ID_cuenta = 0 Then
             MsgBox("El paciente no tiene cuenta contable. Cree o asocie una cuenta contable al paciente", MsgBoxStyle.Critical)
             MDI.BtnPacientes.PerformClick()
         Else
