@@ -48,7 +48,7 @@ Partial Class FrmTecladoNumerico
         Dim posiciones() As System.Drawing.Point = {New System.Drawing.Point(230, 50), New System.Drawing.Point(230, 114), New System.Drawing.Point(230, 178), New System.Drawing.Point(82, 242), New System.Drawing.Point(230, 242)}
         For i As Integer = 0 To otros.Length - 1
             otros(i).Text = textos(i)
-            otros(i).Font = If(i < 3, fuente, New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Bold))
+            otros(i).Font = If(i < 3, fuente, New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold))
             otros(i).Size = New System.Drawing.Size(70, 60)
             otros(i).Location = posiciones(i)
             otros(i).TabStop = False

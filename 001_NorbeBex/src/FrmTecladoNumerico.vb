@@ -14,7 +14,7 @@ Public Class FrmTecladoNumerico
         BtnComa.Visible = MostrarComa
     End Sub
 
-    Private Sub Tecla_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Tecla_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnComa.Click
         Dim tecla As String = CType(sender, Button).Text
         ' Una sola coma decimal.
         If tecla = "," And TexNumero.Text.Contains(",") Then Beep() : Exit Sub
