@@ -246,6 +246,7 @@ Partial Public Class FrmCalendar
         Dim str As String
         str = "SELECT minutostotal FROM v_total_minutos_por_agenda WHERE c_medico=" & C_Medico & " AND c_Agenda=" & C_Agenda
         Dim dr As New OleDb.OleDbCommand(str, pConexion)
+        TotalMinutos = Val("" & dr.ExecuteScalar)
         Dim ObjRef As New ClaseEstadoDeCita(0) 'No se usa el valor, pero no parece poder accederse a métodos de clase desde una referencia de instancia.
         ' These eight labels form the legend for arrival states 0 to 7.
         LabSelLLego0.BackColor = ObjRef.YaLlegoColor(0)
@@ -270,8 +271,26 @@ Partial Public Class FrmCalendar
 
     End Sub
     Private Sub CargarDGVmes()
-
-
+        ' Ocupación de cada día del mes: minutos citados sobre los minutos de la agenda (TotalMinutos).
+        DGVmes.Rows.Clear()
+        If TotalMinutos <= 0 Then Exit Sub
+        Dim primero As New Date(MonthCalendar1.SelectionStart.Year, MonthCalendar1.SelectionStart.Month, 1)
+        Dim cm As New OleDb.OleDbCommand("SELECT fecha, horaI, horaF FROM Agenda_citacion WHERE C_Medico=? AND C_Agenda=? AND fecha BETWEEN ? AND ?", pConexion)
+        cm.Parameters.AddWithValue("@C_Medico", C_Medico)
+        cm.Parameters.AddWithValue("@C_Agenda", C_Agenda)
+        cm.Parameters.AddWithValue("@desde", primero)
+        cm.Parameters.AddWithValue("@hasta", primero.AddMonths(1).AddDays(-1))
+        Dim dt As New DataTable
+        Dim da As New OleDb.OleDbDataAdapter(cm)
+        da.Fill(dt)
+        For d As Integer = 0 To Date.DaysInMonth(primero.Year, primero.Month) - 1
+            Dim dia As Date = primero.AddDays(d)
+            Dim minutos As Integer = 0
+            For Each r As DataRow In dt.Rows
+                If CDate(r("fecha")).Date = dia Then minutos += DateDiff(DateInterval.Minute, CDate(r("horaI")), CDate(r("horaF")))
+            Next
+            DGVmes.Rows.Add(dia.ToShortDateString, Mid("LMXJVSD", (dia.DayOfWeek + 6) Mod 7 + 1, 1), Math.Round(minutos * 100 / TotalMinutos))
+        Next
     End Sub
     Private Sub CargarGruposTratamientos()
 

@@ -100,6 +100,7 @@ Partial Public Class FrmCalendar
 
         aux = Mid(texto, 1, 3).ToUpper
         If aux = "HC:" Then
+            Consulta = Consulta + " WHERE hc=" & Val(Mid(texto, 4))
         ElseIf (texto <> "") Then
             If Mid(texto, 1, 1) = "%" Then
                 aux = "%"

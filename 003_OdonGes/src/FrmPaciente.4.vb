@@ -179,6 +179,35 @@ Partial Public Class FrmPaciente
             Exit Sub
         End If
 
+        ' Facturas (DGV) y cobros (DGV2) de la cuenta contable del paciente en BrinoLix, con sus totales.
+        Dim Cuenta As Common.DbParameter
+        Dim Cmd As Common.DbCommand = pConexionBrinoLix.CreateCommand
+        Cmd.CommandText = "SELECT fecha, NumDoc, Importe FROM documentos WHERE id_cuenta=? AND TipoD='F' AND Anulado=0 ORDER BY fecha"
+        Cuenta = Cmd.CreateParameter
+        Cuenta.Value = pPaciente.ID_cuenta
+        Cmd.Parameters.Add(Cuenta)
+        Dim Da As Common.DbDataAdapter = pFabricaBrinoLix.CreateDataAdapter
+        Da.SelectCommand = Cmd
+        Dim Dt As New DataTable
+        Da.Fill(Dt)
+        DGV.DataSource = Dt
+        Dim Total As Object = Dt.Compute("SUM(Importe)", "")
+        LabTotal.Text = Format(If(IsDBNull(Total), 0, Total), "#,##0.00")
+
+        Cmd = pConexionBrinoLix.CreateCommand
+        Cmd.CommandText = "SELECT MOVIMIENTOS.Fecha, MOVIMIENTOS.Importe FROM MOVIMIENTOS INNER JOIN DOCUMENTOS ON MOVIMIENTOS.Id_documento = DOCUMENTOS.ID_Documento WHERE DOCUMENTOS.id_cuenta=? ORDER BY MOVIMIENTOS.Fecha"
+        Cuenta = Cmd.CreateParameter
+        Cuenta.Value = pPaciente.ID_cuenta
+        Cmd.Parameters.Add(Cuenta)
+        Dim Cobrado As Double = 0
+        DGV2.Rows.Clear()
+        Using Dr As Common.DbDataReader = Cmd.ExecuteReader
+            Do While Dr.Read
+                DGV2.Rows.Add(Format(Dr("Fecha"), "dd/MM/yyyy"), Dr("Importe"))
+                Cobrado += Dr("Importe")
+            Loop
+        End Using
+        LabTotal2.Text = Format(Cobrado, "#,##0.00")
     End Sub
 
     Private Sub MsgBoxConLabel(ByVal texto As String, ByVal X As Integer, ByVal Y As Integer)
