@@ -234,7 +234,8 @@ Public Class FrmSMSmensarioEnvioMasivo
         PicWait.Visible = True
         Application.DoEvents()
         Dim pMensario As New ClaseMensario(Ususario, Clave, Licencia, Remitente)
-        Dim Saldo As Integer = pMensario.Saldo
+        Dim TextoSaldo As String = pMensario.Saldo
+        Dim Saldo As Integer = If(IsNumeric(TextoSaldo), CInt(TextoSaldo), -1) 'a failed query answers with its error text
         ' A negative credit signals a failed query, so the raw response is shown instead.
         If Saldo < 0 Then
             MsgBox(pMensario.RespuestaHTTP)
