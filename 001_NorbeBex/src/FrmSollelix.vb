@@ -42,7 +42,7 @@ Public Class FrmSollelix
             If Tabla.Rows(i)("nueva") <> "" & Tabla.Rows(i)("factura") Then cambios += 1
         Next
         DGV.DataSource = Tabla
-        DGV.Columns("ID_Documento").Visible = False
+        DGV.Columns(0).Visible = False ' ID_Documento
         LabTitulo.Text = "Facturas de " & Año & ": " & Tabla.Rows.Count & ". A renumerar: " & cambios
         BtnReajustar.Enabled = cambios > 0
     End Sub
