@@ -243,7 +243,7 @@ Public Class FrmPaciente
             Try
                 '---------------------------------------------
                 TexCP.Text = "" & dr_Paciente("cp")
-                TexHC.Text = "" & dr_Paciente("HCanterior")
+                TexHC.Text = "" & dr_Paciente("HC")
                 TexNIF.Text = "" & dr_Paciente("nif")
                 TexNombre.Text = "" & dr_Paciente("nombre")
                 TexNombre.Tag = "" & dr_Paciente("cp")
@@ -314,8 +314,8 @@ Public Class FrmPaciente
         ' *********************************************************************************************************
         If CP = 0 Then
             ' Quotes are stripped so no value can end the string literal early.
-            sql = "INSERT INTO paciente(HCanterior,nif,nombre,direccion,cpostal,localidad,provincia,profesion,correoe,telefono,movil,aseguradora,notas,fechaN) VALUES ("
-            sql = sql & "'" & TexHC.Text.Replace("'", "") & "',"
+            sql = "INSERT INTO paciente(HC,nif,nombre,direccion,cpostal,localidad,provincia,profesion,correoe,telefono,movil,aseguradora,notas,fechaN) VALUES ("
+            sql = sql & Val(TexHC.Text) & ","
             sql = sql & "'" & TexNIF.Text.Replace("'", "") & "',"
             '----------------------------------------------------------------------------------------------------------------------
             sql = sql & "'" & TexNombre.Text.Replace("'", "") & "',"
@@ -338,7 +338,7 @@ Public Class FrmPaciente
             ' PARA REGISTROS EXISTENTES SE HACE UPDATE
             '*********************************************************************************************************
             sql = "UPDATE paciente SET " _
-                & "HCanterior='" & TexHC.Text.Replace("'", "") & "'," _
+                & "HC=" & Val(TexHC.Text) & "," _
                 & "nif='" & TexNIF.Text.Replace("'", "") & "'," _
                 & "nombre='" & TexNombre.Text.Replace("'", "") & "'," _
                 & "direccion='" & Texdireccion.Text.Replace("'", "") & "'," _
@@ -355,10 +355,10 @@ Public Class FrmPaciente
                 & "WHERE CP = " & CP & ";"
         End If
 
-        Dim campos As String = "HCanterior,nif,nombre,direccion,cpostal,localidad,provincia,profesion,correoe,telefono,movil,aseguradora,notas,fechaN"
+        Dim campos As String = "HC,nif,nombre,direccion,cpostal,localidad,provincia,profesion,correoe,telefono,movil,aseguradora,notas,fechaN"
         ' Apostrophes are removed from the values too, not only from the literal SQL, so "O'Neill"
         ' is stored as "ONeill".
-        Dim valores As String() = {TexHC.Text.Replace("'", ""), TexNIF.Text.Replace("'", ""),
+        Dim valores As String() = {Val(TexHC.Text), TexNIF.Text.Replace("'", ""),
                                    TexNombre.Text.Replace("'", ""), Texdireccion.Text.Replace("'", ""),
                                    TexCpostal.Text.Replace("'", ""), TexLocalidad.Text.Replace("'", ""),
                                    TexProvincia.Text.Replace("'", ""), TexProfesion.Text.Replace("'", ""),
@@ -369,7 +369,7 @@ Public Class FrmPaciente
         If CP = 0 Then
             sqlComando = "INSERT INTO paciente(" & campos & ") VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
         Else
-            ' Builds "HCanterior=?,nif=?,…,fechaN=?". Join puts "=?," between names and the last
+            ' Builds "HC=?,nif=?,…,fechaN=?". Join puts "=?," between names and the last
             ' "=?" closes the list, so "a,b" becomes "a=?,b=?".
             sqlComando = "UPDATE paciente SET " & String.Join("=?,", campos.Split(","c)) & "=? WHERE CP = " & CP & ";"
         End If
