@@ -8,9 +8,13 @@ Public Class Programa
     Implements IDisposable
     Public ReadOnly Proceso As Process
 
-    Public Sub New(ByVal exe As String, ByVal carpeta As String, Optional ByVal argumentos As String = "")
+    ''' <param name="entorno">Variables de entorno añadidas a las del programa (p. ej. http_proxy).</param>
+    Public Sub New(ByVal exe As String, ByVal carpeta As String, Optional ByVal argumentos As String = "", Optional ByVal entorno As Dictionary(Of String, String) = Nothing)
         Dim inicio As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe) & """ " & argumentos) With {
             .WorkingDirectory = carpeta, .UseShellExecute = False}
+        If entorno IsNot Nothing Then
+            For Each v In entorno : inicio.EnvironmentVariables(v.Key) = v.Value : Next
+        End If
         Proceso = Process.Start(inicio)
     End Sub
 
