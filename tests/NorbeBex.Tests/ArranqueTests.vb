@@ -46,7 +46,7 @@ Public Class ArranqueTests
                 Assert.False(p.Proceso.HasExited)
             End Using
         Finally
-            Dim pid = Process.Start(New ProcessStartInfo("fuser", PuertoWeb & "/tcp") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}).StandardOutput.ReadToEnd.Trim
+            Dim pid = Process.Start(New ProcessStartInfo("bash", "-c ""fuser " & PuertoWeb & "/tcp 2>/dev/null""") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd.Trim
             If pid <> "" Then Process.GetProcessById(CInt(pid)).Kill()
         End Try
         Assert.Contains("nif=B12345678", File.ReadAllText(carpeta & "registro-web.log"))
