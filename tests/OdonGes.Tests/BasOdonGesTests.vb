@@ -1,3 +1,4 @@
+Imports System.Data.Common
 Imports System.IO
 Imports Xunit
 
@@ -16,6 +17,52 @@ Public Class BasOdonGesTests
     Sub FechasParaAccessYEdad()
         Assert.Equal("12/5/2026", fechaUSA(New Date(2026, 12, 5)))
         Assert.Equal("30", calculaEdad(Format(Today.AddYears(-30), "dd/MM/yyyy")))
+        Assert.Equal("29", calculaEdad(Format(Today.AddYears(-30).AddDays(1), "dd/MM/yyyy")))
         Assert.Equal("", calculaEdad("no es fecha"))
+    End Sub
+
+    ' La fecha de nacimiento del paciente (FrmPaciente) se escribe con guiones o sin separador y queda dd/MM/yyyy.
+    <Fact>
+    Sub CompruebaFechaNormalizaYLimita()
+        Dim caja As New TextBox With {.Text = "05-03-1980"}
+        Assert.True(compruebaFecha(caja, "-", False, CDate("01/02/1903"), Now))
+        Assert.Equal("05/03/1980", caja.Text)
+        caja.Text = "24121999"
+        Assert.True(compruebaFecha(caja, "-", False, CDate("01/02/1903"), Now))
+        Assert.Equal("24/12/1999", caja.Text)
+        caja.Text = Format(Today.AddDays(3), "dd-MM-yyyy")
+        Assert.False(compruebaFecha(caja, "-", False, CDate("01/02/1903"), Now))
+        caja.Text = "31-02-1980"
+        Assert.False(compruebaFecha(caja, "-", False, CDate("01/02/1903"), Now))
+    End Sub
+
+    <Fact>
+    Sub AlertasYPrimeraVisitaDelPaciente()
+        Preparar()
+        Dim conAlerta As Long = NuevoPaciente("ALERGICO PEREZ", "Penicilina")
+        Dim sinAlerta As Long = NuevoPaciente("SANO PEREZ")
+        Consulta("UPDATE paciente SET alerta1=NULL, alerta4='Latex' WHERE cp=" & conAlerta)
+        Assert.True(verSiHayAlertas(conAlerta))
+        Assert.False(verSiHayAlertas(sinAlerta))
+        pPaciente.CP = sinAlerta
+        Dim c_vg As Long = GenerarPrimeraVista(pPaciente)
+        Assert.True(c_vg > 0)
+        Assert.Equal(sinAlerta, CLng(Consulta("SELECT cp FROM VisitasG WHERE C_Vg=" & c_vg)))
+        Assert.Equal(Today, CDate(Consulta("SELECT fechaC FROM VisitasG WHERE C_Vg=" & c_vg)))
+    End Sub
+
+    ' Cada palabra debe estar en alguno de los campos; el orden de la consulta se conserva.
+    <Fact>
+    Sub BusquedaTipoGooglePideCadaPalabra()
+        Preparar()
+        NuevoPaciente("GARCIA LOPEZ ANA")
+        NuevoPaciente("GARCIA RUIZ LUIS")
+        NuevoPaciente("LOPEZ DIAZ ANA")
+        Dim dt As New DataTable, da As DbDataAdapter = Nothing
+        Dim cn As DbConnection = pConexion
+        BusquedaTipoGoogle("ana lopez", "", dt, cn, da, "paciente", "SELECT cp, nombre, movil FROM paciente ORDER BY nombre DESC", "nombre movil", False, "")
+        Assert.Equal({"LOPEZ DIAZ ANA", "GARCIA LOPEZ ANA"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("nombre"))).ToArray)
+        BusquedaTipoGoogle("garcia", "fechaN < #1/1/1970#", dt, cn, da, "paciente", "SELECT * FROM paciente", "nombre", True, "cp")
+        Assert.Equal(0, dt.Rows.Count)
     End Sub
 End Class

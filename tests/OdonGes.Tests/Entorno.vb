@@ -14,6 +14,48 @@ Module Entorno
         Return carpeta
     End Function
 
+    ''' <summary>
+    ''' Una instalación nueva con un usuario y su agenda (lo que deja el primer arranque) y las variables globales que
+    ''' MDI_Load y FrmClave dejan tras entrar ese usuario. La licencia no se toca: las pruebas llaman a los formularios.
+    ''' </summary>
+    Function Preparar() As String
+        Dim carpeta As String = NuevaInstalacion()
+        Consulta("INSERT INTO Agenda_Usuarios (Nombre,SoloFiliacion,Permitirmantenimiento,ControlUsuario,AgendaCitas,Recetas,PrimeraTabla,tanto) VALUES ('Doctor Uno',0,1,1,1,1,'VISITASG',100)")
+        Consulta("INSERT INTO Agenda_Setup (C_Medico,C_Agenda,Agenda,HoraC1,HoraF1,Intervalo1,HoraC2,HoraF2,Intervalo2,SaltarDomingos,SaltarSabados) VALUES (1,1,'PRINCIPAL','09:00','13:00',15,'16:00','21:00',15,1,1)")
+        pFabrica = CType(GetType(BasOdonGes).Assembly.GetType("System.Data.Common.DbProviderFactories").GetMethod("GetFactory", {GetType(String)}).Invoke(Nothing, {pProveedorDatosSQL}), DbProviderFactory)
+        pMedicos = New ClaseMedicos
+        pMedicos.EstablecerMedicoSeleccionado = 1
+        pConfiguracion = New ClaseSetup
+        pConfiguracion.CodigoOperario = 1
+        pRutaImagenesOdontograma = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../003_OdonGes/src/bin/Debug/odontograma")) & "/"
+        pDtGruposTratamientosOdon = New DataTable
+        Using da = pFabrica.CreateDataAdapter
+            da.SelectCommand = pConexion.CreateCommand
+            da.SelectCommand.CommandText = "SELECT * FROM o_tratamientos_grupos ORDER BY C_Grupo"
+            da.Fill(pDtGruposTratamientosOdon)
+        End Using
+        pConexionBrinoLix = Conexion(pCadenaConexionBrinoLix)
+        pConexionBrinoLix.Open()
+        pPaciente = New ClasePaciente
+        pIdCitaCortar = 0 : pIidCitaCopiar = 0
+        Return carpeta
+    End Function
+
+    Function NuevoPaciente(ByVal nombre As String, Optional ByVal alerta As String = "") As Long
+        Consulta("INSERT INTO paciente (nombre, fechaN, movil, telefono, alerta1) VALUES ('" & nombre & "', #5/20/1980#, '600111222', '922000000', '" & alerta & "')")
+        Return CLng(Consulta("SELECT MAX(cp) FROM paciente"))
+    End Function
+
+    ''' <summary>Lanza un evento de ratón del control como lo haría el usuario (MouseDown, MouseMove, MouseUp).</summary>
+    Sub Raton(ByVal control As Control, ByVal evento As String, ByVal x As Integer, ByVal y As Integer, Optional ByVal boton As MouseButtons = MouseButtons.Left)
+        GetType(Control).GetMethod("On" & evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New MouseEventArgs(boton, 1, x, y, 0)})
+    End Sub
+
+    Sub Esperar(Optional ByVal ms As Integer = 300)
+        Dim fin = Now.AddMilliseconds(ms)
+        Do While Now < fin : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
+    End Sub
+
     ' La conexión OleDb del programa (el sustituto de Access que lleva dentro).
     Function Conexion(ByVal cadena As String) As DbConnection
         Return CType(Activator.CreateInstance(GetType(BasOdonGes).Assembly.GetType("System.Data.OleDb.OleDbConnection"), cadena), DbConnection)
