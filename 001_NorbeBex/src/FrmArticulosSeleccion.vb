@@ -131,7 +131,7 @@ Public Class FrmArticulosSeleccion
             CantidadDevuelta = 1
             Dim row() As DataRow
             ' Picks the first data row whose id matches the clicked row.
-            row = dt.Select("ID_ARTICULO=" & DGV.CurrentRow.Cells("ID_ARTICULO").Value)
+            row = dt.Select("ID_ARTICULO=" & DGV.CurrentRow.Cells("Id_Articulo").Value)
             filaDevuelta = row(0)
 
             Me.Close()
@@ -153,7 +153,7 @@ Public Class FrmArticulosSeleccion
 
     Private Sub DGV_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles DGV.RowPostPaint
         ' Concatenating with "" turns a DBNull detail into empty text.
-        TexDetalle.Text = "" & DGV.Rows(e.RowIndex).Cells("DETALLES").Value
+        TexDetalle.Text = "" & DGV.Rows(e.RowIndex).Cells("Detalles").Value
     End Sub
 
     Private Sub ComCerrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCerrar.Click

@@ -1023,7 +1023,7 @@ Public Class FrmCerrarCaja
         MVcursor(Me, Cursors.WaitCursor)
         Dim TPV As New FrmTPV
         ' Opens the document in a new, non-modal FrmTPV.
-        TPV.NumeroDocumento = DGV.CurrentRow.Cells("numDoc").Value
+        TPV.NumeroDocumento = DGV.CurrentRow.Cells("numdoc").Value
         TPV.Show()
         TPV.BringToFront()
         MVcursor(Me, Cursors.Default)

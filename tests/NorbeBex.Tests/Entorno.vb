@@ -12,6 +12,33 @@ Module Entorno
         Return carpeta
     End Function
 
+    ''' <summary>
+    ''' Una instalación nueva con este PC dado de alta como lo deja el primer arranque (confi_horizontal 1, caja 1)
+    ''' y la configuración cargada por el programa, con el operario 1 (ADMINISTRADOR).
+    ''' </summary>
+    Function Puesto() As String
+        Dim carpeta As String = NuevaInstalacion()
+        Consulta("UPDATE confi_horizontal SET nombrePC='" & SystemInformation.ComputerName & "', registro='123' WHERE id_maquina=1")
+        pConfiguracion = New ClaseSetup
+        pConfiguracion.CodigoOperario = 1
+        Return carpeta
+    End Function
+
+    ''' <summary>Una factura de una línea al cliente genérico, guardada y cobrada como lo hace FrmEntregasAcuenta.</summary>
+    Function Factura(ByVal importe As String, Optional ByVal cobrado As String = "", Optional ByVal forma As String = "EFEC") As ClaseDocumento
+        Dim doc As New ClaseDocumento("F") With {.ModoManual = True, .CodigoDeLaCuenta = 1, .Id_Operario = 1}
+        doc.GuardarNuevoDocumento()
+        doc.InsertLineaDocumento("0", "CONSULTA", "", 1, importe)
+        doc.SalvarDocumento()
+        If cobrado <> "" Then doc.NuevoMovimiento(cobrado, forma, "", Now.ToString, 1, 1, 0)
+        Return doc
+    End Function
+
+    ' Un control del formulario por su nombre (los controles de los formularios son Friend).
+    Function Ctl(Of T As Control)(ByVal f As Control, ByVal nombre As String) As T
+        Return Controles(f).OfType(Of T).First(Function(c) c.Name = nombre)
+    End Function
+
     ' La conexión OleDb del programa (el sustituto de Access que lleva dentro).
     Function Conexion(ByVal cadena As String) As DbConnection
         Return CType(Activator.CreateInstance(GetType(ModuleBas).Assembly.GetType("System.Data.OleDb.OleDbConnection"), cadena), DbConnection)

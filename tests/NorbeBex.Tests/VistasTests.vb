@@ -1,0 +1,46 @@
+Imports Xunit
+
+''' <summary>Las consultas guardadas de NorbeBex.sql leídas por el código del programa que las usa.</summary>
+Public Class VistasTests
+    <Fact>
+    Sub FacturaCobradaEnParteSaleEnFacturasPendientesYMovimientos()
+        Puesto()
+        Dim doc = Factura("100", "40")
+        ' La lista de facturas de MDIevent (BtnTipoFacTodas) sobre V_facturas
+        Dim lista As New FrmVistaH With {.SqlString = "SELECT * FROM V_facturas WHERE id_Cuenta <> 4   ORDER by Fecha, NumDoc", .CamposEnLosQueBuscar = "fecha numdoc cliente importe concepto",
+            .Titulo = "Facturas", .NombreTabla = "V_facturas", .CampoClave = "Id_documento", .TotalizarColumnas = "importe;pendiente;abonado",
+            .CamposOcultos = "id_documento;tipod;id_cuenta;id_maquina", .CampoFecha = "fecha", .PanelFechasVisibles = True}
+        lista.SqlStringInicial = lista.SqlString
+        lista.Show() : Application.DoEvents()
+        Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+        dgv.Columns("pendiente").DefaultCellStyle.Format = "N2"
+        Dim fila = dgv.Rows(0)
+        Assert.Equal(doc.NumDoc, CStr(fila.Cells("numdoc").Value))
+        Assert.Equal(40.0, CDbl(fila.Cells("abonado").Value))
+        Assert.Equal(60.0, CDbl(fila.Cells("pendiente").Value))
+        lista.Close()
+        ' Pendientes de cobro (MDI.5: WHERE pendiente) y el movimiento de caja sin cerrar
+        Assert.Equal(60.0, CDbl(Consulta("SELECT pendiente FROM v_pendientes_cobro WHERE pendiente AND numdoc='" & doc.NumDoc & "'")))
+        Assert.Equal("EFEC", CStr(Consulta("SELECT forma FROM V_MOVIMIENTOS WHERE id_cierre=0 AND tipo='C' AND numdoc='" & doc.NumDoc & "'")))
+        Factura("60", "60").NuevoMovimiento("-60", "EFEC", "", Now.ToString, 1, 1, 0)
+        Assert.Null(Consulta("SELECT numdoc FROM v_pendientes_cobro WHERE numdoc='" & doc.NumDoc & "' AND pendiente=0"))
+    End Sub
+
+    <Fact>
+    Sub CierreDeCajaMarcaLosMovimientos()
+        Puesto()
+        Dim doc = Factura("100", "100")
+        Factura("30", "30", "TARJ")
+        Dim cierre As New FrmCerrarCaja With {.Operario = "ADMIN"}
+        cierre.Show() : Application.DoEvents()
+        Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.No))
+        Ctl(Of Button)(cierre, "BtnCerrarCaja").PerformClick()
+        Application.DoEvents()
+        Dim idCierre = CLng(Consulta("SELECT MAX(id_cierre) FROM cierres"))
+        Assert.True(idCierre > 0, String.Join(" / ", Dialogos.Vistos))
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM v_movimientos WHERE id_cierre=0")))
+        Assert.Equal(130.0, CDbl(Consulta("SELECT [total caja] FROM v_cierres WHERE id_cierre=" & idCierre)))
+        Assert.Equal(100.0, CDbl(Consulta("SELECT efec FROM v_cierres WHERE id_cierre=" & idCierre)))
+        cierre.Close()
+    End Sub
+End Class
