@@ -51,6 +51,11 @@ Module Entorno
         GetType(Control).GetMethod("On" & evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New MouseEventArgs(boton, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>El control de ese nombre dentro del formulario (los de los diseñadores son Friend).</summary>
+    Function Ctl(Of T As Control)(ByVal padre As Control, ByVal nombre As String) As T
+        Return CType(padre.Controls.Find(nombre, True).First, T)
+    End Function
+
     Sub Esperar(Optional ByVal ms As Integer = 300)
         Dim fin = Now.AddMilliseconds(ms)
         Do While Now < fin : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop

@@ -1,0 +1,116 @@
+Imports Xunit
+
+''' <summary>La agenda de un médico (FrmCalendar): el día dibujado, citar en un hueco, arrastrar, cortar y pegar, el mes.</summary>
+Public Class CalendarioTests
+    ' Un miércoles; la rejilla pone 3 píxeles por minuto desde y0 = 15 (09:00) y la tarde (16:00) desde 15 + 17*15*3.
+    Private ReadOnly Dia As New Date(2030, 1, 16)
+    Private Const Y0 As Integer = 15
+
+    Private Function Cita(ByVal horaI As String, ByVal horaF As String, ByVal nombre As String) As Long
+        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,cp,C_Medico,C_Agenda,llego,Nombre,Movil,Telefono,MotivoC,Notas) VALUES (#" & fechaUSA(Dia) & "#,'" & horaI & "','" & horaF & "',0,1,1,0,'" & nombre & "','600111222','','','')")
+        Return CLng(Consulta("SELECT MAX(IdCita) FROM Agenda_citacion"))
+    End Function
+
+    Private Function Calendario() As FrmCalendar
+        Dim f As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = Dia}
+        f.Show()
+        Esperar()
+        Return f
+    End Function
+
+    Private Function Tarjeta(ByVal f As FrmCalendar, ByVal id As Long) As PictureBox
+        Return Ctl(Of Panel)(f, "PanContenedor").Controls.OfType(Of PictureBox).SingleOrDefault(Function(p) p.Name = "pic_citaid_" & id)
+    End Function
+
+    ' Un clic en la rejilla y el doble clic que abre el panel de citar.
+    Private Sub Hueco(ByVal f As FrmCalendar, ByVal minutosDesdeLas9 As Integer)
+        Dim rejilla = Ctl(Of Panel)(f, "PanContenedor")
+        Raton(rejilla, "MouseMove", 200, Y0 + minutosDesdeLas9 * 3 + 1)
+        Raton(rejilla, "MouseUp", 200, Y0 + minutosDesdeLas9 * 3 + 1)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Sub DiaConCitasYCitaNuevaEnUnHueco()
+        Preparar()
+        Dim id = Cita("10:00", "10:30", "PEREZ ANA")
+        Using f = Calendario()
+            Assert.Equal(Y0 + 60 * 3 + 1, Tarjeta(f, id).Top)
+            Hueco(f, 2 * 60 + 5)                       ' 11:05 cae en el hueco de las 11:00
+            Assert.Equal("11:00", Ctl(Of Label)(f, "LabHoraI").Text)
+            Assert.Equal("11:15", Ctl(Of Label)(f, "LabHoraF").Text)
+            Assert.True(Ctl(Of Panel)(f, "PanCitar").Visible)
+            Ctl(Of TextBox)(f, "TexNombre").Text = "GOMEZ LUIS"
+            Ctl(Of Button)(f, "BtnAceptarPanelCitar").PerformClick()
+            Dim nueva = CLng(Consulta("SELECT IdCita FROM Agenda_citacion WHERE Nombre='GOMEZ LUIS' AND horaI='11:00' AND HoraF='11:15' AND fecha=#" & fechaUSA(Dia) & "#"))
+            Assert.NotNull(Tarjeta(f, nueva))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub CitaArrastradaGuardaSuNuevaHora()
+        Preparar()
+        Dim id = Cita("10:00", "10:30", "PEREZ ANA")
+        Using f = Calendario()
+            Dim t = Tarjeta(f, id)
+            Raton(t, "MouseDown", 10, 10)
+            Raton(t, "MouseMove", 10, 10 + 45 * 3)     ' 45 minutos más abajo
+            Raton(t, "MouseUp", 10, 10 + 45 * 3)
+            Assert.Equal("10:45", CStr(Consulta("SELECT horaI FROM Agenda_citacion WHERE IdCita=" & id)))
+            Assert.Equal("11:15", CStr(Consulta("SELECT HoraF FROM Agenda_citacion WHERE IdCita=" & id)))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub CortarYPegarMueveLaCitaALaTarde()
+        Preparar()
+        Dim id = Cita("10:00", "10:30", "PEREZ ANA")
+        Using f = Calendario()
+            Raton(Tarjeta(f, id), "MouseDown", 10, 10)
+            Raton(Tarjeta(f, id), "MouseUp", 10, 10)
+            Ctl(Of Button)(f, "BtnCortar").PerformClick()
+            Assert.False(Tarjeta(f, id).Visible)
+            Hueco(f, 17 * 15 + 60)                     ' 17:00, en la franja de tarde
+            Assert.True(Ctl(Of Button)(f, "BtnPegar").Visible)
+            Ctl(Of Button)(f, "BtnPegar").PerformClick()
+        End Using
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Agenda_citacion WHERE Nombre='PEREZ ANA'")))
+        Assert.Equal("17:00-17:30", CStr(Consulta("SELECT horaI & '-' & HoraF FROM Agenda_citacion WHERE Nombre='PEREZ ANA'")))
+        Assert.Equal(0L, pIdCitaCortar)
+    End Sub
+
+    ' DGVmes: la ocupación de cada día del mes sobre los minutos de la agenda (4 h + 5 h = 540).
+    <Fact>
+    Sub MesConLaOcupacionDeCadaDia()
+        Preparar()
+        Cita("10:00", "11:00", "PEREZ ANA")
+        Cita("16:00", "17:48", "GOMEZ LUIS")
+        Using f = Calendario()
+            Dim mes = Ctl(Of DataGridView)(f, "DGVmes")
+            Assert.Equal(31, mes.Rows.Count - If(mes.AllowUserToAddRows, 1, 0))
+            Assert.Equal("X", CStr(mes.Rows(15).Cells("dia").Value))
+            Assert.Equal(CDec(31), CDec(mes.Rows(15).Cells("tanto").Value))
+            Assert.Equal(CDec(0), CDec(mes.Rows(16).Cells("tanto").Value))
+        End Using
+    End Sub
+
+    ' S1: el horario cambiado en FrmAgendaSetup cambia la rejilla del día.
+    <Fact>
+    Sub HorarioCambiadoEnLaConfiguracionCambiaLaRejilla()
+        Preparar()
+        Using s As New FrmAgendaSetup With {.c_medico = 1, .Id_Agenda_Setup = 0, .Medico = "Doctor Uno"}
+            s.Show()
+            Esperar()
+            Ctl(Of TextBox)(s, "TexHoraC1").Text = "8:00"
+            Ctl(Of TextBox)(s, "TexHoraF1").Text = "12:00"
+            Ctl(Of NumericUpDown)(s, "NumIntervalo1").Value = 20
+            Ctl(Of Button)(s, "BtnAceptar").PerformClick()
+        End Using
+        Assert.Equal("08:00", CStr(Consulta("SELECT HoraC1 FROM Agenda_Setup WHERE C_Medico=1")))
+        Using f = Calendario()
+            Hueco(f, 45)                               ' 8:45 cae en el hueco de las 8:40
+            Assert.Equal("08:40", Ctl(Of Label)(f, "LabHoraI").Text)
+            Assert.Equal("09:00", Ctl(Of Label)(f, "LabHoraF").Text)
+        End Using
+    End Sub
+End Class
