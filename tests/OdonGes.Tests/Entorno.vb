@@ -56,6 +56,12 @@ Module Entorno
         Return CType(padre.Controls.Find(nombre, True).First, T)
     End Function
 
+    ''' <summary>La instancia predeterminada del formulario (My.Forms del programa: MDI, FrmListaV…).</summary>
+    Function Predeterminado(Of T As Form)() As T
+        Dim forms = GetType(BasOdonGes).Assembly.GetType("OdonGes.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Return CType(forms.GetType.GetProperty(GetType(T).Name).GetValue(forms), T)
+    End Function
+
     Sub Esperar(Optional ByVal ms As Integer = 300)
         Dim fin = Now.AddMilliseconds(ms)
         Do While Now < fin : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop

@@ -1,0 +1,63 @@
+Imports Xunit
+
+''' <summary>S1: las formas que OdonGes comparte con MyConsulta (FrmAgendaBorrar, FrmTratamiento) desde los sitios de OdonGes.</summary>
+Public Class CompartidosTests
+    Private Shared Sub Pulsar(ByVal boton As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Sub BorrarAgendaQuitaLasCitasAnterioresALaFecha()
+        Preparar()
+        For Each f In {"#1/10/2024#", "#2/28/2025#", "#3/1/2025#", "#6/1/2026#"}
+            Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,C_Medico,C_Agenda,Nombre) VALUES (" & f & ",'10:00','10:15',1,1,'X')")
+        Next
+        Using b As New FrmAgendaBorrar
+            b.Show()
+            Esperar()
+            Ctl(Of DateTimePicker)(b, "DTPfecha").Value = New Date(2025, 3, 1)
+            Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.OK))
+            Ctl(Of Button)(b, "BtnBorrar").PerformClick()
+        End Using
+        Assert.StartsWith("Confirmar", Dialogos.Vistos(0))
+        Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM Agenda_citacion")))
+        Assert.Equal(New Date(2025, 3, 1), CDate(Consulta("SELECT MIN(fecha) FROM Agenda_citacion")))
+    End Sub
+
+    ' El botón Visitas de la ventana principal abre la tabla de tratamientos del usuario (su PrimeraTabla).
+    <Fact>
+    Sub TablaDeTratamientosDelPacienteSeListaYSeCambia()
+        Preparar()
+        Consulta("CREATE TABLE T_PRUEBA (id COUNTER PRIMARY KEY, cp LONG, sesion TEXT)")
+        Consulta("UPDATE Agenda_Usuarios SET PrimeraTabla='T_PRUEBA' WHERE C_Medico=1")
+        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('TRATAMIENTOS', 't_prueba', 'Sesiones de prueba')")
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Dim otro = NuevoPaciente("GOMEZ LUIS")
+        For Each r In {cp & ",'primera'", cp & ",'segunda'", otro & ",'ajena'"}
+            Consulta("INSERT INTO T_PRUEBA (cp, sesion) VALUES (" & r & ")")
+        Next
+        pConfiguracion = New ClaseSetup
+        pMedicos = New ClaseMedicos
+        pMedicos.EstablecerMedicoSeleccionado = 1
+        pPaciente.CP = cp
+        Pulsar(Ctl(Of Button)(Predeterminado(Of MDI)(), "BtnVisitas"))
+        Dim f = Predeterminado(Of MDI)().MdiChildren.OfType(Of FrmTratamiento).Single
+        Try
+            Using contenedor As New Form With {.IsMdiContainer = True}
+                contenedor.Show()                      ' la ventana principal no se muestra en las pruebas
+                f.MdiParent = contenedor
+                f.Show()
+            Esperar()
+            Assert.Equal("Sesiones de prueba - PEREZ ANA", f.Text)
+            Dim rejilla = Ctl(Of DataGridView)(f, "DGV")
+            Assert.Equal({"primera", "segunda"}, rejilla.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("sesion").Value)).ToArray)
+            rejilla.Rows(1).Cells("sesion").Value = "segunda cambiada"
+            Ctl(Of Button)(f, "BtnGuardar").PerformClick()
+            Assert.Equal("segunda cambiada", CStr(Consulta("SELECT sesion FROM T_PRUEBA WHERE id=2")))
+            Assert.Equal("ajena", CStr(Consulta("SELECT sesion FROM T_PRUEBA WHERE id=3")))
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+End Class
