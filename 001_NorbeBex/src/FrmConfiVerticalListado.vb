@@ -81,7 +81,7 @@ Public Class FrmConfiVerticalListado
 
 
         ' These names come from SELECT *, so the table must keep these columns or this throws.
-        Me.DGV.Columns("id").Visible = False
+        Me.DGV.Columns("ID").Visible = False
         Me.DGV.Columns("tipo").Visible = False
         Me.DGV.Columns("valor2").Visible = False
         Me.DGV.Columns("por_defecto").Visible = False

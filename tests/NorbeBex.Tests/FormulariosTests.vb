@@ -1,0 +1,34 @@
+Imports Xunit
+
+Public Class FormulariosTests
+    ''' <summary>Cada formulario de NorbeBex se crea y se muestra (recursos de los diseñadores, Load); MDI lo abre ArranqueTests.</summary>
+    <Fact>
+    Sub CadaFormularioSeCreaYseMuestra()
+        Puesto()
+        Dim fallos As New List(Of String)
+        ' Lo que sus llamadores ponen antes de Show (FrmVistaH.3, FrmOpciones.MostrarVentanaOpciones, MDI.7).
+        Dim antes As New Dictionary(Of String, Object()) From {
+            {"FrmVistaH", {"SqlString", "SELECT * FROM cuentas", "NombreTabla", "cuentas", "CampoClave", "id_cuenta", "CamposOcultos", "", "CamposBloqueados", ""}},
+            {"FrmVistaV", {"SqlString", "SELECT * FROM cuentas WHERE id_cuenta=1", "NombreTabla", "cuentas", "CampoClave", "id_cuenta", "valorCampoClave", 1, "CamposOcultos", "", "CamposBloqueados", ""}},
+            {"FrmOpciones", {"Ventana", "FrmCuentas", "Campo", "provincia", "Grupo", ""}},
+            {"FrmSaldoCuenta", {"Id_cuenta", 1L}}}
+        For Each tipo In GetType(ModuleBas).Assembly.GetTypes.Where(Function(t) GetType(Form).IsAssignableFrom(t) And Not t.IsAbstract And t.GetConstructor(Type.EmptyTypes) IsNot Nothing And t.Name <> "MDI").OrderBy(Function(t) t.Name)
+            Try
+                Dialogos.Contestar()
+                Dim f = CType(Activator.CreateInstance(tipo), Form)
+                If antes.ContainsKey(tipo.Name) Then
+                    For i = 0 To antes(tipo.Name).Length - 1 Step 2
+                        CallByName(f, CStr(antes(tipo.Name)(i)), CallType.Let, antes(tipo.Name)(i + 1))
+                    Next
+                End If
+                f.Show()
+                Application.DoEvents()
+                f.Close()
+                f.Dispose()
+            Catch ex As Exception
+                fallos.Add(tipo.Name & ": " & If(ex.InnerException, ex).ToString)
+            End Try
+        Next
+        Assert.True(fallos.Count = 0, String.Join(vbLf, fallos))
+    End Sub
+End Class
