@@ -18,6 +18,15 @@ Public Class ArranqueTests
         Assert.NotNull(maquina)
         Assert.Equal(SystemInformation.ComputerName & ".TPV", CStr(Consulta("SELECT banco FROM bancos WHERE id_banco=" & maquina.ToString)))
 
+        ' El color de la aplicación elegido con FrmColor (Configuración › Color) lo aplica el siguiente arranque.
+        Dim verde = Drawing.Color.FromArgb(0, 128, 0)
+        pConfiguracion = New ClaseSetup
+        Dialogos.Contestar(Sub(f)
+                               Controles(f).OfType(Of Panel).First.BackColor = verde
+                               Controles(f).OfType(Of Button).First(Function(b) b.Text = "Aceptar").PerformClick()
+                           End Sub)
+        Call New FrmColor().ShowDialog()
+
         ' Segundo arranque: la web de registro del fabricante es el sustituto local, alcanzado como proxy.
         Dim web = Process.Start(New ProcessStartInfo("bash", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/web-registro.sh") & """ " & PuertoWeb) With {.WorkingDirectory = carpeta, .UseShellExecute = False})
         web.WaitForExit()
@@ -44,6 +53,10 @@ Public Class ArranqueTests
                 Assert.False(p.EsperarVentana("Datos Iniciales", 2))
                 Assert.True(p.EsperarVentana("Documento"), "ventana principal")
                 Assert.False(p.Proceso.HasExited)
+                Using bmp As New Bitmap(1, 1), g = Graphics.FromImage(bmp)
+                    g.CopyFromScreen(60, 700, 0, 0, New Size(1, 1))   ' el panel izquierdo, bajo sus botones
+                    Assert.Equal(verde.ToArgb, bmp.GetPixel(0, 0).ToArgb)
+                End Using
             End Using
         Finally
             Dim pid = Process.Start(New ProcessStartInfo("bash", "-c ""fuser " & PuertoWeb & "/tcp 2>/dev/null""") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd.Trim
