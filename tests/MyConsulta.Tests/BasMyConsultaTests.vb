@@ -23,4 +23,55 @@ Public Class BasMyConsultaTests
         Assert.Equal("30", calculaEdad(Today.AddYears(-30)))
         Assert.Equal("29", calculaEdad(Today.AddYears(-30).AddDays(1)))
     End Sub
+
+    <Fact>
+    Sub FotosDelPacienteEnSuTabla()
+        Preparar()
+        Consulta("INSERT INTO imagenes (cp, nombre, tabla) VALUES (1, 'foto.jpg', 'visitasG')")
+        Assert.True(verSiHayFotos(1, "visitasG"))
+        Assert.False(verSiHayFotos(1, "radiologia"))
+        Assert.False(verSiHayFotos(2, "visitasG"))
+    End Sub
+
+    <Fact>
+    Sub BusquedaTipoGoogleExigeCadaPalabraEnAlgunCampo()
+        Preparar()
+        Consulta("INSERT INTO paciente (nombre, localidad) VALUES ('ANA GIL', 'Telde')")
+        Dim dt As New DataTable
+        Dim cn = Conexion(pCadenaConexion)
+        Dim da = Activator.CreateInstance(GetType(BasMyConsulta).Assembly.GetType("System.Data.OleDb.OleDbDataAdapter"))
+        BusquedaTipoGoogle("gil telde", "", dt, cn, da, "paciente", "SELECT cp, nombre, localidad FROM paciente ORDER BY nombre", "nombre localidad", False, "")
+        Assert.Equal("ANA GIL", CStr(Assert.Single(dt.Rows)("nombre")))
+        BusquedaTipoGoogle("gil madrid", "", dt, cn, da, "paciente", "SELECT cp, nombre, localidad FROM paciente", "nombre localidad", False, "")
+        Assert.Empty(dt.Rows)
+        BusquedaTipoGoogle("gil telde", "", dt, cn, da, "paciente", "SELECT cp, nombre, localidad FROM paciente", "nombre localidad", True, "")
+        Assert.Empty(dt.Rows)   ' entre comillas: la frase entera
+    End Sub
+
+    <Fact>
+    Sub VentanaDeOpcionesAñadeLaFraseElegida()
+        Preparar()
+        Consulta("INSERT INTO opciones_predefinidas (ventana, campo, descripcion, grupo) VALUES ('FrmPrueba', 'Motivo', 'dolor de cabeza', '')")
+        Dim f As New Form With {.Name = "FrmPrueba"}
+        Dim caja As New TextBox With {.Name = "TexMotivo", .Text = "Acude por "}
+        f.Controls.Add(caja)
+        f.Show()
+        Dialogos.Contestar(Sub(o)
+                               Dim dgv = Ctl(Of DataGridView)(o, "DGV")
+                               dgv.CurrentCell = dgv.Rows(0).Cells("descripcion")
+                               Evento(dgv, "CellClick", New DataGridViewCellEventArgs(dgv.CurrentCell.ColumnIndex, 0))
+                           End Sub)
+        MostarVentanaOpciones(caja, "Motivo", f)
+        Assert.Equal("Acude por dolor de cabeza", caja.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Sub SalvarErrorAnotaFechaLugarYMensaje()
+        Dim log As String = Application.StartupPath & "/Errores_MyConsulta.txt"
+        File.Delete(log)
+        SalvarError(New Exception("fallo de prueba"), "FrmPrueba")
+        Dim linea = File.ReadAllLines(log).Last
+        Assert.Matches("^\d\d-\d\d-\d{4} \d\d:\d\d:\d\d\tFrmPrueba: fallo de prueba$", linea)
+    End Sub
 End Class
