@@ -227,7 +227,7 @@ Partial Public Class FrmTPV
         ' unchanged.
         If ImporteInicial <> 0 Then
             'manejando la tabla directamente
-            DS.Tables(0).Rows.Add()
+            NuevaFila()
             Dim Fila As DataRow = DS.Tables(0).Rows(DS.Tables(0).Rows.Count - 1)
             Fila("descripcion") = ArticuloInicial
             Fila("precio") = ImporteInicial

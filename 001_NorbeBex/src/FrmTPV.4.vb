@@ -250,7 +250,7 @@ Partial Public Class FrmTPV
         Dim NewRow As DataRow
         Dim linea As Integer = ExisteArticuloDGV(DR("Id_Articulo"))
         If linea = -1 Then
-            NewRow = DS.Tables(0).Rows.Add()
+            NewRow = NuevaFila()
             NewRow.Item("Id_linea") = -1
 
             NewRow.Item("Id_Articulo") = DR("Id_Articulo")
@@ -281,6 +281,15 @@ Partial Public Class FrmTPV
         DGV.ClearSelection()
     End Sub
 
+    ' Mono's grid shows a row added to its table only when the next one comes while its new-row line is on,
+    ' so the row is added with that line off.
+    Private Function NuevaFila() As DataRow
+        Dim conFilaNueva As Boolean = DGV.AllowUserToAddRows
+        DGV.AllowUserToAddRows = False
+        NuevaFila = DS.Tables(0).Rows.Add()
+        DGV.AllowUserToAddRows = conFilaNueva
+    End Function
+
     Private Function ExisteArticuloDGV(ByVal Id_articulo As Long) As Integer
         ' Comprueba si una fila tiene un determinado articulo y devuelve su numero
         Dim Inicio As Integer = 0
@@ -299,7 +308,7 @@ Partial Public Class FrmTPV
                 Dim NewRow As DataRow
                 Dim linea As Integer = ExisteArticuloDGV(devuelta("Id_Articulo"))
                 If linea = -1 Then
-                    NewRow = DS.Tables(0).Rows.Add()
+                    NewRow = NuevaFila()
                     NewRow.Item("Id_linea") = -1
 
                     NewRow.Item("Id_Articulo") = devuelta("Id_Articulo")

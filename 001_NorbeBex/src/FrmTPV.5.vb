@@ -238,7 +238,7 @@ Partial Public Class FrmTPV
         DS.Tables(0).Rows.Clear()
         If Not IsNothing(EsteDocumento.lineas) Then
             For Each row As DataRow In EsteDocumento.lineas.Rows
-                Dim NewRow As DataRow = DS.Tables(0).Rows.Add
+                Dim NewRow As DataRow = NuevaFila()
                 NewRow("Id_linea") = row("ID_linea") 'ID bbd (en blanco si es nueva)
                 NewRow("Id_Articulo") = row("ID_Articulo") 'id del articulo
                 NewRow("descripcion") = row("descripcion")
