@@ -6,7 +6,7 @@ Public Class ArranqueTests
     Const PuertoWeb As Integer = 18391
 
     <Fact>
-    Sub PrimerArranqueRegistraElPCySegundoLlegaALaVentanaPrincipal()
+    Sub PrimerArranqueRegistraElPCelSegundoLlegaALaVentanaPrincipalYelTerceroFacturaUnaCita()
         Dim carpeta As String = NuevaInstalacion()
         Using p As New Programa("NorbeBex.exe", carpeta)
             Assert.True(p.EsperarVentana("Consulta"), "pregunta de cierres de caja")
@@ -65,5 +65,27 @@ Public Class ArranqueTests
         Assert.Contains("nif=B12345678", File.ReadAllText(carpeta & "registro-web.log"))
         Assert.Equal("Clinica Prueba", CStr(Consulta("SELECT valor1 FROM confi_vertical WHERE clave='EMPRESA'")))
         Assert.NotEqual("", "" & Consulta("SELECT valor1 FROM confi_vertical WHERE clave='CLAVE PRIMARIA'"))
+
+        ' Tercer arranque como lo hace MyConsulta al facturar una cita (FrmFacturar): la factura vuelve a la cita.
+        BaseMyConsulta(carpeta)
+        Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('A1', 'CONSULTA GENERAL', 30, 0)")
+        Dim myConsulta = "Data Source=" & carpeta & "MyConsulta.accdb"
+        Using p As New Programa("NorbeBex.exe", carpeta, "/comando=3 /codoper=1 /cp=77 /idcita=5 /nombre=ANA@GARCIA /telefono=555 /dni=123")
+            Assert.True(p.EsperarVentana("^OK$"), "aviso de que falta el logotipo")
+            p.Teclas("Return")
+            Assert.True(p.EsperarVentana("Total: 0"), "factura de la cita")
+            Threading.Thread.Sleep(1000)
+            p.Escribir("A1") : p.Teclas("Return")
+            Assert.True(p.EsperarVentana("Total: 30"), "línea del artículo")
+            p.Teclas("Escape", "Escape")
+            Dim limite = Now.AddSeconds(15)
+            Do While CLng(Consulta("SELECT Id_Documento FROM agenda_citacion WHERE IDcita=5", myConsulta)) = 0 And Now < limite
+                Threading.Thread.Sleep(300)
+            Loop
+        End Using
+        Dim factura = Consulta("SELECT id_documento FROM documentos WHERE importe=30 AND id_cuenta=(SELECT id_cuenta FROM cuentas WHERE nombre1='ANA GARCIA' AND cp=77)")
+        Assert.NotNull(factura)
+        Assert.Equal(CLng(factura), CLng(Consulta("SELECT Id_Documento FROM agenda_citacion WHERE IDcita=5", myConsulta)))
+        Assert.Equal("77", CStr(Consulta("SELECT cp FROM medidas WHERE id_documento=" & factura.ToString, myConsulta)))
     End Sub
 End Class

@@ -34,6 +34,15 @@ Module Entorno
         Return doc
     End Function
 
+    ''' <summary>La base de MyConsulta que señala SetupMyConsulta.xml en la carpeta, con la cita 5 sin documento.</summary>
+    Sub BaseMyConsulta(ByVal carpeta As String)
+        File.WriteAllText(carpeta & "SetupMyConsulta.xml", "<configuracion><ruta>" & carpeta & "</ruta><C_UsuarioPorDefectoPrograma>1</C_UsuarioPorDefectoPrograma></configuracion>")
+        File.WriteAllBytes(carpeta & "MyConsulta.accdb", {})
+        For Each orden In {"CREATE TABLE agenda_citacion (IDcita LONG, Id_Documento LONG)", "CREATE TABLE medidas (id_Medida COUNTER PRIMARY KEY, cp TEXT, fecha DATETIME, medida DOUBLE, id_documento LONG)", "INSERT INTO agenda_citacion VALUES (5, 0)"}
+            Consulta(orden, "Data Source=" & carpeta & "MyConsulta.accdb")
+        Next
+    End Sub
+
     ' Un control del formulario por su nombre (los controles de los formularios son Friend).
     Function Ctl(Of T As Control)(ByVal f As Control, ByVal nombre As String) As T
         Return Controles(f).OfType(Of T).First(Function(c) c.Name = nombre)
@@ -44,8 +53,8 @@ Module Entorno
         Return CType(Activator.CreateInstance(GetType(ModuleBas).Assembly.GetType("System.Data.OleDb.OleDbConnection"), cadena), DbConnection)
     End Function
 
-    Function Consulta(ByVal sql As String) As Object
-        Using cn As DbConnection = Conexion(pCadenaConexion)
+    Function Consulta(ByVal sql As String, Optional ByVal cadena As String = Nothing) As Object
+        Using cn As DbConnection = Conexion(If(cadena, pCadenaConexion))
             cn.Open()
             Dim cmd As DbCommand = cn.CreateCommand
             cmd.CommandText = sql
