@@ -257,6 +257,7 @@ Partial Public Class FrmCobrosPagos
 
     Private Sub BtnValeDevolucion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnValeDevolucion.Click
         MVcursor(Me, Cursors.WaitCursor)
+        BotonesBancos("VALE") ' el banco de los vales (VALE.n del operario), como las demás formas
 
         ' A negative pending amount means the document owes money back, so a refund voucher is
         ' issued. Otherwise the customer is paying with an existing voucher, whose number is typed

@@ -25,8 +25,8 @@ Module Entorno
     End Function
 
     ''' <summary>Una factura de una línea al cliente genérico, guardada y cobrada como lo hace FrmEntregasAcuenta.</summary>
-    Function Factura(ByVal importe As String, Optional ByVal cobrado As String = "", Optional ByVal forma As String = "EFEC") As ClaseDocumento
-        Dim doc As New ClaseDocumento("F") With {.ModoManual = True, .CodigoDeLaCuenta = 1, .Id_Operario = 1}
+    Function Factura(ByVal importe As String, Optional ByVal cobrado As String = "", Optional ByVal forma As String = "EFEC", Optional ByVal cuenta As Long = 1) As ClaseDocumento
+        Dim doc As New ClaseDocumento("F") With {.ModoManual = True, .CodigoDeLaCuenta = cuenta, .Id_Operario = 1}
         doc.GuardarNuevoDocumento()
         doc.InsertLineaDocumento("0", "CONSULTA", "", 1, importe)
         doc.SalvarDocumento()
@@ -42,6 +42,27 @@ Module Entorno
             Consulta(orden, "Data Source=" & carpeta & "MyConsulta.accdb")
         Next
     End Sub
+
+    ''' <summary>
+    ''' El texto de los PDF que la impresora PDF (stubs/impresora-pdf.sh) deja en ~/PDF después de desde
+    ''' (pdftotext, de poppler-utils); espera hasta que aparezca alguno.
+    ''' </summary>
+    Function TextoImpreso(ByVal desde As Date, Optional ByVal segundos As Integer = 30) As String
+        Dim carpeta = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim limite = Now.AddSeconds(segundos)
+        Do
+            Dim nuevos = If(Directory.Exists(carpeta), Directory.GetFiles(carpeta, "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= desde).ToList, New List(Of String))
+            If nuevos.Count > 0 Then
+                Threading.Thread.Sleep(1000)   ' que cups-pdf termine de escribir
+                Return String.Join(vbLf, nuevos.Select(Function(f)
+                                                           Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                                                           Return p.StandardOutput.ReadToEnd
+                                                       End Function))
+            End If
+            Threading.Thread.Sleep(500)
+        Loop While Now < limite
+        Return ""
+    End Function
 
     ' Un control del formulario por su nombre (los controles de los formularios son Friend).
     Function Ctl(Of T As Control)(ByVal f As Control, ByVal nombre As String) As T

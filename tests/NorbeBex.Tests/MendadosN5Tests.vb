@@ -4,4 +4,51 @@ Imports Xunit
 
 ''' <summary>Los caminos que N5 unió o enmendó (la factura de una cita de MyConsulta: ArranqueTests).</summary>
 Public Class MendadosN5Tests
+    <Fact>
+    Sub EditorDeArticulosAbreYguardaUnArticuloEnSuAlmacen()
+        Puesto()
+        Dim editor As New FrmArticulosEdicion
+        Dialogos.Contestar()
+        editor.Show() : Application.DoEvents()
+        Assert.Equal({"SERVICIOS", "ARTICULOS"}, Ctl(Of ComboBox)(editor, "CmbAlmacen").Items.Cast(Of String))
+        Ctl(Of TextBox)(editor, "TexCodArt").Text = "G1"
+        Ctl(Of TextBox)(editor, "TexDescripcion").Text = "GASA ESTERIL"
+        Ctl(Of TextBox)(editor, "TexPVP").Text = "3,5"
+        Ctl(Of Button)(editor, "BtnAceptar").PerformClick()
+        Assert.True(Dialogos.Vistos.Count = 0, String.Join(" / ", Dialogos.Vistos))
+        Assert.Equal(3.5, CDbl(Consulta("SELECT pvp FROM articulos WHERE codArt='G1'")))
+        Assert.Equal("SERVICIOS", CStr(Consulta("SELECT almacen FROM V_ARTICULOS_ALTA WHERE descripcion='GASA ESTERIL'")))
+        editor.Close()
+    End Sub
+
+    <Fact>
+    Sub BotonCopiaDeSeguridadCopiaLaBaseDeDatos()
+        Dim carpeta = Puesto()
+        Dim mdi As New MDI
+        Dialogos.Contestar(Resultado(DialogResult.OK), Resultado(DialogResult.No))   ' copia hecha; no compactar ahora (acabaría con End)
+        GetType(MDI).GetMethod("BtnPanic_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(mdi, {Nothing, EventArgs.Empty})
+        Dim copias = Directory.GetFiles(carpeta & "Copias", "*_" & pNombreBD)
+        Assert.Single(copias)
+        Assert.Equal(20, CInt(Consulta("SELECT COUNT(*) FROM operarios", "Data Source=" & copias(0))))
+        Assert.Equal(2, Dialogos.Vistos.Count)
+    End Sub
+
+    <Fact>
+    Sub ValeDeDevolucionImprimeSuFraseFinal()
+        Puesto()
+        Consulta("INSERT INTO confi_vertical (tipo, grupo, clave, valor1) VALUES ('', 'FRASE FINAL IMPRESORA VALES', 'FRASE 1', 'CANJEABLE EN 60 DIAS')")
+        pConfiguracion = New ClaseSetup : pConfiguracion.CodigoOperario = 1
+        Dim cliente = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "123", "555", "", "", "", "", "")
+        Dim devolucion = Factura("-5", , , cliente)
+        Dim cobro As New FrmCobrosPagos(devolucion)
+        Dialogos.Contestar()
+        cobro.Show() : Application.DoEvents()
+        Ctl(Of Button)(cobro, "BtnValeDevolucion").PerformClick()
+        Dim desde = Now
+        Ctl(Of Button)(cobro, "ComAceptarOperacion").PerformClick()
+        Assert.Equal(5.0, CDbl(Consulta("SELECT importe FROM vales_devoluciones WHERE id_cuenta=" & cliente)))
+        Dim texto = TextoImpreso(desde)
+        Assert.Contains("VALE DEVOLUCION", texto)
+        Assert.Contains("CANJEABLE EN 60 DIAS", texto)
+    End Sub
 End Class
