@@ -34,7 +34,9 @@ Module Entorno
             da.SelectCommand.CommandText = "SELECT * FROM o_tratamientos_grupos ORDER BY C_Grupo"
             da.Fill(pDtGruposTratamientosOdon)
         End Using
-        pConexionBrinoLix = Conexion(pCadenaConexionBrinoLix)
+        pFabricaBrinoLix = pFabrica
+        pConexionBrinoLix = pFabricaBrinoLix.CreateConnection
+        pConexionBrinoLix.ConnectionString = pCadenaConexionBrinoLix
         pConexionBrinoLix.Open()
         pPaciente = New ClasePaciente
         pIdCitaCortar = 0 : pIidCitaCopiar = 0

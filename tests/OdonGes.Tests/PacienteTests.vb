@@ -1,0 +1,49 @@
+Imports Xunit
+
+''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; un paciente nuevo desde una cita.</summary>
+Public Class PacienteTests
+    <Fact>
+    Sub FichaSeAbreSeCambiaYSeGuardaAlCerrar()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ GARCIA ANA")
+        Consulta("UPDATE paciente SET nif='12345678Z' WHERE cp=" & cp)
+        pPaciente.CP = cp
+        Dialogos.Contestar()
+        Using f As New FrmPaciente
+            f.Show()
+            Esperar()
+            Assert.Equal("PEREZ GARCIA ANA", Ctl(Of TextBox)(f, "TexNombre").Text)
+            Assert.Equal("20/05/1980", Ctl(Of TextBox)(f, "TexFechaN").Text)
+            Ctl(Of TextBox)(f, "TexLocalidad").Text = "La Laguna"
+            f.Close()
+        End Using
+        Assert.Equal("", String.Join(";", Dialogos.Vistos))
+        Assert.Equal("La Laguna", CStr(Consulta("SELECT localidad FROM paciente WHERE cp=" & cp)))
+    End Sub
+
+    ' Una cita sin paciente: el botón Paciente abre la ficha con sus datos y, guardada, la cita queda con su código.
+    <Fact>
+    Sub PacienteNuevoDesdeUnaCita()
+        Preparar()
+        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,cp,C_Medico,C_Agenda,llego,Nombre,Movil,Telefono,MotivoC,Notas) VALUES (#1/16/2030#,'10:00','10:30',0,1,1,0,'NUEVO RUIZ LUIS','600999888','','','')")
+        Using cal As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = New Date(2030, 1, 16)}
+            cal.Show()
+            Esperar()
+            Dim tarjeta = Ctl(Of Control)(cal, "pic_citaid_1")
+            Raton(tarjeta, "MouseDown", 10, 10)
+            Raton(tarjeta, "MouseUp", 10, 10)
+            Dialogos.Contestar(Sub(f)
+                                   Ctl(Of TextBox)(f, "TexNIF").Text = "87654321X"
+                                   Ctl(Of TextBox)(f, "TexFechaN").Text = "03-04-1975"
+                                   f.BeginInvoke(Sub() f.Close())    ' fuera del temporizador: el cierre pregunta
+                               End Sub, Resultado(DialogResult.Yes))
+            Ctl(Of Button)(cal, "BtnPaciente").PerformClick()
+        End Using
+        Dim cp = CLng(Consulta("SELECT cp FROM paciente WHERE nombre='NUEVO RUIZ LUIS' AND movil='600999888' AND nif='87654321X'"))
+        Assert.Equal(New Date(1975, 4, 3), CDate(Consulta("SELECT fechaN FROM paciente WHERE cp=" & cp)))
+        Assert.Equal(cp, CLng(Consulta("SELECT cp FROM Agenda_citacion WHERE IdCita=1")))
+        ' y su cuenta de cliente en BrinoLix
+        Dim cuenta = CLng(Consulta("SELECT id_cuenta FROM cuentas WHERE cp=" & cp & " AND nif='87654321X'", pCadenaConexionBrinoLix))
+        Assert.Equal(cuenta, CLng(Consulta("SELECT ID_cuenta FROM paciente WHERE cp=" & cp)))
+    End Sub
+End Class
