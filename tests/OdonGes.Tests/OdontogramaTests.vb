@@ -1,0 +1,96 @@
+Imports Xunit
+
+''' <summary>El odontograma (FrmOdon): las piezas desde O_Coordenadas, tratamientos por zona, raíz y pieza, y su facturación.</summary>
+Public Class OdontogramaTests
+    Private Shared Sub Pulsar(ByVal boton As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Odontograma(ByVal cp As Long) As FrmOdon
+        pPaciente.CP = cp
+        Dim f As New FrmOdon With {.c_medico = 1, .Medico = "Doctor Uno"}
+        f.Show()
+        Esperar()
+        Return f
+    End Function
+
+    ' El grupo y el tratamiento elegidos arriba, como con el ratón.
+    Private Shared Sub Elegir(ByVal f As FrmOdon, ByVal grupo As String, ByVal subgrupo As String)
+        Pulsar(Ctl(Of Button)(f, "Grupo" & grupo))
+        Pulsar(Ctl(Of Button)(f, "SubGrupo" & subgrupo))
+    End Sub
+
+    ' Un clic en una zona de la pieza ampliada: el punto queda pintado con el color de la fase.
+    Private Shared Sub ZonaRellena(ByVal f As FrmOdon, ByVal pieza As Integer, ByVal superior As Boolean)
+        Raton(Ctl(Of PictureBox)(f, "picDiente" & pieza), "MouseDown", 20, 20)
+        Dim ampliada = Ctl(Of PictureBox)(f, "PicD3X")
+        Assert.True(Ctl(Of Panel)(f, "PanDiente3X").Visible)
+        Dim y As Integer = If(superior, ampliada.Height - 1 - 20, 20)   ' área 1 (vestibular), reflejada en las superiores
+        Assert.Equal(Color.White.ToArgb, CType(ampliada.Image, Bitmap).GetPixel(83, y).ToArgb)
+        Raton(ampliada, "MouseDown", 83, y)
+        Assert.NotEqual(Color.White.ToArgb, CType(ampliada.Image, Bitmap).GetPixel(83, y).ToArgb)
+        Ctl(Of Button)(f, "BtnAceptarPic3X").PerformClick()
+    End Sub
+
+    <Fact>
+    Sub PiezasDesdeCoordenadasYCariesEnUnaSuperiorYUnaInferior()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Using f = Odontograma(cp)
+            Dim boca = Ctl(Of PictureBox)(f, "PicO")
+            Assert.Equal(32, boca.Controls.Count)
+            Assert.Equal(New Point(480, 40), boca.Controls("picDiente11").Location)
+            Assert.Equal(New Point(822, 232), boca.Controls("picDiente36").Location)
+            Elegir(f, "CO", "CO01")                      ' caries, por zonas
+            ZonaRellena(f, 16, True)
+            ZonaRellena(f, 36, False)
+            Dim lista = Ctl(Of DataGridView)(f, "DGV")
+            Assert.Equal({"16", "36"}, lista.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("pieza").Value)).OrderBy(Function(s) s).ToArray)
+        End Using
+        Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE cp=" & cp & " AND codigo='CO01' AND fase=1 AND superficies<>''")))
+    End Sub
+
+    ' Una amputación radicular (por zonas, con su imagen) en la raíz mesial del 36.
+    <Fact>
+    Sub TratamientoDeRaizEnUnaRaiz()
+        Preparar()
+        Consulta("INSERT INTO O_Tratamientos_SubGrupos (C_SubGrupo, C_Grupo, SubGrupo, ambito, importe, pc, c_imagen) VALUES ('EN09', 'EN', 'AMPUTACION RADICULAR', 'ZONA', 90, 20, 'amputacion.png')")
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Dim errores = IO.Path.Combine(Application.StartupPath, "Errores_OdonGes.txt")
+        If IO.File.Exists(errores) Then IO.File.Delete(errores)
+        Using f = Odontograma(cp)
+            Elegir(f, "EN", "EN09")
+            Raton(Ctl(Of PictureBox)(f, "picDiente36"), "MouseDown", 20, 20)
+            Raton(Ctl(Of PictureBox)(f, "PicD3X"), "MouseDown", 40, 200)   ' área 7, raíz mesial de un molar inferior
+            Ctl(Of Button)(f, "BtnAceptarPic3X").PerformClick()
+        End Using
+        Assert.Equal("07;", CStr(Consulta("SELECT superficies FROM O_Tratamientos WHERE cp=" & cp & " AND codigo='EN09' AND pieza=36")))
+        Assert.False(IO.File.Exists(errores), "la imagen de la amputación se dibujó")
+    End Sub
+
+    ' Presupuesto (fase 2) y factura (fase 4) escritos en la base de datos de BrinoLix; lo facturado queda marcado.
+    <Fact>
+    Sub PresupuestoYFacturaEnBrinoLix()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO cuentas (tipo, nombre1, nif, cp) VALUES ('C', 'PEREZ ANA', '12345678Z', " & cp & ")", pCadenaConexionBrinoLix)
+        Dim cuenta = CLng(Consulta("SELECT MAX(id_cuenta) FROM cuentas", pCadenaConexionBrinoLix))
+        Consulta("UPDATE paciente SET nif='12345678Z', ID_cuenta=" & cuenta & " WHERE cp=" & cp)
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 2, 11, #1/10/2030#, '', 'PR01')")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 4, 21, #1/10/2030#, '', 'CO04')")
+        Dim facturar = Sub(f As Form) f.BeginInvoke(Sub() Ctl(Of Button)(f, "BtnFacturar").PerformClick())
+        Using f = Odontograma(cp)
+            Dialogos.Contestar(facturar, Resultado(DialogResult.No))               ' ¿ver el documento en BrinoLix?
+            Ctl(Of Button)(f, "BtnPresupuestar").PerformClick()
+            Dialogos.Contestar(facturar, Resultado(DialogResult.Yes), Resultado(DialogResult.No))
+            Ctl(Of Button)(f, "BtnFacturar").PerformClick()
+        End Using
+        Dim presupuesto = CLng(Consulta("SELECT Id_documento FROM documentos WHERE TipoD='P' AND id_cuenta=" & cuenta, pCadenaConexionBrinoLix))
+        Dim factura = CLng(Consulta("SELECT Id_documento FROM documentos WHERE TipoD='F' AND id_cuenta=" & cuenta, pCadenaConexionBrinoLix))
+        Assert.Equal("PR01", CStr(Consulta("SELECT CodArticulo FROM DOCUMENTOS_LINEAS WHERE Id_Documento=" & presupuesto, pCadenaConexionBrinoLix)))
+        Assert.Equal("CO04", CStr(Consulta("SELECT CodArticulo FROM DOCUMENTOS_LINEAS WHERE Id_Documento=" & factura, pCadenaConexionBrinoLix)))
+        Assert.Equal(60.0, CDbl(Consulta("SELECT Importe FROM documentos WHERE Id_documento=" & factura, pCadenaConexionBrinoLix)))
+        Assert.Equal(factura, CLng(Consulta("SELECT id_documento FROM O_Tratamientos WHERE codigo='CO04'")))
+        Assert.Equal(0L, CLng(Consulta("SELECT id_documento FROM O_Tratamientos WHERE codigo='PR01'")))
+    End Sub
+End Class
