@@ -831,6 +831,8 @@ Public Class FrmVisor
                 Exit For
             End If
         Next I
+        ' Mono's PrintPreviewControl leaves the document printing to its preview: print to the printer.
+        pd.PrintController = New StandardPrintController
         ' Each Print is a separate job. tituloOriginaOcopia must be set before each one because
         ' the page handler reads it while the job prints.
         Select Case Me.indiceCopia

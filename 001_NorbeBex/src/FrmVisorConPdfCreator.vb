@@ -742,6 +742,8 @@ Public Class FrmVisorConPdfCreator
                 Exit For
             End If
         Next
+        ' Mono's PrintPreviewControl leaves the document printing to its preview: print to the printer.
+        pd.PrintController = New Drawing.Printing.StandardPrintController
 
 #Region "Copias"
         ' Each pd.Print call is a separate job, and tituloOriginaOcopia must be set before each

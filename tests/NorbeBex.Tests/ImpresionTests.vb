@@ -1,0 +1,46 @@
+Imports Xunit
+
+''' <summary>Lo que NorbeBex imprime sale por la impresora PDF (stubs/impresora-pdf.sh): listas, tickets y documentos.</summary>
+Public Class ImpresionTests
+    <Fact>
+    Sub ListaImpresaDaUnPdfConSusFilas()
+        Puesto()
+        Dim ana = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "")
+        Dim luis = New ClaseCuenta().CrearNuevaCuenta("C", "LUIS PEREZ", "2", "2", "", "", "", "", "")
+        Factura("12", , , ana) : Factura("34", , , luis)
+        Dim lista As New FrmVistaH With {.SqlString = "SELECT * FROM V_facturas ORDER by Fecha, NumDoc", .Titulo = "Facturas", .NombreTabla = "V_facturas",
+            .CampoClave = "Id_documento", .CamposOcultos = "id_documento;tipod;id_cuenta;id_maquina", .CamposBloqueados = "", .TotalizarColumnas = "importe"}
+        lista.Show() : Application.DoEvents()
+        Dim desde = Now
+        Ctl(Of Button)(lista, "BtnImprimir").PerformClick()
+        Dim texto = TextoImpreso(desde)
+        Assert.Contains("Facturas", texto)
+        Assert.Contains("F26000001", texto)
+        Assert.Contains("LUIS PEREZ", texto)
+        lista.Close()
+    End Sub
+
+    <Fact>
+    Sub TicketYfacturaDeUnDocumentoSeImprimen()
+        Puesto()
+        pConfiguracion.VerticalSet("ORDEN1", "DATOS EMPRESA FACTURA DINA4") = "CLINICA PRUEBA"   ' lo que deja FrmDatosIniciales
+        pConfiguracion = New ClaseSetup : pConfiguracion.CodigoOperario = 1
+        Dim doc = Factura("30", "30")
+        Dim tpv As New FrmTPV With {.NumeroDocumento = doc.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Application.DoEvents()
+        Dim desde = Now
+        Ctl(Of Button)(tpv, "BtnImprimirTicket").PerformClick()
+        Assert.Contains("CONSULTA", TextoImpreso(desde))
+        Ctl(Of Button)(tpv, "BtnImprimirDocumento").PerformClick()
+        Application.DoEvents()
+        Dim visor = Application.OpenForms.OfType(Of FrmVisor).Last
+        desde = Now
+        Ctl(Of Button)(visor, "BtnImprimir").PerformClick()
+        Dim texto = TextoImpreso(desde)
+        Assert.Contains("DOCUMENTO:" & doc.NumDoc, texto)
+        Assert.Contains("ORIGINAL", texto)
+        Assert.Contains("CONSULTA", texto)
+        visor.Close() : tpv.Close()
+    End Sub
+End Class
