@@ -1,0 +1,49 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>Recordatorios de cita por SMS a través del sustituto de la plataforma Mensario (stubs/Mensario).</summary>
+Public Class SmsTests
+    <Fact>
+    Sub RecordatorioDeUnaCitaYLosDelDia()
+        Dim carpeta = Preparar()
+        Dim puerto = 18000 + Process.GetCurrentProcess.Id Mod 1000
+        For Each ajuste In {"SERVIDOR|http://127.0.0.1:" & puerto & "/sem/api/api.do", "USUARIO|usu", "CLAVE|cla", "LICENCIA|LIC1"}
+            Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('SMS', 'SMS " & ajuste.Split("|"c)(0) & " PLATAFORMA MENSARIO', '" & ajuste.Split("|"c)(1) & "')")
+        Next
+        pConfiguracion = New ClaseSetup
+        For Each c In {"'10:00','10:30','PEREZ ANA','600111222'", "'11:00','11:15','GOMEZ LUIS','600333444'"}
+            Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,Nombre,Movil,cp,C_Medico,C_Agenda,llego,Telefono,MotivoC,Notas) VALUES (#1/16/2030#," & c & ",0,1,1,0,'','','')")
+        Next
+        Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe")) & """ puerto=" & puerto & " licencia=LIC1 usuario=usu clave=cla saldo=100") With {.WorkingDirectory = carpeta, .UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            servidor.StandardOutput.ReadLine()                 ' escuchando
+            Using cal As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = New Date(2030, 1, 16)}
+                cal.Show()
+                Esperar()
+                Raton(Ctl(Of Control)(cal, "pic_citaid_1"), "MouseDown", 10, 10)
+                Raton(Ctl(Of Control)(cal, "pic_citaid_1"), "MouseUp", 10, 10)
+                Dialogos.Contestar(Sub(f) f.BeginInvoke(Sub()
+                                                            Ctl(Of Button)(f, "BtnEnviar").PerformClick()
+                                                            f.Close()
+                                                        End Sub), Resultado(DialogResult.Yes))
+                Ctl(Of Button)(cal, "BtnSMS").PerformClick()
+                Assert.Equal(1, CInt(Consulta("SELECT sms FROM Agenda_citacion WHERE IdCita=1")))
+                Assert.Equal("(1)", Ctl(Of Button)(cal, "BtnSMS").Text)
+
+                Ctl(Of Button)(cal, "BtnSMStodos").PerformClick()
+                Using masivo = Application.OpenForms.OfType(Of FrmSMSmensarioEnvioMasivo).Single
+                    Esperar()
+                    Ctl(Of Button)(masivo, "BtnMarcarDesmarcar").PerformClick()
+                    Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.OK))
+                    Ctl(Of Button)(masivo, "BtnEnviar").PerformClick()
+                    Assert.EndsWith(" 97", Ctl(Of Label)(masivo, "LabSaldoSMS").Text)
+                End Using
+            End Using
+            Dim enviados = File.ReadAllLines(carpeta & "mensajes.txt")
+            Assert.Equal({"600111222", "600111222", "600333444"}, enviados.Select(Function(l) l.Split(vbTab(0))(5)).ToArray)
+            Assert.Contains("16 de enero a las 11:00", enviados(2))
+        Finally
+            servidor.Kill()
+        End Try
+    End Sub
+End Class
