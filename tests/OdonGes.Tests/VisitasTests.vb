@@ -1,0 +1,61 @@
+Imports Xunit
+
+''' <summary>Formas escritas aquí o tomadas de otras partes (O4): FrmAmbito, FrmListaV con FrmVisita, las alertas en FrmVistaV.</summary>
+Public Class VisitasTests
+    Private Shared Sub Pulsar(ByVal boton As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
+    End Sub
+
+    ' Un tratamiento sin ámbito pregunta el suyo al elegirlo en el odontograma; queda en el catálogo.
+    <Fact>
+    Sub AmbitoElegidoQuedaEnElSubgrupo()
+        Preparar()
+        Consulta("INSERT INTO O_Tratamientos_SubGrupos (C_SubGrupo, C_Grupo, SubGrupo, ambito, importe, pc) VALUES ('CO09', 'CO', 'FERULA', '', 30, 5)")
+        pPaciente.CP = NuevoPaciente("PEREZ ANA")
+        Using f As New FrmOdon With {.c_medico = 1, .Medico = "Doctor Uno"}
+            f.Show()
+            Esperar()
+            Pulsar(Ctl(Of Button)(f, "GrupoCO"))
+            Dialogos.Contestar(Sub(a) Controles(a).OfType(Of Button).Single(Function(b) b.Text = "CUAD").PerformClick())
+            Pulsar(Ctl(Of Button)(f, "SubGrupoCO09"))
+        End Using
+        Assert.StartsWith("Ámbito del tratamiento", Dialogos.Vistos(0))
+        Assert.Equal("CUAD", CStr(Consulta("SELECT ambito FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO09'")))
+    End Sub
+
+    ' La lista de visitas del paciente abre la elegida; desde ella, sus alertas se cambian en FrmVistaV (de NorbeBex).
+    <Fact>
+    Sub ListaDeVisitasAbreUnaVisitaYSusAlertas()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO VisitasG (cp, fechaC, Reconocimiento, Diagnostico, Tratamiento) VALUES (" & cp & ", #3/1/2024#, 'dolor', 'pulpitis', 'endodoncia')")
+        Consulta("INSERT INTO VisitasG (cp, fechaC, Reconocimiento, Diagnostico, Tratamiento) VALUES (" & cp & ", #5/2/2025#, 'revision', 'sano', 'limpieza')")
+        Dim lista = Predeterminado(Of FrmListaV)()
+        lista.CP = cp
+        lista.Show()
+        Esperar()
+        Dim rejilla = Controles(lista).OfType(Of DataGridView).Single
+        Assert.Equal(2, rejilla.Rows.Count)
+        rejilla.CurrentCell = rejilla.Rows(1).Cells("fechaC")
+        Controles(lista).OfType(Of Button).Single(Function(b) b.Text = "Ver").PerformClick()
+        lista.Close()
+        Dim visita = Predeterminado(Of MDI)().MdiChildren.OfType(Of FrmVisita).Single
+        Using contenedor As New Form With {.IsMdiContainer = True}
+            contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
+            visita.MdiParent = contenedor
+            visita.Show()
+            Esperar()
+            Assert.Equal("pulpitis", Ctl(Of TextBox)(visita, "TexDiagnostico").Text)
+            Dialogos.Contestar(Sub(v)
+                                   Ctl(Of TextBox)(v, "_TexAlerta2").Focus()
+                                   Ctl(Of TextBox)(v, "_TexAlerta2").Text = "Latex"
+                                   Ctl(Of Button)(v, "BtnAceptar").Focus()     ' al salir de la caja el valor pasa a la fila
+                                   v.BeginInvoke(Sub() Ctl(Of Button)(v, "BtnAceptar").PerformClick())
+                               End Sub)
+            Pulsar(Ctl(Of Label)(visita, "LabAlertas"))
+            visita.Dispose()
+        End Using
+        Assert.StartsWith("Alertas", Dialogos.Vistos(0))
+        Assert.Equal("Latex", CStr(Consulta("SELECT alerta2 FROM paciente WHERE cp=" & cp)))
+    End Sub
+End Class
