@@ -335,22 +335,22 @@ Public Class FrmSaldoCuenta
         Dim tabla As New DataTable
 
         ' creamos la estructura de la table
-        Dim fecha As New DataColumn("Fecha", Type.GetType("System.DateTime"))
+        Dim fecha As New DataColumn("fecha", Type.GetType("System.DateTime"))
         tabla.Columns.Add(fecha)
         Dim nombre As New DataColumn
-        nombre.ColumnName = "Nombre"
+        nombre.ColumnName = "nombre"
         tabla.Columns.Add(nombre)
         Dim concepto As New DataColumn
-        concepto.ColumnName = "Concepto"
+        concepto.ColumnName = "concepto"
         tabla.Columns.Add(concepto)
         Dim debe As New DataColumn("Debe")
-        debe.ColumnName = "Debe"
+        debe.ColumnName = "debe"
         tabla.Columns.Add(debe)
         Dim haber As New DataColumn
-        haber.ColumnName = "Haber"
+        haber.ColumnName = "haber"
         tabla.Columns.Add(haber)
         Dim saldo As New DataColumn
-        saldo.ColumnName = "Saldo"
+        saldo.ColumnName = "saldo"
         tabla.Columns.Add(saldo)
         Dim numdoc As New DataColumn
         numdoc.ColumnName = "numDoc"

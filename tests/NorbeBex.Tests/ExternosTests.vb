@@ -1,0 +1,68 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>Las piezas de fuera: los datos de OdonGes (SQL Server), el correo y el compactador.</summary>
+Public Class ExternosTests
+    <Fact>
+    Sub ExtractoPorCodigoDePacienteDeOdonGes()
+        Dim carpeta = Puesto()
+        Dim ana = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "321")
+        Factura("100", "40", , ana)
+        ' La base de OdonGes que su Setup_Odonges.xml señala, con el paciente 321 y su cuenta de NorbeBex.
+        Dim odonges = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & carpeta & "OdonGes.accdb;"
+        File.WriteAllText(carpeta & "Setup_Odonges.xml", "<configuracion><cadenaConexion>" & odonges & "</cadenaConexion><C_UsuarioPorDefectoPrograma>1</C_UsuarioPorDefectoPrograma></configuracion>")
+        File.WriteAllBytes(carpeta & "OdonGes.accdb", {})
+        Consulta("CREATE TABLE paciente (cp LONG, id_cuenta LONG, Nombre TEXT, FechaN DATETIME, NiF TEXT)", odonges)
+        Consulta("INSERT INTO paciente (cp, id_cuenta, Nombre) VALUES (321, " & ana & ", 'ANA GARCIA')", odonges)
+        ' Explotación › Pacientes: el código de paciente y Aceptar.
+        Dim mdi As New MDI
+        Ctl(Of TextBox)(mdi, "TexCP").Text = "321"
+        Dialogos.Contestar()
+        GetType(MDI).GetMethod("BtnAceptarPaciente_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(mdi, {Nothing, EventArgs.Empty})
+        Application.DoEvents()
+        ' El extracto abierto (hijo de la ventana principal, que aquí no se muestra) es el de su cuenta.
+        ' (Sus totales no se comprueban aquí: el sustituto de OleDb nombra "importe:1" el importe de la unión anidada de FrmSaldoCuenta.DebeHaber.)
+        Assert.Equal(ana, mdi.MdiChildren.OfType(Of FrmSaldoCuenta).Single.Id_cuenta)
+    End Sub
+
+    <Fact>
+    Sub CorreoDePruebaLlegaAlServidorLocal()
+        Dim carpeta = Puesto()
+        ' El servidor de correo de stubs/correo-smtp.sh (python3-aiosmtpd), en un puerto propio.
+        Dim servidor = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:18325 -c aiosmtpd.handlers.Mailbox """ & carpeta & "Correo""") With {.UseShellExecute = False})
+        Try
+            Threading.Thread.Sleep(2000)
+            For Each c In {"CORREO HOST SALIENTE=127.0.0.1", "CORREO PUERTO SALIENTE=18325", "CORREO SSL=0", "CORREO DE=clinica@ejemplo.es", "CORREO PARA=ana@ejemplo.es", "CORREO ASUNTO=Prueba NorbeBex"}
+                pConfiguracion.VerticalSet(c.Split("="c)(0), "CUENTA CORREO") = c.Split("="c)(1)
+            Next
+            Dim correo As New FrmConfigurarCorreo
+            correo.Show() : Application.DoEvents()
+            Dialogos.Contestar(Resultado(DialogResult.OK))
+            Ctl(Of Button)(correo, "BtnProbarCorreo").PerformClick()
+            Dim recibido = File.ReadAllText(Directory.GetFiles(carpeta & "Correo/new").Single)
+            Assert.Contains("Subject: Prueba NorbeBex", recibido)
+            Assert.Contains("ana@ejemplo.es", recibido)
+            correo.Close()
+        Finally
+            servidor.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub CompactadorDejaLaBaseMasPequenaConSusDatos()
+        Dim carpeta = NuevaInstalacion()
+        For i = 1 To 300
+            Consulta("INSERT INTO cuentas (nombre1, observaciones) VALUES ('BORRAR', '" & New String("x"c, 2000) & "')")
+        Next
+        Consulta("DELETE FROM cuentas WHERE nombre1='BORRAR'")
+        Dim antes = New FileInfo(carpeta & pNombreBD).Length
+        ' NorbeBex lo arranca desde su carpeta y sin argumentos (MDI.5 MenCompactarLaBaseDeDatos).
+        Dim exe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_NorbeBex/src/bin/Debug/Compactador2010.exe"))
+        Dim p = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.WorkingDirectory = carpeta, .UseShellExecute = False})
+        Assert.True(p.WaitForExit(60000))
+        Assert.Equal(0, p.ExitCode)
+        Assert.True(New FileInfo(carpeta & pNombreBD).Length < antes / 2)
+        Assert.Equal(20, CInt(Consulta("SELECT COUNT(*) FROM operarios")))
+    End Sub
+End Class
