@@ -3,7 +3,7 @@ Public Class FrmOpciones
 
     Public Ventana As String
     Public Campo As String
-    Public Grupo As String
+    Public Grupo As String = ""
     Public X As Integer
     Public Y As Integer
     Public Titulo As String = "Opciones Predefinidas"

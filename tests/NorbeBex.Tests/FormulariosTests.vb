@@ -6,11 +6,11 @@ Public Class FormulariosTests
     Sub CadaFormularioSeCreaYseMuestra()
         Puesto()
         Dim fallos As New List(Of String)
-        ' Lo que sus llamadores ponen antes de Show (FrmVistaH.3, FrmOpciones.MostrarVentanaOpciones, MDI.7).
+        ' Lo que sus llamadores ponen antes de Show (FrmVistaH.3, FrmVistaV, MDI.7).
         Dim antes As New Dictionary(Of String, Object()) From {
             {"FrmVistaH", {"SqlString", "SELECT * FROM cuentas", "NombreTabla", "cuentas", "CampoClave", "id_cuenta", "CamposOcultos", "", "CamposBloqueados", ""}},
             {"FrmVistaV", {"SqlString", "SELECT * FROM cuentas WHERE id_cuenta=1", "NombreTabla", "cuentas", "CampoClave", "id_cuenta", "valorCampoClave", 1, "CamposOcultos", "", "CamposBloqueados", ""}},
-            {"FrmOpciones", {"Ventana", "FrmCuentas", "Campo", "provincia", "Grupo", ""}},
+            {"FrmOpciones", {"Ventana", "FrmCuentas", "Campo", "provincia"}},
             {"FrmSaldoCuenta", {"Id_cuenta", 1L}}}
         For Each tipo In GetType(ModuleBas).Assembly.GetTypes.Where(Function(t) GetType(Form).IsAssignableFrom(t) And Not t.IsAbstract And t.GetConstructor(Type.EmptyTypes) IsNot Nothing And t.Name <> "MDI").OrderBy(Function(t) t.Name)
             Try
