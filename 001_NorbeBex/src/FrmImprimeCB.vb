@@ -182,7 +182,7 @@ Public Class FrmImprimeCB
                     ' Adds the currency symbol from settings, with "€" as the default. For
                     ' example, a pvp of 2.5 gives "2.5 €".
                     Precio = linea.Cells("pvp").Value & " " & pConfiguracion.VerticalClave("SIMBOLO O NOMBRE DE MONEDA", "€")
-                    CodigoB = "" & linea.Cells("codArticulo").Value
+                    CodigoB = "" & linea.Cells("CodArticulo").Value
 
                     For n = 0 To linea.Cells("veces").Value - 1
                         PrintDocument1.Print()

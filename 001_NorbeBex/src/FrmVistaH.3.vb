@@ -209,7 +209,7 @@ Partial Public Class FrmVistaH
                     For Each CH As Form In My.Forms.MDI.MdiChildren
                         If CH.Name = "FrmTPV" Then
                             With CType(CH, FrmTPV)
-                                If .NumeroDocumento = DGV.CurrentRow.Cells("numDoc").Value Then
+                                If .NumeroDocumento = DGV.CurrentRow.Cells("numdoc").Value Then
                                     CH.BringToFront()
                                     Exit Sub
                                 End If

@@ -110,7 +110,7 @@ Partial Public Class FrmVistaH
                 'ACTUALMENTE NINGUNA VISTA HISTORICA (DGV) MUESTRA EL CAMPO numDoc
                 'POR CUYO MOTIVO, ESTA OPCION SE DEJA ABIERTA PARA AMPLIACIONES
                 Try
-                    nDoc = DGV.CurrentRow.Cells("numDoc").Value
+                    nDoc = DGV.CurrentRow.Cells("numdoc").Value
                 Catch ex As Exception
                     Exit Sub
                 End Try
@@ -447,7 +447,7 @@ Partial Public Class FrmVistaH
         Select Case CampoClave
             Case "id_documento"
                 Try
-                    MDI.TexNumDoc.Text = DGV.CurrentRow.Cells("numDoc").Value
+                    MDI.TexNumDoc.Text = DGV.CurrentRow.Cells("numdoc").Value
                     MDI.TexNumDoc.Tag = DGV.CurrentRow.Cells("id_documento").Value
                 Catch ex As Exception
                 End Try
