@@ -74,7 +74,7 @@ Public Class FrmAcaAsa
         DGV.DataSource = dtCitas
         ' Columns are looked up by name from SELECT *, so renaming or dropping a table column
         ' breaks this block.
-        DGV.Columns("IdCita").Visible = False
+        DGV.Columns("idCita").Visible = False
         DGV.Columns("x").Visible = False
         DGV.Columns("y").Visible = False
         DGV.Columns("hora").Visible = False

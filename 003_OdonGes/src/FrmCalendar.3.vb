@@ -361,7 +361,7 @@ Partial Public Class FrmCalendar
     End Function
     Private Sub CargarCitasDiaParaImprimir()
         Dim str As String
-        str = "SELECT HoraI, HoraF, Nombre,MID( MotivoC,1,15) AS Motivo, Movil, Telefono, Notas FROM Agenda_citacion WHERE C_Medico=" & C_Medico & " AND C_Agenda=" & C_Agenda
+        str = "SELECT HoraI, HoraF, Nombre,MID( MotivoC,1,15) AS motivo, Movil, Telefono, Notas FROM Agenda_citacion WHERE C_Medico=" & C_Medico & " AND C_Agenda=" & C_Agenda
         ' The date goes in # delimiters in the form fechaUSA returns, and only that single day is
         ' loaded.
         str += " AND fecha = #" & BasOdonGes.fechaUSA(MonthCalendar1.SelectionRange.Start.Date) & "# "

@@ -397,7 +397,7 @@ Inicio:
             If IsDBNull(fila.Cells("id_tratamiento").Value) Then
                 MsgBox("La fila " & strfila & " ya está borrada en la base de datos", MsgBoxStyle.Information)
             End If
-            If fila.Cells("id_Documento").Value > 0 Then
+            If fila.Cells("id_documento").Value > 0 Then
                 If MsgBox("Este tratamiento está ya facturado. ¿Desea continuar?", MsgBoxStyle.YesNo + vbQuestion) = MsgBoxResult.No Then Exit Sub
 
             End If

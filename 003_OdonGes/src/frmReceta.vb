@@ -176,7 +176,8 @@ Public Class FrmReceta
             ' Rectangle holds whole numbers, so the text area is placed in whole millimetres. Text
             ' that does not fit within H is clipped.
             Dim rctComentario As New Rectangle(X, Y, W, H)
-            Lienzo.DrawString(TextBox1.Text, Letra, Brushes.Black, rctComentario)
+            ' NoClip: under Mono a layout rectangle in millimetres clips all the text away.
+            Lienzo.DrawString(TextBox1.Text, Letra, Brushes.Black, rctComentario, New StringFormat(StringFormatFlags.NoClip))
 
         End If
 

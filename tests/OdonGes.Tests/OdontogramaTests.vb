@@ -98,4 +98,22 @@ Public Class OdontogramaTests
         Assert.Equal(factura, CLng(Consulta("SELECT id_documento FROM O_Tratamientos WHERE codigo='CO04'")))
         Assert.Equal(0L, CLng(Consulta("SELECT id_documento FROM O_Tratamientos WHERE codigo='PR01'")))
     End Sub
+
+    ' Un tratamiento elegido en la lista del odontograma se borra tras confirmarlo.
+    <Fact>
+    Sub TratamientoBorradoDeLaLista()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 1, 11, #1/10/2030#, '', 'PR01')")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 1, 21, #1/10/2030#, '', 'CO04')")
+        Using f = Odontograma(cp)
+            Dim lista = Ctl(Of DataGridView)(f, "DGV")
+            lista.ClearSelection()
+            lista.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("codigo").Value) = "CO04").Selected = True
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            Ctl(Of Button)(f, "BtnBorrar").PerformClick()
+            Assert.Equal(1, lista.Rows.Count)
+        End Using
+        Assert.Equal("PR01", CStr(Consulta("SELECT codigo FROM O_Tratamientos WHERE cp=" & cp)))
+    End Sub
 End Class

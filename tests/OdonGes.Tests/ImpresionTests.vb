@@ -1,0 +1,39 @@
+Imports Xunit
+
+''' <summary>A5: lo que OdonGes imprime sale por la impresora PDF (stubs/impresora-pdf.sh).</summary>
+Public Class ImpresionTests
+    ' Las citas del día en una rejilla impresa con ClasePrintDGV.
+    <Fact>
+    Sub AgendaDelDiaImpresa()
+        Preparar()
+        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,Nombre,Movil,cp,C_Medico,C_Agenda,llego,Telefono,MotivoC,Notas) VALUES (#1/16/2030#,'10:00','10:30','PEREZ ANA','600111222',0,1,1,0,'','CO revision','')")
+        Using cal As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = New Date(2030, 1, 16)}
+            cal.Show()
+            Esperar()
+            Dim desde = Now.AddSeconds(-1)
+            Dialogos.Contestar(Resultado(DialogResult.OK))      ' opciones de impresión, si el programa las tiene
+            Ctl(Of Button)(cal, "BtnImprimir").PerformClick()
+            Dim texto = TextoImpreso(desde)
+            Assert.Contains("Agenda citas de: 1-Doctor Uno", texto)
+            Assert.Contains("PEREZ ANA", texto)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub RecetaImpresaYAnotadaEnLaHistoria()
+        Preparar()
+        pPaciente.CP = NuevoPaciente("PEREZ ANA")
+        Using receta As New FrmReceta
+            receta.Show()
+            Esperar()
+            Ctl(Of TextBox)(receta, "TextBox1").Text = "AMOXICILINA 500 MG"
+            Dim desde = Now.AddSeconds(-1)
+            Dialogos.Contestar()
+            Ctl(Of Button)(receta, "BtnImprimir").PerformClick()
+            Dim texto = TextoImpreso(desde)
+            Assert.Contains("PEREZ ANA", texto)
+            Assert.Contains("AMOXICILINA 500 MG", texto)
+        End Using
+        Assert.Equal("AMOXICILINA 500 MG", CStr(Consulta("SELECT medicamento FROM medicamentos_recetados WHERE cp=" & pPaciente.CP)))
+    End Sub
+End Class
