@@ -25,8 +25,8 @@ Module Entorno
     End Function
 
     ''' <summary>Una factura de una línea al cliente genérico, guardada y cobrada como lo hace FrmEntregasAcuenta.</summary>
-    Function Factura(ByVal importe As String, Optional ByVal cobrado As String = "", Optional ByVal forma As String = "EFEC", Optional ByVal cuenta As Long = 1) As ClaseDocumento
-        Dim doc As New ClaseDocumento("F") With {.ModoManual = True, .CodigoDeLaCuenta = cuenta, .Id_Operario = 1}
+    Function Factura(ByVal importe As String, Optional ByVal cobrado As String = "", Optional ByVal forma As String = "EFEC", Optional ByVal cuenta As Long = 1, Optional ByVal tipo As String = "F") As ClaseDocumento
+        Dim doc As New ClaseDocumento(tipo) With {.ModoManual = True, .CodigoDeLaCuenta = cuenta, .Id_Operario = 1}
         doc.GuardarNuevoDocumento()
         doc.InsertLineaDocumento("0", "CONSULTA", "", 1, importe)
         doc.SalvarDocumento()

@@ -43,4 +43,24 @@ Public Class VistasTests
         Assert.Equal(100.0, CDbl(Consulta("SELECT efec FROM v_cierres WHERE id_cierre=" & idCierre)))
         cierre.Close()
     End Sub
+
+    <Fact>
+    Sub ListasDeExplotacionLeenSusVistas()
+        Puesto()
+        Factura("100", "40")
+        Factura("50", , , 2, "C")   ' compra al proveedor genérico, sin pagar
+        Consulta("INSERT INTO articulos (codArt, descripcion, cantidad, CantMinima, ControlStock) VALUES ('B1', 'GUANTES', 2, 5, -1)")
+        ' Consulta, columna que lee la lista del menú y su valor (MDI.3, MDI.4, MDIevent)
+        Dim listas = {({"SELECT * FROM V_FACTURADO_AÑO", "total", "100"}), ({"SELECT * FROM V_FACTURADO_MES_Y_OPERARIO", "nombre", "ADMINISTRADOR"}),
+                      ({"SELECT * FROM V_FACTURADO_DIA", "total", "100"}), ({"SELECT * FROM V_diario ORDER BY fecha", "debe", "100"}),
+                      ({"SELECT * FROM v_pendientes_pago", "pendiente", "50"}), ({"SELECT * FROM V_movimientos_de_cobro ORDER BY fecha", "importe", "40"}),
+                      ({"SELECT * FROM V_COMPRAS  ORDER by Fecha, NumDoc", "importe", "50"}), ({"SELECT * FROM V_ARTICULOS_BAJO_MINIMO ORDER BY descripcion", "descripcion", "GUANTES"}),
+                      ({"SELECT * FROM V_COMISIONES_OPERARIOS", "importe facturado", "100"})}
+        For Each l In listas
+            Dim lista As New FrmVistaH With {.SqlString = l(0), .Titulo = "", .NombreTabla = "", .CampoClave = "", .CamposOcultos = "", .CamposBloqueados = ""}
+            lista.Show() : Application.DoEvents()
+            Assert.Equal(l(2), Convert.ToString(Ctl(Of DataGridView)(lista, "DGV").Rows(0).Cells(l(1)).Value))
+            lista.Close()
+        Next
+    End Sub
 End Class
