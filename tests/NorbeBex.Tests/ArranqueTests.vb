@@ -52,6 +52,7 @@ Public Class ArranqueTests
                 Threading.Thread.Sleep(2000)
                 Assert.False(p.EsperarVentana("Datos Iniciales", 2))
                 Assert.True(p.EsperarVentana("Documento"), "ventana principal")
+                Assert.True(p.EsperarVentana("^1$", 5), "días de prueba transcurridos (sin licencia)")
                 Assert.False(p.Proceso.HasExited)
                 Using bmp As New Bitmap(1, 1), g = Graphics.FromImage(bmp)
                     g.CopyFromScreen(60, 700, 0, 0, New Size(1, 1))   ' el panel izquierdo, bajo sus botones
