@@ -175,7 +175,7 @@ Public Class FrmEspecialidad_ListaConsulta
                 ' Example: PanFondo 1000 wide and a 100-wide date column give AnchoE 900, so 450
                 ' each. The / yields a Double that is rounded on assignment, so 901 gives 450.5,
                 ' stored as 450.
-                Dim AnchoE As Int16 = PanFondo.Width - DGV.Columns("fecha").Width
+                Dim AnchoE As Int16 = PanFondo.Width - DGV.Columns("Fecha").Width
                 DGVe.Columns("evolucion").Width = AnchoE / 2
                 DGVe.Columns("tratamiento").Width = AnchoE / 2
 

@@ -34,7 +34,6 @@ Public Class FrmListaEspera
     Private Sub FrmListaEspera_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Top = 0
         Me.Text = My.Resources.Idioma.ListaEspera
-        DGV.DataSource = tListaEspera
         DGV.ScrollBars = ScrollBars.Vertical
 
         _CargarDGV()
@@ -63,6 +62,8 @@ Public Class FrmListaEspera
         da.Fill(tListaEspera)
         Cn.Close()
         If pm_primeravez Then
+            ' Bound once the table has its columns: Mono's grid makes no columns for ones added later.
+            DGV.DataSource = tListaEspera
 
             DGV.Columns("Id_ListaEspera").Visible = False
             DGV.Columns("nombre").Width = 300

@@ -211,7 +211,7 @@ Public Class FrmPsiquiatria_ListaConsultas
                 ' This reads Fecha from the consultation grid DGV, not from DGVe. Both are default
                 ' width columns. If PanFondo is 1001 wide, anchotb is 901, and 901 / 2 = 450.5 is
                 ' rounded to 450 for each column.
-                Dim anchotb As Short = Me.PanFondo.Width - DGV.Columns("fecha").Width
+                Dim anchotb As Short = Me.PanFondo.Width - DGV.Columns("Fecha").Width
                 DGVe.Columns("evolucion").Width = anchotb / 2
                 DGVe.Columns("tratamiento").Width = anchotb / 2
 

@@ -54,19 +54,19 @@ Partial Class FrmSelMedico
         'Nombre
         '
         Me.Nombre.HeaderText = "Nombre"
-        Me.Nombre.Name = "Nombre"
+        Me.Nombre.Name = "nombre"
         Me.Nombre.Width = 300
         '
         'Especialidad
         '
         Me.Especialidad.HeaderText = "Especialidad"
-        Me.Especialidad.Name = "Especialidad"
+        Me.Especialidad.Name = "especialidad"
         Me.Especialidad.Width = 140
         '
         'Colegiado
         '
         Me.Colegiado.HeaderText = "Colegiado"
-        Me.Colegiado.Name = "Colegiado"
+        Me.Colegiado.Name = "colegiado"
         '
         'BtnCancelar
         '

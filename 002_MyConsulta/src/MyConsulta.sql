@@ -9,12 +9,12 @@ CREATE TABLE agenda_festivos (id_festivo COUNTER PRIMARY KEY, fecha DATETIME, mo
 CREATE TABLE agenda_listaEspera (Id_ListaEspera COUNTER PRIMARY KEY, nombre TEXT, motivoC TEXT, fecha DATETIME, hora TEXT);
 CREATE TABLE paciente (cp COUNTER PRIMARY KEY, hc LONG DEFAULT 0, HCanterior TEXT, nif TEXT, cif TEXT, nombre TEXT, fechaN DATETIME, direccion TEXT, cpostal TEXT, localidad TEXT, provincia TEXT, profesion TEXT, correoe TEXT, telefono TEXT, movil TEXT, aseguradora TEXT, notas MEMO, alerta1 TEXT, alerta2 TEXT, alerta3 TEXT, alerta4 TEXT, antecedentes MEMO, Medicacion_Actual MEMO, Antecedentes_Personales MEMO, Antecedentes_Familiares MEMO, datos_biologicos MEMO);
 CREATE TABLE visitasG (c_Vg COUNTER PRIMARY KEY, cp LONG, fechaC DATETIME, MotivoC TEXT, Reconocimiento MEMO, Diagnostico MEMO, Tratamiento MEMO, Sin_acentos MEMO);
-CREATE TABLE medicinaG (Id_MedicinaG COUNTER PRIMARY KEY, cp LONG, fecha DATETIME, Motivo_Consulta MEMO, Exploracion MEMO, Pruebas_Complementarias MEMO, Diagnostico MEMO, Tratamiento MEMO);
+CREATE TABLE medicinaG (Id_MedicinaG COUNTER PRIMARY KEY, cp LONG, Fecha DATETIME, Motivo_Consulta MEMO, Exploracion MEMO, Pruebas_Complementarias MEMO, Diagnostico MEMO, Tratamiento MEMO);
 CREATE TABLE medicinaG_evolucion (id_evolucion COUNTER PRIMARY KEY, Id_MedicinaG LONG, fecha DATETIME, evolucion MEMO, tratamiento MEMO);
-CREATE TABLE psiquiatria (ID_Psiquiatria COUNTER PRIMARY KEY, cp LONG, fecha DATETIME, Motivo_Consulta MEMO, Exploracion_PsicoPatologica MEMO, Pruebas_Complementarias MEMO, Diagnostico MEMO, Juicio_Clinico MEMO, Plan_Terapeutico MEMO, Tratamiento_Farmacologico MEMO);
+CREATE TABLE psiquiatria (ID_psiquiatria COUNTER PRIMARY KEY, cp LONG, Fecha DATETIME, Motivo_Consulta MEMO, Exploracion_PsicoPatologica MEMO, Pruebas_Complementarias MEMO, Diagnostico MEMO, Juicio_Clinico MEMO, Plan_Terapeutico MEMO, Tratamiento_Farmacologico MEMO);
 CREATE TABLE psiquiatria_evolucion (id_evolucion COUNTER PRIMARY KEY, id_psiquiatria LONG, fecha DATETIME, evolucion MEMO, tratamiento MEMO);
-CREATE TABLE ecografia (ID_Ecografia COUNTER PRIMARY KEY, cp LONG, fecha DATETIME, Motivo_Consulta MEMO, Exploracion MEMO, Conclusion MEMO);
-CREATE TABLE radiologia (ID_Radiologia COUNTER PRIMARY KEY, cp LONG, fecha DATETIME, Motivo_Consulta MEMO, Exploracion MEMO, Conclusion MEMO);
+CREATE TABLE ecografia (ID_Ecografia COUNTER PRIMARY KEY, cp LONG, Fecha DATETIME, Motivo_Consulta MEMO, Exploracion MEMO, Conclusion MEMO);
+CREATE TABLE radiologia (ID_Radiologia COUNTER PRIMARY KEY, cp LONG, Fecha DATETIME, Motivo_Consulta MEMO, Exploracion MEMO, Conclusion MEMO);
 CREATE TABLE asociados (id_asociado COUNTER PRIMARY KEY, fecha DATETIME, ruta TEXT, tabla TEXT, descripcion TEXT, cp LONG, id LONG DEFAULT 0);
 CREATE TABLE imagenes (id_imagen COUNTER PRIMARY KEY, cp LONG, c_vg LONG DEFAULT 0, nombre TEXT, tabla TEXT, observaciones MEMO);
 CREATE TABLE medidas (id_Medida COUNTER PRIMARY KEY, cp LONG, fecha DATETIME, medida CURRENCY DEFAULT 0, id_documento LONG DEFAULT 0);
@@ -32,6 +32,9 @@ CREATE VIEW V_QUE_DIA_TENGO_CITA AS SELECT C.IDcita, S.Agenda, C.fecha, C.hora, 
 CREATE VIEW v_pacientes_por_patologias AS SELECT P.cp, V.c_Vg, V.MotivoC, P.nombre, P.cpostal, P.direccion, V.Reconocimiento, V.Diagnostico, V.Tratamiento FROM paciente AS P INNER JOIN visitasG AS V ON P.cp = V.cp;
 -- Filas iniciales
 INSERT INTO agenda_medicos (Id_Medico, C_Medico, nombre, NombreCorto, clave, colegiado, especialidad, ControlUsuario, agendacitas, Recetas, PermitirMantenimiento, PrimeraTabla, TablasAcceso) VALUES (1, 1, 'Dr. Julio Ferrer Ejemplo', 'JF', '', '9900001', 'Medicina General', -1, -1, -1, -1, 'VISITASG', 'TODAS');
+INSERT INTO agenda_medicos (Id_Medico, C_Medico, nombre, NombreCorto, clave, colegiado, especialidad, ControlUsuario, agendacitas, Recetas, PermitirMantenimiento, PrimeraTabla, TablasAcceso) VALUES (2, 2, 'Dr. Pablo Ortiz Ejemplo', 'PO', '', '9900002', 'Medicina General', 0, -1, -1, 0, 'VISITASG', 'TODAS');
 INSERT INTO agenda_setup (C_Medico, C_Agenda, Agenda, HoraC1, HoraF1, HoraC2, HoraF2, SaltarSabados, SaltarDomingos, Franja1, Franja2, Franja3) VALUES (1, 1, 'CONSULTA', '09:00', '14:00', '16:00', '20:00', -1, -1, '09:00', '12:00', '16:00');
+INSERT INTO agenda_setup (C_Medico, C_Agenda, Agenda, HoraC1, HoraF1, HoraC2, HoraF2, SaltarSabados, SaltarDomingos, Franja1, Franja2, Franja3) VALUES (2, 1, 'CONSULTA', '09:00', '14:00', '16:00', '20:00', -1, -1, '09:00', '12:00', '16:00');
+INSERT INTO confi_vertical (grupo, clave, valor1) VALUES ('', 'COLOR FONDO PSIQUIATRIA', '-744448');
 INSERT INTO paciente (hc, nombre, nif, fechaN) VALUES (1, 'AAAAAAA PACIENTE DE PRUEBAS', '00000000T', #11/26/1960#);
 INSERT INTO medicamentos ([Nombre Comercial], Posologia, RMO) VALUES ('MEDICAMENTO DE PRUEBAS', '1-0-1', 1);
