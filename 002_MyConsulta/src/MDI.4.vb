@@ -417,6 +417,7 @@ Repite:         FrmDatosIniciales.ShowDialog()
                     pConfiguracion.VerticalSet("CLAVE PRIMARIA", "_OCULTO") = CADENA
                     Indice = CADENA
                     pConfiguracion = New ClaseSetup
+                    CIF = pConfiguracion.VerticalClave("CIF", "") ' el CIF recién dado, contra el que se comprueba la licencia
                 Else
                     MsgBox(My.Resources.Idioma.NoPuedeContinuarSinDatosTitular, MsgBoxStyle.Critical)
                     End
