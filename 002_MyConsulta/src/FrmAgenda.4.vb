@@ -234,6 +234,7 @@ Partial Public Class FrmAgenda
             If IsNothing(ff.Cells("ColorLedBtn").Value) Then ff.Cells("ColorLedBtn").Value = 0
             ' Val turns an empty or non-numeric postcode into 0.
             C_CodigoPostal = Val(ff.Cells("cp").Value)
+            ff.Cells("cp").Value = C_CodigoPostal ' la fila recién escrita queda con su número, como la cargada (cortar/copiar lo leen)
             If IsNumeric(ff.Cells("id_documento").Value) Then
                 c_id_documento = ff.Cells("id_documento").Value
             Else

@@ -1,0 +1,139 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>M5: la agenda de citas de un médico (FrmAgenda) con su rejilla del día, sus botones y sus menús.</summary>
+Public Class AgendaTests
+    ' El viernes que viene: la agenda sembrada salta sábados y domingos.
+    Private ReadOnly Viernes As Date = Today.AddDays(((DayOfWeek.Friday - Today.DayOfWeek) + 7) Mod 7 + 7)
+
+    Private Function AbrirAgenda() As FrmAgenda
+        Dim f As New FrmAgenda With {.C_Medico = 1, .FechaSel = Viernes}
+        f.Show()
+        Esperar()
+        Return f
+    End Function
+
+    Private Function Fila(ByVal f As FrmAgenda, ByVal hora As String) As DataGridViewRow
+        Return Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("hora").Value = hora)
+    End Function
+
+    ' Escribe en la casilla del paciente como el usuario (CellEndEdit guarda la cita).
+    Private Sub Escribir(ByVal f As FrmAgenda, ByVal hora As String, ByVal texto As String)
+        Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+        dgv.CurrentCell = Fila(f, hora).Cells("paciente")
+        dgv.CurrentCell.Value = texto
+        Evento(dgv, "CellEndEdit", New DataGridViewCellEventArgs(dgv.CurrentCell.ColumnIndex, dgv.CurrentCell.RowIndex))
+    End Sub
+
+    ' Un elemento de menú del formulario (los de los diseñadores son Friend).
+    Private Function Menu(ByVal f As Form, ByVal nombre As String) As ToolStripItem
+        Return CType(f.GetType.GetProperty(nombre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripItem)
+    End Function
+
+    Private Function Citas(ByVal donde As String) As Integer
+        Return CInt(Consulta("SELECT COUNT(*) FROM agenda_citacion WHERE " & donde))
+    End Function
+
+    <Fact>
+    Sub RejillaDelDiaConMañanaYTardeYDiasSaltados()
+        Preparar()
+        Using f = AbrirAgenda()
+            Dim horas = Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).Select(Function(r) "" & r.Cells("hora").Value).ToList
+            Assert.Equal("09:00", horas(0))
+            Assert.Equal("13:45", horas(19))
+            Assert.Equal("", horas(20))                 ' la separación entre las dos sesiones
+            Assert.Equal("16:00", horas(21))
+            Assert.Equal("19:45", horas(36))
+            Assert.Equal("U 1", horas(37))
+            Assert.Equal(Viernes.ToShortDateString, f.FechaSeleccionada)
+            Ctl(Of Button)(f, "BtnDiaMas").PerformClick()
+            Assert.Equal(Viernes.AddDays(3).ToShortDateString, f.FechaSeleccionada)   ' el lunes
+            Ctl(Of Button)(f, "BtnDiaMenos").PerformClick()
+            Assert.Equal(Viernes.ToShortDateString, f.FechaSeleccionada)
+            Ctl(Of Button)(f, "BtnDiaHoy").PerformClick()
+            Assert.Equal(Today.ToShortDateString, f.FechaSeleccionada)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub CitarCambiarCortarPegarYAnular()
+        Dim carpeta = Preparar()
+        Using f = AbrirAgenda()
+            Escribir(f, "09:30", "ana gil sosa 600111222")
+            Assert.Equal(1, Citas("Nombre='ANA GIL SOSA' AND movil='600111222' AND hora='09:30' AND EstadoFinal='0'"))
+            Assert.Contains("ANA GIL SOSA", File.ReadAllText(carpeta & "Citas.txt"))
+            Escribir(f, "09:30", "ANA GIL SOSA revision")
+            Assert.Equal(1, Citas("Nombre='ANA GIL SOSA revision' AND hora='09:30'"))
+            Assert.Equal(1, Citas("Year(fecha) > 1900"))
+
+            Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "09:30").Cells("paciente")
+            Menu(f, "MenCortarCita").PerformClick()
+            Assert.Equal("", "" & Fila(f, "09:30").Cells("paciente").Value)
+            Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "10:00").Cells("paciente")
+            Menu(f, "MenPegarCita").PerformClick()
+            Assert.Equal(1, Citas("Nombre='ANA GIL SOSA revision' AND hora='10:00' AND Year(fecha) > 1900"))
+            Assert.Equal(0, Citas("hora='09:30' AND Year(fecha) > 1900"))
+
+            Dialogos.Contestar(Resultado(DialogResult.Yes))      ' ¿borrar la cita?
+            Menu(f, "MenAnularCita").PerformClick()
+            Assert.Equal(0, Citas("Year(fecha) > 1900"))
+            Assert.Equal("", "" & Fila(f, "10:00").Cells("paciente").Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub MenuContextualDeUnaYDeVariasHoras()
+        Preparar()
+        Using f = AbrirAgenda()
+            Escribir(f, "09:00", "ANA GIL SOSA")
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Dim raton = Sub(hora As String)
+                            Dim r = dgv.GetCellDisplayRectangle(1, Fila(f, hora).Index, False)
+                            Evento(dgv, "MouseDown", New MouseEventArgs(MouseButtons.Right, 1, r.X + 5, r.Y + 5, 0))
+                            Application.DoEvents()
+                        End Sub
+            Dim menus = {"ContextMenuYaCitado", "ContextMenuCitarUno", "ContextMenuCitarMulti"}.Select(Function(n) CType(f.GetType.GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ContextMenuStrip)).ToArray
+            Dim visible = Function() String.Join(",", Enumerable.Range(0, 3).Where(Function(i) menus(i).Visible).Select(Function(i) {"ContextMenuYaCitado", "ContextMenuCitarUno", "ContextMenuCitarMulti"}(i)))
+            raton("09:00")
+            Assert.Equal("ContextMenuYaCitado", visible())
+            menus(0).Close()
+            raton("09:15")
+            Assert.Equal("ContextMenuCitarUno", visible())
+            menus(1).Close()
+            dgv.ClearSelection()
+            For Each h In {"09:15", "09:30", "09:45"} : Fila(f, h).Cells("paciente").Selected = True : Next
+            raton("09:30")
+            Assert.Equal("ContextMenuCitarMulti", visible())
+            Assert.EndsWith(": 09:15 - 09:45", Menu(f, "MenCitarMulti").Text)
+            Assert.Equal("09:15 09:30 09:45", Menu(f, "MenCitarMulti").Tag)
+            menus(2).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Sub RecordatorioPorSMSSubeElContador()
+        Preparar()
+        Const puerto As Integer = 18493
+        Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe") & """ puerto=" & puerto & " licencia=L1 usuario=U1 clave=C1 saldo=100") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            servidor.StandardOutput.ReadLine()          ' ya escucha
+            pConfiguracion.VerticalSet("SMS SERVIDOR PLATAFORMA MENSARIO", "") = "http://127.0.0.1:" & puerto & "/sem/api/api.do"
+            pConfiguracion.VerticalSet("SMS USUARIO PLATAFORMA MENSARIO", "") = "U1"
+            pConfiguracion.VerticalSet("SMS CLAVE PLATAFORMA MENSARIO", "") = "C1"
+            pConfiguracion.VerticalSet("SMS LICENCIA PLATAFORMA MENSARIO", "") = "L1"
+            pConfiguracion = New ClaseSetup
+            Using f = AbrirAgenda()
+                Escribir(f, "11:00", "ANA GIL SOSA 600111222")
+                Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "11:00").Cells("paciente")
+                Dialogos.Contestar(Sub(sms)
+                                       Ctl(Of Button)(sms, "BtnEnviar").PerformClick()
+                                       sms.DialogResult = DialogResult.OK
+                                   End Sub)
+                Menu(f, "EnviarSMSToolStripMenuItem").PerformClick()
+            End Using
+            Assert.Equal(1, CInt(Consulta("SELECT sms FROM agenda_citacion WHERE hora='11:00'")))
+        Finally
+            servidor.Kill()
+        End Try
+    End Sub
+End Class
