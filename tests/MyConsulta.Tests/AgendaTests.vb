@@ -136,4 +136,61 @@ Public Class AgendaTests
             servidor.Kill()
         End Try
     End Sub
+
+    ' M2: las consultas guardadas V_OCUPACION (huecos libres de los próximos días) y V_QUE_DIA_TENGO_CITA (buscar).
+    <Fact>
+    Sub LaCitaCuentaEnLaOcupacionYSeEncuentraAlBuscar()
+        Preparar()
+        Using f = AbrirAgenda()
+            Escribir(f, "09:30", "ANA GIL SOSA")
+            Ctl(Of Button)(f, "BtnDiaMas").PerformClick()           ' recalcula los días libres
+            Dim dia = Ctl(Of ListBox)(f, "LisDisponibles").Items.Cast(Of String).First(Function(l) l.StartsWith(Format(Viernes, "dd/MM/yy")))
+            Assert.EndsWith(" 97%", dia)                            ' 35 de 36 huecos libres
+            Assert.Contains(Ctl(Of ListBox)(f, "LisDisponibles").Items.Cast(Of String), Function(l) l.EndsWith("100%"))
+            Dim buscar = Ctl(Of TextBox)(f, "TexBuscar")
+            buscar.Text = "gil"
+            Evento(buscar, "KeyUp", New KeyEventArgs(Keys.Enter))
+            Esperar()
+            Dim lista = Application.OpenForms.OfType(Of FrmVistaH).Last
+            Dim filas = Ctl(Of DataGridView)(lista, "DGV").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+            Assert.Equal("ANA GIL SOSA", CStr(Assert.Single(filas).Cells("Nombre").Value))
+            Assert.Equal("CONSULTA", CStr(filas(0).Cells("Agenda").Value))
+            lista.Close()
+        End Using
+    End Sub
+
+    ' S1: las horas cambiadas en FrmAgendaSetup cambian la rejilla del día.
+    <Fact>
+    Sub LasHorasDeLaConfiguracionCambianLaRejilla()
+        Preparar()
+        Using setup As New FrmAgendaSetup With {.c_medico = 1}
+            setup.Show()
+            Esperar()
+            Ctl(Of TextBox)(setup, "TexHoraC1").Text = "08:00"
+            Ctl(Of NumericUpDown)(setup, "NumIntervalo1").Value = 30
+            Ctl(Of TextBox)(setup, "TexHoraC2").Text = ""
+            Ctl(Of Button)(setup, "BtnAceptar").PerformClick()
+        End Using
+        Using f = AbrirAgenda()
+            Dim horas = Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).Select(Function(r) "" & r.Cells("hora").Value).ToList
+            Assert.Equal({"08:00", "08:30"}, horas.Take(2))
+            Assert.Equal("13:30", horas(11))
+            Assert.Equal("U 1", horas(12))                         ' sin sesión de tarde
+        End Using
+    End Sub
+
+    ' A5: el día impreso (ClasePrintDGV) sale en la impresora PDF con sus citas.
+    <Fact>
+    Sub ElDiaImpresoSaleEnPDF()
+        Preparar()
+        Using f = AbrirAgenda()
+            Escribir(f, "09:30", "ANA GIL SOSA")
+            Dim desde = Now.AddSeconds(-1)
+            Dialogos.Contestar(Resultado(DialogResult.OK))          ' opciones de impresión, si las hay
+            Ctl(Of Button)(f, "BtnImprimir").PerformClick()
+            Dim texto = TextoImpreso(desde)
+            Assert.Contains("ANA GIL SOSA", texto)
+            Assert.Contains("09:30", texto)
+        End Using
+    End Sub
 End Class
