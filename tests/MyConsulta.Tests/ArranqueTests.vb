@@ -52,4 +52,13 @@ Public Class ArranqueTests
             If pid <> "" Then Process.GetProcessById(CInt(pid)).Kill()
         End Try
     End Sub
+
+    ' La licencia se comprueba contra el CIF recién dado: la primera sesión es de prueba (1 día), no registrada.
+    <Fact>
+    Sub LaPrimeraSesionCuentaLosDiasDePrueba()
+        Preparar()
+        Dim ventana = Principal()
+        Dim dias = CType(ventana.GetType.GetProperty("ToolStripStatusLabDias", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem)
+        Assert.Equal("1", dias.Text)
+    End Sub
 End Class

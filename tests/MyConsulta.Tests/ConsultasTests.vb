@@ -1,0 +1,70 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>M4 y A3: las consultas de un paciente, sus listas, la receta y el informe de Word.</summary>
+Public Class ConsultasTests
+    Private Shared Function Abierto(Of T As Form)() As T
+        Return Principal().MdiChildren.OfType(Of T).Last
+    End Function
+
+    ' Medicina General: la lista abre la consulta guardada, y su "Informe" escribe el informe y lo anota en asociados.
+    <Fact>
+    Sub ListaDeMedicinaGeneralAbreLaConsultaYSuInformeSeGuarda()
+        Dim carpeta = Preparar()
+        Consulta("INSERT INTO medicinaG (cp, Fecha, Motivo_Consulta, Diagnostico) VALUES (1, #3/2/2026#, 'tos seca', 'BRONQUITIS AGUDA')")
+        Using lista As New FrmMedicinaG_ListaConsulta With {.CP = 1, .MdiParent = Principal()}
+            lista.Show()
+            Esperar()
+            Ctl(Of Button)(lista, "BtnVer").PerformClick()
+            Esperar()
+            Dim consulta = Abierto(Of FrmMedicinaG_Consulta)()
+            Assert.Equal("BRONQUITIS AGUDA", Ctl(Of TextBox)(consulta, "TexDiagnostico").Text)
+            Dialogos.Contestar(Sub(d) Ctl(Of Button)(d, "BtnAceptar").PerformClick())   ' el médico que firma
+            Ctl(Of Button)(consulta, "BtnInforme").PerformClick()
+            consulta.Close()
+        End Using
+        Dim ruta = CStr(Consulta("SELECT ruta FROM asociados WHERE tabla='medicinaG' AND cp=1"))
+        Dim informe = File.ReadAllText(ruta.Replace("\", "/"))
+        Assert.Contains("AAAAAAA PACIENTE DE PRUEBAS", informe)
+        Assert.Contains("BRONQUITIS AGUDA", informe)
+        Assert.Contains("Dr. Julio Ferrer Ejemplo", informe)
+        Assert.DoesNotContain("_xxx", informe)
+    End Sub
+
+    <Fact>
+    Sub ListaDeRadiologiaAbreLaConsulta()
+        Preparar()
+        Consulta("INSERT INTO radiologia (cp, Fecha, Motivo_Consulta, Conclusion) VALUES (1, #3/2/2026#, 'dolor lumbar', 'SIN HALLAZGOS')")
+        Using lista As New FrmRadilogia_ListaConsultas With {.CP = 1, .MdiParent = Principal()}
+            lista.Show()
+            Esperar()
+            Ctl(Of Button)(lista, "BtnVer").PerformClick()
+            Esperar()
+            Dim consulta = Abierto(Of FrmRadiologia_Consulta)()
+            Assert.Equal("SIN HALLAZGOS", Ctl(Of TextBox)(consulta, "TexConclusion").Text)
+            consulta.Close()
+        End Using
+    End Sub
+
+    ' La receta hecha desde la consulta devuelve sus medicamentos al tratamiento.
+    <Fact>
+    Sub RecetaDesdeLaConsultaPasaAlTratamiento()
+        Preparar()
+        Using consulta As New FrmMedicinaG_Consulta With {.CP = 1, .Id_MedicinaG = 0}
+            consulta.Show()
+            Esperar()
+            Dim reloj As New Timer With {.Interval = 200}
+            AddHandler reloj.Tick, Sub()
+                                       Dim receta = Application.OpenForms.OfType(Of FrmReceta).FirstOrDefault
+                                       If receta Is Nothing OrElse Not receta.Visible Then Return
+                                       reloj.Stop()
+                                       Ctl(Of TextBox)(receta, "TextBox1").Text = "AMOXICILINA 500 MG"
+                                       Ctl(Of Button)(receta, "BtnCerrar").PerformClick()
+                                   End Sub
+            reloj.Start()
+            Dialogos.Contestar()
+            Ctl(Of Button)(consulta, "BtnRecetas").PerformClick()
+            Assert.Contains("AMOXICILINA 500 MG", Ctl(Of TextBox)(consulta, "TexTratamiento").Text)
+        End Using
+    End Sub
+End Class
