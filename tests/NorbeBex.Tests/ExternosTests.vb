@@ -4,17 +4,21 @@ Imports Xunit
 
 ''' <summary>Las piezas de fuera: los datos de OdonGes (SQL Server), el correo y el compactador.</summary>
 Public Class ExternosTests
-    <Fact>
-    Sub ExtractoPorCodigoDePacienteDeOdonGes()
-        Dim carpeta = Puesto()
+    ''' <summary>La base de OdonGes que su Setup_Odonges.xml señala, con el paciente 321 de la cuenta ANA GARCIA de NorbeBex.</summary>
+    Private Function PacienteDeOdonGes(ByVal carpeta As String) As Long
         Dim ana = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "321")
-        Factura("100", "40", , ana)
-        ' La base de OdonGes que su Setup_Odonges.xml señala, con el paciente 321 y su cuenta de NorbeBex.
         Dim odonges = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & carpeta & "OdonGes.accdb;"
         File.WriteAllText(carpeta & "Setup_Odonges.xml", "<configuracion><cadenaConexion>" & odonges & "</cadenaConexion><C_UsuarioPorDefectoPrograma>1</C_UsuarioPorDefectoPrograma></configuracion>")
         File.WriteAllBytes(carpeta & "OdonGes.accdb", {})
-        Consulta("CREATE TABLE paciente (cp LONG, id_cuenta LONG, Nombre TEXT, FechaN DATETIME, NiF TEXT)", odonges)
-        Consulta("INSERT INTO paciente (cp, id_cuenta, Nombre) VALUES (321, " & ana & ", 'ANA GARCIA')", odonges)
+        Consulta("CREATE TABLE paciente (cp COUNTER PRIMARY KEY, nif TEXT, nombre TEXT, fechaN DATETIME, ID_cuenta LONG DEFAULT 0)", odonges)   ' como OdonGes.sql
+        Consulta("INSERT INTO paciente (cp, ID_cuenta, nombre, nif) VALUES (321, " & ana & ", 'ANA GARCIA', '123')", odonges)
+        Return ana
+    End Function
+
+    <Fact>
+    Sub ExtractoPorCodigoDePacienteDeOdonGes()
+        Dim ana = PacienteDeOdonGes(Puesto())
+        Factura("100", "40", , ana)
         ' Explotación › Pacientes: el código de paciente y Aceptar.
         Dim mdi As New MDI
         Ctl(Of TextBox)(mdi, "TexCP").Text = "321"
@@ -24,6 +28,22 @@ Public Class ExternosTests
         ' El extracto abierto (hijo de la ventana principal, que aquí no se muestra) es el de su cuenta.
         ' (Sus totales no se comprueban aquí: el sustituto de OleDb nombra "importe:1" el importe de la unión anidada de FrmSaldoCuenta.DebeHaber.)
         Assert.Equal(ana, mdi.MdiChildren.OfType(Of FrmSaldoCuenta).Single.Id_cuenta)
+    End Sub
+
+    <Fact>
+    Sub CuentaListaSusPacientesDeOdonGes()
+        Dim ana = PacienteDeOdonGes(Puesto())
+        pConfiguracion.VerticalSet("OCULTAR MENU EXPLOTACION PACIENTES") = "0"
+        Dim cuenta As New FrmCuentas With {.Tag = ana}
+        cuenta.Show() : Application.DoEvents()
+        Dim pacientes As New List(Of String)
+        Dialogos.Contestar(Sub(f)
+                               pacientes.AddRange(Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cp").Value & " " & r.Cells("nombre").Value)))
+                               f.DialogResult = DialogResult.Cancel
+                           End Sub)
+        Ctl(Of Button)(cuenta, "BtnPacientesAsociados").PerformClick()
+        Assert.Equal({"321 ANA GARCIA"}, pacientes)
+        cuenta.Close()
     End Sub
 
     <Fact>
