@@ -43,4 +43,19 @@ Public Class ImpresionTests
         Assert.Contains("CONSULTA", texto)
         visor.Close() : tpv.Close()
     End Sub
+
+    <Fact>
+    Sub EtiquetasDeArticulosSeImprimen()
+        Puesto()
+        Consulta("INSERT INTO articulos (codArt, descripcion, pvp, cantidad) VALUES ('84123', 'GUANTES', 4.5, 2)")
+        Dim etiquetas As New FrmImprimeCB With {.DesdeCompra = False}
+        etiquetas.Show() : Application.DoEvents()
+        Ctl(Of Button)(etiquetas, "BtnIniciar").PerformClick()   ' Marcar Todas: tantas como existencias
+        Dim desde = Now
+        Ctl(Of Button)(etiquetas, "BtnImprimir").PerformClick()
+        Dim texto = TextoImpreso(desde)
+        Assert.Contains("GUANTES", texto)
+        Assert.Contains("4,5", texto)
+        etiquetas.Close()
+    End Sub
 End Class
