@@ -5,7 +5,7 @@ Imports System.Drawing.Printing
 
 Public Class FrmFestivos
 
-    Public Fecha As Date
+    Public Fecha As Date = Today
     Public NuevoRegistro As Boolean = False
     Dim ds As New DataSet
     Dim da As OleDbDataAdapter

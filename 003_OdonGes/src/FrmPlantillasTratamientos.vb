@@ -240,7 +240,7 @@ Public Class FrmPlantillasTratamientos
         DGVsubGrupos.Columns.Add(DGVimporte)
 
         Dim DGVpc As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn
-        DGVpc.Name = "PC"
+        DGVpc.Name = "pc"
         DGVpc.DataPropertyName = "pc"
         DGVpc.HeaderText = "P.C."
         DGVpc.MaxInputLength = 7

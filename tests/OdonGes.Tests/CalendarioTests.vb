@@ -113,4 +113,26 @@ Public Class CalendarioTests
             Assert.Equal("09:00", Ctl(Of Label)(f, "LabHoraF").Text)
         End Using
     End Sub
+
+    ' Un día festivo para todos (FrmFestivos, del panel de configuración) queda en la agenda de ese día.
+    <Fact>
+    Sub FestivoParaTodosEnLaAgenda()
+        Preparar()
+        Using f As New FrmFestivos
+            f.Show()
+            Esperar()
+            Ctl(Of Button)(f, "BtnNuevo").PerformClick()
+            Ctl(Of DateTimePicker)(f, "DateTimePicker1").Value = Dia
+            Ctl(Of DateTimePicker)(f, "DateTimePicker2").Value = Dia
+            Ctl(Of ComboBox)(f, "CmbNombre").Text = "0 - TODOS"
+            Ctl(Of TextBox)(f, "TexMotivo").Text = "Fiesta local"
+            Ctl(Of Button)(f, "BtnAceptar").PerformClick()
+            Esperar(900)                               ' la lista se recarga medio segundo después
+            Assert.Equal("Fiesta local", CStr(Ctl(Of DataGridView)(f, "DGV").Rows(0).Cells("motivo").Value))
+        End Using
+        Using cal = Calendario()
+            Dim festivos = CType(GetType(FrmCalendar).GetField("dtFestivos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(cal), DataTable)
+            Assert.Equal("Fiesta local", CStr(festivos.Rows.Cast(Of DataRow).Single()("motivo")))
+        End Using
+    End Sub
 End Class
