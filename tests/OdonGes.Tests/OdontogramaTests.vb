@@ -116,4 +116,30 @@ Public Class OdontogramaTests
         End Using
         Assert.Equal("PR01", CStr(Consulta("SELECT codigo FROM O_Tratamientos WHERE cp=" & cp)))
     End Sub
+
+    ' Explotación abre NorbeBex (el de 001, junto al programa) con el paciente: /comando=5 /codoper /cp.
+    <Fact>
+    Sub ExplotacionArrancaNorbeBexConElPaciente()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        For Each fichero In {"NorbeBex.exe", "NorbeBex.exe.config"}
+            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_NorbeBex/src/bin/Debug/" & fichero), IO.Path.Combine(Application.StartupPath, fichero), True)
+        Next
+        Using f = Odontograma(cp)
+            Ctl(Of Button)(f, "BtnExplotacion").PerformClick()
+        End Using
+        Dim orden As String = ""
+        For intento = 1 To 20
+            For Each p In IO.Directory.GetDirectories("/proc").Where(Function(d) IsNumeric(IO.Path.GetFileName(d)))
+                Try
+                    Dim linea = IO.File.ReadAllText(p & "/cmdline").Replace(vbNullChar, " ")
+                    If linea.Contains(Application.StartupPath) AndAlso linea.Contains("NorbeBex.exe /comando=5") Then orden = linea : Process.GetProcessById(CInt(IO.Path.GetFileName(p))).Kill()
+                Catch
+                End Try
+            Next
+            If orden <> "" Then Exit For
+            Threading.Thread.Sleep(250)
+        Next
+        Assert.Contains("NorbeBex.exe /comando=5 /codoper=1 /cp=" & cp, orden)
+    End Sub
 End Class
