@@ -441,7 +441,7 @@ Public Class FrmMedicamentos
         ' BtnSalvar. Answering No cancels the removal from the grid as well.
         If MsgBox("¿Borrar medicamento " & DGV.CurrentRow.Cells("medicamento").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmar") = MsgBoxResult.Yes Then
             Dim cadenaDeleteRecetas As String
-            cadenaDeleteRecetas = "DELETE recetas "
+            cadenaDeleteRecetas = "DELETE FROM recetas "
             cadenaDeleteRecetas += " WHERE id=@id"
 
             cmdLocal = pFabrica.CreateCommand() : cmdLocal.Connection = pConexion

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>A5: lo que OdonGes imprime sale por la impresora PDF (stubs/impresora-pdf.sh).</summary>
+''' <summary>A5: lo que OdonGes imprime sale por la impresora PDF (stubs/impresora-pdf.sh); y las plantillas de las recetas.</summary>
 Public Class ImpresionTests
     ' Las citas del día en una rejilla impresa con ClasePrintDGV.
     <Fact>
@@ -35,5 +35,25 @@ Public Class ImpresionTests
             Assert.Contains("AMOXICILINA 500 MG", texto)
         End Using
         Assert.Equal("AMOXICILINA 500 MG", CStr(Consulta("SELECT medicamento FROM medicamentos_recetados WHERE cp=" & pPaciente.CP)))
+    End Sub
+
+    ' Una plantilla de medicamento borrada de la lista (FrmMedicamentos). La rejilla de Mono no avisa al borrar
+    ' con Supr (UserDeletingRow): el aviso se lanza aquí como lo lanza la de .NET.
+    <Fact>
+    Sub MedicamentoBorradoDeLasPlantillas()
+        Preparar()
+        Consulta("INSERT INTO recetas (medicamento, numEnvases, pauta) VALUES ('AMOXICILINA 500 MG', '1', '8 h')")
+        Consulta("INSERT INTO recetas (medicamento, numEnvases, pauta) VALUES ('IBUPROFENO 600 MG', '1', '12 h')")
+        Using f As New FrmMedicamentos
+            f.Show()
+            Esperar()
+            Dim lista = Ctl(Of DataGridView)(f, "DGV")
+            Dim fila = lista.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("medicamento").Value) = "IBUPROFENO 600 MG")
+            lista.CurrentCell = fila.Cells("medicamento")
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lista, {New DataGridViewRowCancelEventArgs(fila)})
+        End Using
+        Assert.Equal("Confirmar: Yes | No", String.Join(";", Dialogos.Vistos))
+        Assert.Equal("AMOXICILINA 500 MG", CStr(Consulta("SELECT medicamento FROM recetas")))
     End Sub
 End Class
