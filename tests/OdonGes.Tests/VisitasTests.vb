@@ -58,4 +58,22 @@ Public Class VisitasTests
         Assert.StartsWith("Alertas", Dialogos.Vistos(0))
         Assert.Equal("Latex", CStr(Consulta("SELECT alerta2 FROM paciente WHERE cp=" & cp)))
     End Sub
+
+    ' FrmBorrarDatos vacía los pacientes de ejemplo y lo suyo, y deja usuarios y catálogo.
+    <Fact>
+    Sub BorrarDatosDeEjemploDejaUsuariosYCatalogo()
+        Preparar()
+        Dim cp = NuevoPaciente("EJEMPLO PEREZ")
+        Consulta("INSERT INTO O_Tratamientos (cp, codigo, pieza, fase) VALUES (" & cp & ", 'CO01', 11, 1)")
+        Consulta("INSERT INTO VisitasG (cp, fechaC) VALUES (" & cp & ", #1/1/2025#)")
+        Using f As New FrmBorrarDatos
+            f.Show()
+            Esperar()
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            Controles(f).OfType(Of Button).Single(Function(b) b.Text = "Borrar pacientes y sus datos").PerformClick()
+        End Using
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM paciente")) + CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos")) + CInt(Consulta("SELECT COUNT(*) FROM VisitasG")))
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Agenda_Usuarios")))
+        Assert.True(CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos_SubGrupos")) > 0)
+    End Sub
 End Class
