@@ -46,4 +46,29 @@ Public Class PacienteTests
         Dim cuenta = CLng(Consulta("SELECT id_cuenta FROM cuentas WHERE cp=" & cp & " AND nif='87654321X'", pCadenaConexionBrinoLix))
         Assert.Equal(cuenta, CLng(Consulta("SELECT ID_cuenta FROM paciente WHERE cp=" & cp)))
     End Sub
+
+    ' El botón del dinero muestra las facturas y los cobros de la cuenta del paciente en BrinoLix.
+    <Fact>
+    Sub FacturasYCobrosDelPaciente()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO cuentas (tipo, nombre1, cp) VALUES ('C', 'PEREZ ANA', " & cp & ")", pCadenaConexionBrinoLix)
+        Dim cuenta = CLng(Consulta("SELECT MAX(id_cuenta) FROM cuentas", pCadenaConexionBrinoLix))
+        Consulta("UPDATE paciente SET nif='12345678Z', ID_cuenta=" & cuenta & " WHERE cp=" & cp)
+        Consulta("INSERT INTO documentos (NumDoc, id_cuenta, TipoD, Anulado, fecha, Importe) VALUES ('F30000001', " & cuenta & ", 'F', 0, #1/10/2030#, 120)", pCadenaConexionBrinoLix)
+        Consulta("INSERT INTO documentos (NumDoc, id_cuenta, TipoD, Anulado, fecha, Importe) VALUES ('P30000001', " & cuenta & ", 'P', 0, #1/10/2030#, 999)", pCadenaConexionBrinoLix)
+        Dim factura = CLng(Consulta("SELECT Id_documento FROM documentos WHERE NumDoc='F30000001'", pCadenaConexionBrinoLix))
+        Consulta("INSERT INTO MOVIMIENTOS (id_documento, importe, fecha) VALUES (" & factura & ", 50, #1/12/2030#)", pCadenaConexionBrinoLix)
+        pPaciente.CP = cp
+        Using f As New FrmPaciente
+            f.Show()
+            Esperar()
+            Controles(f).OfType(Of ToolStrip).SelectMany(Function(t) t.Items.Cast(Of ToolStripItem)).Single(Function(i) i.Name = "BtnDinero").PerformClick()
+            Assert.True(Ctl(Of Panel)(f, "PanCobrado").Visible)
+            Assert.Equal("F30000001", CStr(Ctl(Of DataGridView)(f, "DGV").Rows(0).Cells(1).Value))   ' fecha, NumDoc, Importe
+            Assert.Equal("120,00", Ctl(Of Label)(f, "LabTotal").Text)
+            Assert.Equal("50,00", Ctl(Of Label)(f, "LabTotal2").Text)
+            f.Close()
+        End Using
+    End Sub
 End Class
