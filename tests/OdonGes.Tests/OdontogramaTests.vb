@@ -50,6 +50,30 @@ Public Class OdontogramaTests
         Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE cp=" & cp & " AND codigo='CO01' AND fase=1 AND superficies<>''")))
     End Sub
 
+    ' Los demás ámbitos: una corona en una pieza, una endodoncia de una raíz, una prótesis de boca y un raspado por cuadrante.
+    <Fact>
+    Sub PiezaRaizBocaYCuadrante()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Using f = Odontograma(cp)
+            Elegir(f, "PR", "PR01")                      ' PIEZA
+            Raton(Ctl(Of PictureBox)(f, "picDiente21"), "MouseDown", 20, 20)
+            Elegir(f, "EN", "EN01")                      ' 1 RAIZ
+            Raton(Ctl(Of PictureBox)(f, "picDiente11"), "MouseDown", 20, 20)
+            Elegir(f, "PR", "PR03")                      ' BOCA: se anota al elegirlo
+            Elegir(f, "PE", "PE02")                      ' CUAD
+            Assert.True(Ctl(Of Panel)(f, "PanCuad").Visible)
+            Ctl(Of CheckBox)(f, "CheCuad3").Checked = True
+            Ctl(Of Button)(f, "BtnAceptarCuad").PerformClick()
+            Assert.Equal(11, Ctl(Of DataGridView)(f, "DGV").Rows.Count)
+        End Using
+        Dim filas = Function(condicion As String) CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE cp=" & cp & " AND " & condicion))
+        Assert.Equal(1, filas("codigo='PR01' AND pieza=21"))
+        Assert.Equal(1, filas("codigo='EN01' AND pieza=11 AND superficies='6;'"))
+        Assert.Equal(1, filas("codigo='PR03' AND pieza=0"))
+        Assert.Equal(8, filas("codigo='PE02' AND pieza BETWEEN 31 AND 38"))
+    End Sub
+
     ' Una amputación radicular (por zonas, con su imagen) en la raíz mesial del 36.
     <Fact>
     Sub TratamientoDeRaizEnUnaRaiz()
