@@ -584,11 +584,11 @@ Repite:         FrmDatosIniciales.ShowDialog()
             ' saved.
             SQLstring1 = "CREATE TABLE [EVO_" & miNombre & "_EVOLUCION]"
             SQLstring1 = SQLstring1 & " ("
-            SQLstring1 = SQLstring1 & " [Id_Evolucion] AUTOINCREMENT "
+            SQLstring1 = SQLstring1 & " [id_evolucion] AUTOINCREMENT "
             SQLstring1 = SQLstring1 & ", [Id_" & miNombre & "]  LONG"
-            SQLstring1 = SQLstring1 & ", [Fecha]  DATETIME"
-            SQLstring1 = SQLstring1 & ", [Evolucion]  MEMO"
-            SQLstring1 = SQLstring1 & ", [Tratamiento]  MEMO"
+            SQLstring1 = SQLstring1 & ", [fecha]  DATETIME"
+            SQLstring1 = SQLstring1 & ", [evolucion]  MEMO"
+            SQLstring1 = SQLstring1 & ", [tratamiento]  MEMO"
             SQLstring1 = SQLstring1 & " )"
             cmdW = New OleDbCommand(SQLstring1, pConexion)
             cmdW.ExecuteNonQuery()

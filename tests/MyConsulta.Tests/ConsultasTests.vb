@@ -67,4 +67,28 @@ Public Class ConsultasTests
             Assert.Contains("AMOXICILINA 500 MG", Ctl(Of TextBox)(consulta, "TexTratamiento").Text)
         End Using
     End Sub
+
+    ' M2: "Generador de Especialidades" (Herramientas) añade las dos tablas de la especialidad, y su consulta muestra la evolución.
+    <Fact>
+    Sub GeneradorDeEspecialidadesAñadeSusDosTablas()
+        Preparar()
+        Dim ventana = Principal()
+        Dialogos.Contestar(Sub(d)
+                               Ctl(Of TextBox)(d, "TexNombre").Text = "Cardiologia"
+                               d.BeginInvoke(Sub() Ctl(Of Button)(d, "BtnAceptar").PerformClick())   ' pregunta a su vez
+                           End Sub, Resultado(DialogResult.Yes))
+        CType(ventana.GetType.GetProperty("GeneradorDeEspecialidadesToolStripMenuItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem).PerformClick()
+        Consulta("INSERT INTO [ESP_Cardiologia] (CP, Fecha, Motivo_Consulta) VALUES (1, #3/2/2026#, 'palpitaciones')")
+        Consulta("INSERT INTO [EVO_Cardiologia_EVOLUCION] (Id_Cardiologia, Fecha, Evolucion) VALUES (1, #3/9/2026#, 'mejor con betabloqueantes')")
+        Dim lista As New FrmEspecialidad_ListaConsulta With {.NombreTabla = "Cardiologia", .CP = 1}
+        Using consulta As New FrmEspecialidad_Consulta With {.NombreTabla = "Cardiologia", .CP = 1, .Id = 1, .FormListaConsultasLLamante = lista}
+            Dialogos.Contestar()
+            consulta.Show()
+            Esperar()
+            Assert.Equal("palpitaciones", Ctl(Of TextBox)(consulta, "TexMotivo_Consulta").Text)
+            Dim evolucion = Ctl(Of DataGridView)(consulta, "DGVevo")
+            Assert.True(evolucion.Visible, "la evolución de la consulta")
+            Assert.Equal("mejor con betabloqueantes", CStr(evolucion.Rows(0).Cells("evolucion").Value))
+        End Using
+    End Sub
 End Class
