@@ -130,8 +130,19 @@ Public Class AgendaTests
                                        sms.DialogResult = DialogResult.OK
                                    End Sub)
                 Menu(f, "EnviarSMSToolStripMenuItem").PerformClick()
+                Assert.Equal(1, CInt(Consulta("SELECT sms FROM agenda_citacion WHERE hora='11:00'")))
+
+                ' Los recordatorios del día: envío masivo, y el saldo que muestra es el de la plataforma.
+                Ctl(Of Button)(f, "BtnSMS").PerformClick()
+                Dim masivo = Application.OpenForms.OfType(Of FrmSMSmensarioEnvioMasivo).Last
+                Esperar()
+                Ctl(Of Button)(masivo, "BtnMarcarDesmarcar").PerformClick()
+                Dialogos.Contestar(Resultado(DialogResult.Yes))      ' ¿enviar ahora?
+                Ctl(Of Button)(masivo, "BtnEnviar").PerformClick()
+                Assert.EndsWith(" 98", Ctl(Of Label)(masivo, "LabSaldoSMS").Text)
+                masivo.Close()
             End Using
-            Assert.Equal(1, CInt(Consulta("SELECT sms FROM agenda_citacion WHERE hora='11:00'")))
+            Assert.Equal(2, File.ReadAllLines("mensajes.txt").Length)
         Finally
             servidor.Kill()
         End Try
@@ -192,5 +203,21 @@ Public Class AgendaTests
             Assert.Contains("ANA GIL SOSA", texto)
             Assert.Contains("09:30", texto)
         End Using
+    End Sub
+
+    ' Desde la ventana principal (su arranque en este proceso): un botón por médico con agenda abre la suya.
+    <Fact>
+    Sub LaVentanaPrincipalAbreLaAgendaDelMedico()
+        Preparar()
+        Dim ventana = Principal()
+        Dim botones = Ctl(Of Control)(ventana, "PanLeft").Controls.OfType(Of Button).Where(Function(b) b.Visible).Select(Function(b) b.Text).ToList
+        Assert.Equal({"Dr. Julio Ferrer Ejemplo", "Dr. Pablo Ortiz Ejemplo"}, botones)
+        Dialogos.Contestar()
+        Ctl(Of Control)(ventana, "PanLeft").Controls.OfType(Of Button).First(Function(b) b.Text = "Dr. Pablo Ortiz Ejemplo").PerformClick()
+        Esperar()
+        Dim agenda = ventana.MdiChildren.OfType(Of FrmAgenda).Last
+        Assert.Equal(2US, agenda.C_Medico)
+        Assert.Equal("09:00", "" & Ctl(Of DataGridView)(agenda, "DGV").Rows(0).Cells("hora").Value)
+        agenda.Close()
     End Sub
 End Class
