@@ -16,7 +16,7 @@ Public Class AusentesTests
             Assert.False(rejilla.Columns("horai").Visible)
             Dim desde = Now.AddSeconds(-1)
             Ctl(Of Button)(lista, "BtnImprimir").PerformClick()
-            Assert.Contains("AUSENTE RUIZ", TextoImpreso(desde))
+            Assert.Contains("AUSENTE RUIZ", TextoImpreso(desde, "Listado 6-ASA"))
             rejilla.CurrentCell = rejilla.Rows(0).Cells("nombre")
             Ctl(Of Button)(lista, "BtnCortar").PerformClick()
         End Using

@@ -69,20 +69,36 @@ Module Entorno
         Do While Now < fin : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
     End Sub
 
-    ''' <summary>El texto (pdftotext) de los PDF que la impresora PDF deja en ~/PDF desde ese momento; espera a que aparezca alguno.</summary>
-    Function TextoImpreso(ByVal desde As Date, Optional ByVal segundos As Integer = 30) As String
+    ''' <summary>El texto (pdftotext) del PDF que la impresora PDF deja en ~/PDF desde ese momento con ese texto; espera a que aparezca.</summary>
+    Function TextoImpreso(ByVal desde As Date, ByVal buscar As String, Optional ByVal segundos As Integer = 30) As String
         Dim carpeta = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim limite = Now.AddSeconds(segundos)
         Do
-            Dim nuevos = If(Directory.Exists(carpeta), Directory.GetFiles(carpeta, "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= desde).ToList, New List(Of String))
-            If nuevos.Count > 0 Then
-                Threading.Thread.Sleep(1000)       ' que cups-pdf acabe de escribirlo
-                Return String.Join(vbLf, nuevos.Select(Function(f) Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd))
-            End If
+            For Each f In If(Directory.Exists(carpeta), Directory.GetFiles(carpeta, "*.pdf").Where(Function(x) File.GetLastWriteTime(x) >= desde), {})
+                Dim texto = Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd
+                If texto.Contains(buscar) Then Return texto
+            Next
             Threading.Thread.Sleep(500)
         Loop While Now < limite
         Return ""
     End Function
+
+    ''' <summary>
+    ''' Los formularios que el código abre con ShowDialog y no libera: Recordar(acción) los anota al contestarlos y
+    ''' LiberarModales los libera al final de la prueba (el finalizador de Mono los liberaría fuera de su hilo).
+    ''' </summary>
+    Private ReadOnly Modales As New List(Of Form)
+    Function Recordar(ByVal accion As Action(Of Form)) As Action(Of Form)
+        Return Sub(f)
+                   Modales.Add(f)
+                   accion(f)
+               End Sub
+    End Function
+
+    Sub LiberarModales()
+        Modales.ForEach(Sub(f) f.Dispose())
+        Modales.Clear()
+    End Sub
 
     ' La conexión OleDb del programa (el sustituto de Access que lleva dentro).
     Function Conexion(ByVal cadena As String) As DbConnection

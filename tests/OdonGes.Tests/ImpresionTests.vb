@@ -13,9 +13,7 @@ Public Class ImpresionTests
             Dim desde = Now.AddSeconds(-1)
             Dialogos.Contestar(Resultado(DialogResult.OK))      ' opciones de impresión, si el programa las tiene
             Ctl(Of Button)(cal, "BtnImprimir").PerformClick()
-            Dim texto = TextoImpreso(desde)
-            Assert.Contains("Agenda citas de: 1-Doctor Uno", texto)
-            Assert.Contains("PEREZ ANA", texto)
+            Assert.Contains("PEREZ ANA", TextoImpreso(desde, "Agenda citas de: 1-Doctor Uno"))
         End Using
     End Sub
 
@@ -30,9 +28,7 @@ Public Class ImpresionTests
             Dim desde = Now.AddSeconds(-1)
             Dialogos.Contestar()
             Ctl(Of Button)(receta, "BtnImprimir").PerformClick()
-            Dim texto = TextoImpreso(desde)
-            Assert.Contains("PEREZ ANA", texto)
-            Assert.Contains("AMOXICILINA 500 MG", texto)
+            Assert.Contains("PEREZ ANA", TextoImpreso(desde, "AMOXICILINA 500 MG"))
         End Using
         Assert.Equal("AMOXICILINA 500 MG", CStr(Consulta("SELECT medicamento FROM medicamentos_recetados WHERE cp=" & pPaciente.CP)))
     End Sub

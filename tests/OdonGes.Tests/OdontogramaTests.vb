@@ -102,17 +102,13 @@ Public Class OdontogramaTests
         Consulta("UPDATE paciente SET nif='12345678Z', ID_cuenta=" & cuenta & " WHERE cp=" & cp)
         Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 2, 11, #1/10/2030#, '', 'PR01')")
         Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 4, 21, #1/10/2030#, '', 'CO04')")
-        Dim ventanas As New List(Of Form)   ' FrmFacturar se cierra sin liberarse: se libera aquí, no en el finalizador
-        Dim facturar = Sub(f As Form)
-                           ventanas.Add(f)
-                           f.BeginInvoke(Sub() Ctl(Of Button)(f, "BtnFacturar").PerformClick())
-                       End Sub
+        Dim facturar = Recordar(Sub(f) f.BeginInvoke(Sub() Ctl(Of Button)(f, "BtnFacturar").PerformClick()))
         Using f = Odontograma(cp)
             Dialogos.Contestar(facturar, Resultado(DialogResult.No))               ' ¿ver el documento en BrinoLix?
             Ctl(Of Button)(f, "BtnPresupuestar").PerformClick()
             Dialogos.Contestar(facturar, Resultado(DialogResult.Yes), Resultado(DialogResult.No))
             Ctl(Of Button)(f, "BtnFacturar").PerformClick()
-            ventanas.ForEach(Sub(v) v.Dispose())
+            LiberarModales()
         End Using
         Dim presupuesto = CLng(Consulta("SELECT Id_documento FROM documentos WHERE TipoD='P' AND id_cuenta=" & cuenta, pCadenaConexionBrinoLix))
         Dim factura = CLng(Consulta("SELECT Id_documento FROM documentos WHERE TipoD='F' AND id_cuenta=" & cuenta, pCadenaConexionBrinoLix))

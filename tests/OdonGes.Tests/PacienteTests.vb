@@ -32,12 +32,13 @@ Public Class PacienteTests
             Dim tarjeta = Ctl(Of Control)(cal, "pic_citaid_1")
             Raton(tarjeta, "MouseDown", 10, 10)
             Raton(tarjeta, "MouseUp", 10, 10)
-            Dialogos.Contestar(Sub(f)
+            Dialogos.Contestar(Recordar(Sub(f)
                                    Ctl(Of TextBox)(f, "TexNIF").Text = "87654321X"
                                    Ctl(Of TextBox)(f, "TexFechaN").Text = "03-04-1975"
                                    f.BeginInvoke(Sub() f.Close())    ' fuera del temporizador: el cierre pregunta
-                               End Sub, Resultado(DialogResult.Yes))
+                               End Sub), Resultado(DialogResult.Yes))
             Ctl(Of Button)(cal, "BtnPaciente").PerformClick()
+            LiberarModales()
         End Using
         Dim cp = CLng(Consulta("SELECT cp FROM paciente WHERE nombre='NUEVO RUIZ LUIS' AND movil='600999888' AND nif='87654321X'"))
         Assert.Equal(New Date(1975, 4, 3), CDate(Consulta("SELECT fechaN FROM paciente WHERE cp=" & cp)))

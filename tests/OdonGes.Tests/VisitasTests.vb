@@ -46,13 +46,14 @@ Public Class VisitasTests
             visita.Show()
             Esperar()
             Assert.Equal("pulpitis", Ctl(Of TextBox)(visita, "TexDiagnostico").Text)
-            Dialogos.Contestar(Sub(v)
+            Dialogos.Contestar(Recordar(Sub(v)
                                    Ctl(Of TextBox)(v, "_TexAlerta2").Focus()
                                    Ctl(Of TextBox)(v, "_TexAlerta2").Text = "Latex"
                                    Ctl(Of Button)(v, "BtnAceptar").Focus()     ' al salir de la caja el valor pasa a la fila
                                    v.BeginInvoke(Sub() Ctl(Of Button)(v, "BtnAceptar").PerformClick())
-                               End Sub)
+                               End Sub))
             Pulsar(Ctl(Of Label)(visita, "LabAlertas"))
+            LiberarModales()
             visita.Dispose()
         End Using
         Assert.StartsWith("Alertas", Dialogos.Vistos(0))
