@@ -27,6 +27,11 @@ Public Class ArranqueTests
                            End Sub)
         Call New FrmColor().ShowDialog()
 
+        ' La numeración de facturas del año pasado: el arranque en el año nuevo pone los contadores a cero.
+        Consulta("UPDATE contadores SET NumFac=7 WHERE Id_contador=1")
+        Consulta("DELETE FROM confi_vertical WHERE clave='AÑO EN CURSO FORMATO 9999'")
+        Consulta("INSERT INTO confi_vertical (tipo, grupo, clave, valor1) VALUES ('', '_OCULTO', 'AÑO EN CURSO FORMATO 9999', '" & (Now.Year - 1) & "')")
+
         ' Segundo arranque: la web de registro del fabricante es el sustituto local, alcanzado como proxy.
         Dim web = Process.Start(New ProcessStartInfo("bash", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/web-registro.sh") & """ " & PuertoWeb) With {.WorkingDirectory = carpeta, .UseShellExecute = False})
         web.WaitForExit()
@@ -41,8 +46,6 @@ Public Class ArranqueTests
                 p.Escribir("api") : p.Teclas("Return")
                 Assert.True(p.EsperarVentana("^OK$"), "aviso de que falta el logotipo")
                 p.Teclas("Return")
-                Assert.True(p.EsperarVentana("^No$"), "pregunta del año en curso")
-                p.Teclas("Return")          ' contadores del año a cero
                 Assert.True(p.EsperarVentana("Datos Iniciales"), "datos de la empresa")
                 p.Escribir("Clinica Prueba") : p.Teclas("Tab")
                 p.Escribir("B12345678") : p.Teclas("Tab")
@@ -66,6 +69,8 @@ Public Class ArranqueTests
         Assert.Contains("nif=B12345678", File.ReadAllText(carpeta & "registro-web.log"))
         Assert.Equal("Clinica Prueba", CStr(Consulta("SELECT valor1 FROM confi_vertical WHERE clave='EMPRESA'")))
         Assert.NotEqual("", "" & Consulta("SELECT valor1 FROM confi_vertical WHERE clave='CLAVE PRIMARIA'"))
+        Assert.Equal(CStr(Now.Year), CStr(Consulta("SELECT valor1 FROM confi_vertical WHERE clave='AÑO EN CURSO FORMATO 9999'")))
+        Assert.Equal(0, CInt(Consulta("SELECT NumFac FROM contadores WHERE Id_contador=1")))
 
         ' Tercer arranque como lo hace MyConsulta al facturar una cita (FrmFacturar): la factura vuelve a la cita.
         BaseMyConsulta(carpeta)
