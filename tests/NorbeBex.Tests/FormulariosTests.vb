@@ -31,4 +31,16 @@ Public Class FormulariosTests
         Next
         Assert.True(fallos.Count = 0, String.Join(vbLf, fallos))
     End Sub
+
+    ''' <summary>MDI_Load habilita los botones del panel según los derechos del operario que entra.</summary>
+    <Fact>
+    Sub MenusSegunLosDerechosDelOperario()
+        Puesto()
+        Dim mdi As New MDI
+        Dim botones = {"BtnClientes", "BtnProveedores", "BtnAlmacen", "BtnDocumentos", "BtnTipoFac"}
+        mdi.CargarOperarioYbloquearMenus(2)   ' USUARIO1: sin derechos
+        Assert.All(botones, Sub(b) Assert.False(Ctl(Of Button)(mdi, b).Enabled, b))
+        mdi.CargarOperarioYbloquearMenus(1)   ' ADMINISTRADOR
+        Assert.All(botones, Sub(b) Assert.True(Ctl(Of Button)(mdi, b).Enabled, b))
+    End Sub
 End Class
