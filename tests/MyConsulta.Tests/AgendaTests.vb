@@ -174,9 +174,10 @@ Public Class AgendaTests
     <Fact>
     Sub LasHorasDeLaConfiguracionCambianLaRejilla()
         Preparar()
-        Using setup As New FrmAgendaSetup With {.c_medico = 1}
-            setup.Show()
-            Esperar()
+        Dim ventana = Principal()     ' Herramientas > Configuración > Configuración de Agendas > el médico
+        CType(Menu(ventana, "ConfiguracionDeAgendasToolStripMenuItem"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Dr. Julio Ferrer Ejemplo").PerformClick()
+        Esperar()
+        Using setup = ventana.MdiChildren.OfType(Of FrmAgendaSetup).Last
             Ctl(Of TextBox)(setup, "TexHoraC1").Text = "08:00"
             Ctl(Of NumericUpDown)(setup, "NumIntervalo1").Value = 30
             Ctl(Of TextBox)(setup, "TexHoraC2").Text = ""
@@ -219,5 +220,22 @@ Public Class AgendaTests
         Assert.Equal(2US, agenda.C_Medico)
         Assert.Equal("09:00", "" & Ctl(Of DataGridView)(agenda, "DGV").Rows(0).Cells("hora").Value)
         agenda.Close()
+    End Sub
+
+    ' S1: "Borrar citas agenda antiguas" (FrmAgendaBorrar) borra las anteriores a la fecha dada y deja las demás.
+    <Fact>
+    Sub BorrarCitasAntiguasDejaLasPosteriores()
+        Preparar()
+        Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre) VALUES (#5/4/2020#, '09:00', 1, 1, 'ANTIGUA CITA')")
+        Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre) VALUES (#5/4/2022#, '09:00', 1, 1, 'NUEVA CITA')")
+        Dim ventana = Principal()
+        Dialogos.Contestar(Sub(d)
+                               Ctl(Of DateTimePicker)(d, "DTPfecha").Value = New Date(2021, 1, 1)
+                               d.BeginInvoke(Sub() Ctl(Of Button)(d, "BtnBorrar").PerformClick())
+                           End Sub, Resultado(DialogResult.Yes), Resultado(DialogResult.OK))
+        Menu(ventana, "BorrarCitasAgendaAntiguasToolStripMenuItem").PerformClick()
+        Predeterminado(Of FrmAgendaBorrar).Dispose()     ' no lo deja al finalizador (Mono falla ahí con su DateTimePicker)
+        Assert.Equal(0, Citas("Nombre='ANTIGUA CITA'"))
+        Assert.Equal(1, Citas("Nombre='NUEVA CITA'"))
     End Sub
 End Class
