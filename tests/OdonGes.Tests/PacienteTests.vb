@@ -72,4 +72,25 @@ Public Class PacienteTests
             f.Close()
         End Using
     End Sub
+
+    ' La búsqueda de pacientes por el principio del nombre y por móvil; el único encontrado se devuelve a la ventana principal.
+    <Fact>
+    Sub PacienteBuscadoYElegido()
+        Preparar()
+        NuevoPaciente("GARCIA LOPEZ ANA")
+        Dim cp = NuevoPaciente("GARCIA RUIZ LUIS")
+        Consulta("UPDATE paciente SET movil='655443322' WHERE cp=" & cp)
+        Using f As New FrmBuscarPacientes
+            f.Show()
+            Esperar()
+            Dim rejilla = Ctl(Of DataGridView)(f, "DGV")
+            Ctl(Of TextBox)(f, "TexBuscar").Text = "garcia"
+            Ctl(Of Button)(f, "BtnBuscar").PerformClick()
+            Assert.Equal(2, rejilla.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Ctl(Of TextBox)(f, "TexBuscar").Text = "6554433"
+            Ctl(Of Button)(f, "BtnBuscar").PerformClick()        ' un solo paciente: se elige sin más
+            Assert.False(f.Visible)
+            Assert.Equal(cp, CLng(f.filaRetornada("cp")))
+        End Using
+    End Sub
 End Class
