@@ -238,4 +238,34 @@ Public Class AgendaTests
         Assert.Equal(0, Citas("Nombre='ANTIGUA CITA'"))
         Assert.Equal(1, Citas("Nombre='NUEVA CITA'"))
     End Sub
+
+    ' Citar varias horas con el diálogo de la cita (FrmAgendaNotas) y cambiarla luego con doble clic.
+    <Fact>
+    Sub CitarVariasHorasYCambiarLaCitaEnSuDialogo()
+        Preparar()
+        Using f = AbrirAgenda()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            dgv.ClearSelection()
+            For Each h In {"09:15", "09:30", "09:45"} : Fila(f, h).Cells("paciente").Selected = True : Next
+            Dim r = dgv.GetCellDisplayRectangle(1, Fila(f, "09:30").Index, False)
+            Evento(dgv, "MouseDown", New MouseEventArgs(MouseButtons.Right, 1, r.X + 5, r.Y + 5, 0))
+            Dim rellenar = Function(nombre As String, motivo As String) CType(Sub(d As Form)
+                                                                                  Ctl(Of TextBox)(d, "TexNombre").Text = nombre
+                                                                                  Ctl(Of TextBox)(d, "TexMotivoC").Text = motivo
+                                                                                  Ctl(Of Button)(d, "BtnAceptar").PerformClick()
+                                                                              End Sub, Action(Of Form))
+            Dialogos.Contestar(rellenar("LUIS PEREZ MARTIN", "revision"))
+            Menu(f, "MenCitarMulti").PerformClick()
+            Assert.Equal(1, Citas("hora='09:15' AND Nombre='LUIS PEREZ MARTIN' AND MotivoC='revision' AND Year(fecha)=" & Viernes.Year & " AND Month(fecha)=" & Viernes.Month & " AND Day(fecha)=" & Viernes.Day))
+            Assert.Equal(2, Citas("Nombre='~~' AND hora IN ('09:30', '09:45')"))
+            Esperar(1000)                                          ' la agenda se recarga con su temporizador
+            Assert.Equal("LUIS PEREZ MARTIN", "" & Fila(f, "09:15").Cells("paciente").Value)
+            Assert.Equal("''", "" & Fila(f, "09:30").Cells("paciente").Value)        ' continuación de la cita
+
+            dgv.CurrentCell = Fila(f, "09:15").Cells("paciente")
+            Dialogos.Contestar(rellenar("LUIS PEREZ MARTIN", "analitica"))
+            Evento(dgv, "CellDoubleClick", New DataGridViewCellEventArgs(1, dgv.CurrentCell.RowIndex))
+            Assert.Equal(1, Citas("hora='09:15' AND MotivoC='analitica'"))
+        End Using
+    End Sub
 End Class
