@@ -267,8 +267,8 @@ Public Class ClasePaciente
                     _fechaN = "01/01/1900"
                 End Try
 
-                _Telefono = _tPacientesMismoNombre.Rows.Item(0).Item("telefono")
-                _Direccion = _tPacientesMismoNombre.Rows.Item(0).Item("direccion")
+                _Telefono = "" & _tPacientesMismoNombre.Rows.Item(0).Item("telefono")
+                _Direccion = "" & _tPacientesMismoNombre.Rows.Item(0).Item("direccion")
                 _Alertas = "" & _tPacientesMismoNombre.Rows.Item(0).Item("alerta1") & "@" & _tPacientesMismoNombre.Rows.Item(0).Item("alerta2") & "@" & _tPacientesMismoNombre.Rows.Item(0).Item("alerta3") & "@" & _tPacientesMismoNombre.Rows.Item(0).Item("alerta4")
                 _Antecedentes = "" & _tPacientesMismoNombre.Rows.Item(0).Item("antecedentes")
                 _aseguradora = "" & _tPacientesMismoNombre.Rows.Item(0).Item("aseguradora")

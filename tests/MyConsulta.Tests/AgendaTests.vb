@@ -268,4 +268,24 @@ Public Class AgendaTests
             Assert.Equal(1, Citas("hora='09:15' AND MotivoC='analitica'"))
         End Using
     End Sub
+
+    ' Columna "E": la cita pasa de citada a sala de espera y, el paciente dado de alta, a consulta como próximo paciente.
+    <Fact>
+    Sub EstadosDeLaCitaYProximoPaciente()
+        Preparar()
+        Using f = AbrirAgenda()
+            Escribir(f, "12:00", "AAAAAAA PACIENTE DE PRUEBAS")
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Dim estado = Sub()
+                             dgv.CurrentCell = Fila(f, "12:00").Cells("llego")
+                             Evento(dgv, "CellClick", New DataGridViewCellEventArgs(dgv.CurrentCell.ColumnIndex, dgv.CurrentCell.RowIndex))
+                         End Sub
+            estado()
+            Assert.Equal("1", CStr(Consulta("SELECT EstadoFinal FROM agenda_citacion WHERE hora='12:00'")))
+            Dialogos.Contestar()
+            estado()
+            Assert.Equal("2", CStr(Consulta("SELECT EstadoFinal FROM agenda_citacion WHERE hora='12:00'")))
+            Assert.Equal(1, CInt(Consulta("SELECT cp FROM agenda_setup WHERE C_Medico=1 AND C_Agenda=1")))
+        End Using
+    End Sub
 End Class
