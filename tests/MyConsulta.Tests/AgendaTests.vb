@@ -288,4 +288,21 @@ Public Class AgendaTests
             Assert.Equal(1, CInt(Consulta("SELECT cp FROM agenda_setup WHERE C_Medico=1 AND C_Agenda=1")))
         End Using
     End Sub
+
+    ' "Marcar como" sobre varias horas: quedan como notas (COMER) que no son citas.
+    <Fact>
+    Sub MarcarVariasHorasComoNoDisponibles()
+        Preparar()
+        Using f = AbrirAgenda()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            dgv.ClearSelection()
+            For Each h In {"13:00", "13:15", "13:30"} : Fila(f, h).Cells("paciente").Selected = True : Next
+            Menu(f, "MenMarcarComoMulti").PerformClick()
+            Ctl(Of RadioButton)(f, "rbComer").Checked = True
+            Ctl(Of Button)(f, "BtnAceptarMarcarComo").PerformClick()
+            Assert.Equal(3, Citas("Nombre='COMER' AND EstadoFinal='NOTA' AND hora IN ('13:00', '13:15', '13:30')"))
+            Esperar(1000)
+            Assert.Equal("COMER", "" & Fila(f, "13:15").Cells("paciente").Value)
+        End Using
+    End Sub
 End Class
