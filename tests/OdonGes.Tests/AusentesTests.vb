@@ -6,8 +6,8 @@ Public Class AusentesTests
     Sub AusenteListadoImpresoYRecitadoEnLaAgenda()
         Preparar()
         Dim ayer = Today.AddDays(-1)
-        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,Nombre,Movil,cp,C_Medico,C_Agenda,llego,Telefono,MotivoC,Notas) VALUES (#" & fechaUSA(ayer) & "#,'10:00','10:30','AUSENTE RUIZ','600111222',0,1,1,6,'','','')")
-        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,Nombre,Movil,cp,C_Medico,C_Agenda,llego,Telefono,MotivoC,Notas) VALUES (#" & fechaUSA(ayer) & "#,'11:00','11:30','VINO GOMEZ','600333444',0,1,1,2,'','','')")
+        NuevaCita(ayer, "10:00", "10:30", "AUSENTE RUIZ", llego:=6)
+        NuevaCita(ayer, "11:00", "11:30", "VINO GOMEZ", llego:=2)
         Using lista As New FrmAcaAsa
             lista.Show()
             Esperar()
@@ -21,13 +21,8 @@ Public Class AusentesTests
             Ctl(Of Button)(lista, "BtnCortar").PerformClick()
         End Using
         ' Pegada en un hueco de la agenda del 16/1/2030 a las 9:30.
-        Using cal As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = New Date(2030, 1, 16)}
-            cal.Show()
-            Esperar()
-            Dim rejilla = Ctl(Of Panel)(cal, "PanContenedor")
-            Raton(rejilla, "MouseMove", 200, 15 + 30 * 3 + 1)
-            Raton(rejilla, "MouseUp", 200, 15 + 30 * 3 + 1)
-            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {EventArgs.Empty})
+        Using cal = Calendario(New Date(2030, 1, 16))
+            Hueco(cal, 30)
             Ctl(Of Button)(cal, "BtnPegar").PerformClick()
         End Using
         Assert.Equal("09:30-10:00", CStr(Consulta("SELECT horaI & '-' & horaF FROM Agenda_citacion WHERE Nombre='AUSENTE RUIZ'")))

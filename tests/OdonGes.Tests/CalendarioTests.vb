@@ -2,39 +2,23 @@ Imports Xunit
 
 ''' <summary>La agenda de un médico (FrmCalendar): el día dibujado, citar en un hueco, arrastrar, cortar y pegar, el mes.</summary>
 Public Class CalendarioTests
-    ' Un miércoles; la rejilla pone 3 píxeles por minuto desde y0 = 15 (09:00) y la tarde (16:00) desde 15 + 17*15*3.
+    ' Un miércoles; la rejilla pone 3 píxeles por minuto desde y0 = 15 (09:00) y la tarde (16:00) 17 huecos de 15 minutos más abajo.
     Private ReadOnly Dia As New Date(2030, 1, 16)
     Private Const Y0 As Integer = 15
 
     Private Function Cita(ByVal horaI As String, ByVal horaF As String, ByVal nombre As String) As Long
-        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,cp,C_Medico,C_Agenda,llego,Nombre,Movil,Telefono,MotivoC,Notas) VALUES (#" & fechaUSA(Dia) & "#,'" & horaI & "','" & horaF & "',0,1,1,0,'" & nombre & "','600111222','','','')")
-        Return CLng(Consulta("SELECT MAX(IdCita) FROM Agenda_citacion"))
-    End Function
-
-    Private Function Calendario() As FrmCalendar
-        Dim f As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = Dia}
-        f.Show()
-        Esperar()
-        Return f
+        Return NuevaCita(Dia, horaI, horaF, nombre)
     End Function
 
     Private Function Tarjeta(ByVal f As FrmCalendar, ByVal id As Long) As PictureBox
         Return Ctl(Of Panel)(f, "PanContenedor").Controls.OfType(Of PictureBox).SingleOrDefault(Function(p) p.Name = "pic_citaid_" & id)
     End Function
 
-    ' Un clic en la rejilla y el doble clic que abre el panel de citar.
-    Private Sub Hueco(ByVal f As FrmCalendar, ByVal minutosDesdeLas9 As Integer)
-        Dim rejilla = Ctl(Of Panel)(f, "PanContenedor")
-        Raton(rejilla, "MouseMove", 200, Y0 + minutosDesdeLas9 * 3 + 1)
-        Raton(rejilla, "MouseUp", 200, Y0 + minutosDesdeLas9 * 3 + 1)
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Sub DiaConCitasYCitaNuevaEnUnHueco()
         Preparar()
         Dim id = Cita("10:00", "10:30", "PEREZ ANA")
-        Using f = Calendario()
+        Using f = Calendario(Dia)
             Assert.Equal(Y0 + 60 * 3 + 1, Tarjeta(f, id).Top)
             Hueco(f, 2 * 60 + 5)                       ' 11:05 cae en el hueco de las 11:00
             Assert.Equal("11:00", Ctl(Of Label)(f, "LabHoraI").Text)
@@ -51,7 +35,7 @@ Public Class CalendarioTests
     Sub CitaArrastradaGuardaSuNuevaHora()
         Preparar()
         Dim id = Cita("10:00", "10:30", "PEREZ ANA")
-        Using f = Calendario()
+        Using f = Calendario(Dia)
             Dim t = Tarjeta(f, id)
             Raton(t, "MouseDown", 10, 10)
             Raton(t, "MouseMove", 10, 10 + 45 * 3)     ' 45 minutos más abajo
@@ -65,7 +49,7 @@ Public Class CalendarioTests
     Sub CortarYPegarMueveLaCitaALaTarde()
         Preparar()
         Dim id = Cita("10:00", "10:30", "PEREZ ANA")
-        Using f = Calendario()
+        Using f = Calendario(Dia)
             Raton(Tarjeta(f, id), "MouseDown", 10, 10)
             Raton(Tarjeta(f, id), "MouseUp", 10, 10)
             Ctl(Of Button)(f, "BtnCortar").PerformClick()
@@ -85,7 +69,7 @@ Public Class CalendarioTests
         Preparar()
         Cita("10:00", "11:00", "PEREZ ANA")
         Cita("16:00", "17:48", "GOMEZ LUIS")
-        Using f = Calendario()
+        Using f = Calendario(Dia)
             Dim mes = Ctl(Of DataGridView)(f, "DGVmes")
             Assert.Equal(31, mes.Rows.Count - If(mes.AllowUserToAddRows, 1, 0))
             Assert.Equal("X", CStr(mes.Rows(15).Cells("dia").Value))
@@ -107,7 +91,7 @@ Public Class CalendarioTests
             Ctl(Of Button)(s, "BtnAceptar").PerformClick()
         End Using
         Assert.Equal("08:00", CStr(Consulta("SELECT HoraC1 FROM Agenda_Setup WHERE C_Medico=1")))
-        Using f = Calendario()
+        Using f = Calendario(Dia)
             Hueco(f, 45)                               ' 8:45 cae en el hueco de las 8:40
             Assert.Equal("08:40", Ctl(Of Label)(f, "LabHoraI").Text)
             Assert.Equal("09:00", Ctl(Of Label)(f, "LabHoraF").Text)
@@ -130,7 +114,7 @@ Public Class CalendarioTests
             Esperar(900)                               ' la lista se recarga medio segundo después
             Assert.Equal("Fiesta local", CStr(Ctl(Of DataGridView)(f, "DGV").Rows(0).Cells("motivo").Value))
         End Using
-        Using cal = Calendario()
+        Using cal = Calendario(Dia)
             Dim festivos = CType(GetType(FrmCalendar).GetField("dtFestivos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(cal), DataTable)
             Assert.Equal("Fiesta local", CStr(festivos.Rows.Cast(Of DataRow).Single()("motivo")))
         End Using

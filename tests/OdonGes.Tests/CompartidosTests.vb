@@ -2,10 +2,6 @@ Imports Xunit
 
 ''' <summary>S1: las formas que OdonGes comparte con MyConsulta (FrmAgendaBorrar, FrmTratamiento) desde los sitios de OdonGes.</summary>
 Public Class CompartidosTests
-    Private Shared Sub Pulsar(ByVal boton As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Sub BorrarAgendaQuitaLasCitasAnterioresALaFecha()
         Preparar()

@@ -64,6 +64,33 @@ Module Entorno
         Return CType(forms.GetType.GetProperty(GetType(T).Name).GetValue(forms), T)
     End Function
 
+    ''' <summary>Un clic (o "DoubleClick") en el control como el del usuario, aunque su ventana no se vea.</summary>
+    Sub Pulsar(ByVal control As Control, Optional ByVal evento As String = "Click")
+        GetType(Control).GetMethod("On" & evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Una cita sin paciente en la agenda 1 del usuario 1; devuelve su IdCita.</summary>
+    Function NuevaCita(ByVal fecha As Date, ByVal horaI As String, ByVal horaF As String, ByVal nombre As String, Optional ByVal movil As String = "600111222", Optional ByVal llego As Integer = 0) As Long
+        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,cp,C_Medico,C_Agenda,llego,Nombre,Movil,Telefono,MotivoC,Notas) VALUES (#" & fechaUSA(fecha) & "#,'" & horaI & "','" & horaF & "',0,1,1," & llego & ",'" & nombre & "','" & movil & "','','','')")
+        Return CLng(Consulta("SELECT MAX(IdCita) FROM Agenda_citacion"))
+    End Function
+
+    ''' <summary>La agenda del usuario 1 abierta en ese día.</summary>
+    Function Calendario(ByVal dia As Date) As FrmCalendar
+        Dim f As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = dia}
+        f.Show()
+        Esperar()
+        Return f
+    End Function
+
+    ''' <summary>Un clic en la rejilla del día (3 píxeles por minuto desde y0 = 15) y el doble clic que abre el panel de citar.</summary>
+    Sub Hueco(ByVal f As FrmCalendar, ByVal minutos As Integer)
+        Dim rejilla = Ctl(Of Panel)(f, "PanContenedor")
+        Raton(rejilla, "MouseMove", 200, 15 + minutos * 3 + 1)
+        Raton(rejilla, "MouseUp", 200, 15 + minutos * 3 + 1)
+        Pulsar(rejilla, "DoubleClick")
+    End Sub
+
     Sub Esperar(Optional ByVal ms As Integer = 300)
         Dim fin = Now.AddMilliseconds(ms)
         Do While Now < fin : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop

@@ -6,10 +6,8 @@ Public Class ImpresionTests
     <Fact>
     Sub AgendaDelDiaImpresa()
         Preparar()
-        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,Nombre,Movil,cp,C_Medico,C_Agenda,llego,Telefono,MotivoC,Notas) VALUES (#1/16/2030#,'10:00','10:30','PEREZ ANA','600111222',0,1,1,0,'','CO revision','')")
-        Using cal As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = New Date(2030, 1, 16)}
-            cal.Show()
-            Esperar()
+        NuevaCita(New Date(2030, 1, 16), "10:00", "10:30", "PEREZ ANA")
+        Using cal = Calendario(New Date(2030, 1, 16))
             Dim desde = Now.AddSeconds(-1)
             Dialogos.Contestar(Resultado(DialogResult.OK))      ' opciones de impresión, si el programa las tiene
             Ctl(Of Button)(cal, "BtnImprimir").PerformClick()

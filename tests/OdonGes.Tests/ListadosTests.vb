@@ -6,7 +6,7 @@ Public Class ListadosTests
     Sub UsuarioDeLaListaSeAbreYSeCambia()
         Preparar()
         Dim principal = Predeterminado(Of MDI)()
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl(Of Button)(principal, "BtnUsuarios"), {EventArgs.Empty})
+        Pulsar(Ctl(Of Button)(principal, "BtnUsuarios"))
         Dim lista = principal.MdiChildren.OfType(Of FrmVistaH).Last
         Using contenedor As New Form With {.IsMdiContainer = True}
             contenedor.Show()                          ' la ventana principal no se muestra en las pruebas

@@ -2,10 +2,6 @@ Imports Xunit
 
 ''' <summary>El odontograma (FrmOdon): las piezas desde O_Coordenadas, tratamientos por zona, raíz y pieza, y su facturación.</summary>
 Public Class OdontogramaTests
-    Private Shared Sub Pulsar(ByVal boton As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
-    End Sub
-
     Private Shared Function Odontograma(ByVal cp As Long) As FrmOdon
         pPaciente.CP = cp
         Dim f As New FrmOdon With {.c_medico = 1, .Medico = "Doctor Uno"}

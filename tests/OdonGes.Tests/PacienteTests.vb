@@ -25,10 +25,8 @@ Public Class PacienteTests
     <Fact>
     Sub PacienteNuevoDesdeUnaCita()
         Preparar()
-        Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,cp,C_Medico,C_Agenda,llego,Nombre,Movil,Telefono,MotivoC,Notas) VALUES (#1/16/2030#,'10:00','10:30',0,1,1,0,'NUEVO RUIZ LUIS','600999888','','','')")
-        Using cal As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = New Date(2030, 1, 16)}
-            cal.Show()
-            Esperar()
+        NuevaCita(New Date(2030, 1, 16), "10:00", "10:30", "NUEVO RUIZ LUIS", "600999888")
+        Using cal = Calendario(New Date(2030, 1, 16))
             Dim tarjeta = Ctl(Of Control)(cal, "pic_citaid_1")
             Raton(tarjeta, "MouseDown", 10, 10)
             Raton(tarjeta, "MouseUp", 10, 10)

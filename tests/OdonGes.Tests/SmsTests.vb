@@ -11,15 +11,12 @@ Public Class SmsTests
             Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('SMS', 'SMS " & ajuste.Split("|"c)(0) & " PLATAFORMA MENSARIO', '" & ajuste.Split("|"c)(1) & "')")
         Next
         pConfiguracion = New ClaseSetup
-        For Each c In {"'10:00','10:30','PEREZ ANA','600111222'", "'11:00','11:15','GOMEZ LUIS','600333444'"}
-            Consulta("INSERT INTO Agenda_citacion (fecha,horaI,HoraF,Nombre,Movil,cp,C_Medico,C_Agenda,llego,Telefono,MotivoC,Notas) VALUES (#1/16/2030#," & c & ",0,1,1,0,'','','')")
-        Next
+        NuevaCita(New Date(2030, 1, 16), "10:00", "10:30", "PEREZ ANA")
+        NuevaCita(New Date(2030, 1, 16), "11:00", "11:15", "GOMEZ LUIS", "600333444")
         Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe")) & """ puerto=" & puerto & " licencia=LIC1 usuario=usu clave=cla saldo=100") With {.WorkingDirectory = carpeta, .UseShellExecute = False, .RedirectStandardOutput = True})
         Try
             servidor.StandardOutput.ReadLine()                 ' escuchando
-            Using cal As New FrmCalendar With {.C_Medico = 1, .C_Agenda = 1, .NombreMedico = "1-Doctor Uno", .FechaSel = New Date(2030, 1, 16)}
-                cal.Show()
-                Esperar()
+            Using cal = Calendario(New Date(2030, 1, 16))
                 Raton(Ctl(Of Control)(cal, "pic_citaid_1"), "MouseDown", 10, 10)
                 Raton(Ctl(Of Control)(cal, "pic_citaid_1"), "MouseUp", 10, 10)
                 Dialogos.Contestar(Recordar(Sub(f) f.BeginInvoke(Sub()

@@ -2,10 +2,6 @@ Imports Xunit
 
 ''' <summary>Formas escritas aquí o tomadas de otras partes (O4): FrmAmbito, FrmListaV con FrmVisita, las alertas en FrmVistaV.</summary>
 Public Class VisitasTests
-    Private Shared Sub Pulsar(ByVal boton As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
-    End Sub
-
     ' Un tratamiento sin ámbito pregunta el suyo al elegirlo en el odontograma; queda en el catálogo.
     <Fact>
     Sub AmbitoElegidoQuedaEnElSubgrupo()
