@@ -63,8 +63,13 @@ Public Class ArranqueTests
                 End Using
             End Using
         Finally
-            Dim pid = Process.Start(New ProcessStartInfo("bash", "-c ""fuser " & PuertoWeb & "/tcp 2>/dev/null""") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd.Trim
-            If pid <> "" Then Process.GetProcessById(CInt(pid)).Kill()
+            ' El responde-web quedó en segundo plano (python3 - <puerto>): se para ese proceso.
+            For Each pr In Process.GetProcesses()
+                Try
+                    If File.ReadAllText("/proc/" & pr.Id & "/cmdline").EndsWith(vbNullChar & "-" & vbNullChar & PuertoWeb & vbNullChar) Then pr.Kill()
+                Catch
+                End Try
+            Next
         End Try
         Assert.Contains("nif=B12345678", File.ReadAllText(carpeta & "registro-web.log"))
         Assert.Equal("Clinica Prueba", CStr(Consulta("SELECT valor1 FROM confi_vertical WHERE clave='EMPRESA'")))
