@@ -30,4 +30,31 @@ Public Class ListadosTests
         Assert.Equal("Doctor Uno Ruiz", CStr(Consulta("SELECT Nombre FROM Agenda_Usuarios WHERE C_Medico=1")))
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Agenda_Usuarios")))
     End Sub
+
+    ' Listados › Fase 4 sin facturar: los tratamientos terminados sin factura, con su total, y la lista impresa.
+    <Fact>
+    Sub Fase4SinFacturarConSuTotalEImpresa()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        For Each t In {"4, 11, 0, 'PR01'", "4, 21, 0, 'CO04'", "4, 22, 7, 'CO04'", "2, 23, 0, 'CO04'"}
+            Consulta("INSERT INTO O_Tratamientos (cp, c_medico, fase, pieza, id_documento, codigo, fecha) VALUES (" & cp & ", 1, " & t & ", #1/10/2030#)")
+        Next
+        Dim principal = Predeterminado(Of MDI)()
+        Pulsar(Ctl(Of Button)(principal, "BtnFase4sinFactura"))
+        Dim lista = principal.MdiChildren.OfType(Of FrmVistaH).Last
+        Using contenedor As New Form With {.IsMdiContainer = True}
+            contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
+            lista.MdiParent = contenedor
+            lista.Show()
+            Esperar()
+            Dim rejilla = Ctl(Of DataGridView)(lista, "DGV")
+            Assert.Equal({"CORONA", "RECONSTRUCCION"}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("tratamiento").Value)).OrderBy(Function(x) x).ToArray)
+            Assert.Contains("360", String.Join(" ", Controles(Ctl(Of Panel)(lista, "PanTotales")).Select(Function(c) c.Text)))
+            Dim desde = Now.AddSeconds(-1)
+            Dialogos.Contestar(Resultado(DialogResult.OK))
+            Ctl(Of Button)(lista, "BtnImprimir").PerformClick()
+            Assert.Contains("RECONSTRUCCION", TextoImpreso(desde, "Fase 4 sin Facturar"))
+            lista.Dispose()
+        End Using
+    End Sub
 End Class
