@@ -15,10 +15,13 @@ Public Class PacienteTests
             Assert.Equal("PEREZ GARCIA ANA", Ctl(Of TextBox)(f, "TexNombre").Text)
             Assert.Equal("20/05/1980", Ctl(Of TextBox)(f, "TexFechaN").Text)
             Ctl(Of TextBox)(f, "TexLocalidad").Text = "La Laguna"
+            Ctl(Of TextBox)(f, "TexNotas").Focus()                 ' F2 (BtnHoy) pone la fecha de hoy en la caja con el foco
+            Controles(f).OfType(Of ToolStrip).SelectMany(Function(t) t.Items.Cast(Of ToolStripItem)).Single(Function(i) i.Name = "BtnHoy").PerformClick()
             f.Close()
         End Using
         Assert.Equal("", String.Join(";", Dialogos.Vistos))
         Assert.Equal("La Laguna", CStr(Consulta("SELECT localidad FROM paciente WHERE cp=" & cp)))
+        Assert.Equal(Today.ToShortDateString & ": ", CStr(Consulta("SELECT notas FROM paciente WHERE cp=" & cp)))
     End Sub
 
     ' Una cita sin paciente: el botón Paciente abre la ficha con sus datos y, guardada, la cita queda con su código.
