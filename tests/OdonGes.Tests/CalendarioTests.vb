@@ -45,6 +45,28 @@ Public Class CalendarioTests
         End Using
     End Sub
 
+    ' Una cita abierta con un clic se cambia en el panel y se borra tras confirmarlo.
+    <Fact>
+    Sub CitaCambiadaYBorrada()
+        Preparar()
+        Dim id = Cita("10:00", "10:30", "PEREZ ANA")
+        Dim otra = Cita("12:00", "12:15", "GOMEZ LUIS")
+        Using f = Calendario(Dia)
+            Raton(Tarjeta(f, id), "MouseDown", 10, 10)
+            Raton(Tarjeta(f, id), "MouseUp", 10, 10)
+            Assert.Equal("PEREZ ANA", Ctl(Of TextBox)(f, "TexNombre").Text)
+            Ctl(Of TextBox)(f, "TexNotas").Text = "trae radiografia"
+            Ctl(Of Button)(f, "BtnAceptarPanelCitar").PerformClick()
+            Assert.Equal("trae radiografia", CStr(Consulta("SELECT notas FROM Agenda_citacion WHERE IdCita=" & id)))
+            Raton(Tarjeta(f, otra), "MouseDown", 10, 10)
+            Raton(Tarjeta(f, otra), "MouseUp", 10, 10)
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            Ctl(Of Button)(f, "BtnBorrarCita").PerformClick()
+            Assert.Null(Tarjeta(f, otra))
+        End Using
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM Agenda_citacion WHERE IdCita=" & otra)))
+    End Sub
+
     <Fact>
     Sub CortarYPegarMueveLaCitaALaTarde()
         Preparar()
