@@ -19,7 +19,7 @@ Public Class VisitasTests
         Assert.Equal("CUAD", CStr(Consulta("SELECT ambito FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO09'")))
     End Sub
 
-    ' La lista de visitas del paciente abre la elegida; desde ella, sus alertas se cambian en FrmVistaV (de NorbeBex).
+    ' La lista de visitas del paciente abre la elegida, que se cambia y se guarda al cerrar; desde ella, sus alertas se cambian en FrmVistaV (de NorbeBex).
     <Fact>
     Sub ListaDeVisitasAbreUnaVisitaYSusAlertas()
         Preparar()
@@ -50,10 +50,14 @@ Public Class VisitasTests
                                End Sub))
             Pulsar(Ctl(Of Label)(visita, "LabAlertas"))
             LiberarModales()
+            Ctl(Of TextBox)(visita, "TexTratamiento").Text = "endodoncia del 11"
+            visita.Close()                             ' la visita cambiada se guarda al cerrar
             visita.Dispose()
         End Using
         Assert.StartsWith("Alertas", Dialogos.Vistos(0))
         Assert.Equal("Latex", CStr(Consulta("SELECT alerta2 FROM paciente WHERE cp=" & cp)))
+        Assert.Equal("endodoncia del 11", CStr(Consulta("SELECT Tratamiento FROM VisitasG WHERE Diagnostico='pulpitis'")))
+        Assert.Equal(New Date(2024, 3, 1), CDate(Consulta("SELECT fechaC FROM VisitasG WHERE Diagnostico='pulpitis'")))
     End Sub
 
     ' FrmBorrarDatos vacía los pacientes de ejemplo y lo suyo, y deja usuarios y catálogo.
