@@ -77,4 +77,24 @@ Public Class VisitasTests
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Agenda_Usuarios")))
         Assert.True(CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos_SubGrupos")) > 0)
     End Sub
+
+    ' El catálogo de tratamientos (FrmPlantillasTratamientos): el precio de un tratamiento cambiado en su rejilla se guarda.
+    <Fact>
+    Sub PrecioDeUnTratamientoCambiadoEnElCatalogo()
+        Preparar()
+        Using f As New FrmPlantillasTratamientos
+            f.Show()
+            Esperar()
+            Dim tratamientos = Ctl(Of DataGridView)(f, "DGVsubGrupos")
+            Dim fila = tratamientos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("c_SubGrupo").Value) = "CI01")
+            tratamientos.CurrentCell = fila.Cells("importe")
+            tratamientos.BeginEdit(True)
+            tratamientos.EditingControl.Text = "55"
+            tratamientos.EndEdit()
+            Assert.True(Ctl(Of Button)(f, "BtnSalvarSubGrupo").Enabled)
+            tratamientos.CurrentCell = tratamientos.Rows(1 - fila.Index).Cells("importe")   ' a otra fila
+            Ctl(Of Button)(f, "BtnSalvarSubGrupo").PerformClick()
+        End Using
+        Assert.Equal(55.0, CDbl(Consulta("SELECT importe FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CI01'")))
+    End Sub
 End Class
