@@ -64,7 +64,7 @@ Public Class FrmCuentaContable
         Dim sql = pFabricaBrinoLix.CreateCommand
         ' Aliasing nombre1 as Nombre creates the grid column that the width setting below and the
         ' confirmation in BtnAsociar_Click read as "nombre".
-        sql.CommandText = "SELECT id_cuenta, nombre1 as Nombre ,telefono,movil,nif,direccion,localidad,cpostal,provincia,cp  " & _
+        sql.CommandText = "SELECT id_cuenta, nombre1 as nombre ,telefono,movil,nif,direccion,localidad,cpostal,provincia,cp  " & _
                          " FROM cuentas WHERE tipo='C' AND "
         ' Quotes are doubled so a name containing an apostrophe stays inside the literal. The
         ' trailing % makes this a prefix match, so an empty box lists every account of type 'C'.

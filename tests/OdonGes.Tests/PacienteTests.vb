@@ -94,4 +94,27 @@ Public Class PacienteTests
             Assert.Equal(cp, CLng(f.filaRetornada("cp")))
         End Using
     End Sub
+
+    ' La cuenta contable del paciente (FrmCuentaContable, desde su ficha): una cuenta de BrinoLix buscada y asociada.
+    <Fact>
+    Sub CuentaContableBuscadaYAsociada()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO cuentas (tipo, nombre1, movil) VALUES ('C', 'PEREZ ANA MARIA', '600111222')", pCadenaConexionBrinoLix)
+        Dim cuenta = CLng(Consulta("SELECT MAX(id_cuenta) FROM cuentas", pCadenaConexionBrinoLix))
+        pPaciente.CP = cp
+        Using f As New FrmCuentaContable
+            f.Show()
+            Esperar()
+            Ctl(Of TextBox)(f, "TexBuscar").Text = "PEREZ"
+            Ctl(Of Button)(f, "BtnBuscar").PerformClick()
+            Dim cuentas = Ctl(Of DataGridView)(f, "DGV")
+            Assert.Equal(1, cuentas.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            cuentas.CurrentCell = cuentas.Rows(0).Cells("nombre")
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            Ctl(Of Button)(f, "BtnAsociar").PerformClick()
+            Assert.True(f.SeleccionOK)
+        End Using
+        Assert.Equal(cuenta, CLng(Consulta("SELECT ID_cuenta FROM paciente WHERE cp=" & cp)))
+    End Sub
 End Class
