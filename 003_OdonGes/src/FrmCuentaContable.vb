@@ -62,7 +62,7 @@ Public Class FrmCuentaContable
 
     Private Sub BtnBuscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBuscar.Click
         Dim sql = pFabricaBrinoLix.CreateCommand
-        ' Aliasing nombre1 as Nombre creates the grid column that the width setting below and the
+        ' Aliasing nombre1 as nombre creates the grid column that the width setting below and the
         ' confirmation in BtnAsociar_Click read as "nombre".
         sql.CommandText = "SELECT id_cuenta, nombre1 as nombre ,telefono,movil,nif,direccion,localidad,cpostal,provincia,cp  " & _
                          " FROM cuentas WHERE tipo='C' AND "
