@@ -228,7 +228,7 @@ Partial Class FrmCierreCajaCentral
         DataGridViewCellStyle14.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.totalgastos.DefaultCellStyle = DataGridViewCellStyle14
         Me.totalgastos.HeaderText = "Total gastos"
-        Me.totalgastos.Name = "totalgastos"
+        Me.totalgastos.Name = "TotalGastos"
         Me.totalgastos.ReadOnly = True
         Me.totalgastos.Width = 90
         '
@@ -239,7 +239,7 @@ Partial Class FrmCierreCajaCentral
         DataGridViewCellStyle12.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.totalcaja.DefaultCellStyle = DataGridViewCellStyle12
         Me.totalcaja.HeaderText = "Total en Caja"
-        Me.totalcaja.Name = "totalcaja"
+        Me.totalcaja.Name = "totalCaja"
         Me.totalcaja.ReadOnly = True
         Me.totalcaja.Width = 90
         '
@@ -328,7 +328,7 @@ Partial Class FrmCierreCajaCentral
         DataGridViewCellStyle3.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Facturado.DefaultCellStyle = DataGridViewCellStyle3
         Me.Facturado.HeaderText = "Facturado"
-        Me.Facturado.Name = "Facturado"
+        Me.Facturado.Name = "facturado"
         Me.Facturado.ReadOnly = True
         '
         'gastos
@@ -345,7 +345,7 @@ Partial Class FrmCierreCajaCentral
         DataGridViewCellStyle7.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         Me.EnCaja.DefaultCellStyle = DataGridViewCellStyle7
         Me.EnCaja.HeaderText = "Total Operario"
-        Me.EnCaja.Name = "EnCaja"
+        Me.EnCaja.Name = "encaja"
         Me.EnCaja.ReadOnly = True
         '
         'BtnVaciarCajaCentral
@@ -404,13 +404,13 @@ Partial Class FrmCierreCajaCentral
         'NumDoc
         '
         Me.NumDoc.HeaderText = "Documento"
-        Me.NumDoc.Name = "NumDoc"
+        Me.NumDoc.Name = "numdoc"
         Me.NumDoc.Width = 90
         '
         'Factura
         '
         Me.Factura.HeaderText = "Factura"
-        Me.Factura.Name = "Factura"
+        Me.Factura.Name = "factura"
         Me.Factura.Width = 80
         '
         'nombre
@@ -422,12 +422,12 @@ Partial Class FrmCierreCajaCentral
         'Importe
         '
         Me.Importe.HeaderText = "Importe"
-        Me.Importe.Name = "Importe"
+        Me.Importe.Name = "importe"
         '
         'Forma
         '
         Me.Forma.HeaderText = "Forma"
-        Me.Forma.Name = "Forma"
+        Me.Forma.Name = "forma"
         Me.Forma.Width = 50
         '
         'BtnMas

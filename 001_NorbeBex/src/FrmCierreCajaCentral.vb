@@ -327,11 +327,11 @@ Public Class FrmCierreCajaCentral
                              " FROM OPERARIOS" & _
                              " INNER JOIN (CUENTAS" & _
                              " INNER JOIN (DOCUMENTOS" & _
-                             " INNER JOIN MOVIMIENTOS" & _
+                             " INNER JOIN (MOVIMIENTOS INNER JOIN CIERRES ON MOVIMIENTOS.Id_cierre = CIERRES.Id_cierre)" & _
                              " ON DOCUMENTOS.ID_Documento = MOVIMIENTOS.Id_Documento) ON CUENTAS.ID_cuenta = DOCUMENTOS.ID_Cuenta) ON OPERARIOS.Id_OPerario = DOCUMENTOS.Id_operario" & _
-                             " GROUP BY CUENTAS.Tipo, MOVIMIENTOS.Fecha, OPERARIOS.NOMBRE, MOVIMIENTOS.Id_cierre, MOVIMIENTOS.Forma " & _
-                             " HAVING (((YEAR(fecha)=" & ano & ") " & _
-                             " AND ((" & filtro & ") AND ((MOVIMIENTOS.Id_cierre)>0) AND ((MOVIMIENTOS.Forma)<>'ACUE')) " & _
+                             " GROUP BY CUENTAS.Tipo, MOVIMIENTOS.Fecha, OPERARIOS.NOMBRE, MOVIMIENTOS.Id_cierre, MOVIMIENTOS.Forma, CIERRES.NumCaja " & _
+                             " HAVING (((YEAR(MOVIMIENTOS.fecha)=" & ano & ") " & _
+                             " AND ((" & filtro & ") AND ((MOVIMIENTOS.Id_cierre)>0) AND ((MOVIMIENTOS.Forma)<>'ACUE')))) " & _
                              " ORDER BY OPERARIOS.NOMBRE;"
 
             CO.Open()
@@ -342,7 +342,7 @@ Public Class FrmCierreCajaCentral
 
             LaUltima = ""
             Dim FilaTemp As Integer = -1
-            If DGVoperarios.Rows.Count > 0 Then
+            If RRR.HasRows Then
                 Do While RRR.Read
                     ' A new grid row starts each time the name changes, which relies on ORDER BY
                     ' OPERARIOS.NOMBRE.
@@ -368,7 +368,7 @@ Public Class FrmCierreCajaCentral
             For Each F In DGVoperarios.Rows
                 F.Cells("gastos").Value = Format(F.Cells("gastos").Tag, "N2")
                 F.Cells("facturado").Value = Format(F.Cells("facturado").Tag, "N2")
-                F.Cells("enCaja").Value = Format(F.Cells("encaja").Tag, "N2")
+                F.Cells("encaja").Value = Format(F.Cells("encaja").Tag, "N2")
             Next
 
             'ACUmulado de los operarios
@@ -383,12 +383,12 @@ Public Class FrmCierreCajaCentral
             For i As Integer = 0 To DGVoperarios.Rows.Count - 2
                 DGVoperarios.Rows(FilaTemp).Cells("gastos").Tag += DGVoperarios.Rows(i).Cells("gastos").Tag
                 DGVoperarios.Rows(FilaTemp).Cells("facturado").Tag += DGVoperarios.Rows(i).Cells("facturado").Tag
-                DGVoperarios.Rows(FilaTemp).Cells("enCaja").Tag += DGVoperarios.Rows(i).Cells("encaja").Tag
+                DGVoperarios.Rows(FilaTemp).Cells("encaja").Tag += DGVoperarios.Rows(i).Cells("encaja").Tag
             Next
 
             DGVoperarios.Rows(FilaTemp).Cells("gastos").Value = Format(DGVoperarios.Rows(FilaTemp).Cells("gastos").Tag, "N2")
             DGVoperarios.Rows(FilaTemp).Cells("facturado").Value = Format(DGVoperarios.Rows(FilaTemp).Cells("facturado").Tag, "N2")
-            DGVoperarios.Rows(FilaTemp).Cells("enCaja").Value = Format(DGVoperarios.Rows(FilaTemp).Cells("enCaja").Tag, "N2")
+            DGVoperarios.Rows(FilaTemp).Cells("encaja").Value = Format(DGVoperarios.Rows(FilaTemp).Cells("encaja").Tag, "N2")
 
             DGVoperarios.Height = (DGVoperarios.Rows.Count * DGVoperarios.Rows(0).Height) + 64
             DGVoperarios.Top = DGV_TPVs.Top + DGV_TPVs.Height + 28
@@ -648,23 +648,23 @@ Public Class FrmCierreCajaCentral
 
         Zona = "EFECTIVO: "
         ' The last row of DGV_TPVs is the totals row that Calculos adds when it runs to the end.
-        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("EFEC").Value
+        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("efec").Value
         L &= Zona & Space(AnchoCierreCaja - Zona.Length - Derecha.Length) & Derecha & vbNewLine
 
         Zona = "TARJETA: "
-        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("TARJ").Value
+        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("tarj").Value
         L &= Zona & Space(AnchoCierreCaja - Zona.Length - Derecha.Length) & Derecha & vbNewLine
 
         Zona = "TALON: "
-        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("TALO").Value
+        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("talo").Value
         L &= Zona & Space(AnchoCierreCaja - Zona.Length - Derecha.Length) & Derecha & vbNewLine
 
         Zona = "TRANSFERENCIA: "
-        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("TRAN").Value
+        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("tran").Value
         L &= Zona & Space(AnchoCierreCaja - Zona.Length - Derecha.Length) & Derecha & vbNewLine
 
         Zona = "RECIBO: "
-        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("RECI").Value
+        Derecha = DGV_TPVs.Rows(DGV_TPVs.Rows.Count - 1).Cells("reci").Value
         L &= Zona & Space(AnchoCierreCaja - Zona.Length - Derecha.Length) & Derecha & vbNewLine
 
 

@@ -42,6 +42,14 @@ Public Class VistasTests
         Assert.Equal(130.0, CDbl(Consulta("SELECT [total caja] FROM v_cierres WHERE id_cierre=" & idCierre)))
         Assert.Equal(100.0, CDbl(Consulta("SELECT efec FROM v_cierres WHERE id_cierre=" & idCierre)))
         cierre.Close()
+        ' El cierre central del día (Explotación): sumas por TPV y por operario del cierre hecho.
+        Dim central As New FrmCierreCajaCentral
+        central.Show() : Application.DoEvents()
+        Dim tpv = Ctl(Of DataGridView)(central, "DGV_TPVs").Rows(0)
+        Assert.Equal({"130,00", "100,00", "30,00"}, {"total", "efec", "tarj"}.Select(Function(c) CStr(tpv.Cells(c).Value)))
+        Dim operario = Ctl(Of DataGridView)(central, "DGVoperarios").Rows(0)
+        Assert.Equal({"ADMINISTRADOR", "130,00", "130,00"}, {"operario", "facturado", "encaja"}.Select(Function(c) CStr(operario.Cells(c).Value)))
+        central.Close()
     End Sub
 
     <Fact>
