@@ -71,7 +71,7 @@ Partial Public Class FrmArticulosEdicion
             ' AddWithValue call has to follow the "?" it fills.
             SQL = SQL & "CodArt,Obsoleto,Descripcion,Familia,SubFamilia,Detalles,PVP,PC,IGIC,IGICcompra,Ubicacion,F_Caducidad, Marca,http, Id_cuenta,"
             If PermitirModificarExistenciasAlmacen Then SQL = SQL & "cantidad,"
-            SQL = SQL & "CodArtPro,Similares,Imagen,F_modificado,CantMinima,PVP1,PVP2,PVP3,ControlStock"
+            SQL = SQL & "CodArtPro,Similares,Imagen,F_modificado,CantMinima,PVP1,PVP2,PVP3,ControlStock,id_almacen"
             SQL = SQL & ") VALUES ("
             SQL = SQL & "?,"
             Cmd.Parameters.AddWithValue("?", TexCodArt.Text)
@@ -122,7 +122,8 @@ Partial Public Class FrmArticulosEdicion
             If IsNumeric(TexPVP2.Text) = True Then SQL = SQL & TexPVP2.Text.Replace(",", ".") & "," Else SQL = SQL & "0,"
             If IsNumeric(TexPVP3.Text) = True Then SQL = SQL & TexPVP3.Text.Replace(",", ".") & "," Else SQL = SQL & "0,"
 
-            SQL = SQL & Val(CheControlStock.Checked) & ")"
+            SQL = SQL & Val(CheControlStock.Checked) & ",?)"
+            Cmd.Parameters.AddWithValue("?", CmbAlmacen.SelectedIndex + 1)
 
             'Insertar en la base de datos
             Cmd.CommandText = SQL
@@ -194,7 +195,8 @@ Partial Public Class FrmArticulosEdicion
             SQL = SQL & "F_modificado=#" & Now().ToShortDateString & "#,"
             SQL = SQL & "CantMinima=?,"
             Cmd.Parameters.AddWithValue("?", Val(TexCantMinima.Text))
-            SQL = SQL & "ControlStock=" & Val(CheControlStock.Checked)
+            SQL = SQL & "ControlStock=" & Val(CheControlStock.Checked) & ",id_almacen=?"
+            Cmd.Parameters.AddWithValue("?", CmbAlmacen.SelectedIndex + 1)
             ' The article to update is identified only by the id shown in LabId_articulo.
             SQL = SQL & " WHERE Id_articulo=" & LabId_articulo.Text
             Cmd.CommandText = SQL

@@ -14,10 +14,11 @@ Public Class MendadosN5Tests
         Ctl(Of TextBox)(editor, "TexCodArt").Text = "G1"
         Ctl(Of TextBox)(editor, "TexDescripcion").Text = "GASA ESTERIL"
         Ctl(Of TextBox)(editor, "TexPVP").Text = "3,5"
+        Ctl(Of ComboBox)(editor, "CmbAlmacen").SelectedIndex = 1
         Ctl(Of Button)(editor, "BtnAceptar").PerformClick()
         Assert.True(Dialogos.Vistos.Count = 0, String.Join(" / ", Dialogos.Vistos))
         Assert.Equal(3.5, CDbl(Consulta("SELECT pvp FROM articulos WHERE codArt='G1'")))
-        Assert.Equal("SERVICIOS", CStr(Consulta("SELECT almacen FROM V_ARTICULOS_ALTA WHERE descripcion='GASA ESTERIL'")))
+        Assert.Equal("ARTICULOS", CStr(Consulta("SELECT almacen FROM V_ARTICULOS_ALTA WHERE descripcion='GASA ESTERIL'")))
         editor.Close()
     End Sub
 
