@@ -9,9 +9,9 @@ Public Class ArranqueTests
             Assert.True(p.EsperarVentana("Introducir el nombre completo", 60), "InputBox")
             Threading.Thread.Sleep(3000)
             p.Escribir("Doctor Uno") : p.Teclas("Return")   ' nombre del administrador
-            Assert.True(p.EsperarVentana("No"), "¿otro usuario?")
+            Assert.True(p.EsperarVentana("^No$"), "¿otro usuario?")
             p.Teclas("Tab", "Return")                        ' No
-            Assert.True(p.EsperarVentana("OK"), "aviso de reinicio")
+            Assert.True(p.EsperarVentana("^OK$"), "aviso de reinicio")
             p.Teclas("Return")                               ' se cierra para reiniciar
             Assert.True(p.Terminado(), "fin tras crear el usuario")
         End Using
