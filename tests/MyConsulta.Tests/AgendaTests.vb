@@ -305,4 +305,37 @@ Public Class AgendaTests
             Assert.Equal("COMER", "" & Fila(f, "13:15").Cells("paciente").Value)
         End Using
     End Sub
+
+    ' Cortar una cita a la lista de espera y, desde ella, pegarla de nuevo en la agenda.
+    <Fact>
+    Sub CitaALaListaDeEsperaYVuelta()
+        Preparar()
+        Principal()             ' su mensajería (FrmUDP) avisa a los demás puestos de cada cambio de la lista
+        Dialogos.Contestar()
+        Using f = AbrirAgenda()
+            Escribir(f, "09:00", "ANA GIL SOSA")
+            Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "09:00").Cells("paciente")
+            Menu(f, "MenCortarCita").PerformClick()
+            Using lista As New FrmListaEspera With {.Titulo = "Lista de espera"}
+                lista.Show()
+                Esperar()
+                Dim espera = Ctl(Of DataGridView)(lista, "DGV")
+                espera.CurrentCell = espera.Rows(espera.Rows.Count - 1).Cells("nombre")
+                Menu(lista, "PegarCitaToolStripMenuItem").PerformClick()
+            End Using
+            Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='ANA GIL SOSA'")))
+            ' Vuelta a la agenda desde la lista abierta de nuevo (Mono no repinta bien la lista tras pegar en su fila nueva).
+            Using lista As New FrmListaEspera With {.Titulo = "Lista de espera"}
+                lista.Show()
+                Esperar()
+                Dim espera = Ctl(Of DataGridView)(lista, "DGV")
+                espera.CurrentCell = espera.Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("nombre").Value = "ANA GIL SOSA").Cells("nombre")
+                Menu(lista, "CortarCitaToolStripMenuItem").PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+            Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "10:00").Cells("paciente")
+            Menu(f, "MenPegarCita").PerformClick()
+            Assert.Equal(1, Citas("Nombre='ANA GIL SOSA' AND hora='10:00' AND Year(fecha) > 1900"))
+        End Using
+    End Sub
 End Class
