@@ -91,4 +91,26 @@ Public Class ConsultasTests
             Assert.Equal("mejor con betabloqueantes", CStr(evolucion.Rows(0).Cells("evolucion").Value))
         End Using
     End Sub
+
+    ' La ficha de un paciente nuevo se guarda al cerrarla, con su número de historia en hc y su DNI en nif.
+    <Fact>
+    Sub PacienteNuevoConSuHistoriaYSuDNI()
+        Preparar()
+        Using ficha As New FrmPaciente With {.CP = 0}
+            ficha.Show()
+            Esperar()
+            Ctl(Of TextBox)(ficha, "TexNombre").Text = "PEREZ RUIZ LUIS"
+            Ctl(Of TextBox)(ficha, "TexNIF").Text = "12345678Z"
+            Ctl(Of TextBox)(ficha, "TexMovil").Text = "600222333"
+            Ctl(Of TextBox)(ficha, "TexHC").Text = "2"
+            Dialogos.Contestar()
+            ficha.Close()
+        End Using
+        Dim cp = CLng(Consulta("SELECT cp FROM paciente WHERE nombre='PEREZ RUIZ LUIS'"))
+        Assert.Equal(2, CInt(Consulta("SELECT hc FROM paciente WHERE cp=" & cp)))
+        Dim paciente As New ClasePaciente With {.CP = cp}
+        Assert.Equal("12345678Z", paciente.DNI)
+        paciente.DNI = "87654321X"
+        Assert.Equal("87654321X", CStr(Consulta("SELECT nif FROM paciente WHERE cp=" & cp)))
+    End Sub
 End Class
