@@ -57,4 +57,24 @@ Public Class ListadosTests
             lista.Dispose()
         End Using
     End Sub
+
+    ' La configuración vertical (FrmConfiVerticalListado): un valor cambiado en la rejilla se guarda; las claves ocultas no se listan.
+    <Fact>
+    Sub AjusteCambiadoEnLaConfiguracionVertical()
+        Preparar()
+        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('AGENDA', 'SMS FRASE INICIAL RECORDATORIO CITA', 'Recuerde cita el')")
+        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('_OCULTO', 'PRUEBA OCULTA', 'x')")
+        Using f As New FrmConfiVerticalListado
+            f.Show()
+            Esperar()
+            Dim ajustes = Ctl(Of DataGridView)(f, "DGV")
+            Assert.DoesNotContain("PRUEBA OCULTA", ajustes.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("clave").Value)))
+            Dim fila = ajustes.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clave").Value) = "SMS FRASE INICIAL RECORDATORIO CITA")
+            ajustes.CurrentCell = fila.Cells("valor1")
+            ajustes.BeginEdit(True)
+            ajustes.EditingControl.Text = "Le recordamos su cita el"
+            ajustes.EndEdit()
+        End Using
+        Assert.Equal("Le recordamos su cita el", CStr(Consulta("SELECT valor1 FROM Confi_vertical WHERE clave='SMS FRASE INICIAL RECORDATORIO CITA'")))
+    End Sub
 End Class
