@@ -113,4 +113,29 @@ Public Class ConsultasTests
         paciente.DNI = "87654321X"
         Assert.Equal("87654321X", CStr(Consulta("SELECT nif FROM paciente WHERE cp=" & cp)))
     End Sub
+
+    ' El "Informe" de las consultas de ecografía, radiología y psiquiatría, cada una con su plantilla.
+    <Fact>
+    Sub InformesDeEcografiaRadiologiaYPsiquiatria()
+        Preparar()
+        Consulta("INSERT INTO ecografia (cp, Fecha, Motivo_Consulta, Conclusion) VALUES (1, #3/2/2026#, 'dolor abdominal', 'HIGADO NORMAL')")
+        Consulta("INSERT INTO radiologia (cp, Fecha, Motivo_Consulta, Conclusion) VALUES (1, #3/2/2026#, 'dolor lumbar', 'SIN HALLAZGOS')")
+        Consulta("INSERT INTO psiquiatria (cp, Fecha, Motivo_Consulta, Diagnostico) VALUES (1, #3/2/2026#, 'insomnio', 'ANSIEDAD LEVE')")
+        Dim formularios As Form() = {New FrmEcografia_Consulta With {.CP = 1, .ID_Ecografia = 1}, New FrmRadiologia_Consulta With {.CP = 1, .ID_Radiologia = 1}, New FrmPsiquiatria_Consulta With {.CP = 1, .ID_Psiquiatria = 1}}
+        For Each f In formularios
+            f.Show()
+            Esperar()
+            Dialogos.Contestar(Sub(d) Ctl(Of Button)(d, "BtnAceptar").PerformClick())
+            Ctl(Of Button)(f, "BtnInforme").PerformClick()
+            f.Dispose()
+        Next
+        Dim informes = {"ecografia", "radiologia", "psiquiatria"}.Select(Function(t) File.ReadAllText(CStr(Consulta("SELECT ruta FROM asociados WHERE tabla='" & t & "'")).Replace("\", "/"))).ToArray
+        Assert.Contains("HIGADO NORMAL", informes(0))
+        Assert.Contains("SIN HALLAZGOS", informes(1))
+        Assert.Contains("ANSIEDAD LEVE", informes(2))
+        Assert.All(informes, Sub(i)
+                                 Assert.Contains("AAAAAAA PACIENTE DE PRUEBAS", i)
+                                 Assert.DoesNotContain("_xxx", i)
+                             End Sub)
+    End Sub
 End Class
