@@ -46,6 +46,7 @@ Public Class ArranqueTests
                 Assert.True(p.EsperarVentana("Mensajer"), "mensajería tras la entrada")
                 Assert.False(p.EsperarVentana("Datos Iniciales", 4))
                 Assert.True(p.EsperarVentana("^MyConsulta$") And Not p.Proceso.HasExited, "ventana principal")
+                Assert.True(p.EsperarVentana("^Dr. Pablo Ortiz Ejemplo$", 5), "botón de la agenda de cada médico")
             End Using
         Finally
             Dim pid = Process.Start(New ProcessStartInfo("bash", "-c ""fuser " & PuertoWeb & "/tcp 2>/dev/null""") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd.Trim
