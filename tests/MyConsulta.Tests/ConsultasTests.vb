@@ -138,4 +138,16 @@ Public Class ConsultasTests
                                  Assert.DoesNotContain("_xxx", i)
                              End Sub)
     End Sub
+
+    ' Herramientas > Acciones > Renumera Nº HC: los números de historia siguen el orden de alta.
+    <Fact>
+    Sub RenumerarHistoriasPorOrdenDeAlta()
+        Preparar()
+        Consulta("INSERT INTO paciente (nombre, hc) VALUES ('SEGUNDO PACIENTE', 0)")
+        Consulta("INSERT INTO paciente (nombre, hc) VALUES ('TERCER PACIENTE', 7)")
+        Dim ventana = Principal()
+        Dialogos.Contestar(Resultado(DialogResult.OK))       ' registros numerados
+        CType(ventana.GetType.GetProperty("MenRenumeraNHistoriaClinica", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem).PerformClick()
+        Assert.Equal({1, 2, 3}, {"AAAAAAA PACIENTE DE PRUEBAS", "SEGUNDO PACIENTE", "TERCER PACIENTE"}.Select(Function(n) CInt(Consulta("SELECT hc FROM paciente WHERE nombre='" & n & "'"))))
+    End Sub
 End Class
