@@ -338,4 +338,24 @@ Public Class AgendaTests
             Assert.Equal(1, Citas("Nombre='ANA GIL SOSA' AND hora='10:00' AND Year(fecha) > 1900"))
         End Using
     End Sub
+
+    ' Listados > Citas: las del último mes (filtro de fechas) y su impresión en PDF (A5).
+    <Fact>
+    Sub ListadoDeCitasDelUltimoMesImpreso()
+        Preparar()
+        Dim reciente = Today.AddDays(-10), antigua = Today.AddMonths(-2)
+        Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre) VALUES (#" & reciente.Month & "/" & reciente.Day & "/" & reciente.Year & "#, '09:00', 1, 1, 'CITA RECIENTE')")
+        Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre) VALUES (#" & antigua.Month & "/" & antigua.Day & "/" & antigua.Year & "#, '09:00', 1, 1, 'CITA ANTIGUA')")
+        Dim ventana = Principal()
+        Menu(ventana, "AgendaCitasToolStripMenuItem").PerformClick()
+        Esperar()
+        Using lista = ventana.MdiChildren.OfType(Of FrmVistaH).Last
+            Dim nombres = Ctl(Of DataGridView)(lista, "DGV").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) "" & r.Cells("Nombre").Value).ToList
+            Assert.Equal({"CITA RECIENTE"}, nombres)
+            Dim desde = Now.AddSeconds(-1)
+            Dialogos.Contestar(Resultado(DialogResult.OK))          ' opciones de impresión
+            Ctl(Of Button)(lista, "BtnImprimir").PerformClick()
+            Assert.Contains("CITA RECIENTE", TextoImpreso(desde))
+        End Using
+    End Sub
 End Class
