@@ -150,4 +150,30 @@ Public Class ConsultasTests
         CType(ventana.GetType.GetProperty("MenRenumeraNHistoriaClinica", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem).PerformClick()
         Assert.Equal({1, 2, 3}, {"AAAAAAA PACIENTE DE PRUEBAS", "SEGUNDO PACIENTE", "TERCER PACIENTE"}.Select(Function(n) CInt(Consulta("SELECT hc FROM paciente WHERE nombre='" & n & "'"))))
     End Sub
+
+    ' Una evolución añadida a la consulta de Medicina General aparece en su rejilla.
+    <Fact>
+    Sub EvolucionAñadidaALaConsulta()
+        Preparar()
+        Principal()             ' la ventana de evolución se abre dentro de la principal
+        Consulta("INSERT INTO medicinaG (cp, Fecha, Motivo_Consulta) VALUES (1, #3/2/2026#, 'tos seca')")
+        Using consulta As New FrmMedicinaG_Consulta With {.CP = 1, .Id_MedicinaG = 1}
+            consulta.Show()
+            Esperar()
+            Dim reloj As New Timer With {.Interval = 200}
+            AddHandler reloj.Tick, Sub()
+                                       Dim evolucion = Application.OpenForms.OfType(Of FrmMedicinaG_Evolucion).FirstOrDefault
+                                       If evolucion Is Nothing OrElse Not evolucion.Visible Then Return
+                                       reloj.Stop()
+                                       Ctl(Of TextBox)(evolucion, "TexEvolucion").Text = "mejor"
+                                       Ctl(Of TextBox)(evolucion, "TexTratamiento").Text = "seguir igual"
+                                       Ctl(Of Button)(evolucion, "BtnAceptar").PerformClick()
+                                   End Sub
+            reloj.Start()
+            Dialogos.Contestar()
+            Ctl(Of Button)(consulta, "BtnEvolucion").PerformClick()
+            Dim filas = Ctl(Of DataGridView)(consulta, "DGVevo").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+            Assert.Equal("mejor", CStr(Assert.Single(filas).Cells("evolucion").Value))
+        End Using
+    End Sub
 End Class
