@@ -113,7 +113,7 @@ Public Class AgendaTests
     <Fact>
     Sub RecordatorioPorSMSSubeElContador()
         Preparar()
-        Const puerto As Integer = 18493
+        Dim puerto As Integer = PuertoLibre()
         Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe") & """ puerto=" & puerto & " licencia=L1 usuario=U1 clave=C1 saldo=100") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Try
             servidor.StandardOutput.ReadLine()          ' ya escucha
@@ -125,11 +125,14 @@ Public Class AgendaTests
             Using f = AbrirAgenda()
                 Escribir(f, "11:00", "ANA GIL SOSA 600111222")
                 Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "11:00").Cells("paciente")
+                Dim formSMS As Form = Nothing
                 Dialogos.Contestar(Sub(sms)
+                                       formSMS = sms
                                        Ctl(Of Button)(sms, "BtnEnviar").PerformClick()
                                        sms.DialogResult = DialogResult.OK
                                    End Sub)
                 Menu(f, "EnviarSMSToolStripMenuItem").PerformClick()
+                formSMS.Dispose()
                 Assert.Equal(1, CInt(Consulta("SELECT sms FROM agenda_citacion WHERE hora='11:00'")))
 
                 ' Los recordatorios del día: envío masivo, y el saldo que muestra es el de la plataforma.
@@ -266,6 +269,7 @@ Public Class AgendaTests
             Dialogos.Contestar(rellenar("LUIS PEREZ MARTIN", "analitica"))
             Evento(dgv, "CellDoubleClick", New DataGridViewCellEventArgs(1, dgv.CurrentCell.RowIndex))
             Assert.Equal(1, Citas("hora='09:15' AND MotivoC='analitica'"))
+            Predeterminado(Of FrmAgendaNotas).Dispose()
         End Using
     End Sub
 
@@ -357,5 +361,23 @@ Public Class AgendaTests
             Ctl(Of Button)(lista, "BtnImprimir").PerformClick()
             Assert.Contains("CITA RECIENTE", TextoImpreso(desde))
         End Using
+    End Sub
+
+    ' La mensajería entre puestos (FrmUDP, UDP 59900): el aviso de otro puesto llega y se atiende (recarga las
+    ' listas de espera abiertas) sin tumbar el programa. Que Mono repinte la lista recargada no se comprueba: su
+    ' rejilla no muestra las filas que la tabla enlazada recibe tras vaciarse.
+    <Fact>
+    Sub ElAvisoDeOtroPuestoLlegaALaMensajeria()
+        Preparar()
+        Dim ventana = Principal()
+        CType(ventana.GetType.GetProperty("ToolStripButtonListaEspera", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem).PerformClick()
+        Esperar()
+        Using udp As New Net.Sockets.UdpClient With {.EnableBroadcast = True}      ' a todos los puestos, como FrmUDP
+            Dim aviso = Text.Encoding.Default.GetBytes("CONSULTA;OTROPUESTO;TODOS;REFRESCAR|FRMLISTAESPERA|0|0;")
+            udp.Send(aviso, aviso.Length, New Net.IPEndPoint(Net.IPAddress.Broadcast, 59900))
+        End Using
+        Esperar(1500)
+        Assert.Contains("OTROPUESTO;TODOS;REFRESCAR|FRMLISTAESPERA", Ctl(Of TextBox)(Predeterminado(Of FrmUDP), "TxtDatosRecibidos").Text)
+        ventana.MdiChildren.OfType(Of FrmListaEspera).Last.Close()
     End Sub
 End Class

@@ -3,7 +3,7 @@ Imports Xunit
 
 ''' <summary>El primer arranque de MyConsulta.exe en una carpeta nueva, manejado con el teclado.</summary>
 Public Class ArranqueTests
-    Const PuertoWeb As Integer = 18392
+    Private ReadOnly PuertoWeb As Integer = PuertoLibre()
 
     <Fact>
     Sub PrimerArranqueClaveDatosInicialesYSegundoArranqueAlLogin()

@@ -56,13 +56,16 @@ Public Class BasMyConsultaTests
         Dim caja As New TextBox With {.Name = "TexMotivo", .Text = "Acude por "}
         f.Controls.Add(caja)
         f.Show()
+        Dim opciones As Form = Nothing
         Dialogos.Contestar(Sub(o)
+                               opciones = o
                                Dim dgv = Ctl(Of DataGridView)(o, "DGV")
                                dgv.CurrentCell = dgv.Rows(0).Cells("descripcion")
                                Evento(dgv, "CellClick", New DataGridViewCellEventArgs(dgv.CurrentCell.ColumnIndex, 0))
                            End Sub)
         MostarVentanaOpciones(caja, "Motivo", f)
         Assert.Equal("Acude por dolor de cabeza", caja.Text)
+        opciones.Dispose()      ' los diálogos cerrados no se dejan al finalizador (Mono falla ahí)
         f.Close()
     End Sub
 

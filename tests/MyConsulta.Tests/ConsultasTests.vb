@@ -21,6 +21,7 @@ Public Class ConsultasTests
             Assert.Equal("BRONQUITIS AGUDA", Ctl(Of TextBox)(consulta, "TexDiagnostico").Text)
             Dialogos.Contestar(Sub(d) Ctl(Of Button)(d, "BtnAceptar").PerformClick())   ' el médico que firma
             Ctl(Of Button)(consulta, "BtnInforme").PerformClick()
+            Predeterminado(Of FrmSelMedico).Dispose()
             consulta.Close()
         End Using
         Dim ruta = CStr(Consulta("SELECT ruta FROM asociados WHERE tabla='medicinaG' AND cp=1"))
@@ -78,6 +79,7 @@ Public Class ConsultasTests
                                d.BeginInvoke(Sub() Ctl(Of Button)(d, "BtnAceptar").PerformClick())   ' pregunta a su vez
                            End Sub, Resultado(DialogResult.Yes))
         CType(ventana.GetType.GetProperty("GeneradorDeEspecialidadesToolStripMenuItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem).PerformClick()
+        Predeterminado(Of FrmEspecialidadNueva).Dispose()
         Consulta("INSERT INTO [ESP_Cardiologia] (CP, Fecha, Motivo_Consulta) VALUES (1, #3/2/2026#, 'palpitaciones')")
         Consulta("INSERT INTO [EVO_Cardiologia_EVOLUCION] (Id_Cardiologia, Fecha, Evolucion) VALUES (1, #3/9/2026#, 'mejor con betabloqueantes')")
         Dim lista As New FrmEspecialidad_ListaConsulta With {.NombreTabla = "Cardiologia", .CP = 1}
@@ -129,6 +131,7 @@ Public Class ConsultasTests
             Ctl(Of Button)(f, "BtnInforme").PerformClick()
             f.Dispose()
         Next
+        Predeterminado(Of FrmSelMedico).Dispose()
         Dim informes = {"ecografia", "radiologia", "psiquiatria"}.Select(Function(t) File.ReadAllText(CStr(Consulta("SELECT ruta FROM asociados WHERE tabla='" & t & "'")).Replace("\", "/"))).ToArray
         Assert.Contains("HIGADO NORMAL", informes(0))
         Assert.Contains("SIN HALLAZGOS", informes(1))

@@ -1,7 +1,7 @@
 Imports Xunit
 
 Public Class FormulariosTests
-    ''' <summary>Cada formulario de MyConsulta se crea y se muestra (recursos de los diseñadores, Load); MDI y FrmClave (que acaba con End) los abre ArranqueTests.</summary>
+    ''' <summary>Cada formulario de MyConsulta se crea y se muestra (recursos de los diseñadores, Load); MDI, FrmClave (que acaba con End) y FrmUDP (cuyo hilo receptor sigue tras cerrarse) los abre el arranque (ArranqueTests, Principal).</summary>
     <Fact>
     Sub CadaFormularioSeCreaYseMuestra()
         Preparar()
@@ -24,7 +24,7 @@ Public Class FormulariosTests
         Dim actual As String = ""
         Dim errores As Threading.ThreadExceptionEventHandler = Sub(o, e) fallos.Add(actual & ": " & e.Exception.ToString)
         AddHandler Application.ThreadException, errores
-        For Each tipo In GetType(BasMyConsulta).Assembly.GetTypes.Where(Function(t) GetType(Form).IsAssignableFrom(t) And Not t.IsAbstract And t.GetConstructor(Type.EmptyTypes) IsNot Nothing And t.Name <> "MDI" And t.Name <> "FrmClave").OrderBy(Function(t) t.Name)
+        For Each tipo In GetType(BasMyConsulta).Assembly.GetTypes.Where(Function(t) GetType(Form).IsAssignableFrom(t) And Not t.IsAbstract And t.GetConstructor(Type.EmptyTypes) IsNot Nothing And t.Name <> "MDI" And t.Name <> "FrmClave" And t.Name <> "FrmUDP").OrderBy(Function(t) t.Name)
             actual = tipo.Name
             Try
                 Dialogos.Contestar(Resultado(DialogResult.OK), Resultado(DialogResult.OK), Resultado(DialogResult.OK), Resultado(DialogResult.OK))
