@@ -33,7 +33,7 @@ Public Class FrmSaldoCuenta
         ' fecha is a DateTime, a value type, so IsNothing is always False and this filter is
         ' always added.
         If Not IsNothing(fecha) Then
-            sql &= " AND DOCUMENTOS.Fecha < " & comodinFecha & fecha & " 23:59:59" & comodinFecha
+            sql &= " AND DOCUMENTOS.Fecha < " & comodinFecha & fechaUSA(fecha) & comodinFecha
         End If
         pComand.CommandText = sql
         Dim oAux As Object = pComand.ExecuteScalar
@@ -50,11 +50,11 @@ Public Class FrmSaldoCuenta
         If id_cuenta > 0 Then
             sql &= " WHERE DOCUMENTOS.ID_Cuenta =" & id_cuenta
             If Not IsNothing(fecha) Then
-                sql &= " AND MOVIMIENTOS.Fecha < " & comodinFecha & fecha & " 23:59:59" & comodinFecha
+                sql &= " AND MOVIMIENTOS.Fecha < " & comodinFecha & fechaUSA(fecha) & comodinFecha
             End If
         Else
             If Not IsNothing(fecha) Then
-                sql &= " WHERE MOVIMIENTOS.Fecha < " & comodinFecha & fecha & " 23:59:59" & comodinFecha
+                sql &= " WHERE MOVIMIENTOS.Fecha < " & comodinFecha & fechaUSA(fecha) & comodinFecha
             End If
 
         End If
@@ -275,7 +275,7 @@ Public Class FrmSaldoCuenta
                     ' otherwise BETWEEN includes both ends.
                     FiltroFechas &= " DOCUMENTOS.fecha=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
                 Else
-                    FiltroFechas &= " DOCUMENTOS.fecha BETWEEN " & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha & " AND " & comodinFecha & fechaUSA(CDate(FechaF)) & comodinFecha
+                    FiltroFechas &= " DOCUMENTOS.fecha BETWEEN " & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha & " AND " & comodinFecha & Format(CDate(FechaF), "MM/dd/yyyy HH:mm:ss") & comodinFecha
                 End If
             Else
                 FiltroFechas &= " DOCUMENTOS.fecha=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
@@ -303,7 +303,7 @@ Public Class FrmSaldoCuenta
                 If FechaI = FechaF Then
                     FiltroFechas &= " MOVIMIENTOS.fecha=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
                 Else
-                    FiltroFechas &= " MOVIMIENTOS.fecha BETWEEN " & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha & " AND " & comodinFecha & fechaUSA(CDate(FechaF)) & comodinFecha
+                    FiltroFechas &= " MOVIMIENTOS.fecha BETWEEN " & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha & " AND " & comodinFecha & Format(CDate(FechaF), "MM/dd/yyyy HH:mm:ss") & comodinFecha
                 End If
             Else
                 FiltroFechas &= " MOVIMIENTOS.fecha=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha

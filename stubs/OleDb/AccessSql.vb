@@ -224,7 +224,7 @@ Namespace Global.System.Data.OleDb
             For Each t In {GetType(FnYEAR), GetType(FnMONTH), GetType(FnDAY), GetType(FnHOUR), GetType(FnMINUTE), GetType(FnMID),
                            GetType(FnACCLEFT), GetType(FnACCRIGHT), GetType(FnLEN), GetType(FnUCASE), GetType(FnLCASE), GetType(FnNZ),
                            GetType(FnNOW), GetType(FnACCDATE), GetType(FnDATEVALUE), GetType(FnVAL), GetType(FnCINT), GetType(FnCLNG),
-                           GetType(FnCDBL), GetType(FnCSTR), GetType(FnINT), GetType(FnFORMAT)}
+                           GetType(FnCDBL), GetType(FnCSTR), GetType(FnINT), GetType(FnFORMAT), GetType(FnLIKE), GetType(ColNOCASE)}
                 SqliteFunction.RegisterFunction(t)
             Next
         End Sub
@@ -267,6 +267,26 @@ Namespace Global.System.Data.OleDb
                 Case "FORMAT" : Return Strings.Format(If(f IsNot Nothing AndAlso TypeOf x Is String, f, x), CStr(a(1)))
             End Select
             Return DBNull.Value
+        End Function
+    End Class
+
+    ''' <summary>Access compares and sorts text as the Spanish locale does, without regard to case (Ñ = ñ, Á with A);
+    ''' SQLite's own NOCASE and LIKE fold ASCII letters only.</summary>
+    <SqliteFunction(Name:="NOCASE", FuncType:=FunctionType.Collation)> Public Class ColNOCASE
+        Inherits SqliteFunction
+        Private Shared ReadOnly Comparador As CompareInfo = New CultureInfo("es-ES").CompareInfo
+        Public Overrides Function Compare(x As String, y As String) As Integer
+            Return Comparador.Compare(x, y, CompareOptions.IgnoreCase)
+        End Function
+    End Class
+
+    ''' <summary>x LIKE patrón (SQLite calls like(patrón, x)): % and _ as wildcards, in any case.</summary>
+    <SqliteFunction(Name:="LIKE", Arguments:=2, FuncType:=FunctionType.Scalar)> Public Class FnLIKE
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(a As Object()) As Object
+            If IsDBNull(a(0)) OrElse IsDBNull(a(1)) Then Return DBNull.Value
+            Dim patron = "^" & Regex.Escape(a(0).ToString).Replace("%", ".*").Replace("_", ".") & "$"
+            Return If(Regex.IsMatch(a(1).ToString, patron, RegexOptions.IgnoreCase Or RegexOptions.Singleline Or RegexOptions.CultureInvariant), 1, 0)
         End Function
     End Class
 

@@ -392,12 +392,19 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly _r As SqliteDataReader
         Private _conexion As OleDbConnection
         Private ReadOnly _tipos As Type()
+        Private ReadOnly _nombres As String()
 
         Friend Sub New(r As SqliteDataReader, cerrarConexion As OleDbConnection)
             _r = r
             _conexion = cerrarConexion
             ReDim _tipos(r.FieldCount - 1)
+            ' SQLite names a column of a parenthesised join "importe:1" when both tables have it; Access gives the
+            ' bare name when the result holds no other column of that name.
+            _nombres = Enumerable.Range(0, r.FieldCount).Select(Function(k) r.GetName(k)).ToArray
+            Dim nombres = _nombres.Select(Function(n) System.Text.RegularExpressions.Regex.Replace(n, ":\d+$", "")).ToArray
             For i = 0 To r.FieldCount - 1
+                Dim n = nombres(i)
+                If Enumerable.Range(0, nombres.Length).All(Function(k) k = i OrElse Not String.Equals(nombres(k), n, StringComparison.OrdinalIgnoreCase)) Then _nombres(i) = n
                 Dim d = If(r.GetDataTypeName(i), "").ToUpperInvariant
                 If d.Contains("(") Then d = d.Substring(0, d.IndexOf("("c)).Trim
                 Select Case d
@@ -461,6 +468,7 @@ Namespace Global.System.Data.OleDb
                 Dim i = CInt(fila("ColumnOrdinal"))
                 If i < _tipos.Length AndAlso _tipos(i) IsNot Nothing Then fila("DataType") = _tipos(i)
                 If fila("DataType") Is GetType(Long) Then fila("DataType") = GetType(Double)
+                If i < _nombres.Length Then fila("ColumnName") = _nombres(i)
             Next
             Return st
         End Function
@@ -535,11 +543,12 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Overrides Function GetName(ordinal As Integer) As String
-            Return _r.GetName(ordinal)
+            Return _nombres(ordinal)
         End Function
 
         Public Overrides Function GetOrdinal(name As String) As Integer
-            Return _r.GetOrdinal(name)
+            Dim i = Array.FindIndex(_nombres, Function(n) String.Equals(n, name, StringComparison.OrdinalIgnoreCase))
+            Return If(i >= 0, i, _r.GetOrdinal(name))
         End Function
 
         Public Overrides Function GetDataTypeName(ordinal As Integer) As String

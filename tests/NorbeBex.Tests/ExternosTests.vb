@@ -26,8 +26,15 @@ Public Class ExternosTests
         GetType(MDI).GetMethod("BtnAceptarPaciente_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(mdi, {Nothing, EventArgs.Empty})
         Application.DoEvents()
         ' El extracto abierto (hijo de la ventana principal, que aquí no se muestra) es el de su cuenta.
-        ' (Sus totales no se comprueban aquí: el sustituto de OleDb nombra "importe:1" el importe de la unión anidada de FrmSaldoCuenta.DebeHaber.)
         Assert.Equal(ana, mdi.MdiChildren.OfType(Of FrmSaldoCuenta).Single.Id_cuenta)
+        ' Ese extracto entre fechas (como las pasa MDIevent), abierto aparte: saldo anterior = una factura de hace diez días sin cobrar;
+        ' debe = líneas de sus facturas entre las fechas, haber = sus cobros, pendiente = el saldo final.
+        Consulta("UPDATE documentos SET fecha=#" & Today.AddDays(-10).ToString("MM/dd/yyyy") & "# WHERE id_documento=" & Factura("30", , , ana).Id_Documento)
+        Dim extracto As New FrmSaldoCuenta With {.Id_cuenta = ana, .FechaI = Today.AddDays(-5).ToShortDateString & " 00:00:00", .FechaF = Today.ToShortDateString & " 23:59:59"}
+        extracto.Show() : Application.DoEvents()
+        Assert.Equal("Saldo anterior: 30", Ctl(Of Label)(extracto, "LabSaldoAnterior").Text)
+        Assert.Equal({"100,00", "40,00", "90,00"}, {"LabImporte", "LabAbonado", "LabPendiente"}.Select(Function(n) Ctl(Of Label)(extracto, n).Text))
+        extracto.Close()
     End Sub
 
     <Fact>
