@@ -40,14 +40,16 @@ Public Class ModuleBasTests
         NuevaInstalacion()
         Consulta("INSERT INTO cuentas (Nombre1, telefono, tipo) VALUES ('ANA GARCIA', '555111', 'C')")
         Consulta("INSERT INTO cuentas (Nombre1, telefono, tipo) VALUES ('ANA PEREZ', '555222', 'C')")
-        Consulta("INSERT INTO cuentas (Nombre1, telefono, tipo) VALUES ('LUIS GARCIA', '555333', 'C')")
+        Consulta("INSERT INTO cuentas (Nombre1, telefono, tipo) VALUES ('ÁLVARO MUÑOZ GARCIA', '555333', 'C')")
         Using cn As DbConnection = Conexion(pCadenaConexion)
             Dim ad As DbDataAdapter = pFabrica.CreateDataAdapter
             ad.SelectCommand = cn.CreateCommand
             Dim tabla As New DataTable
             Dim sql As String = "SELECT Id_cuenta, Nombre1, telefono FROM cuentas WHERE Id_cuenta>9 ORDER BY Nombre1"
             BusquedaTipoGoogle("garcia 555", "", tabla, cn, ad, "cuentas", sql, "Nombre1 telefono", False, "")
-            Assert.Equal({"ANA GARCIA", "LUIS GARCIA"}, tabla.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Nombre1"))))
+            Assert.Equal({"ÁLVARO MUÑOZ GARCIA", "ANA GARCIA"}, tabla.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Nombre1"))))   ' en el orden de Access (Á con la A)
+            BusquedaTipoGoogle("muñoz", "", tabla, cn, ad, "cuentas", sql, "Nombre1 telefono", False, "")   ' sin distinguir mayúsculas, también la Ñ
+            Assert.Equal(1, tabla.Rows.Count)
             BusquedaTipoGoogle("ana 222", "", tabla, cn, ad, "cuentas", sql, "Nombre1 telefono", False, "")
             Assert.Equal("ANA PEREZ", CStr(tabla.Rows.Cast(Of DataRow).Single()("Nombre1")))
             BusquedaTipoGoogle("ana garcia", "", tabla, cn, ad, "cuentas", sql, "Nombre1", True, "")
