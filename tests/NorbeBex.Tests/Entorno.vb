@@ -43,32 +43,6 @@ Module Entorno
         Next
     End Sub
 
-    ''' <summary>
-    ''' El texto de los PDF que la impresora PDF (stubs/impresora-pdf.sh) deja en ~/PDF después de desde
-    ''' (pdftotext, de poppler-utils); espera hasta que aparezca alguno.
-    ''' </summary>
-    Function TextoImpreso(ByVal desde As Date, Optional ByVal segundos As Integer = 30) As String
-        Dim carpeta = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim limite = Now.AddSeconds(segundos)
-        Do
-            Dim nuevos = If(Directory.Exists(carpeta), Directory.GetFiles(carpeta, "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= desde).ToList, New List(Of String))
-            If nuevos.Count > 0 Then
-                Threading.Thread.Sleep(1000)   ' que cups-pdf termine de escribir
-                Return String.Join(vbLf, nuevos.Select(Function(f)
-                                                           Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                                                           Return p.StandardOutput.ReadToEnd
-                                                       End Function))
-            End If
-            Threading.Thread.Sleep(500)
-        Loop While Now < limite
-        Return ""
-    End Function
-
-    ' Un control del formulario por su nombre (los controles de los formularios son Friend).
-    Function Ctl(Of T As Control)(ByVal f As Control, ByVal nombre As String) As T
-        Return Controles(f).OfType(Of T).First(Function(c) c.Name = nombre)
-    End Function
-
     ' La conexión OleDb del programa (el sustituto de Access que lleva dentro).
     Function Conexion(ByVal cadena As String) As DbConnection
         Return CType(Activator.CreateInstance(GetType(ModuleBas).Assembly.GetType("System.Data.OleDb.OleDbConnection"), cadena), DbConnection)

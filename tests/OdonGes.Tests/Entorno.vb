@@ -53,17 +53,6 @@ Module Entorno
         GetType(Control).GetMethod("On" & evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New MouseEventArgs(boton, 1, x, y, 0)})
     End Sub
 
-    ''' <summary>El control de ese nombre dentro del formulario (los de los diseñadores son Friend).</summary>
-    Function Ctl(Of T As Control)(ByVal padre As Control, ByVal nombre As String) As T
-        Return CType(padre.Controls.Find(nombre, True).First, T)
-    End Function
-
-    ''' <summary>La instancia predeterminada del formulario (My.Forms del programa: MDI, FrmListaV…).</summary>
-    Function Predeterminado(Of T As Form)() As T
-        Dim forms = GetType(BasOdonGes).Assembly.GetType("OdonGes.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        Return CType(forms.GetType.GetProperty(GetType(T).Name).GetValue(forms), T)
-    End Function
-
     ''' <summary>Un clic (o "DoubleClick") en el control como el del usuario, aunque su ventana no se vea.</summary>
     Sub Pulsar(ByVal control As Control, Optional ByVal evento As String = "Click")
         GetType(Control).GetMethod("On" & evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
@@ -90,25 +79,6 @@ Module Entorno
         Raton(rejilla, "MouseUp", 200, 15 + minutos * 3 + 1)
         Pulsar(rejilla, "DoubleClick")
     End Sub
-
-    Sub Esperar(Optional ByVal ms As Integer = 300)
-        Dim fin = Now.AddMilliseconds(ms)
-        Do While Now < fin : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
-    End Sub
-
-    ''' <summary>El texto (pdftotext) del PDF que la impresora PDF deja en ~/PDF desde ese momento con ese texto; espera a que aparezca.</summary>
-    Function TextoImpreso(ByVal desde As Date, ByVal buscar As String, Optional ByVal segundos As Integer = 30) As String
-        Dim carpeta = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim limite = Now.AddSeconds(segundos)
-        Do
-            For Each f In If(Directory.Exists(carpeta), Directory.GetFiles(carpeta, "*.pdf").Where(Function(x) File.GetLastWriteTime(x) >= desde), {})
-                Dim texto = Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd
-                If texto.Contains(buscar) Then Return texto
-            Next
-            Threading.Thread.Sleep(500)
-        Loop While Now < limite
-        Return ""
-    End Function
 
     ''' <summary>
     ''' Los formularios que el código abre con ShowDialog y no libera: Recordar(acción) los anota al contestarlos y

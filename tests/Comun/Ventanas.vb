@@ -1,0 +1,39 @@
+Imports System.IO
+
+''' <summary>Ayudas de las pruebas de los tres programas para sus formularios y la impresora PDF.</summary>
+Public Module Ventanas
+    ''' <summary>La instancia predeterminada del formulario (My.Forms del programa: MDI, FrmListaV…).</summary>
+    Public Function Predeterminado(Of T As Form)() As T
+        Dim forms = GetType(T).Assembly.GetType(GetType(T).Namespace & ".My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Return CType(forms.GetType.GetProperty(GetType(T).Name).GetValue(forms), T)
+    End Function
+
+    ''' <summary>El control de ese nombre dentro del formulario (los de los diseñadores son Friend).</summary>
+    Public Function Ctl(Of T As Control)(ByVal padre As Control, ByVal nombre As String) As T
+        Return CType(padre.Controls.Find(nombre, True).First, T)
+    End Function
+
+    Public Sub Esperar(Optional ByVal ms As Integer = 300)
+        Dim fin = Now.AddMilliseconds(ms)
+        Do While Now < fin : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
+    End Sub
+
+    ''' <summary>
+    ''' El texto (pdftotext, de poppler-utils) de los PDF que la impresora PDF (stubs/impresora-pdf.sh) deja en ~/PDF
+    ''' desde ese momento; espera a que aparezca alguno con el texto buscado (un PDF tardío de otra prueba no basta).
+    ''' </summary>
+    Public Function TextoImpreso(ByVal desde As Date, Optional ByVal buscar As String = "", Optional ByVal segundos As Integer = 30) As String
+        Dim carpeta = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim limite = Now.AddSeconds(segundos)
+        Do
+            Dim nuevos = If(Directory.Exists(carpeta), Directory.GetFiles(carpeta, "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= desde).ToList, New List(Of String))
+            If nuevos.Count > 0 Then
+                Threading.Thread.Sleep(1000)       ' que cups-pdf acabe de escribirlo
+                Dim texto = String.Join(vbLf, nuevos.Select(Function(f) Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd))
+                If texto.Contains(buscar) Then Return texto
+            End If
+            Threading.Thread.Sleep(500)
+        Loop While Now < limite
+        Return ""
+    End Function
+End Module
