@@ -101,10 +101,6 @@ Public Module BasMyConsulta
         MsgBox(e.Exception.Message, MsgBoxStyle.Critical)
     End Sub
 
-    ''' <summary>Hook of FrmVistaH's RowPostPaint: MyConsulta does nothing there.</summary>
-    Public Sub DGV_RowEnterDGVfrmVistaH(ByVal Fila As DataGridViewRow)
-    End Sub
-
     ''' <summary>Age in whole years at today, as text.</summary>
     Public Function calculaEdad(ByVal FechaN As Date) As String
         Dim Edad As Integer = Today.Year - FechaN.Year

@@ -1052,6 +1052,14 @@ Public Class FrmVistaH
     Private Sub DGV_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles DGV.RowPostPaint
         DGV_RowEnterDGVfrmVistaH(DGV.CurrentRow)
     End Sub
+    ''' <summary>Los botones de navegación siguen a la fila actual, como en FrmVistaH de OdonGes.</summary>
+    Private Sub DGV_RowEnterDGVfrmVistaH(ByVal Fila As DataGridViewRow)
+        Dim n As Integer = If(Fila Is Nothing, -1, Fila.Index)
+        BtnPrimero.Enabled = n > 0
+        BtnPrevio.Enabled = n > 0
+        BtnSiguiente.Enabled = n >= 0 And n < DGV.RowCount - 1
+        BtnUltimo.Enabled = BtnSiguiente.Enabled
+    End Sub
     Private Sub BtnCajaRetorno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRetornaTexto.Click
         Dim f As DataGridViewRow
         If DGV.SelectedRows.Count > 0 Then
