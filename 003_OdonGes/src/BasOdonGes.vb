@@ -242,61 +242,6 @@ Public Module BasOdonGes
         End If
     End Sub
 
-    '---------------------------------------------------------------- búsquedas
-
-    ''' <summary>
-    ''' Cada palabra del texto debe estar (LIKE %palabra%) en alguno de los campos (separados por espacios o comas;
-    ''' "" = todas las columnas de DT), más el filtro de fechas. Rellena DT con el resultado y devuelve los segundos.
-    ''' Entrecomillar pone los nombres de campo entre corchetes.
-    ''' </summary>
-    Public Function BusquedaTipoGoogle(ByVal texto As String, ByVal sqlFechas As String, ByRef DT As DataTable, ByRef CN As DbConnection,
-                                       ByRef DA As DbDataAdapter, ByVal tabla As String, ByVal sql As String, ByVal campos As String,
-                                       ByVal entrecomillar As Boolean, ByVal ordenadoPor As String) As Single
-        Dim inicio As Date = Now
-        Dim listaCampos As New List(Of String)
-        If ("" & campos).Trim = "" Then
-            For Each col As DataColumn In DT.Columns
-                listaCampos.Add(col.ColumnName)
-            Next
-        Else
-            listaCampos.AddRange(campos.Split(New Char() {" "c, ","c, ";"c}, StringSplitOptions.RemoveEmptyEntries))
-        End If
-        If entrecomillar Then listaCampos = listaCampos.Select(Function(c) "[" & c & "]").ToList
-
-        Dim cmd As DbCommand = CN.CreateCommand
-        Dim condiciones As New List(Of String)
-        For Each palabra As String In ("" & texto).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
-            If listaCampos.Count = 0 Then Exit For
-            Dim o As New List(Of String)
-            For Each campo As String In listaCampos
-                o.Add(campo & " LIKE ?")
-                Dim p As DbParameter = cmd.CreateParameter
-                p.Value = "%" & palabra & "%"
-                cmd.Parameters.Add(p)
-            Next
-            condiciones.Add("(" & String.Join(" OR ", o) & ")")
-        Next
-        If ("" & sqlFechas).Trim <> "" Then condiciones.Add("(" & sqlFechas & ")")
-
-        Dim orden As String = ""
-        Dim i As Integer = sql.ToUpper.LastIndexOf(" ORDER BY ")
-        If i >= 0 Then
-            orden = sql.Substring(i)
-            sql = sql.Substring(0, i)
-        End If
-        If ("" & ordenadoPor).Trim <> "" Then orden = " ORDER BY " & ordenadoPor
-        If condiciones.Count > 0 Then
-            sql &= If(sql.ToUpper.Contains(" WHERE "), " AND ", " WHERE ") & String.Join(" AND ", condiciones)
-        End If
-        cmd.CommandText = sql & orden
-
-        DA = DbProviderFactories.GetFactory(pProveedorDatosSQL).CreateDataAdapter
-        DA.SelectCommand = cmd
-        DT.Clear()
-        DA.Fill(DT)
-        Return CSng((Now - inicio).TotalSeconds)
-    End Function
-
     '---------------------------------------------------------------- pacientes
 
     ''' <summary>True si alguna de las alertas 1-4 del paciente tiene texto.</summary>

@@ -58,7 +58,7 @@ Public Class BasOdonGesTests
         NuevoPaciente("GARCIA LOPEZ ANA")
         NuevoPaciente("GARCIA RUIZ LUIS")
         NuevoPaciente("LOPEZ DIAZ ANA")
-        Dim dt As New DataTable, da As DbDataAdapter = Nothing
+        Dim dt As New DataTable, da As DbDataAdapter = pFabrica.CreateDataAdapter
         Dim cn As DbConnection = pConexion
         BusquedaTipoGoogle("ana lopez", "", dt, cn, da, "paciente", "SELECT cp, nombre, movil FROM paciente ORDER BY nombre DESC", "nombre movil", False, "")
         Assert.Equal({"LOPEZ DIAZ ANA", "GARCIA LOPEZ ANA"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("nombre"))).ToArray)
