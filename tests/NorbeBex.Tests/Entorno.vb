@@ -42,18 +42,4 @@ Module Entorno
             Consulta(orden, "Data Source=" & carpeta & "MyConsulta.accdb")
         Next
     End Sub
-
-    ' La conexión OleDb del programa (el sustituto de Access que lleva dentro).
-    Function Conexion(ByVal cadena As String) As DbConnection
-        Return CType(Activator.CreateInstance(GetType(ModuleBas).Assembly.GetType("System.Data.OleDb.OleDbConnection"), cadena), DbConnection)
-    End Function
-
-    Function Consulta(ByVal sql As String, Optional ByVal cadena As String = Nothing) As Object
-        Using cn As DbConnection = Conexion(If(cadena, pCadenaConexion))
-            cn.Open()
-            Dim cmd As DbCommand = cn.CreateCommand
-            cmd.CommandText = sql
-            Return cmd.ExecuteScalar
-        End Using
-    End Function
 End Module

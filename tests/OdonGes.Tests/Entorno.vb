@@ -96,18 +96,4 @@ Module Entorno
         Modales.ForEach(Sub(f) f.Dispose())
         Modales.Clear()
     End Sub
-
-    ' La conexión OleDb del programa (el sustituto de Access que lleva dentro).
-    Function Conexion(ByVal cadena As String) As DbConnection
-        Return CType(Activator.CreateInstance(GetType(BasOdonGes).Assembly.GetType("System.Data.OleDb.OleDbConnection"), cadena), DbConnection)
-    End Function
-
-    Function Consulta(ByVal sql As String, Optional ByVal cadena As String = Nothing) As Object
-        Using cn As DbConnection = Conexion(If(cadena, pCadenaConexion))
-            cn.Open()
-            Dim cmd As DbCommand = cn.CreateCommand
-            cmd.CommandText = sql
-            Return cmd.ExecuteScalar
-        End Using
-    End Function
 End Module
