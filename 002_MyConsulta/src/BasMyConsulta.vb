@@ -172,32 +172,7 @@ Public Module BasMyConsulta
         pRutaBD = Ruta
         pProveedorDatos = "System.Data.OleDb"
         pCadenaConexion = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Ruta & "MyConsulta.accdb;Persist Security Info=False;"
-        If Not File.Exists(Ruta & "MyConsulta.accdb") Then CrearBaseDatos(Ruta & "MyConsulta.accdb", Application.StartupPath & "\MyConsulta.sql")
-    End Sub
-
-    ' Makes the empty file and runs the script in it statement by statement: each ends with ";"
-    ' at the end of a line, and lines starting with "--" are comments. A half-made file is removed.
-    Private Sub CrearBaseDatos(ByVal Archivo As String, ByVal Script As String)
-        Dim cn As New OleDbConnection(pCadenaConexion)
-        Dim Sentencia As String = ""
-        File.WriteAllBytes(Archivo, New Byte() {})
-        Try
-            cn.Open()
-            For Each Linea As String In File.ReadAllLines(Script)
-                If Linea.TrimStart.StartsWith("--") Then Continue For
-                Sentencia &= Linea & vbLf
-                If Linea.TrimEnd.EndsWith(";") Then
-                    Dim cmd As New OleDbCommand(Sentencia, cn)
-                    cmd.ExecuteNonQuery()
-                    Sentencia = ""
-                End If
-            Next
-            cn.Close()
-        Catch
-            cn.Close()
-            File.Delete(Archivo)
-            Throw
-        End Try
+        If Not File.Exists(Ruta & "MyConsulta.accdb") Then CrearBaseDeDatos(pCadenaConexion, Ruta & "MyConsulta.accdb", Application.StartupPath & "\MyConsulta.sql")
     End Sub
 
     Public Sub SalvarSetupPuestoXml(ByVal Ruta As String, ByVal C_Usuario As String)

@@ -111,32 +111,6 @@ Public Module BasOdonGes
         End If
     End Sub
 
-    ''' <summary>Crea el fichero de la base de datos y ejecuta el guion: cada orden acaba en ";" a final de línea; "--" empieza un comentario.</summary>
-    Private Sub CrearBaseDeDatos(ByVal cadena As String, ByVal archivo As String, ByVal guion As String)
-        Try
-            File.WriteAllBytes(archivo, New Byte() {}) ' el fichero vacío que se abre y llena
-            Using cn As New OleDbConnection(cadena)
-                cn.Open()
-                Dim orden As String = ""
-                For Each linea As String In File.ReadAllLines(guion)
-                    If linea.TrimStart.StartsWith("--") Then Continue For
-                    orden &= linea & vbLf
-                    If linea.TrimEnd.EndsWith(";") Then
-                        Using cm As New OleDbCommand(orden, cn)
-                            cm.ExecuteNonQuery()
-                        End Using
-                        orden = ""
-                    End If
-                Next
-            End Using
-        Catch ex As Exception
-            ' Una base de datos a medio crear no sirve: se borra para crearla de nuevo al arrancar.
-            If File.Exists(archivo) Then File.Delete(archivo)
-            SalvarError(ex, "Crear base de datos " & archivo)
-            MsgBox("No se ha podido crear la base de datos " & archivo & ": " & ex.Message, MsgBoxStyle.Critical)
-        End Try
-    End Sub
-
     '---------------------------------------------------------------- errores
 
     Public Sub SalvarError(ByVal ex As Exception, ByVal donde As String)
