@@ -280,13 +280,20 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
-    ''' <summary>x LIKE patrón (SQLite calls like(patrón, x)): % and _ as wildcards, in any case.</summary>
+    ''' <summary>x LIKE patrón (SQLite calls like(patrón, x)): % and _ as wildcards, in any case. A date or a number is
+    ''' matched as the text Access makes of it (Spanish settings: 15/12/2026 10:05:00, 12,5).</summary>
     <SqliteFunction(Name:="LIKE", Arguments:=2, FuncType:=FunctionType.Scalar)> Public Class FnLIKE
         Inherits SqliteFunction
+        Private Shared ReadOnly Es As New CultureInfo("es-ES")
         Public Overrides Function Invoke(a As Object()) As Object
             If IsDBNull(a(0)) OrElse IsDBNull(a(1)) Then Return DBNull.Value
             Dim patron = "^" & Regex.Escape(a(0).ToString).Replace("%", ".*").Replace("_", ".") & "$"
-            Return If(Regex.IsMatch(a(1).ToString, patron, RegexOptions.IgnoreCase Or RegexOptions.Singleline Or RegexOptions.CultureInvariant), 1, 0)
+            Dim texto = Convert.ToString(a(1), Es)
+            If Regex.IsMatch(texto, "^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d$") Then
+                Dim f = CDate(AccessSql.LeerFecha(texto))
+                texto = f.ToString(If(f.TimeOfDay = TimeSpan.Zero, "dd/MM/yyyy", "dd/MM/yyyy H:mm:ss"), Es)
+            End If
+            Return If(Regex.IsMatch(texto, patron, RegexOptions.IgnoreCase Or RegexOptions.Singleline Or RegexOptions.CultureInvariant), 1, 0)
         End Function
     End Class
 

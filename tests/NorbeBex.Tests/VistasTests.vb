@@ -18,6 +18,10 @@ Public Class VistasTests
         Assert.Equal(doc.NumDoc, CStr(fila.Cells("numdoc").Value))
         Assert.Equal(40.0, CDbl(fila.Cells("abonado").Value))
         Assert.Equal(60.0, CDbl(fila.Cells("pendiente").Value))
+        ' Buscada por su fecha tal como se escribe (Access compara la fecha como texto: 15/12/2026 10:05:00)
+        Ctl(Of TextBox)(lista, "TexBuscar").Text = Today.ToShortDateString
+        Ctl(Of Button)(lista, "BtnBuscar").PerformClick() : Application.DoEvents()
+        Assert.Equal({doc.NumDoc}, dgv.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("numdoc").Value)))
         lista.Close()
         ' Pendientes de cobro (MDI.5: WHERE pendiente) y el movimiento de caja sin cerrar
         Assert.Equal(60.0, CDbl(Consulta("SELECT pendiente FROM v_pendientes_cobro WHERE pendiente AND numdoc='" & doc.NumDoc & "'")))
