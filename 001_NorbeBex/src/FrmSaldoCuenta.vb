@@ -273,12 +273,12 @@ Public Class FrmSaldoCuenta
                 If FechaI = FechaF Then
                     ' A lone FechaI, or FechaI equal to FechaF as text, selects that single date;
                     ' otherwise BETWEEN includes both ends.
-                    FiltroFechas &= " DOCUMENTOS.fecha=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
+                    FiltroFechas &= " DateValue(DOCUMENTOS.fecha)=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
                 Else
                     FiltroFechas &= " DOCUMENTOS.fecha BETWEEN " & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha & " AND " & comodinFecha & Format(CDate(FechaF), "MM/dd/yyyy HH:mm:ss") & comodinFecha
                 End If
             Else
-                FiltroFechas &= " DOCUMENTOS.fecha=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
+                FiltroFechas &= " DateValue(DOCUMENTOS.fecha)=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
             End If
         End If
         If Not FiltroFechas = "" Then sql &= " AND " & FiltroFechas
@@ -301,12 +301,12 @@ Public Class FrmSaldoCuenta
         If IsDate(FechaI) Then
             If IsDate(FechaF) Then
                 If FechaI = FechaF Then
-                    FiltroFechas &= " MOVIMIENTOS.fecha=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
+                    FiltroFechas &= " DateValue(MOVIMIENTOS.fecha)=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
                 Else
                     FiltroFechas &= " MOVIMIENTOS.fecha BETWEEN " & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha & " AND " & comodinFecha & Format(CDate(FechaF), "MM/dd/yyyy HH:mm:ss") & comodinFecha
                 End If
             Else
-                FiltroFechas &= " MOVIMIENTOS.fecha=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
+                FiltroFechas &= " DateValue(MOVIMIENTOS.fecha)=" & comodinFecha & fechaUSA(CDate(FechaI)) & comodinFecha
             End If
         End If
         ' Unlike the invoice query, payments are not limited by TipoD; with no account and no

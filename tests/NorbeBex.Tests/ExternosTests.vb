@@ -35,6 +35,11 @@ Public Class ExternosTests
         Assert.Equal("Saldo anterior: 30", Ctl(Of Label)(extracto, "LabSaldoAnterior").Text)
         Assert.Equal({"100,00", "40,00", "90,00"}, {"LabImporte", "LabAbonado", "LabPendiente"}.Select(Function(n) Ctl(Of Label)(extracto, n).Text))
         extracto.Close()
+        ' Sólo con la primera fecha: los movimientos de ese día.
+        extracto = New FrmSaldoCuenta With {.Id_cuenta = ana, .FechaI = Today.ToShortDateString & " 00:00:00"}
+        extracto.Show() : Application.DoEvents()
+        Assert.Equal({"100,00", "40,00", "90,00"}, {"LabImporte", "LabAbonado", "LabPendiente"}.Select(Function(n) Ctl(Of Label)(extracto, n).Text))
+        extracto.Close()
     End Sub
 
     <Fact>
