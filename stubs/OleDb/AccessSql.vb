@@ -204,13 +204,18 @@ Namespace Global.System.Data.OleDb
                 m = Regex.Match(s, "^ALTER\s+TABLE\s+(\[[^\]]+\]|\S+)\s+ADD\s+(?:COLUMN\s+)?(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
                 If m.Success Then tabla = m.Groups(1).Value : defs.Add(m.Groups(2).Value)
             End If
+            ' A number column stores a number written with the decimal comma (text '12,5', as Access reads it in
+            ' Spanish) as that number.
             For Each d In defs
-                Dim c = Regex.Match(d, "^\s*(\[[^\]]+\]|\S+)\s+YESNO\b", RegexOptions.IgnoreCase)
+                Dim c = Regex.Match(d, "^\s*(\[[^\]]+\]|\S+)\s+(YESNO|DOUBLE|CURRENCY)\b", RegexOptions.IgnoreCase)
                 If tabla Is Nothing OrElse Not c.Success Then Continue For
                 Dim t = tabla.Trim("["c, "]"c), col = c.Groups(1).Value.Trim("["c, "]"c)
+                Dim sino = c.Groups(2).Value.ToUpper = "YESNO"
                 For Each ev In {"INSERT", "UPDATE OF [" & col & "]"}
-                    extra.Add(String.Format("CREATE TRIGGER [sino_{0}_{1}_{2}] AFTER {3} ON [{0}] WHEN NEW.[{1}] NOT IN (0,-1) " &
-                                            "BEGIN UPDATE [{0}] SET [{1}]=-1 WHERE rowid=NEW.rowid; END", t, col, ev.Substring(0, 1), ev))
+                    extra.Add(String.Format("CREATE TRIGGER [{4}_{0}_{1}_{2}] AFTER {3} ON [{0}] WHEN {5} BEGIN UPDATE [{0}] SET [{1}]={6} WHERE rowid=NEW.rowid; END",
+                                            t, col, ev.Substring(0, 1), ev, If(sino, "sino", "num"),
+                                            If(sino, "NEW.[" & col & "] NOT IN (0,-1)", "typeof(NEW.[" & col & "])='text' AND instr(NEW.[" & col & "],',')>0"),
+                                            If(sino, "-1", "CAST(REPLACE(NEW.[" & col & "],',','.') AS REAL)")))
                 Next
             Next
             Return s

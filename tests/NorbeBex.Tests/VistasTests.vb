@@ -57,6 +57,24 @@ Public Class VistasTests
     End Sub
 
     <Fact>
+    Sub TantoDeUnMedicoCambiadoEnSuFichaCuentaEnSusComisiones()
+        Puesto()
+        Consulta("INSERT INTO medicos_externos (c_medico, nombre, tanto) VALUES (1, 'DR LOPEZ', 10)")
+        Dim id = CInt(Consulta("SELECT id FROM medicos_externos WHERE c_medico=1"))
+        ' Explotación › Médicos (MDI.6): la ficha del médico elegido, como la abre FrmVistaH.BtnVista
+        Dim ficha As New FrmVistaV With {.Titulo = "Médicos", .NombreTabla = "medicos_externos", .CampoClave = "Id", .valorCampoClave = id, .PermitirModificar = True,
+            .CamposOcultos = "Id", .CamposBloqueados = "", .SqlString = "SELECT [Id], [c_medico], [nombre], [tanto] FROM [medicos_externos] WHERE [Id] = " & id}
+        ficha.Show() : Application.DoEvents()
+        Dim tanto = Ctl(Of TextBox)(ficha, "_Numtanto")
+        tanto.Focus() : tanto.Text = "12,5"
+        Ctl(Of Button)(ficha, "BtnAceptar").Focus()   ' al salir de la caja el valor pasa a la fila
+        Ctl(Of Button)(ficha, "BtnAceptar").PerformClick()
+        ' La comisión del médico sobre una factura suya (V_COMISIONES_OPERARIOS: importe * tanto / 100)
+        Factura("200")
+        Assert.Equal(25.0, CDbl(Consulta("SELECT [importe medico] FROM V_COMISIONES_OPERARIOS WHERE id_operario=1")))
+    End Sub
+
+    <Fact>
     Sub ListasDeExplotacionLeenSusVistas()
         Puesto()
         Factura("100", "40")
