@@ -1,6 +1,8 @@
 ' Stand-in for the Access database engine (OLE DB provider Microsoft.ACE.OLEDB.12.0): the Access SQL the
 ' programs send is turned here into SQLite SQL, which Mono.Data.Sqlite runs on the database file.
 ' Dates are stored as text 'yyyy-MM-dd HH:mm:ss'; Yes/No as -1/0; placeholders (? and @name) are bound by position.
+' Text compares, sorts and LIKEs as Access does in Spanish (any case, Á with A; LIKE sees dates and numbers as their
+' Spanish text); a number written with the decimal comma into a number column is stored as that number.
 Imports System.Globalization
 Imports System.Text
 Imports System.Text.RegularExpressions
