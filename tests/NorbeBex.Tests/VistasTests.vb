@@ -48,7 +48,10 @@ Public Class VistasTests
         cierre.Close()
         ' El cierre central del día (Explotación): sumas por TPV y por operario del cierre hecho.
         Dim central As New FrmCierreCajaCentral
+        Dialogos.Contestar()
         central.Show() : Application.DoEvents()
+        Ctl(Of ComboBox)(central, "CmbCierres").SelectedIndex = 1   ' ese cierre, comparado con lo guardado: cuadra
+        Assert.True(Dialogos.Vistos.Count = 0, String.Join(" / ", Dialogos.Vistos))
         Dim tpv = Ctl(Of DataGridView)(central, "DGV_TPVs").Rows(0)
         Assert.Equal({"130,00", "100,00", "30,00"}, {"total", "efec", "tarj"}.Select(Function(c) CStr(tpv.Cells(c).Value)))
         Dim operario = Ctl(Of DataGridView)(central, "DGVoperarios").Rows(0)
