@@ -77,7 +77,10 @@ Public Module ModuleBas
         pProveedorDatos = "System.Data.OleDb"
         pCadenaConexion = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & pRutaBD & pNombreBD & ";Persist Security Info=False;"
         pFabrica = DbProviderFactories.GetFactory(pProveedorDatos)
-        If ok And Not File.Exists(pRutaBD & pNombreBD) Then ok = CrearBaseDeDatos()
+        If ok And Not File.Exists(pRutaBD & pNombreBD) Then
+            CrearBaseDeDatos(pCadenaConexion, pRutaBD & pNombreBD, Application.StartupPath & "\NorbeBex.sql")
+            ok = File.Exists(pRutaBD & pNombreBD)
+        End If
         Return ok
     End Function
 
@@ -85,40 +88,6 @@ Public Module ModuleBas
         Dim xml As New XElement("configuracion", New XElement("ruta", pRutaBD), New XElement("C_UsuarioPorDefectoPrograma", pC_UsuarioPorDefectoPrograma))
         xml.Save(ArchivoSetupPuesto)
     End Sub
-
-    ''' <summary>
-    ''' Crea la base de datos vacía ejecutando NorbeBex.sql (junto al programa): cada sentencia
-    ''' termina con ";" al final de una línea; las líneas que empiezan por "--" son comentarios.
-    ''' </summary>
-    Private Function CrearBaseDeDatos() As Boolean
-        Dim script As String = Application.StartupPath & "\NorbeBex.sql"
-        Dim cn As DbConnection = pFabrica.CreateConnection
-        Try
-            File.WriteAllBytes(pRutaBD & pNombreBD, New Byte() {}) ' el fichero vacío que se abre y llena
-            cn.ConnectionString = pCadenaConexion
-            cn.Open()
-            Dim cmd As DbCommand = cn.CreateCommand
-            Dim sentencia As New Text.StringBuilder
-            For Each linea As String In File.ReadAllLines(script)
-                If linea.TrimStart.StartsWith("--") Then Continue For
-                sentencia.AppendLine(linea)
-                If linea.TrimEnd.EndsWith(";") Then
-                    cmd.CommandText = sentencia.ToString
-                    cmd.ExecuteNonQuery()
-                    sentencia.Clear()
-                End If
-            Next
-            cn.Close()
-            Return True
-        Catch ex As Exception
-            cn.Close()
-            ' Una base de datos a medio crear no sirve: se borra para crearla de nuevo al arrancar.
-            If File.Exists(pRutaBD & pNombreBD) Then File.Delete(pRutaBD & pNombreBD)
-            SalvarError(ex, "Crear base de datos " & pRutaBD & pNombreBD)
-            MsgBox("No se ha podido crear la base de datos " & pRutaBD & pNombreBD & ": " & ex.Message, MsgBoxStyle.Critical)
-            Return False
-        End Try
-    End Function
 
 #Region "Utilidades de formularios"
     Public Sub MVcursor(ByVal Formulario As Form, ByVal Cursor As Cursor)
@@ -228,61 +197,6 @@ Public Module ModuleBas
     End Sub
 #End Region
 
-#Region "Búsqueda tipo Google"
-    ''' <summary>
-    ''' Vuelve a llenar Tabla con SqlBase filtrado: cada palabra de Texto (o frase entre comillas,
-    ''' o el texto entero con Entrecomillado) debe aparecer (LIKE) en alguno de los Campos
-    ''' (separados por espacio, ";" o ","; todas las columnas si no hay), más el filtro de fechas.
-    ''' OrdenadoPor, si no está vacío, sustituye al ORDER BY. Devuelve los segundos empleados.
-    ''' </summary>
-    Public Function BusquedaTipoGoogle(ByVal Texto As String, ByVal FiltroFechas As String, ByRef Tabla As DataTable, ByVal Conexion As DbConnection, ByVal Adaptador As DbDataAdapter, ByVal NombreTabla As String, ByVal SqlBase As String, ByVal Campos As String, ByVal Entrecomillado As Boolean, ByVal OrdenadoPor As String) As Single
-        Dim inicio As Date = Now
-        Dim sql As String = SqlBase.Trim.TrimEnd(";"c), orden As String = ""
-        Dim p As Integer = sql.ToUpper.LastIndexOf("ORDER BY")
-        If p >= 0 Then orden = " " & sql.Substring(p) : sql = sql.Substring(0, p)
-        If "" & OrdenadoPor <> "" Then orden = " ORDER BY " & OrdenadoPor
-        Dim listaCampos As New List(Of String)(("" & Campos).Split(New Char() {" "c, ";"c, ","c}, StringSplitOptions.RemoveEmptyEntries))
-        If listaCampos.Count = 0 Then
-            For Each col As DataColumn In Tabla.Columns
-                listaCampos.Add(col.ColumnName)
-            Next
-        End If
-        Dim palabras As New List(Of String)
-        If Entrecomillado Then
-            If ("" & Texto).Trim <> "" Then palabras.Add(Texto.Trim)
-        Else
-            For Each m As Match In Regex.Matches("" & Texto, """([^""]+)""|(\S+)")
-                palabras.Add(If(m.Groups(1).Success, m.Groups(1).Value, m.Groups(2).Value))
-            Next
-        End If
-        Dim cmd As DbCommand = Adaptador.SelectCommand
-        cmd.Parameters.Clear()
-        Dim condiciones As New List(Of String)
-        If ("" & FiltroFechas).Trim <> "" Then condiciones.Add("(" & FiltroFechas & ")")
-        For Each palabra As String In palabras
-            Dim ors As New List(Of String)
-            For Each campo As String In listaCampos
-                ors.Add("[" & campo & "] LIKE ?")
-                Dim par As DbParameter = cmd.CreateParameter
-                par.Value = "%" & palabra & "%"
-                cmd.Parameters.Add(par)
-            Next
-            condiciones.Add("(" & String.Join(" OR ", ors) & ")")
-        Next
-        If condiciones.Count > 0 Then
-            sql &= If(Regex.IsMatch(sql, "\bWHERE\b", RegexOptions.IgnoreCase), " AND ", " WHERE ") & String.Join(" AND ", condiciones)
-        End If
-        cmd.CommandText = sql & orden
-        If cmd.Connection Is Nothing Then cmd.Connection = Conexion
-        Try
-            Tabla.Clear()
-            Adaptador.Fill(Tabla)
-        Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical)
-        End Try
-        Return CSng((Now - inicio).TotalSeconds)
-    End Function
-#End Region
 
 #Region "Bancos y cajas"
     ''' <summary>

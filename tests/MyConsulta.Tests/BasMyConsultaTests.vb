@@ -34,21 +34,6 @@ Public Class BasMyConsultaTests
     End Sub
 
     <Fact>
-    Sub BusquedaTipoGoogleExigeCadaPalabraEnAlgunCampo()
-        Preparar()
-        Consulta("INSERT INTO paciente (nombre, localidad) VALUES ('ANA GIL', 'Telde')")
-        Dim dt As New DataTable
-        Dim cn = Conexion(pCadenaConexion)
-        Dim da = Activator.CreateInstance(GetType(BasMyConsulta).Assembly.GetType("System.Data.OleDb.OleDbDataAdapter"))
-        BusquedaTipoGoogle("gil telde", "", dt, cn, da, "paciente", "SELECT cp, nombre, localidad FROM paciente ORDER BY nombre", "nombre localidad", False, "")
-        Assert.Equal("ANA GIL", CStr(Assert.Single(dt.Rows)("nombre")))
-        BusquedaTipoGoogle("gil madrid", "", dt, cn, da, "paciente", "SELECT cp, nombre, localidad FROM paciente", "nombre localidad", False, "")
-        Assert.Empty(dt.Rows)
-        BusquedaTipoGoogle("gil telde", "", dt, cn, da, "paciente", "SELECT cp, nombre, localidad FROM paciente", "nombre localidad", True, "")
-        Assert.Empty(dt.Rows)   ' entre comillas: la frase entera
-    End Sub
-
-    <Fact>
     Sub VentanaDeOpcionesAñadeLaFraseElegida()
         Preparar()
         Consulta("INSERT INTO opciones_predefinidas (ventana, campo, descripcion, grupo) VALUES ('FrmPrueba', 'Motivo', 'dolor de cabeza', '')")

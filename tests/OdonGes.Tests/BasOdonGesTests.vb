@@ -60,6 +60,7 @@ Public Class BasOdonGesTests
         NuevoPaciente("LOPEZ DIAZ ANA")
         Dim dt As New DataTable, da As DbDataAdapter = pFabrica.CreateDataAdapter
         Dim cn As DbConnection = pConexion
+        da.SelectCommand = cn.CreateCommand                 ' como el adaptador de FrmVistaH
         BusquedaTipoGoogle("ana lopez", "", dt, cn, da, "paciente", "SELECT cp, nombre, movil FROM paciente ORDER BY nombre DESC", "nombre movil", False, "")
         Assert.Equal({"LOPEZ DIAZ ANA", "GARCIA LOPEZ ANA"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("nombre"))).ToArray)
         BusquedaTipoGoogle("garcia", "fechaN < #1/1/1970#", dt, cn, da, "paciente", "SELECT * FROM paciente", "nombre", True, "cp")
