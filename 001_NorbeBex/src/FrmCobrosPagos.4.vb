@@ -174,6 +174,10 @@ Partial Public Class FrmCobrosPagos
         PanTPVs.Visible = False
     End Sub
 
+    Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+        TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
+    End Sub
+
     Private Sub PanTPVs_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanTPVs.Paint
 
     End Sub

@@ -358,6 +358,7 @@ Partial Public Class FrmVistaH
             DGV.ReadOnly = True
             DGV.SelectionMode = DataGridViewSelectionMode.CellSelect
             DGV.AllowUserToDeleteRows = False
+            DGV.AllowUserToAddRows = False ' el de Mono añade a la tabla la fila nueva con solo entrar en ella, aun sin poder escribir
             Me.BtnBorrar.Visible = False
 
         End If

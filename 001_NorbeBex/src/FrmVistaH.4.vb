@@ -389,6 +389,7 @@ Partial Public Class FrmVistaH
 
     Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
     Handles DGV.KeyDown
+        TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
         ' Enter runs the action of every visible return button, so several can run on one key
         ' press.
         If e.KeyCode = Keys.Return Then

@@ -927,7 +927,7 @@ Public Class FrmVistaV
         PanMaxi.Visible = True
         PanMaxi.BringToFront()
     End Sub
-    Private Sub ControlClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub ControlClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
     Private Sub ControlDesenfocado(ByVal sender As Object, ByVal e As EventArgs)
         ControlConFoco = sender

@@ -313,6 +313,7 @@ Public Class FrmVistaH
         Else
             DGV.ReadOnly = True
             DGV.AllowUserToDeleteRows = False
+            DGV.AllowUserToAddRows = False ' el de Mono añade a la tabla la fila nueva con solo entrar en ella, aun sin poder escribir
             BtnBorrar.Visible = False
         End If
 
@@ -1078,6 +1079,7 @@ Public Class FrmVistaH
     End Sub
 
     Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+        TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
         Dim i As UInt16
         Dim j As UInt16
         If e.KeyCode = Keys.Enter Then

@@ -195,7 +195,8 @@ Public Class FrmBuscarPacientes
     End Sub
 
     Private Sub DGV_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.DoubleClick
-        BtnAceptar.PerformClick()
+        ' Closed once the grid is done with the click: Mono's grid reads its position after DoubleClick.
+        BeginInvoke(New MethodInvoker(AddressOf BtnAceptar.PerformClick))
     End Sub
 
     Private Sub FrmBuscarPacientes_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint

@@ -137,6 +137,12 @@ Public Class FrmMedicamentos
         ' Each search builds a new table, so edits not yet saved in the previous one are dropped.
         dtLocal = New Data.DataTable
         dalocal.Fill(dtLocal)
+        ' New rows start with one package, one unit and ro = 1, which the DataError message below
+        ' reads as "requires official prescription".
+        For Each columna As String In {"numEnvases", "unidades", "ro"}
+            dtLocal.Columns(columna).DefaultValue = 1
+        Next
+        FilaNuevaEnTabla(DGV, dtLocal)
 
         DGV.DataSource = dtLocal
 
@@ -334,19 +340,6 @@ Public Class FrmMedicamentos
 
 
     ''' <summary>
-    ''' New rows start with one package, one unit and ro = 1, which the DataError message below
-    ''' reads as "requires official prescription".
-    ''' </summary>
-    Private Sub DGV_DefaultValuesNeeded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles DGV.DefaultValuesNeeded
-        With e.Row
-            .Cells("numEnvases").Value = 1
-            .Cells("unidades").Value = 1
-            .Cells("ro").Value = 1
-        End With
-    End Sub
-
-
-    ''' <summary>
     ''' Having this handler replaces the grid's default error dialog. Bad values in columns other
     ''' than ro are therefore rejected without any message.
     ''' </summary>
@@ -371,7 +364,8 @@ Public Class FrmMedicamentos
     ''' <remarks></remarks>
     Private Sub DGV_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.DoubleClick
         If DobleClickRetornaFila Then
-            BtnAceptar.PerformClick()
+            ' Closed once the grid is done with the click: Mono's grid reads its position after DoubleClick.
+            BeginInvoke(New MethodInvoker(AddressOf BtnAceptar.PerformClick))
         End If
     End Sub
 
@@ -451,6 +445,11 @@ Public Class FrmMedicamentos
         Else
             e.Cancel = True
         End If
+    End Sub
+
+
+    Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+        TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
     End Sub
 
 

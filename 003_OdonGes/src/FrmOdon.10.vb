@@ -253,6 +253,14 @@ Partial Public Class FrmOdon
 
     End Sub
 
+    Private Sub DGV_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DGV.MouseDown
+        ' Mono's grid raises no RowHeaderMouseClick and leaves the current row as it was: a row-header click does both here.
+        Dim sitio As DataGridView.HitTestInfo = DGV.HitTest(e.X, e.Y)
+        If sitio.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
+        DGV.CurrentCell = DGV.Rows(sitio.RowIndex).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        DGV_RowHeaderMouseClick(DGV, New DataGridViewCellMouseEventArgs(-1, sitio.RowIndex, e.X, e.Y, e))
+    End Sub
+
 
     ''' <summary>
     ''' Handles both buttons and tells them apart by Name. The two rows change places by exchanging

@@ -294,6 +294,7 @@ Public Class FrmPlantillasTratamientos
 
             LabGrupo.Text = DGVgrupos.CurrentRow.Cells("grupo").Value & " -> "
         End If
+        FilaNuevaEnTabla(DGVgrupos, dtGrupos)
 
 
         OmitirEjecucionCodigo = False
@@ -323,6 +324,7 @@ Public Class FrmPlantillasTratamientos
             Catch ex As Exception
 
             End Try
+            FilaNuevaEnTabla(DGVsubGrupos, dtSubGrupos)
             Return False
         Else
             For Each drx As DataGridViewRow In DGVsubGrupos.Rows
@@ -336,6 +338,7 @@ Public Class FrmPlantillasTratamientos
                     End If
                 End If
             Next
+            FilaNuevaEnTabla(DGVsubGrupos, dtSubGrupos)
             ColoreaSubGrupos()
             DGVsubGrupos.CurrentCell = DGVsubGrupos.Rows(0).Cells("c_SubGrupo")
             DGVsubGrupos.Rows(0).Selected = True
@@ -348,8 +351,8 @@ Public Class FrmPlantillasTratamientos
     Private Sub ColoreaSubGrupos()
         'colorea los subgrupos de subgrupos
         For i As Integer = 0 To DGVsubGrupos.Rows.Count - 2
-            ' The last row is skipped: it is the new-row placeholder while AllowUserToAddRows is
-            ' on. Existing codes become read-only because the UPDATE finds the record by its code.
+            ' The last row is skipped: it is the empty row where a new one is typed (FilaNuevaEnTabla).
+            ' Existing codes become read-only because the UPDATE finds the record by its code.
             DGVsubGrupos.Rows(i).Cells("c_subgrupo").Style.BackColor = Color.Pink
             DGVsubGrupos.Rows(i).Cells("c_subgrupo").ReadOnly = True
         Next

@@ -360,6 +360,7 @@ Partial Public Class FrmVistaH
     ''' Enter acts on the current row only, once for each visible return button.
     ''' </summary>
     Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+        TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
         '20.11.2011 pasamos valor a botones
         'retornar txt y dgv
         If e.KeyCode = Keys.Enter Then

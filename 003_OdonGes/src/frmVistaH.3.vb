@@ -361,6 +361,7 @@ Partial Public Class FrmVistaH
         Else
             DGV.ReadOnly = True
             DGV.AllowUserToDeleteRows = False
+            DGV.AllowUserToAddRows = False ' el de Mono añade a la tabla la fila nueva con solo entrar en ella, aun sin poder escribir
             BtnBorrar.Visible = False
         End If
 
