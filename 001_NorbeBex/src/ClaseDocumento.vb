@@ -546,14 +546,18 @@ Public Class ClaseDocumento
             _NumD = Mid(_NumDoc, 4)
             _Fecha = Fecha.ToString
 
-            cmd.CommandText = "INSERT INTO documentos (NumDoc,TipoD,AñoD,NumD,Anulado,fecha,nombre,id_cuenta,id_maquina,Id_Operario)" & _
+            cmd.CommandText = "INSERT INTO documentos (NumDoc,TipoD,AñoD,NumD,Anulado,fecha,nombre,id_cuenta,id_maquina,Id_Operario,textoDerecha)" & _
                                             " VALUES('" & _NumDoc & _
                                             "','" & _TipoDcorto & _
                                             "','" & _AñoD & _
                                             "'," & _NumD & ",0,'" & _Fecha & _
                                             "','" & Replace(_NombreExtra, "'", "''") & _
-                                            "'," & _Id_Cuenta & "," & _Id_Maquina & "," & _Id_Operario & ");"
+                                            "'," & _Id_Cuenta & "," & _Id_Maquina & "," & _Id_Operario & ",?);"
+            ' TextoDerecha given before the first save (FrmEntregasAcuenta: "E.C."): SalvarDocumento re-reads a
+            ' document whose lines went straight to the database, so it keeps what this writes.
+            cmd.Parameters.AddWithValue("@textoDerecha", "" & _TextoDerecha)
             cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
 
             cmd.CommandText = "SELECT Id_documento FROM documentos WHERE numDoc='" & _NumDoc & "'"
 

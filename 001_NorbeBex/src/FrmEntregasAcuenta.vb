@@ -118,7 +118,8 @@ Public Class FrmEntregasAcuenta
                 Haycambios = False
 
                 MDI.TexNumDoc.Text = Documento.NumDoc
-                MDI.BtnBuscarDocumento.PerformClick()
+                MDI.TexNumDoc.Tag = Nothing
+                MDI.BtnBuscarDocumento_Click(Nothing, EventArgs.Empty) ' el panel del botón está oculto: PerformClick no haría nada
 
                 Me.Close()
 

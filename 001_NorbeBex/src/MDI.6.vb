@@ -375,7 +375,7 @@ Partial Public Class MDI
         Form.SqlString = "SELECT * FROM V_albaranes  ORDER by Fecha, NumDoc"
         Form.SqlStringInicial = Form.SqlString
         Form.CamposEnLosQueBuscar = "fecha numdoc tipod añod cuenta importe"
-        Form.Titulo = "Presupuestos"
+        Form.Titulo = "Albaranes"
         Form.NombreTabla = "V_albaranes"
         Form.CampoClave = "Id_documento"
         Dim hashAnchos As New Hashtable

@@ -420,7 +420,7 @@ Partial Public Class MDI
         End If
 
     End Sub
-    Private Sub BtnBuscarDocumento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBuscarDocumento.Click
+    Friend Sub BtnBuscarDocumento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBuscarDocumento.Click
         ' Numbers starting with "VD" are return vouchers and are not opened here.
         If Mid(TexNumDoc.Text, 1, 2).ToUpper = "VD" Then
             MsgBox("Esto es un vale devolucion", MsgBoxStyle.OkOnly)
