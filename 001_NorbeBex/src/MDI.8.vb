@@ -145,7 +145,6 @@ Partial Public Class MDI
         dta.SelectCommand = cmd
         dtb = New DataTable
         dta.Fill(dtb)
-        cnn.Close()
 
         For Each row In dtb.Rows
             stNumDoc = ""
@@ -158,10 +157,12 @@ Partial Public Class MDI
                 Case 3 : stNumDoc = "0" & row("factura")
                 Case 4 : stNumDoc = ""
             End Select
+            If stNumDoc = "" Then Continue For ' ya tiene ocho caracteres (o no es de este formato): se deja como está
             ' Quotes are doubled so the value stays a valid SQL string literal.
             cmd.CommandText = "UPDATE documentos SET factura ='" & stNumDoc.Replace("'", "''") & "' WHERE id_documento = " & row("id_documento")
             cmd.ExecuteNonQuery()
         Next
+        cnn.Close()
 
         Cursor = Cursors.Default
         MsgBox(dtb.Rows.Count & " facturas convertidas a formato largo", MsgBoxStyle.OkOnly + MsgBoxStyle.Information)
@@ -208,6 +209,8 @@ Partial Public Class MDI
         ' when id_documento changes from the one held here.
         doc_id_Actual = dtb.Rows(0)("id_documento")
         introducido = 0
+        dtb.Rows.Add(0, "", "") ' fila de cierre: al cambiar a ella se escribe el último documento
+        cnn.Open()
 
         For Each row In dtb.Rows
 
@@ -242,6 +245,7 @@ Partial Public Class MDI
             End If
 
         Next
+        cnn.Close()
 
         Cursor = Cursors.Default
         MsgBox(introducido & " Registros actualizados", MsgBoxStyle.OkOnly + MsgBoxStyle.Information)
@@ -261,12 +265,12 @@ Partial Public Class MDI
         cmd.Connection = cnn
 
         ' This must run before the next statement clears nombre, or concepto would receive empty
-        ' strings. Neither update has a WHERE clause, so every document is affected.
-        cmd.CommandText = "UPDATE documentos SET concepto = nombre"
+        ' strings. Only documents with an extra name are touched.
+        cmd.CommandText = "UPDATE documentos SET concepto = nombre WHERE nombre <> ''"
         ' The count shown at the end is the number of rows touched by this copy.
         aa = cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "UPDATE documentos SET nombre =''"
+        cmd.CommandText = "UPDATE documentos SET nombre ='' WHERE nombre <> ''"
         cmd.ExecuteNonQuery()
 
         cnn.Close()
