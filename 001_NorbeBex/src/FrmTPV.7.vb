@@ -81,9 +81,9 @@ Partial Public Class FrmTPV
                 EstaCuenta = New ClaseCuenta(EsteDocumento.CodigoDeLaCuenta)
                 LabId_cuenta.Text = EstaCuenta.Id_cuenta
                 ' Picks which price column is aliased as PVP, so later article queries always read
-                ' one field name. A TipoPVP outside 0–3 leaves sqlCampos and the column header
-                ' unchanged.
-                Select Case EstaCuenta.TipoPVP
+                ' one field name. A TipoPVP outside 0–3, or a purchase or expense (cost columns),
+                ' leaves sqlCampos and the column header unchanged.
+                Select Case If(sqlCampos = sqlCamposCompra, -1, EstaCuenta.TipoPVP)
                     Case 0
                         DGV.Columns("precio").HeaderText = "PVP"
                         sqlCampos = "Id_Articulo,CodArt,Descripcion,PVP,IGIC,Detalles,Similares,Id_grupo"
