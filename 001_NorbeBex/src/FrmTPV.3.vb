@@ -205,6 +205,9 @@ Partial Public Class FrmTPV
                     LabCB.Visible = False
                     TexCB.Visible = False
                     BtnArticulos.Visible = False
+                    ' Its lines are typed: Mono's grid loses a line typed on its new-row line, so a blank line of
+                    ' the table stands in for it (DGV_CellEndEdit adds the next one).
+                    If Not DGV.ReadOnly Then DGV.AllowUserToAddRows = False : NuevaFila()
                 End If
         End Select
         If EsteDocumento.TipoDocCorto = "F" Then
@@ -387,6 +390,7 @@ Partial Public Class FrmTPV
         End If
         ' constantemente marcamos que haycambios para que guarde a la salida
         EsteDocumento.HayCambios = True
+        If Not DGV.AllowUserToAddRows And e.RowIndex = DGV.Rows.Count - 1 Then NuevaFila() ' la línea en blanco siguiente
 
     End Sub
 

@@ -269,6 +269,7 @@ Partial Public Class FrmTPV
                 NewRow("NumLinea") = row("Id_linea") 'numero de linea
             Next
         End If
+        If Not DGV.AllowUserToAddRows And Not DGV.ReadOnly Then NuevaFila() ' a reloaded expense keeps its blank line (Load)
         LabOperario.Text = EsteDocumento.NombreOperario
         EstaCuenta = New ClaseCuenta(EsteDocumento.CodigoDeLaCuenta)
         If EstaCuenta.Id_cuenta > 0 Then
