@@ -496,7 +496,7 @@ Partial Public Class FrmTPV
         nuevo.Id_cuenta = LabId_cuenta.Text
         ' The balance always spans 01/01/2010 to today.
         nuevo.FechaI = "01/01/2010"
-        nuevo.FechaF = Now.ToShortDateString
+        nuevo.FechaF = Now.ToShortDateString & " 23:59:59"
 
         nuevo.Show()
 
