@@ -6,8 +6,6 @@ Partial Public Class FrmArticulosEdicion
         Me.BackColor = pCOLOR_ALMACEN
         rectanguloImagen = New Rectangle(PicImagen.Location, PicImagen.Size)
         CargarComboAlmacenes()
-        PermitirModificarExistenciasAlmacen = pConfiguracion.VerticalClave("PERMITIR MODIFICAR EXISTENCIAS ALMACEN", "0") = "1"
-        IGICincluidoEnPrecio = pConfiguracion.VerticalClave("IGIC INCLUIDO EN PRECIO", "0") = "1"
         ' El precio de costo bloqueado al cerrar (FormClosing): 0 TexPC, 1 TexPCconIGIC.
         If pRecordarPCconOsin = 0 Then LabPCdesc_Click(Nothing, Nothing)
         If pRecordarPCconOsin = 1 Then LabPCconIGICdesc_Click(Nothing, Nothing)
