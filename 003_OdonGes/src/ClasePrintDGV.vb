@@ -25,6 +25,7 @@ Public Class ClasePrintDGV
     Shared _ajustar As Boolean
     Shared _fila As Integer
     Shared _pagina As Integer
+    Shared _anchos() As Single
 
     ''' <summary>
     ''' columnas: títulos (o nombres) de columna separados por espacios, con "@" en lugar del espacio
@@ -85,6 +86,7 @@ Public Class ClasePrintDGV
         _columnas = cols
         _fila = 0
         _pagina = 0
+        _anchos = Nothing
 
         If cols.Count > 0 Then
             Dim pd As New PrintDocument
@@ -143,14 +145,20 @@ Public Class ClasePrintDGV
         g.DrawString(pie, fuente, Brushes.Black, izq + ancho - anchoPie, y)
         y += altoTitulo + 6
 
-        ' Anchos de columna: los de la rejilla, reducidos (o ajustados) al ancho de la página.
-        Dim anchos(_columnas.Count - 1) As Single
-        Dim total As Single = _columnas.Sum(Function(c) CSng(c.Width))
-        Dim factor As Single = 1
-        If total > 0 AndAlso (_ajustar OrElse total > ancho) Then factor = ancho / total
-        For i As Integer = 0 To _columnas.Count - 1
-            anchos(i) = _columnas(i).Width * factor
-        Next
+        ' Anchos de columna: los de la rejilla, reducidos (o ajustados) al ancho de la página, sin bajar
+        ' de la palabra más ancha de cada columna (lo que falta sale de la holgura de las demás); las
+        ' filas crecen para que cada valor se imprima entero. Se miden en la primera página.
+        If _anchos Is Nothing Then
+            Dim minimos() As Single = _columnas.Select(Function(c) 5 + _filas.SelectMany(Function(f) TextoCelda(f, c).Split(" "c)).Concat(c.HeaderText.Split(" "c)).Max(Function(p) g.MeasureString(p, negrita).Width)).ToArray
+            Dim total As Single = _columnas.Sum(Function(c) CSng(c.Width))
+            Dim factor As Single = 1
+            If total > 0 AndAlso (_ajustar OrElse total > ancho) Then factor = ancho / total
+            _anchos = _columnas.Select(Function(c, i) Math.Max(c.Width * factor, minimos(i))).ToArray
+            Dim exceso As Single = _anchos.Sum - total * factor
+            Dim holgura As Single = _anchos.Select(Function(a, i) a - minimos(i)).Sum
+            If exceso > 0 AndAlso holgura > 0 Then _anchos = _anchos.Select(Function(a, i) a - (a - minimos(i)) * Math.Min(1, exceso / holgura)).ToArray
+        End If
+        Dim anchos() As Single = _anchos
         Dim alto As Single = fuente.GetHeight(g) * FactorHeightFilas + 4
 
         Dim formato As New StringFormat(StringFormatFlags.LineLimit)
@@ -159,26 +167,32 @@ Public Class ClasePrintDGV
 
         ' Fila de títulos de columna.
         Dim x As Single = izq
+        Dim altoTitulos As Single = _columnas.Select(Function(c, i) g.MeasureString(c.HeaderText, negrita, New SizeF(anchos(i) - 4, abajo), formato).Height + 4).Concat({alto}).Max
         For i As Integer = 0 To _columnas.Count - 1
-            Dim rc As New RectangleF(x, y, anchos(i), alto)
+            Dim rc As New RectangleF(x, y, anchos(i), altoTitulos)
             g.FillRectangle(Brushes.LightGray, rc)
             g.DrawRectangle(Pens.Black, rc.X, rc.Y, rc.Width, rc.Height)
-            g.DrawString(_columnas(i).HeaderText, negrita, Brushes.Black, New RectangleF(x + 2, y, anchos(i) - 4, alto), formato)
+            g.DrawString(_columnas(i).HeaderText, negrita, Brushes.Black, New RectangleF(x + 2, y, anchos(i) - 4, altoTitulos), formato)
             x += anchos(i)
         Next
-        y += alto
+        y += altoTitulos
 
         Dim primeraFila As Integer = _fila
-        Do While _fila < _filas.Count AndAlso (y + alto <= abajo OrElse _fila = primeraFila)
+        Do While _fila < _filas.Count
+            Dim altoFila As Single = alto
+            For i As Integer = 0 To _columnas.Count - 1
+                altoFila = Math.Max(altoFila, g.MeasureString(TextoCelda(_filas(_fila), _columnas(i)), fuente, New SizeF(anchos(i) - 4, abajo), formato).Height + 4)
+            Next
+            If y + altoFila > abajo AndAlso _fila <> primeraFila Then Exit Do
             x = izq
             For i As Integer = 0 To _columnas.Count - 1
-                g.DrawRectangle(Pens.Gray, x, y, anchos(i), alto)
+                g.DrawRectangle(Pens.Gray, x, y, anchos(i), altoFila)
                 formato.Alignment = StringAlignment.Near
                 If _columnas(i).InheritedStyle.Alignment.ToString.EndsWith("Right") Then formato.Alignment = StringAlignment.Far
-                g.DrawString(TextoCelda(_filas(_fila), _columnas(i)), fuente, Brushes.Black, New RectangleF(x + 2, y, anchos(i) - 4, alto), formato)
+                g.DrawString(TextoCelda(_filas(_fila), _columnas(i)), fuente, Brushes.Black, New RectangleF(x + 2, y, anchos(i) - 4, altoFila), formato)
                 x += anchos(i)
             Next
-            y += alto
+            y += altoFila
             _fila += 1
         Loop
 

@@ -1,4 +1,4 @@
-Partial Public Class FrmCalendar
+﻿Partial Public Class FrmCalendar
     Inherits System.Windows.Forms.Form
 
     Private Sub PrintDocumento_PFontrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PD.PrintPage
@@ -57,8 +57,8 @@ Partial Public Class FrmCalendar
                 Me.Close()
                 ' Disposing the default instance first makes the next access build a fresh form,
                 ' so the dialog opens with these values and no state left from an earlier showing.
+                FrmAgendaSetup.Dispose()
                 With FrmAgendaSetup
-                    .Dispose()
                     .Medico = NombreMedico
                     .Id_Agenda_Setup = CLng(drSetup("Id_Agenda_Setup"))
                     .ShowDialog()

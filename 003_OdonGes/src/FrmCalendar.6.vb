@@ -95,12 +95,14 @@ Partial Public Class FrmCalendar
         Dim aux As String
         Dim aux2 As String
         Dim parametroNombre As String = Nothing
+        Dim parametroHC As Object = Nothing
 
         Consulta = "SELECT cp,Nombre,FechaN,Telefono,Movil, Direccion FROM paciente "
 
         aux = Mid(texto, 1, 3).ToUpper
         If aux = "HC:" Then
-            Consulta = Consulta + " WHERE hc=" & Val(Mid(texto, 4))
+            Consulta = Consulta + " WHERE hc=?"
+            parametroHC = Val(Mid(texto, 4))
         ElseIf (texto <> "") Then
             If Mid(texto, 1, 1) = "%" Then
                 aux = "%"
@@ -127,6 +129,7 @@ Partial Public Class FrmCalendar
         If parametroNombre IsNot Nothing Then
             SQLcmd.Parameters.AddWithValue("@nombre", parametroNombre)
         End If
+        If parametroHC IsNot Nothing Then SQLcmd.Parameters.AddWithValue("@hc", parametroHC)
         da = New OleDbDataAdapter(SQLcmd)
         t = New DataTable
         da.Fill(t)

@@ -25,6 +25,7 @@ Partial Public Class FrmCalendar
 
     Private Sub PanContenedor_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles PanContenedor.Paint
         If IsNothing(drSetup) Or NoEjecutar Then Exit Sub
+        If pBM IsNot Nothing Then pG.Dispose() : pBM.Dispose()
         pBM = New Bitmap(PanContenedor.Width, PanContenedor.Height)
         pG = Graphics.FromImage(pBM)
         pG.Clear(Color.White)
@@ -67,6 +68,7 @@ Partial Public Class FrmCalendar
             pG.DrawLine(Pens.Gray, x0, 0, x0, pBM.Height)
         End If
         e.Graphics.DrawImage(pBM, 0, 0)
+        fuente.Dispose()
     End Sub
 
     Private Sub PanContenedor_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PanContenedor.MouseMove

@@ -96,6 +96,7 @@ Partial Public Class FrmVistaH
     End Sub
     Private Sub FrmVistaH_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
+        SSlabTotalRegistros.Text = "Total registros: " & DT.Rows.Count
         TexBuscar.Focus()
         ' Text passed in by the caller runs a search at once. A "%" is cleared from the box
         ' afterwards so the user starts with it empty.

@@ -204,7 +204,7 @@ Public Class FrmReceta
 
             Dim rctComentario As New Rectangle(X, Y, W, H)
 
-            Lienzo.DrawString(TextBox2.Text, Letra, Brushes.Black, rctComentario)
+            Lienzo.DrawString(TextBox2.Text, Letra, Brushes.Black, rctComentario, New StringFormat(StringFormatFlags.NoClip))
 
         End If
 

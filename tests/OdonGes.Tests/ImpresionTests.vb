@@ -2,19 +2,26 @@ Imports Xunit
 
 ''' <summary>A5: lo que OdonGes imprime sale por la impresora PDF (stubs/impresora-pdf.sh); y las plantillas de las recetas.</summary>
 Public Class ImpresionTests
-    ' Las citas del día en una rejilla impresa con ClasePrintDGV.
+    ' Las citas del día en una rejilla impresa con ClasePrintDGV: cada valor sale entero y dentro de la página.
     <Fact>
     Sub AgendaDelDiaImpresa()
         Preparar()
-        NuevaCita(New Date(2030, 1, 16), "10:00", "10:30", "PEREZ ANA")
+        Dim id = NuevaCita(New Date(2030, 1, 16), "10:00", "10:30", "PEREZ ANA", "600111222")
+        Consulta("UPDATE Agenda_citacion SET Notas='Revisar la corona provisional del primer molar superior derecho antes de cementar' WHERE IdCita=" & id)
         Using cal = Calendario(New Date(2030, 1, 16))
             Dim desde = Now.AddSeconds(-1)
             Dialogos.Contestar(Resultado(DialogResult.OK))      ' opciones de impresión, si el programa las tiene
             Ctl(Of Button)(cal, "BtnImprimir").PerformClick()
-            Assert.Contains("PEREZ ANA", TextoImpreso(desde, "Agenda citas de: 1-Doctor Uno"))
+            Dim palabras = O8Tests.PalabrasImpresas(desde, "Agenda citas de: 1-Doctor Uno")
+            Dim texto = String.Join(" ", palabras.Select(Function(p) p.Item1))
+            For Each valor In {"10:00 10:30 PEREZ ANA", "600111222", "Revisar la corona provisional del primer molar superior derecho antes de cementar"}
+                Assert.Contains(valor, texto)
+            Next
+            Assert.All(palabras, Sub(p) Assert.InRange(p.Item2, 28, 595 - 28))   ' dentro de los márgenes (40 centésimas de pulgada)
         End Using
     End Sub
 
+    ' La delantera de la receta se imprime y se anota en la historia; la trasera también sale entera.
     <Fact>
     Sub RecetaImpresaYAnotadaEnLaHistoria()
         Preparar()
@@ -27,6 +34,12 @@ Public Class ImpresionTests
             Dialogos.Contestar()
             Ctl(Of Button)(receta, "BtnImprimir").PerformClick()
             Assert.Contains("PEREZ ANA", TextoImpreso(desde, "AMOXICILINA 500 MG"))
+            Ctl(Of TextBox)(receta, "TextBox2").Text = "IBUPROFENO 600 MG: un comprimido cada ocho horas"
+            desde = Now.AddSeconds(-1)
+            Ctl(Of Button)(receta, "BtnImprimirTrasera").PerformClick()
+            Dim trasera = O8Tests.PalabrasImpresas(desde, "IBUPROFENO")   ' entera, desde su margen (20, 20) como la delantera
+            Assert.Equal("IBUPROFENO 600 MG: un comprimido cada ocho horas", String.Join(" ", trasera.Select(Function(p) p.Item1)))
+            Assert.True(trasera(0).Item2 >= 20 And trasera(0).Item3 >= 20)
         End Using
         Assert.Equal("AMOXICILINA 500 MG", CStr(Consulta("SELECT medicamento FROM medicamentos_recetados WHERE cp=" & pPaciente.CP)))
     End Sub

@@ -50,6 +50,7 @@ Public Class ListadosTests
             Dim rejilla = Ctl(Of DataGridView)(lista, "DGV")
             Assert.Equal({"CORONA", "RECONSTRUCCION"}, rejilla.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("tratamiento").Value)).OrderBy(Function(x) x).ToArray)
             Assert.Contains("360", String.Join(" ", Controles(Ctl(Of Panel)(lista, "PanTotales")).Select(Function(c) c.Text)))
+            Assert.Equal("Total registros: 2", Ctl(Of StatusStrip)(lista, "SS").Items("SSlabTotalRegistros").Text)
             Dim desde = Now.AddSeconds(-1)
             Dialogos.Contestar(Resultado(DialogResult.OK))
             Ctl(Of Button)(lista, "BtnImprimir").PerformClick()
