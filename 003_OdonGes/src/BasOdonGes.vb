@@ -111,6 +111,21 @@ Public Module BasOdonGes
         End If
     End Sub
 
+    ''' <summary>
+    ''' La carpeta de las imágenes del odontograma (clave RUTA IMAGENES ODONTOGRAMA; si no, la carpeta odontograma del
+    ''' programa), acabada en el separador del sistema: GDI+ (Image.FromFile) no admite otro.
+    ''' </summary>
+    Public Sub CargarRutaImagenesOdontograma()
+        pRutaImagenesOdontograma = CType(pConfiguracion.VerticalClave("RUTA IMAGENES ODONTOGRAMA", ""), String)
+        If pRutaImagenesOdontograma <> "" Then
+            If pRutaImagenesOdontograma.EndsWith(Path.DirectorySeparatorChar) = False Then
+                pRutaImagenesOdontograma = pRutaImagenesOdontograma & Path.DirectorySeparatorChar
+            End If
+        Else
+            pRutaImagenesOdontograma = Path.Combine(Application.StartupPath, "odontograma") & Path.DirectorySeparatorChar
+        End If
+    End Sub
+
     '---------------------------------------------------------------- errores
 
     Public Sub SalvarError(ByVal ex As Exception, ByVal donde As String)

@@ -328,7 +328,7 @@ Partial Public Class FrmOdon
                 Try
                     ' A missing or unreadable image file clears the picture but the box is still
                     ' shown.
-                    PicDiente2X.Image = Bitmap.FromFile(pRutaImagenesOdontograma & pDr.Item("c_imagen"))
+                    PicDiente2X.Image = Bitmap.FromFile(pRutaImagenesOdontograma & pDr.Item("c_imagen").ToString.ToLower)
                 Catch ex As Exception
                     PicDiente2X.Image = Nothing
                 End Try

@@ -229,7 +229,7 @@ Partial Public Class FrmOdon
                         ' image name, with dentadura.png as the default.
                         NomFich = pRutaImagenesOdontograma & "_" & "dentadura.png"
                     Else
-                        NomFich = pRutaImagenesOdontograma & "_" & drv("c_imagen").ToString
+                        NomFich = pRutaImagenesOdontograma & "_" & drv("c_imagen").ToString.ToLower
                     End If
                     Dim newpic As New PictureBox
                     newpic.Tag = drv("id_tratamiento")

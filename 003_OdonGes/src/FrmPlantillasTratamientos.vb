@@ -969,7 +969,7 @@ Public Class FrmPlantillasTratamientos
                     ' The image path is plain concatenation, so pRutaImagenesOdontograma must end
                     ' with a path separator. Bitmap.FromFile keeps the file open while the image
                     ' is in use.
-                    PicImagen.Image = System.Drawing.Bitmap.FromFile(pRutaImagenesOdontograma & DGVsubGrupos.CurrentRow.Cells("c_imagen").Value)
+                    PicImagen.Image = System.Drawing.Bitmap.FromFile(pRutaImagenesOdontograma & DGVsubGrupos.CurrentRow.Cells("c_imagen").Value.ToString.ToLower)
                     ToolTip1.SetToolTip(PicImagen, DGVsubGrupos.CurrentRow.Cells("c_imagen").Value.ToString)
                 Catch ex As Exception
                     PicImagen.Image = Nothing
@@ -1026,7 +1026,7 @@ Public Class FrmPlantillasTratamientos
                     DGVsubGrupos.CurrentRow.Cells("c_imagen").Value = FrmSelImagenO.NombreImagenRetornada
 
                     Try
-                        PicImagen.Image = System.Drawing.Bitmap.FromFile(pRutaImagenesOdontograma & DGVsubGrupos.CurrentRow.Cells("c_imagen").Value)
+                        PicImagen.Image = System.Drawing.Bitmap.FromFile(pRutaImagenesOdontograma & DGVsubGrupos.CurrentRow.Cells("c_imagen").Value.ToString.ToLower)
                     Catch ex As Exception
                     End Try
                     DGVsubGrupos.CurrentRow.Cells("imgLed").Value = PicLedVerde.Image
@@ -1044,7 +1044,7 @@ Public Class FrmPlantillasTratamientos
                     DGVsubGrupos.CurrentRow.Cells("c_imagen").Value = FrmSelImagenO.NombreImagenRetornada
 
                     Try
-                        PicImagen.Image = System.Drawing.Bitmap.FromFile(pRutaImagenesOdontograma & DGVsubGrupos.CurrentRow.Cells("c_imagen").Value)
+                        PicImagen.Image = System.Drawing.Bitmap.FromFile(pRutaImagenesOdontograma & DGVsubGrupos.CurrentRow.Cells("c_imagen").Value.ToString.ToLower)
                     Catch ex As Exception
                     End Try
                     DGVsubGrupos.CurrentRow.Cells("imgLed").Value = PicLedVerde.Image

@@ -268,14 +268,7 @@ PreguntarOtroUsuario:
             nuevaLocalizacion = New Point(4, nuevaLocalizacion.Y + btn.Height + 4)
          End If
 
-         pRutaImagenesOdontograma = CType(pConfiguracion.VerticalClave("RUTA IMAGENES ODONTOGRAMA", ""), String)
-         If pRutaImagenesOdontograma <> "" Then
-            If pRutaImagenesOdontograma.EndsWith("\") = False Then
-               pRutaImagenesOdontograma = pRutaImagenesOdontograma & "\"
-            End If
-         Else
-            pRutaImagenesOdontograma = Application.StartupPath & "\odontograma\"
-         End If
+         CargarRutaImagenesOdontograma()
 
 
          'Grupos de tratamientos para el odontograma. 

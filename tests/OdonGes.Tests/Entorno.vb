@@ -27,7 +27,7 @@ Module Entorno
         pMedicos.EstablecerMedicoSeleccionado = 1
         pConfiguracion = New ClaseSetup
         pConfiguracion.CodigoOperario = 1
-        pRutaImagenesOdontograma = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../003_OdonGes/src/bin/Debug/odontograma")) & "/"
+        CargarRutaImagenesOdontograma()
         pDtGruposTratamientosOdon = New DataTable
         Using da = pFabrica.CreateDataAdapter
             da.SelectCommand = pConexion.CreateCommand

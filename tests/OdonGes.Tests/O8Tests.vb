@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Xunit
 
-''' <summary>O8: los ajustes de la agenda desde el calendario, la cita por número de historia.</summary>
+''' <summary>O8: los ajustes de la agenda desde el calendario, la cita por número de historia, las imágenes de los tratamientos.</summary>
 Public Class O8Tests
     Private ReadOnly Dia As New Date(2030, 1, 16)
 
@@ -49,6 +49,21 @@ Public Class O8Tests
             GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(nombre, {New KeyEventArgs(Keys.Enter)})
             Assert.Equal("PEREZ ANA", nombre.Text)
             Assert.Equal(CStr(cp), Ctl(Of Label)(f, "LabCP").Text)
+        End Using
+    End Sub
+
+    ' O8.7 y A7.5: el catálogo guarda el nombre de la imagen en mayúsculas; el panel la muestra igual desde la carpeta del programa.
+    <Fact>
+    Sub ImagenDelTratamientoGuardadaEnMayusculas()
+        Preparar()
+        Consulta("UPDATE O_Tratamientos_SubGrupos SET c_imagen='AUSENTE.PNG' WHERE C_SubGrupo='CI01'")
+        Using f As New FrmPlantillasTratamientos
+            f.Show()
+            Esperar()
+            Dim tratamientos = Ctl(Of DataGridView)(f, "DGVsubGrupos")
+            tratamientos.CurrentCell = tratamientos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("c_SubGrupo").Value) = "CI01").Cells("SubGrupo")
+            Dim imagen = CType(Ctl(Of PictureBox)(f, "PicImagen").Image, Bitmap)
+            Assert.NotEqual(Color.Red.ToArgb, imagen.GetPixel(imagen.Width \ 2, imagen.Height - 2).ToArgb)   ' rojo: "NO ENCONTRADO"
         End Using
     End Sub
 End Class
