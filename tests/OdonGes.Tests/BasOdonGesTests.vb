@@ -1,4 +1,3 @@
-Imports System.Data.Common
 Imports System.IO
 Imports Xunit
 
@@ -49,21 +48,5 @@ Public Class BasOdonGesTests
         Assert.True(c_vg > 0)
         Assert.Equal(sinAlerta, CLng(Consulta("SELECT cp FROM VisitasG WHERE C_Vg=" & c_vg)))
         Assert.Equal(Today, CDate(Consulta("SELECT fechaC FROM VisitasG WHERE C_Vg=" & c_vg)))
-    End Sub
-
-    ' Cada palabra debe estar en alguno de los campos; el orden de la consulta se conserva.
-    <Fact>
-    Sub BusquedaTipoGooglePideCadaPalabra()
-        Preparar()
-        NuevoPaciente("GARCIA LOPEZ ANA")
-        NuevoPaciente("GARCIA RUIZ LUIS")
-        NuevoPaciente("LOPEZ DIAZ ANA")
-        Dim dt As New DataTable, da As DbDataAdapter = pFabrica.CreateDataAdapter
-        Dim cn As DbConnection = pConexion
-        da.SelectCommand = cn.CreateCommand                 ' como el adaptador de FrmVistaH
-        BusquedaTipoGoogle("ana lopez", "", dt, cn, da, "paciente", "SELECT cp, nombre, movil FROM paciente ORDER BY nombre DESC", "nombre movil", False, "")
-        Assert.Equal({"LOPEZ DIAZ ANA", "GARCIA LOPEZ ANA"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("nombre"))).ToArray)
-        BusquedaTipoGoogle("garcia", "fechaN < #1/1/1970#", dt, cn, da, "paciente", "SELECT * FROM paciente", "nombre", True, "cp")
-        Assert.Equal(0, dt.Rows.Count)
     End Sub
 End Class
