@@ -257,7 +257,7 @@ Partial Public Class FrmOdon
         ' Mono's grid raises no RowHeaderMouseClick and leaves the current row as it was: a row-header click does both here.
         Dim sitio As DataGridView.HitTestInfo = DGV.HitTest(e.X, e.Y)
         If sitio.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
-        DGV.CurrentCell = DGV.Rows(sitio.RowIndex).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        DGV.CurrentCell = DGV.Rows(sitio.RowIndex).Cells(DGV.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
         DGV_RowHeaderMouseClick(DGV, New DataGridViewCellMouseEventArgs(-1, sitio.RowIndex, e.X, e.Y, e))
     End Sub
 

@@ -8,13 +8,6 @@ Public Class RejillasTests
         Return Ctl(Of DataGridView)(f, "DGV")
     End Function
 
-    ''' <summary>Escribe en una caja de la ficha (FrmVistaV) y sale de ella, como el usuario: el valor pasa a la fila.</summary>
-    Private Sub Escribir(ByVal ficha As FrmVistaV, ByVal caja As String, ByVal texto As String)
-        Ctl(Of TextBox)(ficha, caja).Focus()
-        Ctl(Of TextBox)(ficha, caja).Text = texto
-        Ctl(Of Button)(ficha, "BtnAceptar").Focus()
-    End Sub
-
     <Fact>
     Sub FichaDeUnaListaAñadeYCambiaYLaListaLoMuestra()
         Puesto()
@@ -25,7 +18,7 @@ Public Class RejillasTests
         dgv.CurrentCell = dgv.Rows(1).Cells("banco")
         Ctl(Of Button)(f, "BtnVista").PerformClick() : Esperar()
         Dim ficha = Application.OpenForms.OfType(Of FrmVistaV).Single
-        Escribir(ficha, "_Texbanco", "TPV BAR")
+        EscribirEnFicha(ficha, "_Texbanco", "TPV BAR")
         Ctl(Of Button)(ficha, "BtnAceptar").PerformClick() : Esperar(1500)
         Assert.Equal("TPV BAR", CStr(Consulta("SELECT banco FROM bancos WHERE id_banco=1")))
         Assert.True(dgv.Visible)

@@ -1,0 +1,42 @@
+Imports Xunit
+
+''' <summary>Las listas editables de MyConsulta (FrmVistaH con su ficha FrmVistaV) bajo el DataGridView de Mono.</summary>
+Public Class RejillasTests
+    <Fact>
+    Sub UsuarioAñadidoYCambiadoPorSuFicha()
+        Preparar()
+        ' Herramientas › Configuración › Usuarios (MDI.2)
+        Dim f As New FrmVistaH With {.Titulo = "Usuarios y médicos", .SqlString = "SELECT * FROM Agenda_medicos", .NombreTabla = "Agenda_medicos", .CampoClave = "Id_Medico",
+            .AnchosColumnas = New Hashtable From {{"nombre", 300}}, .CamposOcultos = "nif direccion cp localidad telefono fax", .CamposBloqueados = "id_medico",
+            .ValoresPredefinidos = New Hashtable From {{"primeratabla", "VISITASG"}, {"tablasacceso", "TODAS"}}, .PermitirAñadir = True, .PermitirModificar = True, .TextoAbuscar = ""}
+        f.Show() : Esperar()
+        Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+        Dim usuarios = CInt(Consulta("SELECT COUNT(*) FROM agenda_medicos"))
+        ' En la última fila y Tab, como quien busca dónde escribir uno nuevo
+        dgv.CurrentCell = dgv.Rows(dgv.Rows.Count - 1).Cells("nombre")
+        GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {Keys.Tab})
+        Esperar()
+        Assert.Equal(usuarios, dgv.Rows.Count)
+        ' F3: su ficha, Nuevo, el nombre y una casilla
+        Ctl(Of Button)(f, "BtnVista").PerformClick() : Esperar()
+        Dim ficha = Application.OpenForms.OfType(Of FrmVistaV).Single
+        Ctl(Of Button)(ficha, "BtnNuevo").PerformClick() : Esperar()
+        EscribirEnFicha(ficha, "_Texnombre", "Dra. Ana Ruiz")
+        Dim recetas = Ctl(Of CheckBox)(ficha, "_CheRecetas")
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(recetas, {EventArgs.Empty})   ' el clic de Mono
+        recetas.Focus() : recetas.Checked = True
+        Ctl(Of Button)(ficha, "BtnAceptar").Focus()
+        Ctl(Of Button)(ficha, "BtnAceptar").PerformClick() : Esperar(1500)
+        Assert.NotEqual(0, CInt(Consulta("SELECT Recetas FROM agenda_medicos WHERE nombre='Dra. Ana Ruiz'")))
+        Assert.Contains("Dra. Ana Ruiz", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("nombre").Value)))
+        ' F3 otra vez sobre el nuevo: cambiado
+        dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("nombre").Value) = "Dra. Ana Ruiz").Cells("nombre")
+        Ctl(Of Button)(f, "BtnVista").PerformClick() : Esperar()
+        ficha = Application.OpenForms.OfType(Of FrmVistaV).Single
+        EscribirEnFicha(ficha, "_TexNombreCorto", "AR")
+        Ctl(Of Button)(ficha, "BtnAceptar").PerformClick() : Esperar(1500)
+        Assert.Equal("AR", CStr(Consulta("SELECT NombreCorto FROM agenda_medicos WHERE nombre='Dra. Ana Ruiz'")))
+        Assert.Contains("AR", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("NombreCorto").Value)))
+        f.Close()
+    End Sub
+End Class

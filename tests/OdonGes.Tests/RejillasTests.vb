@@ -1,0 +1,118 @@
+Imports Xunit
+
+''' <summary>
+''' Las rejillas de OdonGes bajo el DataGridView de Mono: elegir con doble clic, medicamentos y tratamientos escritos en la
+''' rejilla, la tecla Supr, el orden de los tratamientos de una pieza y los usuarios por su ficha (F3).
+''' </summary>
+Public Class RejillasTests
+    Private Shared Sub Invocar(ByVal control As Control, ByVal metodo As String, ByVal args As Object)
+        GetType(DataGridView).GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {args})
+        Esperar()
+    End Sub
+
+    ''' <summary>Escribe en una celda de la rejilla como el usuario y sale de ella con Tab.</summary>
+    Private Shared Sub Teclear(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String, ByVal texto As String)
+        dgv.CurrentCell = dgv.Rows(fila).Cells(columna)
+        dgv.BeginEdit(True)
+        dgv.EditingControl.Text = texto
+        GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {Keys.Tab})
+    End Sub
+
+    <Fact>
+    Sub ElegirConDobleClicNoDaError()
+        Preparar()
+        NuevoPaciente("GARCIA LOPEZ ANA")
+        Dim cp = NuevoPaciente("GARCIA RUIZ LUIS")
+        ' El buscador de pacientes, abierto sin modal como en MDI.BuscarPacientes
+        Dim f As New FrmBuscarPacientes
+        f.Show() : Esperar()
+        Dim rejilla = Ctl(Of DataGridView)(f, "DGV")
+        Ctl(Of TextBox)(f, "TexBuscar").Text = "garcia"
+        Ctl(Of Button)(f, "BtnBuscar").PerformClick()
+        rejilla.CurrentCell = rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("nombre").Value) = "GARCIA RUIZ LUIS").Cells("nombre")
+        Pulsar(rejilla, "DoubleClick") : Esperar()
+        Assert.False(f.Visible)
+        Assert.Equal(cp, CLng(f.filaRetornada("cp")))
+        ' Un medicamento para la receta (frmReceta.BtnRecetas)
+        Consulta("INSERT INTO recetas (medicamento, pauta) VALUES ('AMOXICILINA 500 MG', '8 h')")
+        Consulta("INSERT INTO recetas (medicamento, pauta) VALUES ('IBUPROFENO 600 MG', '12 h')")
+        Dim m As New FrmMedicamentos With {.DobleClickRetornaFila = True}
+        m.Show() : Esperar()
+        Dim lista = Ctl(Of DataGridView)(m, "DGV")
+        lista.CurrentCell = lista.Rows(1).Cells("medicamento")
+        Pulsar(lista, "DoubleClick") : Esperar()
+        Assert.False(m.Visible)
+        Assert.Equal("IBUPROFENO 600 MG", CStr(m.filaRetornada("medicamento")))
+    End Sub
+
+    <Fact>
+    Sub MedicamentoEscritoCambiadoYBorradoEnLaRejilla()
+        Preparar()
+        Consulta("INSERT INTO recetas (medicamento, pauta, numEnvases) VALUES ('AMOXICILINA 500 MG', '8 h', '1')")
+        Consulta("INSERT INTO recetas (medicamento, pauta, numEnvases) VALUES ('IBUPROFENO 600 MG', '12 h', '1')")
+        Using f As New FrmMedicamentos
+            f.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Teclear(dgv, 2, "medicamento", "PARACETAMOL 1 G")
+            Teclear(dgv, 2, "pauta", "6 h")
+            Teclear(dgv, 0, "pauta", "12 h")
+            Dialogos.Contestar(Resultado(DialogResult.OK))          ' el aviso con el nombre de cada medicamento nuevo
+            Ctl(Of Button)(f, "BtnSalvar").PerformClick() : Esperar()
+            Assert.Equal("6 h|1|1", CStr(Consulta("SELECT pauta & '|' & numEnvases & '|' & ro FROM recetas WHERE medicamento='PARACETAMOL 1 G'")))
+            Assert.Equal("12 h", CStr(Consulta("SELECT pauta FROM recetas WHERE medicamento='AMOXICILINA 500 MG'")))
+            Assert.Equal(3, CInt(Consulta("SELECT COUNT(*) FROM recetas")))
+            ' Supr sobre la fila elegida por su cabecera (la actual sigue en otra)
+            dgv.CurrentCell = dgv.Rows(0).Cells("medicamento")
+            dgv.ClearSelection() : dgv.Rows(1).Selected = True
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            Invocar(dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+            Assert.Equal({"Confirmar: Yes | No"}, Dialogos.Vistos)
+            Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM recetas WHERE medicamento='IBUPROFENO 600 MG'")))
+            Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM recetas")))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub TratamientoNuevoEscritoEnElCatalogo()
+        Preparar()
+        Using f As New FrmPlantillasTratamientos
+            f.Show() : Esperar()
+            Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos")
+            grupos.CurrentCell = grupos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("c_grupo").Value) = "CO").Cells("grupo")
+            Pulsar(grupos, "Click") : Invocar(grupos, "OnCellClick", New DataGridViewCellEventArgs(grupos.CurrentCell.ColumnIndex, grupos.CurrentCell.RowIndex))
+            Dim dgv = Ctl(Of DataGridView)(f, "DGVsubGrupos")
+            Dim nueva = dgv.Rows.Count - 1
+            Teclear(dgv, nueva, "c_SubGrupo", "CO05")
+            Teclear(dgv, nueva, "SubGrupo", "OBTURACION")
+            Teclear(dgv, nueva, "ambito", "PIEZA")
+            Teclear(dgv, nueva, "importe", "40")
+            Teclear(dgv, nueva, "pc", "5")
+            dgv.CurrentCell = dgv.Rows(0).Cells("SubGrupo")
+            Ctl(Of Button)(f, "BtnSalvarSubGrupo").PerformClick() : Esperar()
+        End Using
+        Assert.Equal("OBTURACION|CO|40", CStr(Consulta("SELECT SubGrupo & '|' & C_Grupo & '|' & CLng(importe) FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO05'")))
+    End Sub
+
+    <Fact>
+    Sub TratamientoSubidoDeOrdenDesdeLaCabeceraDeSuFila()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 1, 11, #1/10/2026 10:00:00#, '01;', 'CO01')")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 1, 11, #1/11/2026 10:00:00#, '02;', 'CO02')")
+        pPaciente.CP = cp
+        Using f As New FrmOdon With {.c_medico = 1, .Medico = "Doctor Uno"}
+            f.Show() : Esperar()
+            Raton(Ctl(Of PictureBox)(f, "PicO"), "MouseUp", 485, 170)   ' la pieza 11 sola
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Assert.Equal(2, dgv.Rows.Count)
+            Dim segunda = CStr(dgv.Rows(1).Cells("codigo").Value)
+            Dim r = dgv.GetRowDisplayRectangle(1, False)
+            Raton(dgv, "MouseDown", 5, r.Y + r.Height \ 2)
+            Raton(dgv, "MouseUp", 5, r.Y + r.Height \ 2)
+            Assert.True(Ctl(Of Panel)(f, "PanUpDn").Visible)
+            Ctl(Of Button)(f, "BtnUp").PerformClick() : Esperar()
+            Assert.Equal(segunda, CStr(dgv.Rows(0).Cells("codigo").Value))
+        End Using
+        Assert.Equal("CO02", CStr(Consulta("SELECT TOP 1 codigo FROM O_Tratamientos WHERE cp=" & cp & " ORDER BY fecha")))
+    End Sub
+End Class
