@@ -794,8 +794,8 @@ Public Class FrmPlantillasTratamientos
 
             End If
         Next
-        ' Marks the copy from GetChanges as unchanged, not dtSubGrupos.
-        dtCambiosSGP.AcceptChanges()
+        ' The grid's table is marked unchanged too, so a saved new row is updated, not inserted again, when changed.
+        dtSubGrupos.AcceptChanges()
         DesbloquearBotones()
     End Sub
 

@@ -89,8 +89,13 @@ Public Class RejillasTests
             Teclear(dgv, nueva, "pc", "5")
             dgv.CurrentCell = dgv.Rows(0).Cells("SubGrupo")
             Ctl(Of Button)(f, "BtnSalvarSubGrupo").PerformClick() : Esperar()
+            Assert.Equal("OBTURACION|CO|40", CStr(Consulta("SELECT SubGrupo & '|' & C_Grupo & '|' & CLng(importe) FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO05'")))
+            ' Y cambiado después, en la misma ventana
+            Teclear(dgv, nueva, "importe", "45")
+            dgv.CurrentCell = dgv.Rows(0).Cells("SubGrupo")
+            Ctl(Of Button)(f, "BtnSalvarSubGrupo").PerformClick() : Esperar()
         End Using
-        Assert.Equal("OBTURACION|CO|40", CStr(Consulta("SELECT SubGrupo & '|' & C_Grupo & '|' & CLng(importe) FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO05'")))
+        Assert.Equal(45.0, CDbl(Consulta("SELECT importe FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO05'")))
     End Sub
 
     <Fact>
