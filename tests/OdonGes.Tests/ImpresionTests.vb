@@ -42,7 +42,7 @@ Public Class ImpresionTests
             f.Show()
             Esperar()
             Dim lista = Ctl(Of DataGridView)(f, "DGV")
-            Dim fila = lista.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("medicamento").Value) = "IBUPROFENO 600 MG")
+            Dim fila = lista.Rows.Cast(Of DataGridViewRow).Single(Function(r) "" & r.Cells("medicamento").Value = "IBUPROFENO 600 MG")
             lista.CurrentCell = fila.Cells("medicamento")
             Dialogos.Contestar(Resultado(DialogResult.Yes))
             GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lista, {New DataGridViewRowCancelEventArgs(fila)})

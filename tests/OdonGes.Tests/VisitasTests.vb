@@ -86,7 +86,7 @@ Public Class VisitasTests
             f.Show()
             Esperar()
             Dim tratamientos = Ctl(Of DataGridView)(f, "DGVsubGrupos")
-            Dim fila = tratamientos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("c_SubGrupo").Value) = "CI01")
+            Dim fila = tratamientos.Rows.Cast(Of DataGridViewRow).Single(Function(r) "" & r.Cells("c_SubGrupo").Value = "CI01")
             tratamientos.CurrentCell = fila.Cells("importe")
             tratamientos.BeginEdit(True)
             tratamientos.EditingControl.Text = "55"
