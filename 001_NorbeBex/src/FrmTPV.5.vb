@@ -70,6 +70,7 @@ Partial Public Class FrmTPV
             If pConfiguracion.VerticalClave("PRIMERA LINEA FACTURA COMO CONCEPTO", "1") = "1" Then
                 Dim Concepto As String = ""
                 For Each R As DataRow In EsteDocumento.lineas.Rows
+                    If IsDBNull(R("id_articulo")) Then Continue For ' no line (an expense's blank line), as SalvarDocumento skips it
                     ' Every line goes into the concept, e.g. "Pan" and "Leche" give "Pan+ Leche+
                     ' ".
                     Concepto += R("descripcion") & "+ "
