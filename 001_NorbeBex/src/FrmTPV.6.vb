@@ -55,6 +55,9 @@ Partial Public Class FrmTPV
         'Aqui calculo a partir del tamaño fuente
         Dim Rec3 As RectangleF
         Rec3 = e.Graphics.VisibleClipBounds
+        ' Mono's printer surface has no bounds (VisibleClipBounds 0 x 0) and places text in points whatever
+        ' PageUnit says: there the paper's width is its PageBounds (hundredths of an inch) in points.
+        If Rec3.Width = 0 Then Rec3.Width = e.PageBounds.Width * 0.72
         ' The rule is drawn with twice as many dashes as fit across the printable width, for
         ' example 72 mm / 2 mm per dash * 2 = 72 dashes; anything past the right edge is not
         ' printed.
@@ -194,7 +197,7 @@ Partial Public Class FrmTPV
         Tam = e.Graphics.MeasureString(FECHA, ftCourierNegritaTar) 'Obtengo el ancho del texto para alinear a la derecha
         ' The date goes on the same row as the document number, right aligned. Tam now holds
         ' the date's size.
-        e.Graphics.DrawString(FECHA, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+        e.Graphics.DrawString(FECHA, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
 
         If EsteDocumento.TipoDocCorto = "F" Then
             texto = "CLIENTE: " & EstaCuenta.Nombre
@@ -239,8 +242,8 @@ Partial Public Class FrmTPV
                     texto = Format(fila("importe"), "N2")
                 End If
                 Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTarjeta) 'Obtengo el ancho del texto para alinear a la derecha
-                e.Graphics.DrawString(texto, ftCourierNegritaTarjeta, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA - 0.2))
-                Dim ColFi2 = e.Graphics.VisibleClipBounds.Width - Tam.Width
+                e.Graphics.DrawString(texto, ftCourierNegritaTarjeta, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA - 0.2))
+                Dim ColFi2 = Rec3.Width - Tam.Width
                 Dim Y = New Rectangle(ColFi, FA + 1, ColFi2, 1)
                 Dim Lapiz As Pen = New Pen(Color.Black, 0.3)
                 Lapiz.DashStyle = Drawing2D.DashStyle.Dot
@@ -259,32 +262,32 @@ Partial Public Class FrmTPV
         FA = FA + Tam.Height
         ' Labels start at one third of the width, and values are right aligned to the
         ' printable edge.
-        e.Graphics.DrawString("SUBTOTAL:", ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width / 3, FA))
+        e.Graphics.DrawString("SUBTOTAL:", ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
         texto = Format(EsteDocumento.TotalSinIgic, "N2")
         Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
         FA = FA + Tam.Height
-        e.Graphics.DrawString("DESCUENTO:", ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width / 3, FA))
+        e.Graphics.DrawString("DESCUENTO:", ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
         texto = Format(EsteDocumento.TotalDto, "N2")
         Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
 
         ' The whole base and tax block is printed only when OCULTAR IGIC is "0".
         If pConfiguracion.VerticalClave("OCULTAR IGIC", "0") = "0" Then
             FA = FA + Tam.Height
-            e.Graphics.DrawString("BASE IMP:", ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width / 3, FA))
+            e.Graphics.DrawString("BASE IMP:", ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
             ' The base is the subtotal minus the discount, for example 100.00 - 10.00 = 90.00.
             texto = Format(EsteDocumento.TotalSinIgic - EsteDocumento.TotalDto, "N2")
             Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
 
             ' The tax label comes from configuration and defaults to IVA.
             unidad = pConfiguracion.VerticalClave("NOMBRE DADO AL IMPUESTO", "IVA")
             FA = FA + Tam.Height
-            e.Graphics.DrawString(unidad & ":", ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width / 3, FA))
+            e.Graphics.DrawString(unidad & ":", ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
             texto = Format(EsteDocumento.TotalIgic, "N2")
             Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
 
         End If
         ' A negative total is labelled as an amount to refund.
@@ -294,11 +297,11 @@ Partial Public Class FrmTPV
             unidad = "TOTAL A PAGAR:"
         End If
         FA = FA + Tam.Height
-        e.Graphics.DrawString(unidad, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width / 3, FA))
+        e.Graphics.DrawString(unidad, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
 
         texto = Format(EsteDocumento.TotalConIgic, "N2")
         Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
         FA = FA + Tam.Height
         e.Graphics.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
 
@@ -313,21 +316,21 @@ Partial Public Class FrmTPV
                         texto = "IMPORTE SUMINSTRADO: " & Format(CDec(Suministrado), "N2")
                         Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                         FA = FA + Tam.Height
-                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
                         texto = "IMPORTE A DEVOLVER: " & Format(CDec(Suministrado) - EsteDocumento.TotalConIgic, "N2")
                         Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                         FA = FA + Tam.Height
-                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
                     ElseIf EsteDocumento.ImportePendiente = 0 Then
                         texto = "DOCUMENTO PAGADO"
                         Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                         FA = FA + Tam.Height
-                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
                     Else
                         texto = "IMPORTE PENDIENTE: " & Format(EsteDocumento.ImportePendiente, "N2")
                         Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                         FA = FA + Tam.Height
-                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
                     End If
                 Else
                     MsgBox("devolucion")
@@ -341,7 +344,7 @@ Partial Public Class FrmTPV
                 End If
                 Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                 FA = FA + Tam.Height
-                e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(e.Graphics.VisibleClipBounds.Width - Tam.Width, FA))
+                e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
             End If
             FA = FA + Tam.Height
             e.Graphics.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
