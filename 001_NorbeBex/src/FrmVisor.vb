@@ -26,7 +26,7 @@ Public Class FrmVisor
     ''' Draws one page of the receipt layout at x0, y0 in millimetres, with the duplicate underneath
     ''' when configured. Returns True while rows remain for another page, False after the last one.
     ''' </summary>
-    Public Function ImprimirRecibo(ByVal L As System.Drawing.Graphics, ByVal Documento As ClaseDocumento, ByVal fraseOriginalOcopia As String, ByVal x0 As Single, ByVal y0 As Single, ByVal FechaRecibo As String) As Boolean
+    Public Function ImprimirRecibo(ByVal L As ClaseLienzo, ByVal Documento As ClaseDocumento, ByVal fraseOriginalOcopia As String, ByVal x0 As Single, ByVal y0 As Single, ByVal FechaRecibo As String) As Boolean
         ' These Static locals live on between calls and carry the page state from one PrintPage
         ' event to the next. NumeroFilaPrimeraPagina counts the rows already printed, NumPag
         ' numbers the next "SUMA Y SIGUE" page, and the flag records that the duplicate half of
@@ -325,7 +325,7 @@ Public Class FrmVisor
     ''' another page is needed. Returns False after the last page, which carries the notes, totals
     ''' and balance.
     ''' </summary>
-    Public Function ImprimirDocumento(ByVal L As System.Drawing.Graphics, ByVal Documento As ClaseDocumento, ByVal fraseOriginalOcopia As String, ByVal x0 As Single, ByVal y0 As Single) As Boolean
+    Public Function ImprimirDocumento(ByVal L As ClaseLienzo, ByVal Documento As ClaseDocumento, ByVal fraseOriginalOcopia As String, ByVal x0 As Single, ByVal y0 As Single) As Boolean
         ' Page state kept between PrintPage events as in ImprimirRecibo: the rows already printed
         ' and the next page number. It is reset only after the last page.
         Static NumeroFilaPrimeraPagina As Integer = 0

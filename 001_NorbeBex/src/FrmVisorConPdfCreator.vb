@@ -39,7 +39,7 @@ Public Class FrmVisorConPdfCreator
     ''' last one. With the duplicate setting on, each sheet holds the page twice: once at y0 and
     ''' again from 150 mm down with "DUPLICADO".
     ''' </summary>
-    Function ImprimirRecibo(ByVal L As Graphics, _
+    Function ImprimirRecibo(ByVal L As ClaseLienzo, _
                            ByVal Documento As ClaseDocumento, _
                            ByVal fraseOriginalOcopia As String, _
                            ByVal x0 As Single, _
@@ -324,7 +324,7 @@ Public Class FrmVisorConPdfCreator
     ''' totals and the pending banner are left for the last page. Paging state lives in the Statics
     ''' below and is cleared only on the last page.
     ''' </summary>
-    Function ImprimirDocumento(ByVal L As Graphics, _
+    Function ImprimirDocumento(ByVal L As ClaseLienzo, _
                                ByVal Documento As ClaseDocumento, _
                                ByVal fraseOriginalOcopia As String, _
                                ByVal x0 As Single, _
