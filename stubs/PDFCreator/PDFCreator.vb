@@ -1,9 +1,9 @@
 ' Stand-in for PDFCreator (the PDF virtual printer and its COM library PDFCreator.clsPDFCreator),
 ' with only the members FrmVisorConPdfCreator calls. The printer named "PDFCreator" is a CUPS
-' queue with the cups-pdf backend (made by cStart if missing, as PDFCreator's installer makes
-' its printer). cups-pdf writes the job into its output folder ("Out" in
-' /etc/cups/cups-pdf.conf); this class then moves that PDF to
-' AutosaveDirectory\AutosaveFilename.pdf, where the code expects it.
+' queue with the cups-pdf backend, made by stubs/impresora-pdf.sh before the program starts (as
+' PDFCreator's installer makes its printer; Mono reads the printer list once, at the start).
+' cups-pdf writes the job into its output folder ("Out" in /etc/cups/cups-pdf.conf); this class
+' then moves that PDF to AutosaveDirectory\AutosaveFilename.pdf, where the code expects it.
 Imports System.IO
 Imports System.Threading
 
@@ -16,9 +16,6 @@ Namespace PDFCreator
         Public cDefaultPrinter As String = "PDFCreator"
 
         Public Function cStart(ByVal Parametros As String, ByVal ForzarNuevaInstancia As Boolean) As Boolean
-            If Ejecutar("lpstat", "-p PDFCreator") <> 0 Then
-                Ejecutar("lpadmin", "-p PDFCreator -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd")
-            End If
             Return Ejecutar("lpstat", "-p PDFCreator") = 0
         End Function
 

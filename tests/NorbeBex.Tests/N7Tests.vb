@@ -69,6 +69,123 @@ Public Class N7Tests
         Assert.Equal({"CONSULTA", "CONSULTA", "RADIOGRAFIA"}, {dato("nombre", a), dato("nombre", b), dato("nombre", c)})
     End Sub
 
+    ''' <summary>
+    ''' Las palabras, con su sitio en puntos (xMin, yMin, xMax), del PDF que la impresora PDF deja desde ese momento con
+    ''' ese texto (pdftotext -bbox, de poppler-utils).
+    ''' </summary>
+    Private Shared Function PalabrasImpresas(ByVal desde As Date, ByVal buscar As String) As List(Of Tuple(Of String, Single, Single, Single))
+        Dim carpeta = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim limite = Now.AddSeconds(30)
+        Do
+            Threading.Thread.Sleep(1000)
+            For Each pdf In IO.Directory.GetFiles(carpeta, "*.pdf").Where(Function(f) IO.File.GetLastWriteTime(f) >= desde)
+                Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim xml = p.StandardOutput.ReadToEnd
+                If Not xml.Contains(buscar) Then Continue For
+                Return Text.RegularExpressions.Regex.Matches(xml, "xMin=""([-\d.]+)"" yMin=""([-\d.]+)"" xMax=""([-\d.]+)"" yMax=""[-\d.]+"">([^<]*)<").Cast(Of Text.RegularExpressions.Match).Select(
+                    Function(m) Tuple.Create(m.Groups(4).Value, CSng(Val(m.Groups(1).Value)), CSng(Val(m.Groups(2).Value)), CSng(Val(m.Groups(3).Value)))).ToList
+            Next
+        Loop While Now < limite
+        Return New List(Of Tuple(Of String, Single, Single, Single))
+    End Function
+
+    ''' <summary>Una factura de 30 € cobrada, con una línea de texto único (lo impreso por otras pruebas no vale), abierta en el TPV.</summary>
+    Private Shared Function FacturaEnTPV(ByRef linea As String) As FrmTPV
+        Puesto()
+        pConfiguracion.VerticalSet("ORDEN1", "DATOS EMPRESA FACTURA DINA4") = "CLINICA PRUEBA"   ' lo que deja FrmDatosIniciales
+        pConfiguracion = New ClaseSetup : pConfiguracion.CodigoOperario = 1
+        Dim doc = Factura("30", "30")
+        linea = "CONSULTA" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
+        Consulta("UPDATE documentos_lineas SET descripcion='" & linea & "' WHERE id_documento=" & doc.Id_Documento)
+        Dim tpv As New FrmTPV With {.NumeroDocumento = doc.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Application.DoEvents()
+        Return tpv
+    End Function
+
+    Private Const Mm As Single = 72 / 25.4F   ' puntos del PDF por milímetro
+
+    ''' <summary>F10: el ticket (en la impresora PDF, A4) lleva sus importes dentro del papel, alineados a su derecha.</summary>
+    <Fact>
+    Sub TicketLlevaSusImportesAlaDerechaDelPapel()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        Dim desde = Now
+        Ctl(Of Button)(tpv, "BtnImprimirTicket").PerformClick()
+        Dim palabras = PalabrasImpresas(desde, linea)
+        tpv.Close()
+        ' El de la línea, el subtotal, la base y el total, que acaban en el borde derecho del A4 (210 mm).
+        Dim importes = palabras.Where(Function(w) w.Item1 = "30,00" AndAlso w.Item2 > 100 * Mm).Select(Function(w) w.Item4).ToList
+        Assert.Equal(4, importes.Count)
+        Assert.All(importes, Sub(x) Assert.InRange(x, 205 * Mm, 211 * Mm))
+        Assert.InRange(palabras.First(Function(w) w.Item1 = "SUBTOTAL:").Item2, 60 * Mm, 80 * Mm)   ' a un tercio del ancho
+    End Sub
+
+    ''' <summary>F11: la factura A4 se imprime donde FrmVisor la dibuja, en milímetros (X0, Y0 = 0).</summary>
+    <Fact>
+    Sub DocumentoA4SeImprimeDondeSeDibuja()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        Ctl(Of Button)(tpv, "BtnImprimirDocumento").PerformClick()
+        Application.DoEvents()
+        Dim visor = Application.OpenForms.OfType(Of FrmVisor).Last
+        Dim desde = Now
+        Ctl(Of Button)(visor, "BtnImprimir").PerformClick()
+        visor.Close() : tpv.Close()
+        Dim palabras = PalabrasImpresas(desde, linea)
+        Dim sitio = Function(texto As String) palabras.First(Function(w) w.Item1.StartsWith(texto))
+        Assert.InRange(sitio("DOCUMENTO:F").Item2, 110 * Mm, 114 * Mm)    ' x0 + 111, y0 + 28
+        Assert.InRange(sitio("DOCUMENTO:F").Item3, 27 * Mm, 31 * Mm)
+        Assert.InRange(sitio(linea).Item2, 6 * Mm, 10 * Mm)              ' la línea: x0 + 7, y0 + 73
+        Assert.InRange(sitio(linea).Item3, 72 * Mm, 76 * Mm)
+        Assert.InRange(palabras.Last(Function(w) w.Item1 = "30,00" AndAlso Math.Abs(w.Item3 - sitio(linea).Item3) < 2).Item4, 190 * Mm, 194 * Mm)  ' su importe, hasta x0 + 193
+    End Sub
+
+    ''' <summary>F12 › por el total: el recibo se imprime donde FrmVisor lo dibuja, en milímetros desde (3, 4).</summary>
+    <Fact>
+    Sub ReciboSeImprimeDondeSeDibuja()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        Ctl(Of Button)(tpv, "BtnImprimirRecibo").PerformClick()
+        Ctl(Of Button)(tpv, "BtnImprimirReciboPorTotal").PerformClick()
+        Application.DoEvents()
+        Dim visor = Application.OpenForms.OfType(Of FrmVisor).Last
+        Dim desde = Now
+        Ctl(Of Button)(visor, "BtnImprimir").PerformClick()
+        visor.Close() : tpv.Close()
+        Dim palabras = PalabrasImpresas(desde, linea)
+        Dim sitio = Function(texto As String) palabras.First(Function(w) w.Item1.StartsWith(texto))
+        Assert.InRange(sitio("RECIBO:").Item2, 113 * Mm, 117 * Mm)    ' x0 + 111, y0 + 28
+        Assert.InRange(sitio("RECIBO:").Item3, 31 * Mm, 35 * Mm)
+        Assert.InRange(sitio(linea).Item2, 9 * Mm, 13 * Mm)           ' la línea: x0 + 7, y0 + 70
+        Assert.InRange(sitio(linea).Item3, 73 * Mm, 77 * Mm)
+        Assert.InRange(palabras.First(Function(w) w.Item1 = "30,00" AndAlso Math.Abs(w.Item3 - sitio(linea).Item3) < 2).Item4, 96 * Mm, 100 * Mm)  ' su importe, hasta x0 + 96
+    End Sub
+
+    ''' <summary>
+    ''' F11 con USAR LIBRERIA PDFCREATOR = 1, botón PDF: el documento sale por la cola PDFCreator (que hace
+    ''' stubs/impresora-pdf.sh antes de arrancar) y queda en Mis documentos con el número del documento.
+    ''' </summary>
+    <Fact>
+    Sub DocumentoEnPdfPorPDFCreator()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        pConfiguracion.VerticalSet("USAR LIBRERIA PDFCREATOR") = "1"
+        pConfiguracion.VerticalSet("OCULTAR BOTON PDF Y CORREO") = "0"
+        Ctl(Of Button)(tpv, "BtnImprimirDocumento").PerformClick()
+        Application.DoEvents()
+        Dim visor = Application.OpenForms.OfType(Of FrmVisorConPdfCreator).Last
+        Dim pdf = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, tpv.NumeroDocumento & ".pdf")
+        If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+        Ctl(Of Button)(visor, "BtnPDF").PerformClick()
+        Dim limite = Now.AddSeconds(60)
+        Do While Not IO.File.Exists(pdf) And Now < limite : Esperar(500) : Loop
+        visor.Close() : tpv.Close()
+        Dim texto = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd
+        Assert.Contains(linea, texto)
+        IO.File.Delete(pdf)
+    End Sub
+
     ''' <summary>Un documento nuevo como lo abren los botones de MDI.4 (BtnTipoCom, BtnTipoGas…), mostrado.</summary>
     Private Shared Function NuevoDocumento(ByVal tipo As String, ByVal cuenta As String) As FrmTPV
         Dim tpv As New FrmTPV With {.Id_Operario = "1", .C_Cuenta = cuenta, .ModoTPV = False, .NumeroDocumento = tipo}
@@ -129,6 +246,7 @@ Public Class N7Tests
         Dim gasto = CLng(Consulta("SELECT id_documento FROM documentos WHERE tipod='G'"))
         Assert.Equal(42.5, CDbl(Consulta("SELECT SUM(pc) FROM documentos_lineas WHERE id_documento=" & gasto)))
         Assert.Equal(42.5, CDbl(Consulta("SELECT SUM(importe) FROM movimientos WHERE id_documento=" & gasto)))
+        Assert.Equal("GASOLINA+ PEAJE+ ", CStr(Consulta("SELECT concepto FROM documentos WHERE id_documento=" & gasto)))
         tpv.Close()
     End Sub
 
