@@ -354,6 +354,7 @@ Partial Public Class MDI
                         ' The settings object is rebuilt after the dialog and the new key are
                         ' saved, so later reads go through a new ClaseSetup instance.
                         pConfiguracion = New ClaseSetup
+                        pConfiguracion.CodigoOperario = Id_Operario ' el operario de la entrada, que la nueva instancia aún no tiene
                         CIFEncriptado = pConfiguracion.VerticalClave("CIF", "") ' el CIF recién dado, contra el que se comprueba la licencia
                         Exit Do
                     Else
