@@ -103,6 +103,9 @@ Partial Public Class FrmTPV
 
         End If
         MVcursor(Me, Cursors.Default)
+        ' Keys go to the article box (an expense's lines, without it, to the grid): the account's list takes none
+        ' (SelectionMode None; Mono's ListBox throws on a key typed into it).
+        If TexCB.Visible Then TexCB.Focus() Else DGV.Focus()
 
     End Sub
 

@@ -133,6 +133,7 @@ Partial Public Class MDI
   End Sub
 
   Private Sub MDI_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    AddHandler Application.ThreadException, AddressOf ModuleBas.Application_ThreadException
     MenuStrip.Visible = False
     LabPP.Text = ""
     MVcursor(Me, Cursors.WaitCursor)

@@ -195,6 +195,12 @@ Public Module ModuleBas
     Public Sub SalvarError(ByVal ex As Exception, ByVal Donde As String)
         SalvarError(Donde & vbTab & ex.Message)
     End Sub
+
+    ' Una excepción del hilo de la interfaz que nada atiende se anota y el programa sigue, como en MyConsulta y OdonGes.
+    Public Sub Application_ThreadException(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        SalvarError("Application_ThreadException: " & e.Exception.ToString)
+        MsgBox(e.Exception.Message, MsgBoxStyle.Critical)
+    End Sub
 #End Region
 
 
