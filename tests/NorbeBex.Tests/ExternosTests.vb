@@ -81,19 +81,26 @@ Public Class ExternosTests
         End Try
     End Sub
 
+    ''' <summary>Tras la copia de seguridad (botón Defragmentar; la copia: MendadosN5Tests), con Sí NorbeBex arranca Compactador2010.exe y se cierra: la base queda compactada con sus datos.</summary>
     <Fact>
-    Sub CompactadorDejaLaBaseMasPequenaConSusDatos()
+    Sub NorbeBexCompactaLaBaseTrasLaCopiaDeSeguridad()
         Dim carpeta = NuevaInstalacion()
         For i = 1 To 300
             Consulta("INSERT INTO cuentas (nombre1, observaciones) VALUES ('BORRAR', '" & New String("x"c, 2000) & "')")
         Next
         Consulta("DELETE FROM cuentas WHERE nombre1='BORRAR'")
+        Consulta("UPDATE confi_vertical SET valor1='0' WHERE clave='OCULTAR BOTON COPIA SEGURIDAD'")
         Dim antes = New FileInfo(carpeta & pNombreBD).Length
-        ' NorbeBex lo arranca desde su carpeta y sin argumentos (MDI.5 MenCompactarLaBaseDeDatos).
-        Dim exe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_NorbeBex/src/bin/Debug/Compactador2010.exe"))
-        Dim p = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.WorkingDirectory = carpeta, .UseShellExecute = False})
-        Assert.True(p.WaitForExit(60000))
-        Assert.Equal(0, p.ExitCode)
+        Using web As New Net.HttpListener, p = N7Tests.PrimeraSesion(carpeta, web)
+            N7Tests.Clic("^Defragmentar$")
+            Assert.True(p.EsperarVentana("^OK$"), "aviso de la copia hecha")
+            p.Teclas("Return")
+            Assert.True(p.EsperarVentana("^Yes$"), "pregunta de compactar")
+            p.Teclas("Return")                  ' Sí: arranca Compactador2010.exe y NorbeBex se cierra
+            Assert.True(p.Terminado())
+        End Using
+        Dim limite = Now.AddSeconds(60)
+        Do While New FileInfo(carpeta & pNombreBD).Length > antes / 2 And Now < limite : Threading.Thread.Sleep(500) : Loop
         Assert.True(New FileInfo(carpeta & pNombreBD).Length < antes / 2)
         Assert.Equal(20, CInt(Consulta("SELECT COUNT(*) FROM operarios")))
     End Sub

@@ -7,6 +7,83 @@ Public Class N7Tests
         formulario.GetType.GetMethod(manejador, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(formulario, {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' NorbeBex.exe (el de su carpeta de compilación, junto a Compactador2010.exe) arrancado como lo hace un usuario nuevo
+    ''' en una instalación nueva, hasta la ventana principal de su primera sesión: alta del PC (se cierra), ADMINISTRADOR /
+    ''' api, aviso del logotipo, contadores del año, datos de la empresa (FrmDatosIniciales los envía a la web de registro:
+    ''' aquí un responde-web de la propia prueba, alcanzado como proxy).
+    ''' </summary>
+    Friend Shared Function PrimeraSesion(ByVal carpeta As String, ByVal web As Net.HttpListener) As Programa
+        Const exe As String = "../../../../001_NorbeBex/src/bin/Debug/NorbeBex.exe"
+        Using alta As New Programa(exe, carpeta)
+            Assert.True(alta.EsperarVentana("Consulta"), "pregunta de cierres de caja")
+            alta.Teclas("Return", "Return")
+            Assert.True(alta.Terminado())
+        End Using
+        Dim puerto = New Random().Next(20000, 30000)
+        web.Prefixes.Add("http://*:" & puerto & "/")
+        web.Start()
+        Dim responder As AsyncCallback = Nothing
+        responder = Sub(r)
+                        Try
+                            web.EndGetContext(r).Response.Close()
+                            web.BeginGetContext(responder, Nothing)
+                        Catch
+                        End Try
+                    End Sub
+        web.BeginGetContext(responder, Nothing)
+        Dim p As New Programa(exe, carpeta, "", New Dictionary(Of String, String) From {{"http_proxy", "http://127.0.0.1:" & puerto}, {"no_proxy", "127.0.0.1,localhost"}})
+        Assert.True(p.EsperarVentana("Contol de acceso"), "entrada de usuario")
+        Threading.Thread.Sleep(2000)
+        p.Escribir("api") : p.Teclas("Return")
+        Assert.True(p.EsperarVentana("^OK$"), "aviso de que falta el logotipo")
+        p.Teclas("Return")
+        Do Until p.EsperarVentana("Datos Iniciales", 3)
+            p.Teclas("Return")   ' Sí: los contadores del año nuevo a cero
+        Loop
+        p.Escribir("Clinica Prueba") : p.Teclas("Tab")
+        p.Escribir("B12345678") : p.Teclas("Tab")
+        p.Escribir("prueba@ejemplo.es") : p.Teclas("Tab", "Tab", "Tab", "Tab", "Tab", "space")
+        Assert.True(p.EsperarVentana("^1$"), "ventana principal (días de prueba)")
+        Threading.Thread.Sleep(2000)
+        Return p
+    End Function
+
+    ''' <summary>Un clic (xdotool) en la ventana visible de ese nombre: un botón, una etiqueta…</summary>
+    Friend Shared Sub Clic(ByVal nombre As String)
+        Dim buscar = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name """ & nombre & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim ventana = buscar.StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).First
+        Process.Start("xdotool", "mousemove --window " & ventana & " 8 8 click 1").WaitForExit()
+    End Sub
+
+    ''' <summary>
+    ''' La primera sesión (la de los datos de la empresa): F9 abre el panel de cobro con sus botones, y Configuración
+    ''' su panel, con el operario de la entrada; en una factura, lo tecleado tras elegir el cliente llega al artículo.
+    ''' </summary>
+    <Fact>
+    Sub PrimeraSesionCobraYtecleaTrasElegirCliente()
+        Dim carpeta = NuevaInstalacion()
+        Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('A1', 'CONSULTA GENERAL', 30, 0)")
+        Call New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "555", "", "", "", "", "")
+        Using web As New Net.HttpListener, p = PrimeraSesion(carpeta, web)
+            p.Teclas("F1")
+            Assert.True(p.EsperarVentana("^Total: 0,00$"), "factura nueva")
+            p.Teclas("F2")
+            Assert.True(p.EsperarVentana("^Clientes"), "lista de clientes")
+            p.Teclas("Return")                                   ' la única: ANA GARCIA
+            p.Escribir("A1") : p.Teclas("Return")
+            Assert.True(p.EsperarVentana("^Total: 30,00$"), "el artículo tecleado")
+            p.Teclas("F9")
+            Assert.True(p.EsperarVentana("^Cobro Efectivo$"), "botones del panel de cobro")
+            Assert.False(p.EsperarVentana("PermitirUsuarioCobro", 1))
+            p.Teclas("Escape", "Escape", "Escape")
+            Threading.Thread.Sleep(1000)
+            Clic("^Configuraci")
+            Assert.True(p.EsperarVentana("^Eliminar Documento$"), "panel de configuración")
+            Assert.False(p.Proceso.HasExited)
+        End Using
+    End Sub
+
     ''' <summary>Listados › Cierres de Caja (MDI.6): cada columna que totaliza tiene su total, también [total anulado].</summary>
     <Fact>
     Sub ListaDeCierresTotalizaElTotalAnulado()
