@@ -7,6 +7,83 @@ Public Class N7Tests
         formulario.GetType.GetMethod(manejador, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(formulario, {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' NorbeBex.exe (el de su carpeta de compilación, junto a Compactador2010.exe) arrancado como lo hace un usuario nuevo
+    ''' en una instalación nueva, hasta la ventana principal de su primera sesión: alta del PC (se cierra), ADMINISTRADOR /
+    ''' api, aviso del logotipo, contadores del año, datos de la empresa (FrmDatosIniciales los envía a la web de registro:
+    ''' aquí un responde-web de la propia prueba, alcanzado como proxy).
+    ''' </summary>
+    Friend Shared Function PrimeraSesion(ByVal carpeta As String, ByVal web As Net.HttpListener) As Programa
+        Const exe As String = "../../../../001_NorbeBex/src/bin/Debug/NorbeBex.exe"
+        Using alta As New Programa(exe, carpeta)
+            Assert.True(alta.EsperarVentana("Consulta"), "pregunta de cierres de caja")
+            alta.Teclas("Return", "Return")
+            Assert.True(alta.Terminado())
+        End Using
+        Dim puerto = New Random().Next(20000, 30000)
+        web.Prefixes.Add("http://*:" & puerto & "/")
+        web.Start()
+        Dim responder As AsyncCallback = Nothing
+        responder = Sub(r)
+                        Try
+                            web.EndGetContext(r).Response.Close()
+                            web.BeginGetContext(responder, Nothing)
+                        Catch
+                        End Try
+                    End Sub
+        web.BeginGetContext(responder, Nothing)
+        Dim p As New Programa(exe, carpeta, "", New Dictionary(Of String, String) From {{"http_proxy", "http://127.0.0.1:" & puerto}, {"no_proxy", "127.0.0.1,localhost"}})
+        Assert.True(p.EsperarVentana("Contol de acceso"), "entrada de usuario")
+        Threading.Thread.Sleep(2000)
+        p.Escribir("api") : p.Teclas("Return")
+        Assert.True(p.EsperarVentana("^OK$"), "aviso de que falta el logotipo")
+        p.Teclas("Return")
+        Do Until p.EsperarVentana("Datos Iniciales", 3)
+            p.Teclas("Return")   ' Sí: los contadores del año nuevo a cero
+        Loop
+        p.Escribir("Clinica Prueba") : p.Teclas("Tab")
+        p.Escribir("B12345678") : p.Teclas("Tab")
+        p.Escribir("prueba@ejemplo.es") : p.Teclas("Tab", "Tab", "Tab", "Tab", "Tab", "space")
+        Assert.True(p.EsperarVentana("^1$"), "ventana principal (días de prueba)")
+        Threading.Thread.Sleep(2000)
+        Return p
+    End Function
+
+    ''' <summary>Un clic (xdotool) en la ventana visible de ese nombre: un botón, una etiqueta…</summary>
+    Friend Shared Sub Clic(ByVal nombre As String)
+        Dim buscar = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name """ & nombre & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim ventana = buscar.StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).First
+        Process.Start("xdotool", "mousemove --window " & ventana & " 8 8 click 1").WaitForExit()
+    End Sub
+
+    ''' <summary>
+    ''' La primera sesión (la de los datos de la empresa): F9 abre el panel de cobro con sus botones, y Configuración
+    ''' su panel, con el operario de la entrada; en una factura, lo tecleado tras elegir el cliente llega al artículo.
+    ''' </summary>
+    <Fact>
+    Sub PrimeraSesionCobraYtecleaTrasElegirCliente()
+        Dim carpeta = NuevaInstalacion()
+        Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('A1', 'CONSULTA GENERAL', 30, 0)")
+        Call New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "555", "", "", "", "", "")
+        Using web As New Net.HttpListener, p = PrimeraSesion(carpeta, web)
+            p.Teclas("F1")
+            Assert.True(p.EsperarVentana("^Total: 0,00$"), "factura nueva")
+            p.Teclas("F2")
+            Assert.True(p.EsperarVentana("^Clientes"), "lista de clientes")
+            p.Teclas("Return")                                   ' la única: ANA GARCIA
+            p.Escribir("A1") : p.Teclas("Return")
+            Assert.True(p.EsperarVentana("^Total: 30,00$"), "el artículo tecleado")
+            p.Teclas("F9")
+            Assert.True(p.EsperarVentana("^Cobro Efectivo$"), "botones del panel de cobro")
+            Assert.False(p.EsperarVentana("PermitirUsuarioCobro", 1))
+            p.Teclas("Escape", "Escape", "Escape")
+            Threading.Thread.Sleep(1000)
+            Clic("^Configuraci")
+            Assert.True(p.EsperarVentana("^Eliminar Documento$"), "panel de configuración")
+            Assert.False(p.Proceso.HasExited)
+        End Using
+    End Sub
+
     ''' <summary>Listados › Cierres de Caja (MDI.6): cada columna que totaliza tiene su total, también [total anulado].</summary>
     <Fact>
     Sub ListaDeCierresTotalizaElTotalAnulado()
@@ -69,6 +146,123 @@ Public Class N7Tests
         Assert.Equal({"CONSULTA", "CONSULTA", "RADIOGRAFIA"}, {dato("nombre", a), dato("nombre", b), dato("nombre", c)})
     End Sub
 
+    ''' <summary>
+    ''' Las palabras, con su sitio en puntos (xMin, yMin, xMax), del PDF que la impresora PDF deja desde ese momento con
+    ''' ese texto (pdftotext -bbox, de poppler-utils).
+    ''' </summary>
+    Private Shared Function PalabrasImpresas(ByVal desde As Date, ByVal buscar As String) As List(Of Tuple(Of String, Single, Single, Single))
+        Dim carpeta = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim limite = Now.AddSeconds(30)
+        Do
+            Threading.Thread.Sleep(1000)
+            For Each pdf In IO.Directory.GetFiles(carpeta, "*.pdf").Where(Function(f) IO.File.GetLastWriteTime(f) >= desde)
+                Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim xml = p.StandardOutput.ReadToEnd
+                If Not xml.Contains(buscar) Then Continue For
+                Return Text.RegularExpressions.Regex.Matches(xml, "xMin=""([-\d.]+)"" yMin=""([-\d.]+)"" xMax=""([-\d.]+)"" yMax=""[-\d.]+"">([^<]*)<").Cast(Of Text.RegularExpressions.Match).Select(
+                    Function(m) Tuple.Create(m.Groups(4).Value, CSng(Val(m.Groups(1).Value)), CSng(Val(m.Groups(2).Value)), CSng(Val(m.Groups(3).Value)))).ToList
+            Next
+        Loop While Now < limite
+        Return New List(Of Tuple(Of String, Single, Single, Single))
+    End Function
+
+    ''' <summary>Una factura de 30 € cobrada, con una línea de texto único (lo impreso por otras pruebas no vale), abierta en el TPV.</summary>
+    Private Shared Function FacturaEnTPV(ByRef linea As String) As FrmTPV
+        Puesto()
+        pConfiguracion.VerticalSet("ORDEN1", "DATOS EMPRESA FACTURA DINA4") = "CLINICA PRUEBA"   ' lo que deja FrmDatosIniciales
+        pConfiguracion = New ClaseSetup : pConfiguracion.CodigoOperario = 1
+        Dim doc = Factura("30", "30")
+        linea = "CONSULTA" & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper
+        Consulta("UPDATE documentos_lineas SET descripcion='" & linea & "' WHERE id_documento=" & doc.Id_Documento)
+        Dim tpv As New FrmTPV With {.NumeroDocumento = doc.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Application.DoEvents()
+        Return tpv
+    End Function
+
+    Private Const Mm As Single = 72 / 25.4F   ' puntos del PDF por milímetro
+
+    ''' <summary>F10: el ticket (en la impresora PDF, A4) lleva sus importes dentro del papel, alineados a su derecha.</summary>
+    <Fact>
+    Sub TicketLlevaSusImportesAlaDerechaDelPapel()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        Dim desde = Now
+        Ctl(Of Button)(tpv, "BtnImprimirTicket").PerformClick()
+        Dim palabras = PalabrasImpresas(desde, linea)
+        tpv.Close()
+        ' El de la línea, el subtotal, la base y el total, que acaban en el borde derecho del A4 (210 mm).
+        Dim importes = palabras.Where(Function(w) w.Item1 = "30,00" AndAlso w.Item2 > 100 * Mm).Select(Function(w) w.Item4).ToList
+        Assert.Equal(4, importes.Count)
+        Assert.All(importes, Sub(x) Assert.InRange(x, 205 * Mm, 211 * Mm))
+        Assert.InRange(palabras.First(Function(w) w.Item1 = "SUBTOTAL:").Item2, 60 * Mm, 80 * Mm)   ' a un tercio del ancho
+    End Sub
+
+    ''' <summary>F11: la factura A4 se imprime donde FrmVisor la dibuja, en milímetros (X0, Y0 = 0).</summary>
+    <Fact>
+    Sub DocumentoA4SeImprimeDondeSeDibuja()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        Ctl(Of Button)(tpv, "BtnImprimirDocumento").PerformClick()
+        Application.DoEvents()
+        Dim visor = Application.OpenForms.OfType(Of FrmVisor).Last
+        Dim desde = Now
+        Ctl(Of Button)(visor, "BtnImprimir").PerformClick()
+        visor.Close() : tpv.Close()
+        Dim palabras = PalabrasImpresas(desde, linea)
+        Dim sitio = Function(texto As String) palabras.First(Function(w) w.Item1.StartsWith(texto))
+        Assert.InRange(sitio("DOCUMENTO:F").Item2, 110 * Mm, 114 * Mm)    ' x0 + 111, y0 + 28
+        Assert.InRange(sitio("DOCUMENTO:F").Item3, 27 * Mm, 31 * Mm)
+        Assert.InRange(sitio(linea).Item2, 6 * Mm, 10 * Mm)              ' la línea: x0 + 7, y0 + 73
+        Assert.InRange(sitio(linea).Item3, 72 * Mm, 76 * Mm)
+        Assert.InRange(palabras.Last(Function(w) w.Item1 = "30,00" AndAlso Math.Abs(w.Item3 - sitio(linea).Item3) < 2).Item4, 190 * Mm, 194 * Mm)  ' su importe, hasta x0 + 193
+    End Sub
+
+    ''' <summary>F12 › por el total: el recibo se imprime donde FrmVisor lo dibuja, en milímetros desde (3, 4).</summary>
+    <Fact>
+    Sub ReciboSeImprimeDondeSeDibuja()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        Ctl(Of Button)(tpv, "BtnImprimirRecibo").PerformClick()
+        Ctl(Of Button)(tpv, "BtnImprimirReciboPorTotal").PerformClick()
+        Application.DoEvents()
+        Dim visor = Application.OpenForms.OfType(Of FrmVisor).Last
+        Dim desde = Now
+        Ctl(Of Button)(visor, "BtnImprimir").PerformClick()
+        visor.Close() : tpv.Close()
+        Dim palabras = PalabrasImpresas(desde, linea)
+        Dim sitio = Function(texto As String) palabras.First(Function(w) w.Item1.StartsWith(texto))
+        Assert.InRange(sitio("RECIBO:").Item2, 113 * Mm, 117 * Mm)    ' x0 + 111, y0 + 28
+        Assert.InRange(sitio("RECIBO:").Item3, 31 * Mm, 35 * Mm)
+        Assert.InRange(sitio(linea).Item2, 9 * Mm, 13 * Mm)           ' la línea: x0 + 7, y0 + 70
+        Assert.InRange(sitio(linea).Item3, 73 * Mm, 77 * Mm)
+        Assert.InRange(palabras.First(Function(w) w.Item1 = "30,00" AndAlso Math.Abs(w.Item3 - sitio(linea).Item3) < 2).Item4, 96 * Mm, 100 * Mm)  ' su importe, hasta x0 + 96
+    End Sub
+
+    ''' <summary>
+    ''' F11 con USAR LIBRERIA PDFCREATOR = 1, botón PDF: el documento sale por la cola PDFCreator (que hace
+    ''' stubs/impresora-pdf.sh antes de arrancar) y queda en Mis documentos con el número del documento.
+    ''' </summary>
+    <Fact>
+    Sub DocumentoEnPdfPorPDFCreator()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        pConfiguracion.VerticalSet("USAR LIBRERIA PDFCREATOR") = "1"
+        pConfiguracion.VerticalSet("OCULTAR BOTON PDF Y CORREO") = "0"
+        Ctl(Of Button)(tpv, "BtnImprimirDocumento").PerformClick()
+        Application.DoEvents()
+        Dim visor = Application.OpenForms.OfType(Of FrmVisorConPdfCreator).Last
+        Dim pdf = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, tpv.NumeroDocumento & ".pdf")
+        If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+        Ctl(Of Button)(visor, "BtnPDF").PerformClick()
+        Dim limite = Now.AddSeconds(60)
+        Do While Not IO.File.Exists(pdf) And Now < limite : Esperar(500) : Loop
+        visor.Close() : tpv.Close()
+        Dim texto = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd
+        Assert.Contains(linea, texto)
+        IO.File.Delete(pdf)
+    End Sub
+
     ''' <summary>Un documento nuevo como lo abren los botones de MDI.4 (BtnTipoCom, BtnTipoGas…), mostrado.</summary>
     Private Shared Function NuevoDocumento(ByVal tipo As String, ByVal cuenta As String) As FrmTPV
         Dim tpv As New FrmTPV With {.Id_Operario = "1", .C_Cuenta = cuenta, .ModoTPV = False, .NumeroDocumento = tipo}
@@ -129,6 +323,7 @@ Public Class N7Tests
         Dim gasto = CLng(Consulta("SELECT id_documento FROM documentos WHERE tipod='G'"))
         Assert.Equal(42.5, CDbl(Consulta("SELECT SUM(pc) FROM documentos_lineas WHERE id_documento=" & gasto)))
         Assert.Equal(42.5, CDbl(Consulta("SELECT SUM(importe) FROM movimientos WHERE id_documento=" & gasto)))
+        Assert.Equal("GASOLINA+ PEAJE+ ", CStr(Consulta("SELECT concepto FROM documentos WHERE id_documento=" & gasto)))
         tpv.Close()
     End Sub
 
