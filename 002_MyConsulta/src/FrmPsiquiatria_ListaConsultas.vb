@@ -136,7 +136,7 @@ Public Class FrmPsiquiatria_ListaConsultas
             ' client, a 200 wide PanLeft, the default Fecha width of 100 and four columns of 200:
             ' 1200 - 200 - 100 - 800 - 16 = 84. On a narrow window this drops below the column's
             ' minimum width, and the setter throws.
-            DGV.Columns("Tratamiento_Farmacologico").Width = MDI.ClientSize.Width - MDI.PanLeft.Width - DGV.Columns("Fecha").Width - DGV.Columns("Motivo_Consulta").Width - DGV.Columns("Exploracion_PsicoPatologica").Width - DGV.Columns("Diagnostico").Width - DGV.Columns("plan_terapeutico").Width - 16
+            DGV.Columns("Tratamiento_Farmacologico").Width = MDI.ClientSize.Width - MDI.PanLeft.Width - DGV.Columns("Fecha").Width - DGV.Columns("Motivo_Consulta").Width - DGV.Columns("Exploracion_PsicoPatologica").Width - DGV.Columns("Diagnostico").Width - DGV.Columns("Plan_Terapeutico").Width - 16
 
             DGV.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single
             DGV.ColumnHeadersDefaultCellStyle.Font = New System.Drawing.Font("arial", 12, FontStyle.Bold)
