@@ -6,8 +6,7 @@ Public Class FrmListaEspera
     Public Titulo As String
 
     ''' <summary>
-    ''' Bound to DGV in Load and refilled in place by _CargarDGV, so the grid keeps the same
-    ''' DataSource across reloads.
+    ''' Refilled in place by _CargarDGV, which binds it to DGV again after each fill.
     ''' </summary>
     Private tListaEspera As New DataTable
     Private Sub FrmListaEspera_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -50,30 +49,29 @@ Public Class FrmListaEspera
         End Try
     End Sub
     Private Sub _CargarDGV()
-        ' Static keeps its value between calls, so the column layout is applied only on the first
-        ' load.
-        Static pm_primeravez As Boolean = True
         Dim Cn As New OleDb.OleDbConnection(pCadenaConexion)
         Dim da As New OleDb.OleDbDataAdapter("SELECT * FROM Agenda_ListaEspera ORDER BY Id_ListaEspera", Cn)
         Cn.Open()
-        ' Clear keeps the columns and drops the rows, so Fill does not append duplicates and the
-        ' grid's column settings survive.
+        ' The grid lets go of the table while it is refilled. An edit left open, or the row Mono's
+        ' grid begins on entering its new row, was written back into rows that are gone ("Error en
+        ' la fecha"), and the rows the table got after Clear were not shown.
+        CType(BindingContext(tListaEspera), CurrencyManager).CancelCurrentEdit()
+        DGV.CancelEdit()
+        DGV.DataSource = Nothing
+        ' Clear keeps the columns and drops the rows, so Fill does not append duplicates.
         tListaEspera.Clear()
         da.Fill(tListaEspera)
         Cn.Close()
-        If pm_primeravez Then
-            ' Bound once the table has its columns: Mono's grid makes no columns for ones added later.
-            DGV.DataSource = tListaEspera
+        ' Bound once the table has its columns: Mono's grid makes no columns for ones added later.
+        DGV.DataSource = tListaEspera
 
-            DGV.Columns("Id_ListaEspera").Visible = False
-            DGV.Columns("nombre").Width = 300
-            DGV.Columns("nombre").HeaderText = "Nombre"
-            DGV.Columns("motivoC").Width = 150
-            DGV.Columns("motivoC").HeaderText = "Teléfono"
-            DGV.Columns("fecha").Width = 90
-            DGV.Columns("hora").Width = 60
-            pm_primeravez = False
-        End If
+        DGV.Columns("Id_ListaEspera").Visible = False
+        DGV.Columns("nombre").Width = 300
+        DGV.Columns("nombre").HeaderText = "Nombre"
+        DGV.Columns("motivoC").Width = 150
+        DGV.Columns("motivoC").HeaderText = "Teléfono"
+        DGV.Columns("fecha").Width = 90
+        DGV.Columns("hora").Width = 60
 
 
     End Sub

@@ -328,7 +328,7 @@ Public Class AgendaTests
                 Menu(lista, "PegarCitaToolStripMenuItem").PerformClick()
             End Using
             Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='ANA GIL SOSA'")))
-            ' Vuelta a la agenda desde la lista abierta de nuevo (Mono no repinta bien la lista tras pegar en su fila nueva).
+            ' Vuelta a la agenda desde la lista abierta de nuevo.
             Using lista As New FrmListaEspera With {.Titulo = "Lista de espera"}
                 lista.Show()
                 Esperar()
@@ -364,8 +364,7 @@ Public Class AgendaTests
     End Sub
 
     ' La mensajería entre puestos (FrmUDP, UDP 59900): el aviso de otro puesto llega y se atiende (recarga las
-    ' listas de espera abiertas) sin tumbar el programa. Que Mono repinte la lista recargada no se comprueba: su
-    ' rejilla no muestra las filas que la tabla enlazada recibe tras vaciarse.
+    ' listas de espera abiertas) sin tumbar el programa.
     <Fact>
     Sub ElAvisoDeOtroPuestoLlegaALaMensajeria()
         Preparar()

@@ -26,4 +26,32 @@ Public Class M7Tests
         Assert.Equal("terapia semanal", CStr(Assert.Single(consultas).Rows(0).Cells("Plan_Terapeutico").Value))
         lista.Close()
     End Sub
+
+    ' Lista de espera: lo pegado en su fila nueva se ve en el acto, y cortar la fila que se está editando no avisa
+    ' "Error en la fecha".
+    <Fact>
+    Sub ListaDeEsperaMuestraLoPegadoYCortaSinAvisos()
+        Preparar()
+        Principal()             ' su mensajería (FrmUDP) avisa a los demás puestos de cada cambio de la lista
+        Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('ANA GIL SOSA', '600111222')")
+        Using lista As New FrmListaEspera With {.Titulo = "Lista de espera"}
+            lista.Show()
+            Esperar()
+            Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+            Dim nombres = Function() dgv.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) "" & r.Cells("nombre").Value).ToList
+            dgv.CurrentCell = dgv.Rows(0).Cells("nombre")
+            Menu(lista, "CopiarCitaToolStripMenuItem").PerformClick()
+            dgv.CurrentCell = dgv.Rows(dgv.NewRowIndex).Cells("nombre")
+            Menu(lista, "PegarCitaToolStripMenuItem").PerformClick()
+            Esperar(1000)
+            Assert.Equal({"ANA GIL SOSA", "ANA GIL SOSA"}, nombres())
+            Dialogos.Contestar(Resultado(DialogResult.OK), Resultado(DialogResult.OK), Resultado(DialogResult.OK))
+            dgv.CurrentCell = dgv.Rows(0).Cells("nombre")
+            dgv.BeginEdit(True)                 ' la casilla pulsada queda en edición
+            Menu(lista, "CortarCitaToolStripMenuItem").PerformClick()
+            Esperar(1000)
+            Assert.Empty(Dialogos.Vistos)
+            Assert.Equal({"ANA GIL SOSA"}, nombres())
+        End Using
+    End Sub
 End Class
