@@ -26,7 +26,7 @@ Public Class FrmSMSmensario
     Application.DoEvents()
     Me.Cursor = Cursors.WaitCursor
 
-    Dim cSMS As New ClaseMensario(Ususario, Clave, Licencia)
+    Dim cSMS As New ClaseMensario(Ususario, Clave, Licencia, Remitente)
     cSMS.EnviarSMS(CodigoPais, TexTfn.Text, TexMsg.Text, "00000000000000") : TexRespuesta.Text = "" & cSMS.RespuestaHTTP
     ' Only a reply containing <result>OK</result> counts as sent. Any other reply stays visible as
     ' received, and EnvioOK stays False.

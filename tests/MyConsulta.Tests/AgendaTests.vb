@@ -121,6 +121,7 @@ Public Class AgendaTests
             pConfiguracion.VerticalSet("SMS USUARIO PLATAFORMA MENSARIO", "") = "U1"
             pConfiguracion.VerticalSet("SMS CLAVE PLATAFORMA MENSARIO", "") = "C1"
             pConfiguracion.VerticalSet("SMS LICENCIA PLATAFORMA MENSARIO", "") = "L1"
+            pConfiguracion.VerticalSet("SMS REMITENTE PLATAFORMA MENSARIO", "") = "DRFERRER"
             pConfiguracion = New ClaseSetup
             Using f = AbrirAgenda()
                 Escribir(f, "11:00", "ANA GIL SOSA 600111222")
@@ -145,7 +146,7 @@ Public Class AgendaTests
                 Assert.EndsWith(" 98", Ctl(Of Label)(masivo, "LabSaldoSMS").Text)
                 masivo.Close()
             End Using
-            Assert.Equal(2, File.ReadAllLines("mensajes.txt").Length)
+            Assert.Equal({"DRFERRER", "DRFERRER"}, File.ReadAllLines("mensajes.txt").Select(Function(l) l.Split(vbTab)(3)))   ' el remitente de cada SMS
         Finally
             servidor.Kill()
         End Try
