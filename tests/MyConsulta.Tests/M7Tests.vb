@@ -27,6 +27,28 @@ Public Class M7Tests
         lista.Close()
     End Sub
 
+    ' El botón de buscar paciente de la agenda vincula la cita con la ficha elegida.
+    <Fact>
+    Sub LaCitaQuedaVinculadaAlPacienteBuscado()
+        Preparar()
+        Dim lunes = Today.AddDays(((DayOfWeek.Monday - Today.DayOfWeek) + 7) Mod 7 + 7)      ' la agenda sembrada salta los fines de semana
+        Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre, EstadoFinal) VALUES (#" & lunes.Month & "/" & lunes.Day & "/" & lunes.Year & "#, '09:30', 1, 1, 'ANA GIL SOSA', '0')")
+        Using agenda As New FrmAgenda With {.C_Medico = 1, .FechaSel = lunes}
+            agenda.Show()
+            Esperar()
+            Dim dgv = Ctl(Of DataGridView)(agenda, "DGV")
+            dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("hora").Value = "09:30").Cells("paciente")
+            Dialogos.Contestar(Sub(buscar)
+                                   Ctl(Of TextBox)(buscar, "TexBuscar").Text = "AAAAAAA"
+                                   Ctl(Of Button)(buscar, "BtnBuscar").PerformClick()
+                                   Ctl(Of Button)(buscar, "BtnAceptar").PerformClick()
+                               End Sub)
+            Ctl(Of Button)(agenda, "BtnBuscarPaciente").PerformClick()
+            Predeterminado(Of FrmBuscarPacientes).Dispose()
+        End Using
+        Assert.Equal(1, CInt(Consulta("SELECT cp FROM agenda_citacion WHERE Nombre='AAAAAAA PACIENTE DE PRUEBAS'")))
+    End Sub
+
     ' Lista de espera: lo pegado en su fila nueva se ve en el acto, y cortar la fila que se está editando no avisa
     ' "Error en la fecha".
     <Fact>
