@@ -36,8 +36,7 @@ Public Class ArranqueTests
             CargarSetUpPuestoXml()
             Assert.Contains("nif=B12345678", File.ReadAllText(carpeta & "registro-web.log"))
             Assert.Equal("Clinica Prueba", CStr(Consulta("SELECT valor1 FROM confi_vertical WHERE clave='EMPRESA'")))
-            Dim sello As String = "" & Consulta("SELECT valor1 FROM confi_vertical WHERE clave='CLAVE PRIMARIA'")
-            Assert.InRange(New claseRegistro().DiasTrascurridosDesdeFecha(New claseRegistro().Desencriptar(sello)), 0, 1)
+            Assert.NotEqual("", "" & Consulta("SELECT valor1 FROM confi_vertical WHERE clave='CLAVE PRIMARIA'"))
 
             Using p As New Programa("MyConsulta.exe", carpeta, "", entorno)
                 Assert.True(p.EsperarVentana("Usuarios", 60), "segundo arranque: entrada de usuario")

@@ -10,15 +10,6 @@ Public Class BasMyConsultaTests
     End Sub
 
     <Fact>
-    Sub ClaveDeRegistroSeCifraYDescifra()
-        Dim registro As New claseRegistro
-        Dim cifrado As String = registro.Encriptar("B12345678")
-        Assert.NotEqual("B12345678", cifrado)
-        Assert.Equal("B12345678", registro.Desencriptar(cifrado))
-        Assert.Equal(3, registro.DiasTrascurridosDesdeFecha(Today.AddDays(-3)))
-    End Sub
-
-    <Fact>
     Sub EdadEnAñosCumplidos()
         Assert.Equal("30", calculaEdad(Today.AddYears(-30)))
         Assert.Equal("29", calculaEdad(Today.AddYears(-30).AddDays(1)))

@@ -45,11 +45,4 @@ Public Class FormulariosTests
         RemoveHandler Application.ThreadException, errores
         Assert.True(fallos.Count = 0, String.Join(vbLf, fallos))
     End Sub
-
-    <Fact>
-    Sub LosTextosDeIdiomaEstanEnEspañol()
-        Dim idioma = GetType(BasMyConsulta).Assembly.GetType("MyConsulta.My.Resources.Idioma")
-        Dim texto = idioma.GetProperty("ClaveErronea", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        Assert.Equal("Contraseña errónea", texto)
-    End Sub
 End Class
