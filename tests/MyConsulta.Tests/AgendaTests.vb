@@ -121,6 +121,7 @@ Public Class AgendaTests
             pConfiguracion.VerticalSet("SMS USUARIO PLATAFORMA MENSARIO", "") = "U1"
             pConfiguracion.VerticalSet("SMS CLAVE PLATAFORMA MENSARIO", "") = "C1"
             pConfiguracion.VerticalSet("SMS LICENCIA PLATAFORMA MENSARIO", "") = "L1"
+            pConfiguracion.VerticalSet("SMS REMITENTE PLATAFORMA MENSARIO", "") = "DRFERRER"
             pConfiguracion = New ClaseSetup
             Using f = AbrirAgenda()
                 Escribir(f, "11:00", "ANA GIL SOSA 600111222")
@@ -145,7 +146,7 @@ Public Class AgendaTests
                 Assert.EndsWith(" 98", Ctl(Of Label)(masivo, "LabSaldoSMS").Text)
                 masivo.Close()
             End Using
-            Assert.Equal(2, File.ReadAllLines("mensajes.txt").Length)
+            Assert.Equal({"DRFERRER", "DRFERRER"}, File.ReadAllLines("mensajes.txt").Select(Function(l) l.Split(vbTab)(3)))   ' el remitente de cada SMS
         Finally
             servidor.Kill()
         End Try
@@ -328,7 +329,7 @@ Public Class AgendaTests
                 Menu(lista, "PegarCitaToolStripMenuItem").PerformClick()
             End Using
             Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='ANA GIL SOSA'")))
-            ' Vuelta a la agenda desde la lista abierta de nuevo (Mono no repinta bien la lista tras pegar en su fila nueva).
+            ' Vuelta a la agenda desde la lista abierta de nuevo.
             Using lista As New FrmListaEspera With {.Titulo = "Lista de espera"}
                 lista.Show()
                 Esperar()
@@ -364,8 +365,7 @@ Public Class AgendaTests
     End Sub
 
     ' La mensajería entre puestos (FrmUDP, UDP 59900): el aviso de otro puesto llega y se atiende (recarga las
-    ' listas de espera abiertas) sin tumbar el programa. Que Mono repinte la lista recargada no se comprueba: su
-    ' rejilla no muestra las filas que la tabla enlazada recibe tras vaciarse.
+    ' listas de espera abiertas) sin tumbar el programa.
     <Fact>
     Sub ElAvisoDeOtroPuestoLlegaALaMensajeria()
         Preparar()
