@@ -142,6 +142,10 @@ Public Class FrmConfiVerticalListado
     End Sub
 
 
+    Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+        TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
+    End Sub
+
     Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
         If MsgBox("¿Borrar la clave " & Me.DGV.CurrentRow.Cells("clave").Value & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             Dim micn As OleDbConnection = New OleDbConnection

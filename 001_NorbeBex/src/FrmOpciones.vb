@@ -385,6 +385,10 @@ Public Class FrmOpciones
 
     End Sub
 
+    Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+        TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
+    End Sub
+
     Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
         If MsgBox("¿Borrar " & e.Row.Cells("descripcion").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmar borrado") = MsgBoxResult.No Then
             e.Cancel = True

@@ -249,6 +249,10 @@ Public Class FrmListaEspera
     ''' <summary>
     ''' Answering No cancels the delete, so the row stays in the grid and in the table.
     ''' </summary>
+    Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+        TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
+    End Sub
+
     Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
         If MsgBox("¿Borrar " & e.Row.Cells("nombre").Value & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmar borrado") = MsgBoxResult.No Then
             e.Cancel = True

@@ -87,6 +87,10 @@ Public Class FrmConfiVerticalListado
       End If
     End If
   End Sub
+  Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+    TeclaSuprEnRejilla(DGV, e, AddressOf DGV_UserDeletingRow)
+  End Sub
+
   Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
     If MsgBox("¿Borrar la clave " & DGV.CurrentRow.Cells("clave").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
       Dim cm As New OleDbCommand("DELETE FROM confi_vertical WHERE ID=?", pConexion)

@@ -74,6 +74,13 @@ Public Class M7Tests
             Esperar(1000)
             Assert.Empty(Dialogos.Vistos)
             Assert.Equal({"ANA GIL SOSA"}, nombres())
+            ' Supr pregunta y la borra de la tabla
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            dgv.CurrentCell = dgv.Rows(0).Cells("nombre")
+            dgv.Rows(0).Selected = True                 ' la fila elegida por su cabecera
+            GetType(DataGridView).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New KeyEventArgs(Keys.Delete)})
+            Esperar()
+            Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
         End Using
     End Sub
 End Class

@@ -59,7 +59,7 @@ Public Class ListadosTests
         End Using
     End Sub
 
-    ' La configuración vertical (FrmConfiVerticalListado): un valor cambiado en la rejilla se guarda; las claves ocultas no se listan.
+    ' La configuración vertical (FrmConfiVerticalListado): un valor cambiado en la rejilla se guarda, Supr borra la clave; las claves ocultas no se listan.
     <Fact>
     Sub AjusteCambiadoEnLaConfiguracionVertical()
         Preparar()
@@ -75,7 +75,14 @@ Public Class ListadosTests
             ajustes.BeginEdit(True)
             ajustes.EditingControl.Text = "Le recordamos su cita el"
             ajustes.EndEdit()
+            Assert.Equal("Le recordamos su cita el", CStr(Consulta("SELECT valor1 FROM Confi_vertical WHERE clave='SMS FRASE INICIAL RECORDATORIO CITA'")))
+            ' Supr sobre la clave pregunta y la borra de la tabla
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            fila.Selected = True                 ' la fila elegida por su cabecera
+            GetType(DataGridView).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ajustes, {New KeyEventArgs(Keys.Delete)})
+            Esperar()
+            Assert.Single(Dialogos.Vistos)
         End Using
-        Assert.Equal("Le recordamos su cita el", CStr(Consulta("SELECT valor1 FROM Confi_vertical WHERE clave='SMS FRASE INICIAL RECORDATORIO CITA'")))
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM Confi_vertical WHERE clave='SMS FRASE INICIAL RECORDATORIO CITA'")))
     End Sub
 End Class
