@@ -61,7 +61,7 @@ Public Class O8Tests
             f.Show()
             Esperar()
             Dim tratamientos = Ctl(Of DataGridView)(f, "DGVsubGrupos")
-            tratamientos.CurrentCell = tratamientos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("c_SubGrupo").Value) = "CI01").Cells("SubGrupo")
+            tratamientos.CurrentCell = tratamientos.Rows.Cast(Of DataGridViewRow).Single(Function(r) "" & r.Cells("c_SubGrupo").Value = "CI01").Cells("SubGrupo")
             Dim imagen = CType(Ctl(Of PictureBox)(f, "PicImagen").Image, Bitmap)
             Assert.NotEqual(Color.Red.ToArgb, imagen.GetPixel(imagen.Width \ 2, imagen.Height - 2).ToArgb)   ' rojo: "NO ENCONTRADO"
         End Using
