@@ -42,7 +42,7 @@ Public Class FrmFacturar
         Try
             ' The invoicing executable must be in the application's startup folder. If starting it
             ' fails, SeleccionOK is left unchanged but the form still closes.
-            Process.Start(Application.StartupPath & "\NorbeBex.exe", StrParam)
+            Process.Start(IO.Path.Combine(Application.StartupPath, "NorbeBex.exe"), StrParam)
             System.Threading.Thread.Sleep(2000)
             SeleccionOK = True
         Catch ex As Exception

@@ -330,7 +330,7 @@ Public Class FrmFacturar
                 Dim Parametros As String
                 Parametros = "/comando=4 /codoper=" & C_Medico & " /documento=" & nDocumento
                 Try
-                    System.Diagnostics.Process.Start(Application.StartupPath & "\NorbeBex.exe", Parametros)
+                    System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "NorbeBex.exe"), Parametros)
                     SeleccionOK = True
                 Catch ex As Exception
                     MsgBox("NorbeBex.exe: " & ex.Message)

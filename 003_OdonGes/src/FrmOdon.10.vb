@@ -377,7 +377,7 @@ Partial Public Class FrmOdon
         Try
             ' The executable is looked for next to the application's own executable. A start
             ' failure is shown and logged.
-            Process.Start(Application.StartupPath & "\NorbeBex.exe", args)
+            Process.Start(IO.Path.Combine(Application.StartupPath, "NorbeBex.exe"), args)
         Catch ex As Exception
             MsgBox("NorbeBex.exe: " + ex.Message)
             SalvarError(ex, "BtnExplotacion")

@@ -993,7 +993,7 @@ PreguntarOtroUsuario:
 
       Try
          parametros = "/comando=4 /codoper=1 /documento=0"
-         Process.Start(Application.StartupPath & "\NorbeBex.exe", parametros)
+         Process.Start(IO.Path.Combine(Application.StartupPath, "NorbeBex.exe"), parametros)
       Catch ex As Exception
          MVcursor(Me, Cursors.Default)
          MsgBox("NorbeBex.exe: " & ex.Message)

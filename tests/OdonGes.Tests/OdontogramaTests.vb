@@ -138,9 +138,6 @@ Public Class OdontogramaTests
     Sub ExplotacionArrancaNorbeBexConElPaciente()
         Preparar()
         Dim cp = NuevoPaciente("PEREZ ANA")
-        For Each fichero In {"NorbeBex.exe", "NorbeBex.exe.config"}
-            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../001_NorbeBex/src/bin/Debug/" & fichero), IO.Path.Combine(Application.StartupPath, fichero), True)
-        Next
         Using f = Odontograma(cp)
             Ctl(Of Button)(f, "BtnExplotacion").PerformClick()
         End Using
