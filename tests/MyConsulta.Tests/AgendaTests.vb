@@ -364,8 +364,8 @@ Public Class AgendaTests
     End Sub
 
     ' La mensajería entre puestos (FrmUDP, UDP 59900): el aviso de otro puesto llega y se atiende (recarga las
-    ' listas de espera abiertas) sin tumbar el programa. Que Mono repinte la lista recargada no se comprueba: su
-    ' rejilla no muestra las filas que la tabla enlazada recibe tras vaciarse.
+    ' listas de espera abiertas), y su mensaje se muestra y suena (ringout.wav), sin tumbar el programa. Que Mono
+    ' repinte la lista recargada no se comprueba: su rejilla no muestra las filas que la tabla enlazada recibe tras vaciarse.
     <Fact>
     Sub ElAvisoDeOtroPuestoLlegaALaMensajeria()
         Preparar()
@@ -375,9 +375,12 @@ Public Class AgendaTests
         Using udp As New Net.Sockets.UdpClient With {.EnableBroadcast = True}      ' a todos los puestos, como FrmUDP
             Dim aviso = Text.Encoding.Default.GetBytes("CONSULTA;OTROPUESTO;TODOS;REFRESCAR|FRMLISTAESPERA|0|0;")
             udp.Send(aviso, aviso.Length, New Net.IPEndPoint(Net.IPAddress.Broadcast, 59900))
+            Dim mensaje = Text.Encoding.Default.GetBytes("CONSULTA;RECEPCION;TODOS;MENSAJERIAUDP|Paciente en sala|;")
+            udp.Send(mensaje, mensaje.Length, New Net.IPEndPoint(Net.IPAddress.Broadcast, 59900))
         End Using
         Esperar(1500)
         Assert.Contains("OTROPUESTO;TODOS;REFRESCAR|FRMLISTAESPERA", Ctl(Of TextBox)(Predeterminado(Of FrmUDP), "TxtDatosRecibidos").Text)
+        Assert.Contains("RECEPCION> Paciente en sala", Ctl(Of RichTextBox)(Predeterminado(Of FrmUDP), "RichTextBox1").Text)
         ventana.MdiChildren.OfType(Of FrmListaEspera).Last.Close()
     End Sub
 End Class
