@@ -120,7 +120,10 @@ Partial Public Class MDI
       For xx As Integer = 1 To 10 - 1
         Registrocademu = Registrocademu & Chr(CInt(Rnd() * 10 + 97))
       Next xx
-      Process.Start("http://www.nordania.com/proyectos/brinolix/Default.aspx" & Registrocademu)
+      Try
+        Process.Start("http://www.nordania.com/proyectos/brinolix/Default.aspx" & Registrocademu)
+      Catch ex As Exception
+      End Try
     End If
   End Sub
 

@@ -150,7 +150,10 @@ Partial Public Class MDI
 
             ' The random query is appended to the address and opened with the default handler for
             ' the URL.
-            Process.Start("http://www.software.example/proyectos/myconsulta/Default.aspx" & ControlReg)
+            Try
+                Process.Start("http://www.software.example/proyectos/myconsulta/Default.aspx" & ControlReg)
+            Catch ex As Exception
+            End Try
 
         Else
             e.Cancel = True

@@ -56,7 +56,10 @@ Partial Public Class MDI
                url = "?ppf"
             End If
             If Now.Day() = 5 Or Now.Day() = 10 Or Now.Day() = 15 Or Now.Day() = 20 Or Now.Day() = 25 Or Now.Day() = 30 Then
-               System.Diagnostics.Process.Start("http://www.licencias.example/proyectos/odonges/Default.aspx" & url)
+               Try
+                  System.Diagnostics.Process.Start("http://www.licencias.example/proyectos/odonges/Default.aspx" & url)
+               Catch ex As Exception
+               End Try
 
             End If
          End If

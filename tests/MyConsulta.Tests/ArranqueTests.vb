@@ -47,6 +47,10 @@ Public Class ArranqueTests
                 Assert.False(p.EsperarVentana("Datos Iniciales", 4))
                 Assert.True(p.EsperarVentana("^MyConsulta$") And Not p.Proceso.HasExited, "ventana principal")
                 Assert.True(p.EsperarVentana("^Dr. Pablo Ortiz Ejemplo$", 5), "botón de la agenda de cada médico")
+                p.Cerrar("^MyConsulta$")
+                Assert.True(p.EsperarVentana("^Confirmar$"), "¿salir del programa?")
+                p.Teclas("Return")          ' Sí: la copia de prueba abre entonces la página de compra, que aquí falla
+                Assert.True(p.Terminado(), "fin al cerrar la ventana principal")
             End Using
         Finally
             Dim pid = Process.Start(New ProcessStartInfo("bash", "-c ""fuser " & PuertoWeb & "/tcp 2>/dev/null""") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd.Trim

@@ -61,6 +61,8 @@ Public Class ArranqueTests
                     g.CopyFromScreen(60, 700, 0, 0, New Size(1, 1))   ' el panel izquierdo, bajo sus botones
                     Assert.Equal(verde.ToArgb, bmp.GetPixel(0, 0).ToArgb)
                 End Using
+                p.Cerrar("^NorbeBex ")      ' la copia de prueba abre al cerrarse la página de compra, que aquí falla
+                Assert.True(p.Terminado(), "fin al cerrar la ventana principal")
             End Using
         Finally
             ' El responde-web quedó en segundo plano (python3 - <puerto>): se para ese proceso.

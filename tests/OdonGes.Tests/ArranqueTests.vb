@@ -43,6 +43,10 @@ Public Class ArranqueTests
             p.Teclas("Return")
             Assert.True(p.EsperarVentana("OdonGes Lite   33", 60), "ventana principal con los días de prueba")
             Assert.True(p.EsperarVentana("1-Doctor Uno"), "botón de la agenda del usuario")
+            p.Cerrar("^OdonGes Lite")
+            Assert.True(p.EsperarVentana("^Confirmar$"), "¿salir del programa?")
+            p.Teclas("Return")              ' Sí: la copia de prueba abre en sus días la página de compra, que aquí falla
+            Assert.True(p.Terminado(), "fin al cerrar la ventana principal")
         End Using
     End Sub
 End Class
