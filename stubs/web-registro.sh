@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Stands in for the vendor's web site that FrmDatosIniciales posts the first-run company data to
-# (http://www.registro.example/gestion/registro.aspx in the three programs), which cannot be had here.
+# (http://www.registro.example/gestion/registro.aspx in NorbeBex and OdonGes, http://www.vendor.example/gestion/registro.aspx
+# in MyConsulta), which cannot be had here.
 # A plain HTTP responder on 127.0.0.1:${1:-8089}: it answers every GET or POST with 200 and an empty page,
 # and appends each request (method, address, body) to registro-web.log in the current folder.
 # The programs reach it as their web proxy: start them with http_proxy=http://127.0.0.1:8089 no_proxy=127.0.0.1,localhost
