@@ -291,7 +291,8 @@ Partial Public Class MDI
 
                 Dim nu As New FrmSaldoCuenta
                 nu.MdiParent = Me
-                nu.Id_cuenta = C_cuenta
+                nu.cp = Val(Codigo_Externo)
+                nu.Id_cuenta = Val(C_cuenta)
                 nu.Show()
 
             Case Else

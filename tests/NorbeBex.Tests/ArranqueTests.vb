@@ -100,5 +100,10 @@ Public Class ArranqueTests
         Assert.NotNull(factura)
         Assert.Equal(CLng(factura), CLng(Consulta("SELECT Id_Documento FROM agenda_citacion WHERE IDcita=5", myConsulta)))
         Assert.Equal("77", CStr(Consulta("SELECT cp FROM medidas WHERE id_documento=" & factura.ToString, myConsulta)))
+
+        ' Cuarto arranque como lo hace OdonGes desde Explotación (el paciente por /cp): el saldo de su cuenta.
+        Using p As New Programa("NorbeBex.exe", carpeta, "/comando=5 /codoper=1 /cp=77")
+            Assert.True(p.EsperarVentana("^Saldo Paciente$"), "saldo de la cuenta del paciente")
+        End Using
     End Sub
 End Class
