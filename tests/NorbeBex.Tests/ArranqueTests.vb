@@ -61,6 +61,8 @@ Public Class ArranqueTests
                     g.CopyFromScreen(60, 700, 0, 0, New Size(1, 1))   ' el panel izquierdo, bajo sus botones
                     Assert.Equal(verde.ToArgb, bmp.GetPixel(0, 0).ToArgb)
                 End Using
+                p.Cerrar("^NorbeBex ")      ' la copia de prueba abre al cerrarse la página de compra, que aquí falla
+                Assert.True(p.Terminado(), "fin al cerrar la ventana principal")
             End Using
         Finally
             ' El responde-web quedó en segundo plano (python3 - <puerto>): se para ese proceso.
@@ -98,5 +100,10 @@ Public Class ArranqueTests
         Assert.NotNull(factura)
         Assert.Equal(CLng(factura), CLng(Consulta("SELECT Id_Documento FROM agenda_citacion WHERE IDcita=5", myConsulta)))
         Assert.Equal("77", CStr(Consulta("SELECT cp FROM medidas WHERE id_documento=" & factura.ToString, myConsulta)))
+
+        ' Cuarto arranque como lo hace OdonGes desde Explotación (el paciente por /cp): el saldo de su cuenta.
+        Using p As New Programa("NorbeBex.exe", carpeta, "/comando=5 /codoper=1 /cp=77")
+            Assert.True(p.EsperarVentana("^Saldo Paciente$"), "saldo de la cuenta del paciente")
+        End Using
     End Sub
 End Class
