@@ -157,7 +157,8 @@ Public Module BasMyConsulta
 
     ''' <summary>
     ''' Reads SetupMyConsulta.xml in the current folder (ruta of the database, ending in "\", and
-    ''' the default user). Without it the program folder holds the database. A missing
+    ''' the default user). Without it the program folder holds the database, and the file is written,
+    ''' as an installer would. A missing
     ''' MyConsulta.accdb is made from MyConsulta.sql, shipped beside the program.
     ''' </summary>
     Public Sub CargarSetUpPuestoXml()
@@ -169,6 +170,7 @@ Public Module BasMyConsulta
             pC_UsuarioPorDefectoPrograma = Val(xml.SelectSingleNode("configuracion/C_UsuarioPorDefectoPrograma").InnerText)
         End If
         If Ruta = "" Then Ruta = Application.StartupPath & "\"
+        If Not File.Exists("SetupMyConsulta.xml") Then SalvarSetupPuestoXml(Ruta, pC_UsuarioPorDefectoPrograma) ' NorbeBex lo lee al devolver un cobro
         pRutaBD = Ruta
         pProveedorDatos = "System.Data.OleDb"
         pCadenaConexion = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Ruta & "MyConsulta.accdb;Persist Security Info=False;"
