@@ -1,4 +1,4 @@
-﻿Partial Public Class FrmCalendar
+Partial Public Class FrmCalendar
     Inherits System.Windows.Forms.Form
 
     Private Sub PrintDocumento_PFontrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PD.PrintPage
