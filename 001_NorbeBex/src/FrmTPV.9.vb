@@ -79,7 +79,7 @@ Partial Public Class FrmTPV
 
         MDI.TexNumDoc.Text = etiq.Text
         MDI.TexNumDoc.Tag = Nothing
-        MDI.BtnBuscarDocumento.PerformClick()
+        MDI.BtnBuscarDocumento_Click(Nothing, EventArgs.Empty) ' el panel del botón está oculto: PerformClick no haría nada
 
     End Sub
 
