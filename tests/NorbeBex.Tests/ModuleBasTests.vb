@@ -54,6 +54,8 @@ Public Class ModuleBasTests
             Assert.Equal("ANA PEREZ", CStr(tabla.Rows.Cast(Of DataRow).Single()("Nombre1")))
             BusquedaTipoGoogle("ana garcia", "", tabla, cn, ad, "cuentas", sql, "Nombre1", True, "")
             Assert.Equal(1, tabla.Rows.Count)
+            BusquedaTipoGoogle("perez", "", tabla, cn, ad, "cuentas", "", "Nombre1;Nif", False, "")   ' sin SqlStringInicial (Buscar en todos del selector de cuentas)
+            Assert.Equal("ANA PEREZ", CStr(tabla.Rows.Cast(Of DataRow).Single()("Nombre1")))
         End Using
     End Sub
 
