@@ -1,10 +1,11 @@
 ''' <summary>
-''' The surface the A4 document and the receipt are drawn on (FrmVisor, FrmVisorConPdfCreator), in millimetres, with the
-''' members their drawing calls. Mono's GDI+ (libgdiplus) places and measures text in device units whatever PageUnit
-''' says (points on the printer, pixels in the preview), while lines, boxes and images take the page unit: the text came
-''' out at about a third of its place, over the rest. Here, under Mono, text positions and measures are turned into
-''' millimetres; elsewhere every call goes to the Graphics unchanged. A Graphics is taken where a ClaseLienzo is asked
-''' for, and the other way round.
+''' The surface the pages drawn in millimetres are drawn on (the A4 document and receipt of FrmVisor and
+''' FrmVisorConPdfCreator, the return voucher, the price label, the bar code's caption; the prescription of OdonGes and
+''' MyConsulta), with the members their drawing calls. Mono's GDI+ (libgdiplus) places and measures text in device units
+''' whatever PageUnit says (points on the printer, pixels in the preview), while lines, boxes and images take the page
+''' unit: the text came out at about a third of its place, over the rest. Here, under Mono, text positions and measures
+''' are turned into millimetres; elsewhere every call goes to the Graphics unchanged. A Graphics is taken where a
+''' ClaseLienzo is asked for, and the other way round.
 ''' </summary>
 Public Class ClaseLienzo
     Public ReadOnly Graphics As Graphics
@@ -38,8 +39,8 @@ Public Class ClaseLienzo
         Graphics.DrawString(s, f, b, x * Factor, y * Factor)
     End Sub
 
-    Public Sub DrawString(ByVal s As String, ByVal f As Font, ByVal b As Brush, ByVal r As RectangleF)
-        Graphics.DrawString(s, f, b, New RectangleF(r.X * Factor, r.Y * Factor, r.Width * Factor, r.Height * Factor))
+    Public Sub DrawString(ByVal s As String, ByVal f As Font, ByVal b As Brush, ByVal r As RectangleF, Optional ByVal formato As StringFormat = Nothing)
+        Graphics.DrawString(s, f, b, New RectangleF(r.X * Factor, r.Y * Factor, r.Width * Factor, r.Height * Factor), formato)
     End Sub
 
     Public Function MeasureString(ByVal s As String, ByVal f As Font) As SizeF

@@ -387,6 +387,7 @@ Partial Public Class FrmCobrosPagos
         ' All coordinates and sizes below are in millimetres. This includes the font size, which
         ' is reused as the line step.
         e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        Dim L As ClaseLienzo = e.Graphics
 
         Dim nTamFuente As Single = pConfiguracion.Horizontal("TamañoImpresoraTickets")
         Dim sFuente As String = pConfiguracion.Horizontal("LetraImpresoraTickets")
@@ -418,7 +419,7 @@ Partial Public Class FrmCobrosPagos
         ' drawn at x 0, ignoring nX.
         For iLineas = 0 To pConfiguracion.VerticalClave("LINEAS EN BLANCO INICIO IMPRESORA TICKETS", "5")
             nY = nY + nTamFuente
-            e.Graphics.DrawString(".", elFont, System.Drawing.Brushes.Black, New PointF(0, nY))
+            L.DrawString(".", elFont, System.Drawing.Brushes.Black, 0, nY)
         Next
 
         '-Código de barras------------------------------------------
@@ -450,6 +451,9 @@ Partial Public Class FrmCobrosPagos
         If pConfiguracion.VerticalClave("IMPRIMIR LOGOTIPO EN IMPRESORA TICKETS", "1") = "1" Then
             ' With millimetre units, the clip width is the printable width in millimetres.
             Dim RectImagen As RectangleF = e.Graphics.VisibleClipBounds
+            ' Mono's printer surface has no bounds (VisibleClipBounds 0 x 0): there it is the paper's width
+            ' (PageBounds, in hundredths of an inch).
+            If RectImagen.Width = 0 Then RectImagen.Width = e.PageBounds.Width * 0.254
 
             Dim nAnchoImagen As Single = RectImagen.Width
             ' Keeps the logo's aspect ratio at full printable width. For example, a 200x100 logo
@@ -461,7 +465,7 @@ Partial Public Class FrmCobrosPagos
         End If
 
         ' The ticket text goes below whatever was printed last, the logo or the barcode.
-        e.Graphics.DrawString(sTicketDevolucion, elFont, Brushes.Black, New PointF(nX, nY))
+        L.DrawString(sTicketDevolucion, elFont, Brushes.Black, nX, nY)
 
     End Sub
 

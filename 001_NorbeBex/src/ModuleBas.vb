@@ -316,9 +316,10 @@ Public Module ModuleBas
         If EscribirDescripcion = True Then
             Y += 2
             Dim afont As New Font("arial", 11, FontStyle.Bold)
-            G.DrawString(texto, afont, Brushes.Black, New PointF(0, Y))
+            Dim L As ClaseLienzo = G
+            L.DrawString(texto, afont, Brushes.Black, 0, Y)
 
-            Y = Y + G.MeasureString("A", afont, 11).Height
+            Y = Y + L.MeasureString("A", afont).Height
 
         End If
 
@@ -329,7 +330,7 @@ Public Module ModuleBas
     ''' Etiqueta de precio de 57 × 32 mm como la de prueba de MDI (PrintDocument1_PrintPage):
     ''' artículo, precio grande, código de barras y descripción.
     ''' </summary>
-    Public Sub ImpresionEtiquetaPrecioConCB(ByVal G As Graphics, ByVal Articulo As String, ByVal Precio As String, ByVal CodigoBarras As String, ByVal Descripcion As String)
+    Public Sub ImpresionEtiquetaPrecioConCB(ByVal G As ClaseLienzo, ByVal Articulo As String, ByVal Precio As String, ByVal CodigoBarras As String, ByVal Descripcion As String)
         Const ALTOCODIGOBARRAS As Single = 12 '  mm
         G.PageUnit = GraphicsUnit.Millimeter
         Dim afont As New Font("arial", 11, FontStyle.Regular)

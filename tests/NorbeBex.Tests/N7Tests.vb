@@ -150,7 +150,7 @@ Public Class N7Tests
     ''' Las palabras, con su sitio en puntos (xMin, yMin, xMax), del PDF que la impresora PDF deja desde ese momento con
     ''' ese texto (pdftotext -bbox, de poppler-utils).
     ''' </summary>
-    Private Shared Function PalabrasImpresas(ByVal desde As Date, ByVal buscar As String) As List(Of Tuple(Of String, Single, Single, Single))
+    Friend Shared Function PalabrasImpresas(ByVal desde As Date, ByVal buscar As String) As List(Of Tuple(Of String, Single, Single, Single))
         Dim carpeta = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim limite = Now.AddSeconds(30)
         Do
@@ -180,7 +180,7 @@ Public Class N7Tests
         Return tpv
     End Function
 
-    Private Const Mm As Single = 72 / 25.4F   ' puntos del PDF por milímetro
+    Friend Const Mm As Single = 72 / 25.4F   ' puntos del PDF por milímetro
 
     ''' <summary>F10: el ticket (en la impresora PDF, A4) lleva sus importes dentro del papel, alineados a su derecha.</summary>
     <Fact>
@@ -216,6 +216,7 @@ Public Class N7Tests
         Assert.InRange(sitio(linea).Item2, 6 * Mm, 10 * Mm)              ' la línea: x0 + 7, y0 + 73
         Assert.InRange(sitio(linea).Item3, 72 * Mm, 76 * Mm)
         Assert.InRange(palabras.Last(Function(w) w.Item1 = "30,00" AndAlso Math.Abs(w.Item3 - sitio(linea).Item3) < 2).Item4, 190 * Mm, 194 * Mm)  ' su importe, hasta x0 + 193
+        Assert.InRange(palabras.First(Function(w) w.Item1 = tpv.NumeroDocumento).Item3, 11.1F * Mm, 12.5F * Mm)  ' el número del código de barras, en (0, 9,1 + 2)
     End Sub
 
     ''' <summary>F12 › por el total: el recibo se imprime donde FrmVisor lo dibuja, en milímetros desde (3, 4).</summary>
