@@ -158,7 +158,7 @@ Public Class FrmReceta
         Dim H = BasOdonGes.pConfiguracion.VerticalClave("mmH MEDICAMENTOS IMPRESORA RECETAS", "70")
 
         Dim Letra As New Font(TextBox1.Font.Name, TextBox1.Font.Size)
-        Dim Lienzo As Graphics = e.Graphics
+        Dim Lienzo As ClaseLienzo = e.Graphics
         Dim OldPageUnit As Integer = Lienzo.PageUnit
         ' Restored at the end so the Graphics is handed back in the unit it came with.
         Lienzo.PageUnit = GraphicsUnit.Millimeter
@@ -196,7 +196,7 @@ Public Class FrmReceta
 
 
         Dim Letra As New Font(TextBox2.Font.Name, TextBox2.Font.Size)
-        Dim Lienzo As Graphics = e.Graphics
+        Dim Lienzo As ClaseLienzo = e.Graphics
         Dim OldPageUnit As Integer = Lienzo.PageUnit
         Lienzo.PageUnit = GraphicsUnit.Millimeter
 
@@ -392,7 +392,7 @@ Public Class FrmReceta
         Dim pd As New PrintDocument
 
         For i As Integer = 0 To Printing.PrinterSettings.InstalledPrinters.Count - 1
-            If Printing.PrinterSettings.InstalledPrinters.Item(i).ToString = BasOdonGes.pConfiguracion.Horizontal("ImpresoraRecetas") Then
+            If Printing.PrinterSettings.InstalledPrinters.Item(i).ToString = "" & BasOdonGes.pConfiguracion.Horizontal("ImpresoraRecetas") Then
                 pd.PrinterSettings.PrinterName = Printing.PrinterSettings.InstalledPrinters.Item(i).ToString
                 Exit For
             End If

@@ -21,7 +21,8 @@ Public Class ImpresionTests
         End Using
     End Sub
 
-    ' La delantera de la receta se imprime y se anota en la historia; la trasera también sale entera.
+    ' La delantera de la receta se imprime y se anota en la historia; la trasera también sale entera. Cada una, donde la
+    ' ponen sus ajustes en milímetros.
     <Fact>
     Sub RecetaImpresaYAnotadaEnLaHistoria()
         Preparar()
@@ -33,15 +34,23 @@ Public Class ImpresionTests
             Dim desde = Now.AddSeconds(-1)
             Dialogos.Contestar()
             Ctl(Of Button)(receta, "BtnImprimir").PerformClick()
-            Assert.Contains("PEREZ ANA", TextoImpreso(desde, "AMOXICILINA 500 MG"))
+            Dim delantera = O8Tests.PalabrasImpresas(desde, "AMOXICILINA 500 MG")
+            EnMilimetros(delantera.First(Function(p) p.Item1 = "PEREZ"), 35, 120)         ' mmX/mmY NOMBRE IMPRESORA RECETAS
+            EnMilimetros(delantera.First(Function(p) p.Item1 = "AMOXICILINA"), 35, 60)    ' mmX/mmY MEDICAMENTOS IMPRESORA RECETAS
             Ctl(Of TextBox)(receta, "TextBox2").Text = "IBUPROFENO 600 MG: un comprimido cada ocho horas"
             desde = Now.AddSeconds(-1)
             Ctl(Of Button)(receta, "BtnImprimirTrasera").PerformClick()
             Dim trasera = O8Tests.PalabrasImpresas(desde, "IBUPROFENO")   ' entera, desde su margen (20, 20) como la delantera
             Assert.Equal("IBUPROFENO 600 MG: un comprimido cada ocho horas", String.Join(" ", trasera.Select(Function(p) p.Item1)))
-            Assert.True(trasera(0).Item2 >= 20 And trasera(0).Item3 >= 20)
+            EnMilimetros(trasera(0), 20, 20)
         End Using
         Assert.Equal("AMOXICILINA 500 MG", CStr(Consulta("SELECT medicamento FROM medicamentos_recetados WHERE cp=" & pPaciente.CP)))
+    End Sub
+
+    ''' <summary>La palabra impresa (pdftotext -bbox, en puntos) empieza en (x, y) mm; su caja baja por el alto de la letra.</summary>
+    Private Shared Sub EnMilimetros(ByVal palabra As Tuple(Of String, Single, Single), ByVal x As Single, ByVal y As Single)
+        Assert.InRange(palabra.Item2 * 25.4F / 72, x, x + 1)
+        Assert.InRange(palabra.Item3 * 25.4F / 72, y, y + 2)
     End Sub
 
     ' Una plantilla de medicamento borrada de la lista (FrmMedicamentos). La rejilla de Mono no avisa al borrar
