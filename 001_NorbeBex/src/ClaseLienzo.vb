@@ -1,5 +1,5 @@
 ''' <summary>
-''' The surface the pages drawn in millimetres are drawn on (the A4 document and receipt of FrmVisor and
+''' The surface the pages drawn in millimetres are drawn on (the ticket, the A4 document and receipt of FrmVisor and
 ''' FrmVisorConPdfCreator, the return voucher, the price label, the bar code's caption; the prescription of OdonGes and
 ''' MyConsulta), with the members their drawing calls. Mono's GDI+ (libgdiplus) places and measures text in device units
 ''' whatever PageUnit says (points on the printer, pixels in the preview), while lines, boxes and images take the page

@@ -24,6 +24,7 @@ Partial Public Class FrmTPV
         ' All positions and sizes below are in millimetres. The configured ticket size is
         ' still passed to Font as a point size.
         e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        Dim L As ClaseLienzo = e.Graphics
         Dim EspacioPixelesTicket As Single = pConfiguracion.Horizontal("TamañoImpresoraTickets")
         Dim NombreLetraTicket As String = pConfiguracion.Horizontal("LetraImpresoraTickets")
         If NombreLetraTicket = "" Then NombreLetraTicket = "Courier new"
@@ -50,14 +51,14 @@ Partial Public Class FrmTPV
             CA = 0
         End Try
         Dim Tam As New SizeF()
-        Tam = e.Graphics.MeasureString("-", ftCourierNegritaTar) 'Obtengo el ancho de la impresora
+        Tam = L.MeasureString("-", ftCourierNegritaTar) 'Obtengo el ancho de la impresora
 
         'Aqui calculo a partir del tamaño fuente
         Dim Rec3 As RectangleF
         Rec3 = e.Graphics.VisibleClipBounds
-        ' Mono's printer surface has no bounds (VisibleClipBounds 0 x 0) and places text in points whatever
-        ' PageUnit says: there the paper's width is its PageBounds (hundredths of an inch) in points.
-        If Rec3.Width = 0 Then Rec3.Width = e.PageBounds.Width * 0.72
+        ' Mono's printer surface has no bounds (VisibleClipBounds 0 x 0): there the printable width is the
+        ' paper's width (PageBounds, in hundredths of an inch) in millimetres.
+        If Rec3.Width = 0 Then Rec3.Width = e.PageBounds.Width * 0.254
         ' The rule is drawn with twice as many dashes as fit across the printable width, for
         ' example 72 mm / 2 mm per dash * 2 = 72 dashes; anything past the right edge is not
         ' printed.
@@ -66,7 +67,7 @@ Partial Public Class FrmTPV
         ' From here Tam.Height is the row step. Every later MeasureString replaces Tam, so
         ' each row advances by the height of the last text measured, in whatever font that
         ' text used.
-        Tam = e.Graphics.MeasureString("A", ftCourierNegritaTar) 'Obtengo el ancho de la impresora
+        Tam = L.MeasureString("A", ftCourierNegritaTar) 'Obtengo el ancho de la impresora
         Dim ILT As Integer
         texto = ""
 
@@ -76,7 +77,7 @@ Partial Public Class FrmTPV
         For ILT = 1 To pConfiguracion.VerticalClave("LINEAS EN BLANCO INICIO IMPRESORA TICKETS", "5")
 
             FA += EspacioPixelesTicket
-            e.Graphics.DrawString(".", ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(".", ftCourierNegritaTar, Brushes.Black, 0, FA)
         Next
         ' FA advances by the height that ImprimeCB returns, so the following text starts below
         ' the barcode.
@@ -96,7 +97,7 @@ Partial Public Class FrmTPV
                     AnchoLogoTickets = pConfiguracion.Horizontal("wLogoImpresoratickets") 'size of drawing area.
                 Catch er As Exception
                     Dim Rec4 As RectangleF
-                    Rec4 = e.Graphics.VisibleClipBounds
+                    Rec4 = Rec3
                     AnchoLogoTickets = Rec4.Width 'Ojo toma el ancho de la pagina
                 End Try
 
@@ -110,7 +111,7 @@ Partial Public Class FrmTPV
                 'Redefinicion de tamaño
                 If AnchoLogoTickets = 0 And AltoLogoTickets = 0 Then
                     Dim Rec As RectangleF
-                    Rec = e.Graphics.VisibleClipBounds
+                    Rec = Rec3
                     AnchoLogoTickets = Rec.Width
                     AltoLogoTickets = (FrmImagenes.PicLogo.Height * AnchoLogoTickets) / FrmImagenes.PicLogo.Width
                 ElseIf AltoLogoTickets = 0 Then
@@ -147,18 +148,18 @@ Partial Public Class FrmTPV
         texto = "" & pConfiguracion.VerticalClave("EMPRESA", "")
         If texto <> "" Then
             FA = FA + Tam.Height
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
         texto = "" & pConfiguracion.VerticalClave("DIRECCION", "")
         If texto <> "" Then
             FA = FA + Tam.Height
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
         ' Trim turns an empty postcode and town into "", so the line is skipped.
         texto = Trim("" & pConfiguracion.VerticalClave("CPOSTAL", "") & " " & pConfiguracion.VerticalClave("LOCALIDAD", ""))
         If texto <> "" Then
             FA = FA + Tam.Height
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
 
         If pConfiguracion.VerticalClave("TELEFONO", "") <> "" Then
@@ -167,7 +168,7 @@ Partial Public Class FrmTPV
                 texto = texto & "   " & "Fax " & pConfiguracion.VerticalClave("FAX", "")
             End If
             FA = FA + Tam.Height
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
 
         ' The CIF line depends only on Factura <> "0". The heading below treats "0", Nothing
@@ -175,18 +176,18 @@ Partial Public Class FrmTPV
         If EsteDocumento.Factura <> "0" Then
             texto = "C.I.F.: " & pConfiguracion.VerticalClave("CIF", "")
             FA = FA + Tam.Height
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
         FA = FA + Tam.Height
-        e.Graphics.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+        L.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, 0, FA)
         If EsteDocumento.Factura = "0" Or IsNothing(EsteDocumento.Factura) Or EsteDocumento.Factura = "" Then
             texto = pConfiguracion.VerticalClave("NOMBRE DADO AL DOCUMENTO IMPRESORA TICKETS", "TICKET") & " Nº " & EsteDocumento.NumDoc
             FA = FA + Tam.Height
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         Else
             texto = "FACTURA Nº " & EsteDocumento.Factura
             FA = FA + Tam.Height
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
         Dim FECHA As String
         If EsteDocumento.Fecha = Nothing Or Now.ToString() = "" Then
@@ -194,18 +195,18 @@ Partial Public Class FrmTPV
         Else
             FECHA = Now.ToString()
         End If
-        Tam = e.Graphics.MeasureString(FECHA, ftCourierNegritaTar) 'Obtengo el ancho del texto para alinear a la derecha
+        Tam = L.MeasureString(FECHA, ftCourierNegritaTar) 'Obtengo el ancho del texto para alinear a la derecha
         ' The date goes on the same row as the document number, right aligned. Tam now holds
         ' the date's size.
-        e.Graphics.DrawString(FECHA, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+        L.DrawString(FECHA, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
 
         If EsteDocumento.TipoDocCorto = "F" Then
             texto = "CLIENTE: " & EstaCuenta.Nombre
             FA = FA + Tam.Height
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
         FA = FA + Tam.Height
-        e.Graphics.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+        L.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, 0, FA)
         For Each fila As DataRow In EsteDocumento.lineas.Rows
             Producto = ""
             CantidadProducto = 0
@@ -216,7 +217,7 @@ Partial Public Class FrmTPV
             If "" & fila("descripcion") <> "" Then
                 texto = fila("descripcion")
                 FA = FA + Tam.Height
-                e.Graphics.DrawString(texto, ftCourierTarjeta, Brushes.Black, New PointF(0, FA))
+                L.DrawString(texto, ftCourierTarjeta, Brushes.Black, 0, FA)
                 If "" & fila("cantidad") <> "" Then CantidadProducto = fila("cantidad")
                 If "" & fila("pvp") <> "" Then pvp = fila("pvp")
                 ' "quantity X price" appears only when both are positive, for example "3 X
@@ -232,17 +233,17 @@ Partial Public Class FrmTPV
                 If "" & fila("igic") <> 0 Then
                     texto = texto & " +IGIC:" & fila("igic") & "%"
                 End If
-                Tam = e.Graphics.MeasureString(texto, ftCourierTarjeta) 'Obtengo el ancho del texto
+                Tam = L.MeasureString(texto, ftCourierTarjeta) 'Obtengo el ancho del texto
                 ' Detail lines are indented 5 mm under the description.
                 Dim ColIni As Single = 5
                 FA = FA + Tam.Height
-                e.Graphics.DrawString(texto, ftCourierTarjeta, Brushes.Black, New PointF(ColIni, FA))
+                L.DrawString(texto, ftCourierTarjeta, Brushes.Black, ColIni, FA)
                 Dim ColFi = ColIni + Tam.Width
                 If "" & fila("importe") <> 0 Then
                     texto = Format(fila("importe"), "N2")
                 End If
-                Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTarjeta) 'Obtengo el ancho del texto para alinear a la derecha
-                e.Graphics.DrawString(texto, ftCourierNegritaTarjeta, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA - 0.2))
+                Tam = L.MeasureString(texto, ftCourierNegritaTarjeta) 'Obtengo el ancho del texto para alinear a la derecha
+                L.DrawString(texto, ftCourierNegritaTarjeta, Brushes.Black, Rec3.Width - Tam.Width, FA - 0.2)
                 Dim ColFi2 = Rec3.Width - Tam.Width
                 Dim Y = New Rectangle(ColFi, FA + 1, ColFi2, 1)
                 Dim Lapiz As Pen = New Pen(Color.Black, 0.3)
@@ -257,37 +258,37 @@ Partial Public Class FrmTPV
 
         Next
         FA = FA + Tam.Height
-        e.Graphics.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+        L.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, 0, FA)
 
         FA = FA + Tam.Height
         ' Labels start at one third of the width, and values are right aligned to the
         ' printable edge.
-        e.Graphics.DrawString("SUBTOTAL:", ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
+        L.DrawString("SUBTOTAL:", ftCourierNegritaTar, Brushes.Black, Rec3.Width / 3, FA)
         texto = Format(EsteDocumento.TotalSinIgic, "N2")
-        Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+        Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+        L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
         FA = FA + Tam.Height
-        e.Graphics.DrawString("DESCUENTO:", ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
+        L.DrawString("DESCUENTO:", ftCourierNegritaTar, Brushes.Black, Rec3.Width / 3, FA)
         texto = Format(EsteDocumento.TotalDto, "N2")
-        Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+        Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+        L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
 
         ' The whole base and tax block is printed only when OCULTAR IGIC is "0".
         If pConfiguracion.VerticalClave("OCULTAR IGIC", "0") = "0" Then
             FA = FA + Tam.Height
-            e.Graphics.DrawString("BASE IMP:", ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
+            L.DrawString("BASE IMP:", ftCourierNegritaTar, Brushes.Black, Rec3.Width / 3, FA)
             ' The base is the subtotal minus the discount, for example 100.00 - 10.00 = 90.00.
             texto = Format(EsteDocumento.TotalSinIgic - EsteDocumento.TotalDto, "N2")
-            Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+            Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
 
             ' The tax label comes from configuration and defaults to IVA.
             unidad = pConfiguracion.VerticalClave("NOMBRE DADO AL IMPUESTO", "IVA")
             FA = FA + Tam.Height
-            e.Graphics.DrawString(unidad & ":", ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
+            L.DrawString(unidad & ":", ftCourierNegritaTar, Brushes.Black, Rec3.Width / 3, FA)
             texto = Format(EsteDocumento.TotalIgic, "N2")
-            Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-            e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+            Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+            L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
 
         End If
         ' A negative total is labelled as an amount to refund.
@@ -297,13 +298,13 @@ Partial Public Class FrmTPV
             unidad = "TOTAL A PAGAR:"
         End If
         FA = FA + Tam.Height
-        e.Graphics.DrawString(unidad, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width / 3, FA))
+        L.DrawString(unidad, ftCourierNegritaTar, Brushes.Black, Rec3.Width / 3, FA)
 
         texto = Format(EsteDocumento.TotalConIgic, "N2")
-        Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
-        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+        Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+        L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
         FA = FA + Tam.Height
-        e.Graphics.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+        L.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, 0, FA)
 
         ' Suministrado holds either a numeric amount tendered or a payment method text. Empty
         ' or "0" prints neither.
@@ -314,23 +315,23 @@ Partial Public Class FrmTPV
                     ' printed. Example: total 12.30 with 20 tendered gives 7.70.
                     If EsteDocumento.TotalConIgic <= Suministrado Then
                         texto = "IMPORTE SUMINSTRADO: " & Format(CDec(Suministrado), "N2")
-                        Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+                        Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                         FA = FA + Tam.Height
-                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+                        L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
                         texto = "IMPORTE A DEVOLVER: " & Format(CDec(Suministrado) - EsteDocumento.TotalConIgic, "N2")
-                        Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+                        Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                         FA = FA + Tam.Height
-                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+                        L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
                     ElseIf EsteDocumento.ImportePendiente = 0 Then
                         texto = "DOCUMENTO PAGADO"
-                        Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+                        Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                         FA = FA + Tam.Height
-                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+                        L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
                     Else
                         texto = "IMPORTE PENDIENTE: " & Format(EsteDocumento.ImportePendiente, "N2")
-                        Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+                        Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                         FA = FA + Tam.Height
-                        e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+                        L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
                     End If
                 Else
                     MsgBox("devolucion")
@@ -342,12 +343,12 @@ Partial Public Class FrmTPV
                 Else
                     texto = "FORMA DE PAGO: " & Suministrado
                 End If
-                Tam = e.Graphics.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
+                Tam = L.MeasureString(texto, ftCourierNegritaTar) 'Obtengo el ancho del texto
                 FA = FA + Tam.Height
-                e.Graphics.DrawString(texto, ftCourierNegritaTar, Brushes.Black, New PointF(Rec3.Width - Tam.Width, FA))
+                L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, Rec3.Width - Tam.Width, FA)
             End If
             FA = FA + Tam.Height
-            e.Graphics.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(Raya, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
 
         'frase final
@@ -361,7 +362,7 @@ Partial Public Class FrmTPV
         For CA = 0 To DatFila.Length - 1
             If ("" & DatFila(CA)("valor1")) <> "" Then
                 FA = FA + Tam.Height
-                e.Graphics.DrawString("" & DatFila(CA)("valor1"), ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+                L.DrawString("" & DatFila(CA)("valor1"), ftCourierNegritaTar, Brushes.Black, 0, FA)
             End If
         Next
 
@@ -370,7 +371,7 @@ Partial Public Class FrmTPV
         texto = "" & pConfiguracion.VerticalClave("LINEAS EN BLANCO FINAL IMPRESORA TICKETS", "5")
         For CA = 1 To Val(texto)
             FA = FA + Tam.Height
-            e.Graphics.DrawString(".", ftCourierNegritaTar, Brushes.Black, New PointF(0, FA))
+            L.DrawString(".", ftCourierNegritaTar, Brushes.Black, 0, FA)
         Next
     End Sub
 End Class

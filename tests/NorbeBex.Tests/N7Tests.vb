@@ -147,10 +147,10 @@ Public Class N7Tests
     End Sub
 
     ''' <summary>
-    ''' Las palabras, con su sitio en puntos (xMin, yMin, xMax), del PDF que la impresora PDF deja desde ese momento con
+    ''' Las palabras, con su sitio en puntos (xMin, yMin, xMax, yMax), del PDF que la impresora PDF deja desde ese momento con
     ''' ese texto (pdftotext -bbox, de poppler-utils).
     ''' </summary>
-    Friend Shared Function PalabrasImpresas(ByVal desde As Date, ByVal buscar As String) As List(Of Tuple(Of String, Single, Single, Single))
+    Friend Shared Function PalabrasImpresas(ByVal desde As Date, ByVal buscar As String) As List(Of Tuple(Of String, Single, Single, Single, Single))
         Dim carpeta = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim limite = Now.AddSeconds(30)
         Do
@@ -159,11 +159,11 @@ Public Class N7Tests
                 Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 Dim xml = p.StandardOutput.ReadToEnd
                 If Not xml.Contains(buscar) Then Continue For
-                Return Text.RegularExpressions.Regex.Matches(xml, "xMin=""([-\d.]+)"" yMin=""([-\d.]+)"" xMax=""([-\d.]+)"" yMax=""[-\d.]+"">([^<]*)<").Cast(Of Text.RegularExpressions.Match).Select(
-                    Function(m) Tuple.Create(m.Groups(4).Value, CSng(Val(m.Groups(1).Value)), CSng(Val(m.Groups(2).Value)), CSng(Val(m.Groups(3).Value)))).ToList
+                Return Text.RegularExpressions.Regex.Matches(xml, "xMin=""([-\d.]+)"" yMin=""([-\d.]+)"" xMax=""([-\d.]+)"" yMax=""([-\d.]+)"">([^<]*)<").Cast(Of Text.RegularExpressions.Match).Select(
+                    Function(m) Tuple.Create(m.Groups(5).Value, CSng(Val(m.Groups(1).Value)), CSng(Val(m.Groups(2).Value)), CSng(Val(m.Groups(3).Value)), CSng(Val(m.Groups(4).Value)))).ToList
             Next
         Loop While Now < limite
-        Return New List(Of Tuple(Of String, Single, Single, Single))
+        Return New List(Of Tuple(Of String, Single, Single, Single, Single))
     End Function
 
     ''' <summary>Una factura de 30 € cobrada, con una línea de texto único (lo impreso por otras pruebas no vale), abierta en el TPV.</summary>
@@ -182,7 +182,10 @@ Public Class N7Tests
 
     Friend Const Mm As Single = 72 / 25.4F   ' puntos del PDF por milímetro
 
-    ''' <summary>F10: el ticket (en la impresora PDF, A4) lleva sus importes dentro del papel, alineados a su derecha.</summary>
+    ''' <summary>
+    ''' F10: el ticket (en la impresora PDF, A4) se imprime donde se dibuja, en milímetros: sus importes dentro del papel,
+    ''' alineados a su derecha y en la fila de su rótulo, y sus filas sin pisarse.
+    ''' </summary>
     <Fact>
     Sub TicketLlevaSusImportesAlaDerechaDelPapel()
         Dim linea As String = ""
@@ -192,10 +195,21 @@ Public Class N7Tests
         Dim palabras = PalabrasImpresas(desde, linea)
         tpv.Close()
         ' El de la línea, el subtotal, la base y el total, que acaban en el borde derecho del A4 (210 mm).
-        Dim importes = palabras.Where(Function(w) w.Item1 = "30,00" AndAlso w.Item2 > 100 * Mm).Select(Function(w) w.Item4).ToList
+        Dim importes = palabras.Where(Function(w) w.Item1 = "30,00" AndAlso w.Item2 > 100 * Mm).ToList
         Assert.Equal(4, importes.Count)
-        Assert.All(importes, Sub(x) Assert.InRange(x, 205 * Mm, 211 * Mm))
+        Assert.All(importes, Sub(w) Assert.InRange(w.Item4, 205 * Mm, 211 * Mm))
         Assert.InRange(palabras.First(Function(w) w.Item1 = "SUBTOTAL:").Item2, 60 * Mm, 80 * Mm)   ' a un tercio del ancho
+        Dim fila = Function(texto As String) palabras.First(Function(w) w.Item1 = texto).Item3
+        Dim rotulos = {fila("X"), fila("SUBTOTAL:"), fila("BASE"), fila("TOTAL")}
+        Assert.All(importes.Zip(rotulos, Function(w, y) w.Item3 - y), Sub(d) Assert.InRange(d, -0.5F * Mm, 0.5F * Mm))
+        ' Cada fila empieza bajo la anterior (las palabras de una fila, a menos de 0,5 mm): las líneas en blanco cada 9 mm,
+        ' y el texto bajo el logotipo, que va a todo el ancho tras la quinta y adelanta su alto menos 2 mm.
+        Dim filas = palabras.OrderBy(Function(w) w.Item3).ToList
+        Assert.All(filas.Skip(1).Zip(filas, Function(w, anterior) w.Item3 - If(w.Item3 - anterior.Item3 < 0.5F * Mm, w.Item3, anterior.Item5)), Sub(d) Assert.True(d >= 0, "filas pisadas " & d / Mm & " mm"))
+        Assert.InRange(filas(1).Item3 - filas(0).Item3, 8.8F * Mm, 9.2F * Mm)
+        Dim logo = Ctl(Of PictureBox)(Predeterminado(Of FrmImagenes)(), "PicLogo")
+        Dim bajoLogo As Single = 5 * 9 + 210 * logo.Height / logo.Width - 2
+        Assert.InRange(palabras.Where(Function(w) w.Item1 <> ".").Min(Function(w) w.Item3), bajoLogo * Mm, (bajoLogo + 5) * Mm)
     End Sub
 
     ''' <summary>F11: la factura A4 se imprime donde FrmVisor la dibuja, en milímetros (X0, Y0 = 0).</summary>
