@@ -150,8 +150,9 @@ Namespace Global.System.Data.OleDb
                     lista(k).ExecuteNonQuery() : lista(k).Dispose()
                 Next
                 If lista.Count = 0 Then Throw New OleDbException("La instrucción SQL está vacía.")
-                Dim r = lista(lista.Count - 1).ExecuteReader(behavior And Not CommandBehavior.CloseConnection)
-                Return New OleDbDataReader(r, If((behavior And CommandBehavior.CloseConnection) <> 0, _conexion, Nothing))
+                Dim r = New OleDbDataReader(lista(lista.Count - 1).ExecuteReader(behavior And Not CommandBehavior.CloseConnection), If((behavior And CommandBehavior.CloseConnection) <> 0, _conexion, Nothing))
+                _conexion.Anotar(r)
+                Return r
             Catch ex As SqliteException
                 Throw New OleDbException(ex.Message & " [" & CommandText & "]", ex)
             End Try
@@ -393,6 +394,11 @@ Namespace Global.System.Data.OleDb
         Private _conexion As OleDbConnection
         Private ReadOnly _tipos As Type()
         Private ReadOnly _nombres As String()
+        ' Rows read ahead (LeerResto): the current one and those still to come, each as its columns' values as SQLite
+        ' gives them followed by SQLite's type of each.
+        Private _fila As Object()
+        Private _resto As Queue(Of Object())
+        Private _enFila As Boolean
 
         Friend Sub New(r As SqliteDataReader, cerrarConexion As OleDbConnection)
             _r = r
@@ -426,7 +432,7 @@ Namespace Global.System.Data.OleDb
             If _tipos(ordinal) IsNot Nothing Then Return _tipos(ordinal)
             ' A computed column: a number as Double (so that later rows with decimals keep them), a stored date
             ' as DateTime, judged by the row at hand.
-            Dim t = _r.GetFieldType(ordinal)
+            Dim t = If(_fila Is Nothing, _r.GetFieldType(ordinal), CType(_fila(FieldCount + ordinal), Type))
             If t Is GetType(Long) Then Return GetType(Double)
             Try
                 If t Is GetType(String) AndAlso TypeOf GetValue(ordinal) Is DateTime Then Return GetType(DateTime)
@@ -435,14 +441,33 @@ Namespace Global.System.Data.OleDb
             Return t
         End Function
 
-        Public Overrides Function GetValue(ordinal As Integer) As Object
+        ''' <summary>The column's value as SQLite gives it (DBNull for Null).</summary>
+        Private Function Crudo(ordinal As Integer) As Object
+            If _resto IsNot Nothing Then Return _fila(ordinal)
             If _r.IsDBNull(ordinal) Then Return DBNull.Value
-            Dim v As Object
             Try
-                v = _r.GetValue(ordinal)
+                Return _r.GetValue(ordinal)
             Catch ex As FormatException
-                v = _r.GetString(ordinal)
+                Return _r.GetString(ordinal)
             End Try
+        End Function
+
+        ''' <summary>Reads the current row and the rest into memory: that ends the SQLite statement, and the snapshot of
+        ''' the file it holds; the reader goes on from memory.</summary>
+        Friend Sub LeerResto()
+            If _resto IsNot Nothing OrElse _r.IsClosed Then Exit Sub
+            Dim fila = Function() Enumerable.Range(0, FieldCount).Select(Function(i) Crudo(i)).Concat(Enumerable.Range(0, FieldCount).Select(Function(i) _r.GetFieldType(i))).ToArray
+            Dim actual = If(_enFila, fila(), Nothing)
+            Dim resto As New Queue(Of Object())
+            While _r.Read()
+                resto.Enqueue(fila())
+            End While
+            _fila = actual : _resto = resto
+        End Sub
+
+        Public Overrides Function GetValue(ordinal As Integer) As Object
+            Dim v = Crudo(ordinal)
+            If TypeOf v Is DBNull Then Return v
             Dim t = _tipos(ordinal)
             Try
                 If t Is GetType(DateTime) Then
@@ -494,7 +519,9 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Overrides Function Read() As Boolean
-            Return _r.Read()
+            If _resto Is Nothing Then _enFila = _r.Read() : Return _enFila
+            _fila = If(_resto.Count > 0, _resto.Dequeue(), Nothing)
+            Return _fila IsNot Nothing
         End Function
 
         Public Overrides Function NextResult() As Boolean
@@ -520,7 +547,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides ReadOnly Property HasRows As Boolean
             Get
-                Return _r.HasRows
+                Return If(_resto Is Nothing, _r.HasRows, _fila IsNot Nothing OrElse _resto.Count > 0)
             End Get
         End Property
 

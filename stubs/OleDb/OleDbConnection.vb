@@ -14,6 +14,7 @@ Namespace Global.System.Data.OleDb
         Private Class Compartida
             Public Sqlite As SqliteConnection
             Public Usos As Integer
+            Public ReadOnly Lectores As New List(Of OleDbDataReader)
         End Class
         Private Shared ReadOnly Abiertas As New Dictionary(Of String, Compartida)
         Private Shared NumTransaccion As Integer
@@ -65,13 +66,28 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
-        ''' <summary>The SQLite connection this one hands on to (open).</summary>
+        ''' <summary>The SQLite connection this one hands on to (open). A reader left open keeps its statement, and with
+        ''' it the whole SQLite connection, on the file as it was when the reader began (its WAL snapshot): so the
+        ''' readers begun on it first read their remaining rows ahead, and what runs next sees what other programs have
+        ''' committed since, as with Access, whatever readers the program leaves open.</summary>
         Friend ReadOnly Property Sqlite As SqliteConnection
             Get
                 If _compartida Is Nothing Then Throw New InvalidOperationException("La conexión no está abierta.")
+                SyncLock _compartida.Lectores
+                    For Each l In _compartida.Lectores
+                        l.LeerResto()
+                    Next
+                    _compartida.Lectores.Clear()
+                End SyncLock
                 Return _compartida.Sqlite
             End Get
         End Property
+
+        Friend Sub Anotar(lector As OleDbDataReader)
+            SyncLock _compartida.Lectores
+                _compartida.Lectores.Add(lector)
+            End SyncLock
+        End Sub
 
         Public Overrides Sub Open()
             If _compartida IsNot Nothing Then Throw New InvalidOperationException("La conexión ya está abierta.")
