@@ -253,8 +253,9 @@ Partial Public Class FrmOdon
 
     End Sub
 
-    Private Sub DGV_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DGV.MouseDown
-        ' Mono's grid raises no RowHeaderMouseClick and leaves the current row as it was: a row-header click does both here.
+    Private Sub DGV_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DGV.MouseUp
+        ' Mono's grid raises no RowHeaderMouseClick and leaves the current row as it was: a row-header click does both here,
+        ' on release, after the grid's Click (DGV_Click) has hidden the panels.
         Dim sitio As DataGridView.HitTestInfo = DGV.HitTest(e.X, e.Y)
         If sitio.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
         DGV.CurrentCell = DGV.Rows(sitio.RowIndex).Cells(DGV.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)

@@ -2,7 +2,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Las rejillas de OdonGes bajo el DataGridView de Mono: elegir con doble clic, medicamentos y tratamientos escritos en la
-''' rejilla, la tecla Supr, el orden de los tratamientos de una pieza y los usuarios por su ficha (F3).
+''' rejilla, la tecla Supr y los usuarios por su ficha (F3); el orden de los tratamientos de una pieza, en O9Tests.
 ''' </summary>
 Public Class RejillasTests
     Private Shared Sub Invocar(ByVal control As Control, ByVal metodo As String, ByVal args As Object)
@@ -96,28 +96,5 @@ Public Class RejillasTests
             Ctl(Of Button)(f, "BtnSalvarSubGrupo").PerformClick() : Esperar()
         End Using
         Assert.Equal(45.0, CDbl(Consulta("SELECT importe FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO05'")))
-    End Sub
-
-    <Fact>
-    Sub TratamientoSubidoDeOrdenDesdeLaCabeceraDeSuFila()
-        Preparar()
-        Dim cp = NuevoPaciente("PEREZ ANA")
-        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 1, 11, #1/10/2026 10:00:00#, '01;', 'CO01')")
-        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 1, 11, #1/11/2026 10:00:00#, '02;', 'CO02')")
-        pPaciente.CP = cp
-        Using f As New FrmOdon With {.c_medico = 1, .Medico = "Doctor Uno"}
-            f.Show() : Esperar()
-            Raton(Ctl(Of PictureBox)(f, "PicO"), "MouseUp", 485, 170)   ' la pieza 11 sola
-            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
-            Assert.Equal(2, dgv.Rows.Count)
-            Dim segunda = CStr(dgv.Rows(1).Cells("codigo").Value)
-            Dim r = dgv.GetRowDisplayRectangle(1, False)
-            Raton(dgv, "MouseDown", 5, r.Y + r.Height \ 2)
-            Raton(dgv, "MouseUp", 5, r.Y + r.Height \ 2)
-            Assert.True(Ctl(Of Panel)(f, "PanUpDn").Visible)
-            Ctl(Of Button)(f, "BtnUp").PerformClick() : Esperar()
-            Assert.Equal(segunda, CStr(dgv.Rows(0).Cells("codigo").Value))
-        End Using
-        Assert.Equal("CO02", CStr(Consulta("SELECT TOP 1 codigo FROM O_Tratamientos WHERE cp=" & cp & " ORDER BY fecha")))
     End Sub
 End Class

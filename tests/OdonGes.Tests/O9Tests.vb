@@ -1,0 +1,33 @@
+Imports Xunit
+
+''' <summary>O9: el orden de los tratamientos de una pieza, el medicamento tecleado, el tratamiento tras el aviso del ámbito, el día impreso.</summary>
+Public Class O9Tests
+    ''' <summary>Un clic del ratón de verdad (xdotool) en ese punto del control.</summary>
+    Private Shared Sub Clic(ByVal control As Control, ByVal x As Integer, ByVal y As Integer)
+        Dim p = control.PointToScreen(New Point(x, y))
+        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+        Esperar()
+    End Sub
+
+    ' O9.1: un clic en la cabecera de la fila deja ver Subir/Bajar; Subir la pone antes y el orden queda guardado.
+    <Fact>
+    Sub TratamientoSubidoConElRaton()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 1, 11, #1/10/2026 10:00:00#, '01;', 'CO01')")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 1, 11, #1/11/2026 10:00:00#, '02;', 'CO02')")
+        pPaciente.CP = cp
+        Using f As New FrmOdon With {.c_medico = 1, .Medico = "Doctor Uno"}
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Clic(Ctl(Of PictureBox)(f, "PicO"), 485, 170)   ' la pieza 11 sola
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Dim r = dgv.GetRowDisplayRectangle(1, False)
+            Clic(dgv, 5, r.Y + r.Height \ 2)
+            Dim subir = Ctl(Of Button)(f, "BtnUp")
+            Assert.True(subir.Visible)
+            Clic(subir, subir.Width \ 2, subir.Height \ 2)
+            Assert.Equal("CO01", CStr(dgv.Rows(0).Cells("codigo").Value))   ' la lista va de la más reciente a la más antigua
+        End Using
+        Assert.Equal("CO01", CStr(Consulta("SELECT TOP 1 codigo FROM O_Tratamientos WHERE cp=" & cp & " ORDER BY fecha DESC")))
+    End Sub
+End Class
