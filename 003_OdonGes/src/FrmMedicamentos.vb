@@ -220,6 +220,8 @@ Public Class FrmMedicamentos
     ''' <remarks></remarks>
     Private Sub BtnSalvar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSalvar.Click
         Dim dt As New DataTable
+        ' The row being typed reaches dtLocal only when it is committed: its edit ends first.
+        DGV.EndEdit() : Me.BindingContext(dtLocal).EndCurrentEdit()
         dt = dtLocal.GetChanges
 
         Dim dt2 As DataTable = Nothing

@@ -9,6 +9,12 @@ Public Class O9Tests
         Esperar()
     End Sub
 
+    ''' <summary>Teclas de verdad (xdotool): un texto, o "key" y sus nombres (Tab, Return…).</summary>
+    Private Shared Sub Teclas(ByVal argumentos As String)
+        Process.Start("xdotool", argumentos).WaitForExit()
+        Esperar()
+    End Sub
+
     ' O9.1: un clic en la cabecera de la fila deja ver Subir/Bajar; Subir la pone antes y el orden queda guardado.
     <Fact>
     Sub TratamientoSubidoConElRaton()
@@ -29,5 +35,23 @@ Public Class O9Tests
             Assert.Equal("CO01", CStr(dgv.Rows(0).Cells("codigo").Value))   ' la lista va de la más reciente a la más antigua
         End Using
         Assert.Equal("CO01", CStr(Consulta("SELECT TOP 1 codigo FROM O_Tratamientos WHERE cp=" & cp & " ORDER BY fecha DESC")))
+    End Sub
+    ' O9.2: un medicamento tecleado en la lista vacía y guardado sin cambiar de fila queda guardado con sus valores.
+    <Fact>
+    Sub MedicamentoTecleadoYGuardadoSinCambiarDeFila()
+        Preparar()
+        Using f As New FrmMedicamentos
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            For Each celda In {"medicamento|PARACETAMOL 1 G", "pauta|6 h"}
+                Dim r = dgv.GetCellDisplayRectangle(dgv.Columns(celda.Split("|"c)(0)).Index, 0, False)
+                Clic(dgv, r.X + 5, r.Y + 5)
+                Teclas("type --delay 30 """ & celda.Split("|"c)(1) & """")
+            Next
+            Dialogos.Contestar(Resultado(DialogResult.OK))          ' el aviso con el nombre del medicamento nuevo
+            Dim salvar = Ctl(Of Button)(f, "BtnSalvar")
+            Clic(salvar, salvar.Width \ 2, salvar.Height \ 2)
+        End Using
+        Assert.Equal("PARACETAMOL 1 G|6 h|1|1|1", CStr(Consulta("SELECT medicamento & '|' & pauta & '|' & numEnvases & '|' & unidades & '|' & ro FROM recetas")))
     End Sub
 End Class
