@@ -767,7 +767,8 @@ Public Class FrmPlantillasTratamientos
         ' Inserts need the selected group's code, so nothing is saved without a selected group.
         If IsNothing(DGVgrupos.CurrentRow) Then Beep() : MsgBox("No se ha seleccionado c_grupo") : Exit Sub
 
-        For Each filaSBGP As DataRow In dtCambiosSGP.Rows
+        ' The grid's own rows: each one saved is marked unchanged, one that was not stays to be inserted or updated.
+        For Each filaSBGP As DataRow In dtSubGrupos.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
 
 
             If filaSBGP.RowState = DataRowState.Added Then
@@ -794,8 +795,6 @@ Public Class FrmPlantillasTratamientos
 
             End If
         Next
-        ' The grid's table is marked unchanged too, so a saved new row is updated, not inserted again, when changed.
-        dtSubGrupos.AcceptChanges()
         DesbloquearBotones()
     End Sub
 

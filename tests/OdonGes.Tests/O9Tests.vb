@@ -54,4 +54,39 @@ Public Class O9Tests
         End Using
         Assert.Equal("PARACETAMOL 1 G|6 h|1|1|1", CStr(Consulta("SELECT medicamento & '|' & pauta & '|' & numEnvases & '|' & unidades & '|' & ro FROM recetas")))
     End Sub
+
+    ''' <summary>Un clic de verdad en la celda de esa fila y columna.</summary>
+    Private Shared Sub ClicCelda(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String)
+        Dim r = dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, fila, False)
+        Clic(dgv, r.X + 5, r.Y + r.Height \ 2)
+    End Sub
+
+    ' O9.3: un tratamiento nuevo guardado sin ámbito avisa; con el ámbito elegido después, se guarda.
+    <Fact>
+    Sub TratamientoGuardadoTrasElAvisoDelAmbito()
+        Preparar()
+        Using f As New FrmPlantillasTratamientos
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos")
+            ClicCelda(grupos, grupos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("c_grupo").Value) = "CO").Index, "Grupo")
+            Dim dgv = Ctl(Of DataGridView)(f, "DGVsubGrupos")
+            Dim nueva = dgv.Rows.Count - 1
+            For Each celda In {"c_SubGrupo|CO05", "SubGrupo|OBTURACION", "importe|40", "pc|5"}
+                ClicCelda(dgv, nueva, celda.Split("|"c)(0))
+                Teclas("type --delay 30 """ & celda.Split("|"c)(1) & """")
+            Next
+            ClicCelda(dgv, 0, "SubGrupo")
+            Dim salvar = Ctl(Of Button)(f, "BtnSalvarSubGrupo")
+            Dialogos.Contestar(Resultado(DialogResult.OK))
+            Clic(salvar, salvar.Width \ 2, salvar.Height \ 2)
+            Assert.Equal({"OdonGes: OK"}, Dialogos.Vistos)              ' "El ámbito de aplicación del tratamiento es obligatorio."
+            ClicCelda(dgv, nueva, "ambito")
+            Dim ambitos = Ctl(Of ListBox)(f, "LisAmbito")
+            Clic(ambitos, 5, ambitos.GetItemRectangle(ambitos.Items.IndexOf("PIEZA")).Y + 5)
+            Dialogos.Contestar()
+            Clic(salvar, salvar.Width \ 2, salvar.Height \ 2)
+            Assert.Empty(Dialogos.Vistos)
+        End Using
+        Assert.Equal("OBTURACION|CO|PIEZA|40", CStr(Consulta("SELECT SubGrupo & '|' & C_Grupo & '|' & ambito & '|' & CLng(importe) FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO05'")))
+    End Sub
 End Class
