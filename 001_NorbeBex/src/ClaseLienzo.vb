@@ -40,6 +40,8 @@ Public Class ClaseLienzo
     End Sub
 
     Public Sub DrawString(ByVal s As String, ByVal f As Font, ByVal b As Brush, ByVal r As RectangleF, Optional ByVal formato As StringFormat = Nothing)
+        ' NoClip: under Mono the box's clip is taken in millimetres and clips all the text (in points) away.
+        If Factor <> 1 Then formato = New StringFormat(If(formato, New StringFormat)) : formato.FormatFlags = formato.FormatFlags Or StringFormatFlags.NoClip
         Graphics.DrawString(s, f, b, New RectangleF(r.X * Factor, r.Y * Factor, r.Width * Factor, r.Height * Factor), formato)
     End Sub
 

@@ -167,7 +167,7 @@ Public Class N7Tests
     End Function
 
     ''' <summary>Una factura de 30 € cobrada, con una línea de texto único (lo impreso por otras pruebas no vale), abierta en el TPV.</summary>
-    Private Shared Function FacturaEnTPV(ByRef linea As String) As FrmTPV
+    Friend Shared Function FacturaEnTPV(ByRef linea As String) As FrmTPV
         Puesto()
         pConfiguracion.VerticalSet("ORDEN1", "DATOS EMPRESA FACTURA DINA4") = "CLINICA PRUEBA"   ' lo que deja FrmDatosIniciales
         pConfiguracion = New ClaseSetup : pConfiguracion.CodigoOperario = 1
@@ -212,18 +212,23 @@ Public Class N7Tests
         Assert.InRange(palabras.Where(Function(w) w.Item1 <> ".").Min(Function(w) w.Item3), bajoLogo * Mm, (bajoLogo + 5) * Mm)
     End Sub
 
-    ''' <summary>F11: la factura A4 se imprime donde FrmVisor la dibuja, en milímetros (X0, Y0 = 0).</summary>
-    <Fact>
-    Sub DocumentoA4SeImprimeDondeSeDibuja()
-        Dim linea As String = ""
-        Dim tpv = FacturaEnTPV(linea)
+    ''' <summary>F11 y el botón Imprimir del visor: las palabras de la factura A4 impresa (con su línea de texto único).</summary>
+    Friend Shared Function DocumentoA4Impreso(ByVal tpv As FrmTPV, ByVal linea As String) As List(Of Tuple(Of String, Single, Single, Single, Single))
         Ctl(Of Button)(tpv, "BtnImprimirDocumento").PerformClick()
         Application.DoEvents()
         Dim visor = Application.OpenForms.OfType(Of FrmVisor).Last
         Dim desde = Now
         Ctl(Of Button)(visor, "BtnImprimir").PerformClick()
         visor.Close() : tpv.Close()
-        Dim palabras = PalabrasImpresas(desde, linea)
+        Return PalabrasImpresas(desde, linea)
+    End Function
+
+    ''' <summary>F11: la factura A4 se imprime donde FrmVisor la dibuja, en milímetros (X0, Y0 = 0).</summary>
+    <Fact>
+    Sub DocumentoA4SeImprimeDondeSeDibuja()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        Dim palabras = DocumentoA4Impreso(tpv, linea)
         Dim sitio = Function(texto As String) palabras.First(Function(w) w.Item1.StartsWith(texto))
         Assert.InRange(sitio("DOCUMENTO:F").Item2, 110 * Mm, 114 * Mm)    ' x0 + 111, y0 + 28
         Assert.InRange(sitio("DOCUMENTO:F").Item3, 27 * Mm, 31 * Mm)
