@@ -293,9 +293,9 @@ Partial Public Class FrmVistaH
                 vista.PermitirModificar = True
             End If
             Try
-                ' A click on the last grid line, the blank line for new rows, opens the detail as
-                ' a new record.
-                If Me.IndiceFilaUltimoClic = Me.DGV.Rows.Count - 1 Then
+                ' A click on the grid's blank line for new rows (read-only lists have none) opens the
+                ' detail as a new record.
+                If Me.DGV.Rows(Me.IndiceFilaUltimoClic).IsNewRow Then
                     vista.NuevoRegistro = True ' solo funciona con cursores estaticos o en microtor del Access
                 End If
             Catch ex As Exception
