@@ -116,6 +116,11 @@ Partial Public Class FrmAgenda
             ContextMenuCitarUno.Show(DGV, e.Location)
         End If
     End Sub
+    ' El DataGridView de Mono empieza a editar la celda actual pulsada con cualquier botón: con el
+    ' derecho solo se abre el menú, sin dejar una edición que CellEndEdit guardaría después.
+    Private Sub DGV_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DGV.CellBeginEdit
+        If Control.MouseButtons = MouseButtons.Right Then e.Cancel = True
+    End Sub
 
     ''' <summary>
     ''' Frames the current row over its written columns and the state icons (up to xLLego), with
