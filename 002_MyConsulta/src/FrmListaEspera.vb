@@ -257,6 +257,7 @@ Public Class FrmListaEspera
         If MsgBox("¿Borrar " & e.Row.Cells("nombre").Value & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmar borrado") = MsgBoxResult.No Then
             e.Cancel = True
         Else
+            e.Row.Tag = "" ' borrada: DGV_RowLeave no la vuelve a guardar
             _DeleteFila(e.Row.Cells("Id_ListaEspera").Value)
             FrmUDP.Orden_Refrescar_ListaEspera()
 

@@ -47,4 +47,25 @@ Public Class M8Tests
             Assert.Equal({"", "AAAAAAA PACIENTE DE PRUEBAS"}, {nombre("10:00"), nombre("12:00")})
         End Using
     End Sub
+    ' Lista de espera: la fila cambiada en una casilla y borrada con Supr desde su cabecera no vuelve a la tabla.
+    <Fact>
+    Sub LaFilaBorradaConSuprTrasEditarlaNoSeGuardaDeNuevo()
+        Preparar()
+        Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('ANA GIL SOSA', '600111222')")
+        Principal()             ' su mensajería (FrmUDP) avisa a los demás puestos de cada cambio de la lista
+        Using lista As New FrmListaEspera With {.Titulo = "Lista de espera"}
+            lista.Show()
+            Esperar()
+            Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+            Dim r = dgv.GetCellDisplayRectangle(dgv.Columns("nombre").Index, 0, False)
+            Clic(dgv, r.X + 20, r.Y + 5)              ' en su nombre, y escribe
+            Process.Start("xdotool", "type --delay 30 X").WaitForExit()
+            Clic(dgv, 10, r.Y + 5)                     ' la cabecera de la fila
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            Process.Start("xdotool", "key Delete").WaitForExit()
+            Esperar(1000)
+            Assert.StartsWith("Confirmar borrado", Assert.Single(Dialogos.Vistos))      ' ningún error tras el sí
+            Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+        End Using
+    End Sub
 End Class
