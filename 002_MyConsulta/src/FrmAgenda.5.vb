@@ -136,6 +136,7 @@ Partial Public Class FrmAgenda
         DGV.CurrentRow.Cells("MotivoC").Value = ppAgenda.MotivoC
         ' The pasted row never carries the source's id.
         DGV.CurrentRow.Cells("idCita").Value = 0
+        DGV.CurrentRow.Cells("id_documento").Value = 0 ' el que guarda SalvarCita; vacía, copiarla o cortarla fallaba
         DGV.CurrentRow.Cells("notas").Value = ppAgenda.Notas
         DGV.CurrentRow.Cells("telefono").Value = ppAgenda.Telefono
         DGV.CurrentRow.Cells("movil").Value = ppAgenda.Movil

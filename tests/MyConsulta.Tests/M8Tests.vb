@@ -31,11 +31,11 @@ Public Class M8Tests
                            r = dgv.GetCellDisplayRectangle(dgv.Columns("paciente").Index, fila("16:00").Index, False)
                            Clic(dgv, r.X + 20, r.Y + 5)           ' en otra hora
                        End Sub
-            menu("10:00", "MenCopiarCita")
-            menu("12:30", "MenPegarCitaUno")
             menu("10:00", "MenCortarCita")
             Assert.Equal({0, 0}, {citas("10:00"), nombre("10:00").Length})
             menu("12:00", "MenPegarCitaUno")
+            menu("12:00", "MenCopiarCita")          ' la recién pegada
+            menu("12:30", "MenPegarCitaUno")
             Assert.Equal({1, 1}, {citas("12:00"), citas("12:30")})
             Assert.Equal({"AAAAAAA PACIENTE DE PRUEBAS", "AAAAAAA PACIENTE DE PRUEBAS"}, {nombre("12:00"), nombre("12:30")})
             For Each estado In {"1 PonerEnSalaDeEsperaToolStripMenuItem", "2 PasarAConsultaToolStripMenuItem", "4 CobradoToolStripMenuItem", "0 NoHaLlegadoAúnToolStripMenuItem"}
