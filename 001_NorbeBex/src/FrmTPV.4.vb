@@ -294,6 +294,7 @@ Partial Public Class FrmTPV
         ' Comprueba si una fila tiene un determinado articulo y devuelve su numero
         Dim Inicio As Integer = 0
         For x As Integer = Inicio To DS.Tables(0).Rows.Count - 1
+            If IsDBNull(DS.Tables(0).Rows(x).Item("id_articulo")) Then Continue For ' una fila vacía (Intro en la rejilla)
             If DS.Tables(0).Rows(x).Item("id_articulo") = Id_articulo Then
                 Return x
             End If

@@ -279,7 +279,7 @@ Public Class N7Tests
     End Sub
 
     ''' <summary>Un documento nuevo como lo abren los botones de MDI.4 (BtnTipoCom, BtnTipoGas…), mostrado.</summary>
-    Private Shared Function NuevoDocumento(ByVal tipo As String, ByVal cuenta As String) As FrmTPV
+    Friend Shared Function NuevoDocumento(ByVal tipo As String, ByVal cuenta As String) As FrmTPV
         Dim tpv As New FrmTPV With {.Id_Operario = "1", .C_Cuenta = cuenta, .ModoTPV = False, .NumeroDocumento = tipo}
         Dialogos.Contestar()
         tpv.Show() : Application.DoEvents()

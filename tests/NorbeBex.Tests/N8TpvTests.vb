@@ -1,0 +1,50 @@
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>N8 (issue 35, puntos 3 a 5): filas vacías en la rejilla de una venta, un gasto sin líneas, un total con medio céntimo.</summary>
+Public Class N8TpvTests
+    ''' <summary>Teclea el código en la caja Artículo y pulsa Intro.</summary>
+    Private Shared Sub Articulo(ByVal tpv As FrmTPV, ByVal codigo As String)
+        Dim caja = Ctl(Of TextBox)(tpv, "TexCB")
+        caja.Focus()
+        caja.Text = codigo
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(caja, {New KeyEventArgs(Keys.Enter)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Un clic de ratón (xdotool) en el centro de esa celda de la rejilla.</summary>
+    Private Shared Sub ClicEnCelda(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String)
+        Dim celda = dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, fila, False)
+        Dim centro = dgv.PointToScreen(New Point(celda.X + celda.Width \ 2, celda.Y + celda.Height \ 2))
+        Process.Start("xdotool", "mousemove " & centro.X & " " & centro.Y & " click 1").WaitForExit()
+        Esperar(1000)
+    End Sub
+
+    ''' <summary>
+    ''' Intro en la rejilla de una venta sobre su línea nueva deja una fila vacía en la tabla (Mono): los artículos se siguen
+    ''' añadiendo, la B de esa fila la marca sin error y la factura se guarda con sus dos artículos.
+    ''' </summary>
+    <Fact>
+    Sub IntroEnLaRejillaDeUnaVentaDejaAñadirArticulosYborrarLaFilaVacia()
+        Puesto()
+        Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('A1', 'CONSULTA', 30, 0)")
+        Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('B1', 'LIMPIEZA', 10, 0)")
+        Dim ana = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "")
+        Dim tpv = N7Tests.NuevoDocumento("F", ana.ToString)
+        Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
+        Articulo(tpv, "A1")
+        ClicEnCelda(dgv, 0, "descripcion")
+        Process.Start("xdotool", "key Return key Return").WaitForExit()   ' a la línea nueva, y la cierra
+        Esperar(1000)
+        Assert.Equal(2, CType(dgv.DataSource, DataTable).Rows.Count)
+        Articulo(tpv, "B1")
+        Assert.Equal("Total: 40,00", Ctl(Of Label)(tpv, "LabTotalConIgic").Text)
+        AddHandler Application.ThreadException, AddressOf Application_ThreadException   ' como MDI_Load: el error, en un MsgBox
+        ClicEnCelda(dgv, 1, "ColumnaImgBorrar")
+        RemoveHandler Application.ThreadException, AddressOf Application_ThreadException
+        Assert.Empty(Dialogos.Vistos)
+        Assert.Equal("SI", CType(dgv.DataSource, DataTable).Rows(1)("borrada"))
+        tpv.Close()
+        Assert.Equal(40.0, CDbl(Consulta("SELECT SUM(pvp) FROM documentos_lineas")))
+    End Sub
+End Class
