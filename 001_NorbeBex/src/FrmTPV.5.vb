@@ -53,9 +53,9 @@ Partial Public Class FrmTPV
             MsgBox("Definir tipo de documento")
             Exit Function
         End If
-        If DS.Tables(0).Rows.Count = 0 Then
-            ' With no lines, a plain save is refused. When closing, it returns True with
-            ' MensajeFinal cleared, and nothing is saved.
+        If DS.Tables(0).Select("id_articulo IS NOT NULL").Length = 0 Then
+            ' With no lines (a blank row, as an expense's, is none: SalvarDocumento skips it), a plain
+            ' save is refused. When closing, it returns True with MensajeFinal cleared, and nothing is saved.
             If CerrandoFormulario = False Then
                 MsgBox("El documento no tiene lineas. Al menos debe tener un artículo o servicio.")
                 Return False

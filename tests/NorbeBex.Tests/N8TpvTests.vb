@@ -1,15 +1,13 @@
-Imports System.Reflection
 Imports Xunit
 
 ''' <summary>N8 (issue 35, puntos 3 a 5): filas vacías en la rejilla de una venta, un gasto sin líneas, un total con medio céntimo.</summary>
 Public Class N8TpvTests
-    ''' <summary>Teclea el código en la caja Artículo y pulsa Intro.</summary>
+    ''' <summary>Teclea (xdotool) el código en la caja Artículo y pulsa Intro.</summary>
     Private Shared Sub Articulo(ByVal tpv As FrmTPV, ByVal codigo As String)
-        Dim caja = Ctl(Of TextBox)(tpv, "TexCB")
-        caja.Focus()
-        caja.Text = codigo
-        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(caja, {New KeyEventArgs(Keys.Enter)})
-        Application.DoEvents()
+        Ctl(Of TextBox)(tpv, "TexCB").Focus()
+        Process.Start("xdotool", "type --delay 30 " & codigo).WaitForExit()
+        Process.Start("xdotool", "key Return").WaitForExit()
+        Esperar(1000)
     End Sub
 
     ''' <summary>Un clic de ratón (xdotool) en el centro de esa celda de la rejilla.</summary>
@@ -46,5 +44,17 @@ Public Class N8TpvTests
         Assert.Equal("SI", CType(dgv.DataSource, DataTable).Rows(1)("borrada"))
         tpv.Close()
         Assert.Equal(40.0, CDbl(Consulta("SELECT SUM(pvp) FROM documentos_lineas")))
+    End Sub
+
+    ''' <summary>Pagar en un gasto sin ninguna línea tecleada: "El documento no tiene lineas", y no se guarda nada.</summary>
+    <Fact>
+    Sub GastoSinLineasNoSeGuarda()
+        Puesto()
+        Dim tpv = N7Tests.NuevoDocumento("G", "3")
+        Dialogos.Contestar(Resultado(DialogResult.OK))
+        Ctl(Of Button)(tpv, "BtnCobroPago").PerformClick()
+        Assert.Equal({"NorbeBex: OK"}, Dialogos.Vistos)          ' el aviso (Mono no da su texto), no el panel de pago
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM documentos")))
+        tpv.Close()
     End Sub
 End Class
