@@ -1292,6 +1292,8 @@ Public Class ClaseDocumento
         con.Close()
         Devuelve = pendiente - importe
 
+        ' Lo que queda por debajo de un céntimo está saldado: el medio céntimo de un total como 40,125 tras pagar lo pedido.
+        If Math.Abs(Math.Round(Devuelve, 3)) < 0.01 Then Devuelve = 0
         ImportePendiente = Math.Round(Devuelve, decimalesPVP)
 
     End Function

@@ -57,4 +57,29 @@ Public Class N8TpvTests
         Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM documentos")))
         tpv.Close()
     End Sub
+
+    ''' <summary>
+    ''' Una factura de 3 × 12,50 al 7 % (40,125): cobrado en efectivo lo que pide el panel (40,12), queda "Cobrado!" con los
+    ''' botones de imprimir.
+    ''' </summary>
+    <Fact>
+    Sub TotalConMedioCentimoQuedaCobradoAlPagarLoPedido()
+        Puesto()
+        Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('B1', 'LIMPIEZA', 12.5, 7)")
+        Dim tpv = N7Tests.NuevoDocumento("F", "1")
+        For i = 1 To 3 : Articulo(tpv, "B1") : Next
+        Assert.Equal("Total: 40,13", Ctl(Of Label)(tpv, "LabTotalConIgic").Text)
+        Dim pedido = ""
+        Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                     pedido = Ctl(Of Label)(f, "LabImportePendiente").Text
+                                                                     Ctl(Of Button)(f, "BtnEfectivo").PerformClick()
+                                                                     Ctl(Of Button)(f, "ComAceptarOperacion").PerformClick()
+                                                                 End Sub)))
+        Ctl(Of Button)(tpv, "BtnCobroPago").PerformClick()
+        Esperar(2000)
+        Assert.Equal("40,12", pedido)
+        Assert.Equal("Cobrado!", Ctl(Of Button)(tpv, "BtnCobroPago").Text)
+        Assert.True(Ctl(Of Button)(tpv, "BtnImprimirDocumento").Enabled)
+        tpv.Close()
+    End Sub
 End Class
