@@ -15,6 +15,9 @@ Public Class Programa
         If entorno IsNot Nothing Then
             For Each v In entorno : inicio.EnvironmentVariables(v.Key) = v.Value : Next
         End If
+        ' Sin gestor de ventanas las teclas van a la ventana bajo el ratón: al centro, donde salen sus diálogos
+        ' (una prueba anterior que hizo clic lo deja en otro sitio).
+        Xdotool("mousemove " & Screen.PrimaryScreen.Bounds.Width \ 2 & " " & Screen.PrimaryScreen.Bounds.Height \ 2)
         Proceso = Process.Start(inicio)
     End Sub
 

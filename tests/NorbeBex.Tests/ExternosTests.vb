@@ -50,8 +50,13 @@ Public Class ExternosTests
         cuenta.Show() : Application.DoEvents()
         Dim pacientes As New List(Of String)
         Dialogos.Contestar(Sub(f)
-                               pacientes.AddRange(Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cp").Value & " " & r.Cells("nombre").Value)))
-                               f.DialogResult = DialogResult.Cancel
+                               Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+                               ' Shown llena la rejilla tras un DoEvents, en el que puede llegar esta respuesta: se lee ya llena.
+                               Dim leer As Action = Sub()
+                                                        pacientes.AddRange(dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cp").Value & " " & r.Cells("nombre").Value)))
+                                                        f.DialogResult = DialogResult.Cancel
+                                                    End Sub
+                               If dgv.DataSource IsNot Nothing Then leer() Else AddHandler dgv.DataSourceChanged, Sub() f.BeginInvoke(leer)
                            End Sub)
         Ctl(Of Button)(cuenta, "BtnPacientesAsociados").PerformClick()
         Assert.Equal({"321 ANA GARCIA"}, pacientes)
