@@ -230,7 +230,8 @@ Public Class FrmMedicamentos
         If IsNothing(dt2) Then
 
         Else
-            For Each unaFila As DataRow In dt2.Rows
+            ' The grid's own rows: each one saved is marked unchanged, so the next save does not send it again.
+            For Each unaFila As DataRow In dtLocal.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
                 ' Deleted rows send nothing here, because UserDeletingRow already ran the DELETE
                 ' when the user confirmed.
                 If unaFila.RowState = DataRowState.Added Then
@@ -267,6 +268,9 @@ Public Class FrmMedicamentos
                     cmdLocal.ExecuteNonQuery()
                     ' Rows are sent one by one. If ExecuteNonQuery throws, later rows are not
                     ' sent, and the button and timer below stay on.
+                    ' The row takes the id it was stored with, so a later change updates it.
+                    cmdLocal = pFabrica.CreateCommand() : cmdLocal.Connection = pConexion : cmdLocal.CommandText = "SELECT MAX(id) FROM recetas"
+                    unaFila("id") = cmdLocal.ExecuteScalar()
                     unaFila.AcceptChanges()
 
                 ElseIf unaFila.RowState = DataRowState.Deleted Then

@@ -3,20 +3,20 @@ Imports Xunit
 ''' <summary>O9: el orden de los tratamientos de una pieza, el medicamento tecleado, el tratamiento tras el aviso del ámbito, el día impreso.</summary>
 Public Class O9Tests
     ''' <summary>Un clic del ratón de verdad (xdotool) en ese punto del control, o en su centro.</summary>
-    Private Shared Sub Clic(ByVal control As Control, Optional ByVal x As Integer = -1, Optional ByVal y As Integer = -1)
+    Friend Shared Sub Clic(ByVal control As Control, Optional ByVal x As Integer = -1, Optional ByVal y As Integer = -1)
         Dim p = control.PointToScreen(If(x < 0, New Point(control.Width \ 2, control.Height \ 2), New Point(x, y)))
         Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
         Esperar()
     End Sub
 
     ''' <summary>Un clic en la celda de esa fila y columna.</summary>
-    Private Shared Sub ClicCelda(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String)
+    Friend Shared Sub ClicCelda(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String)
         Dim r = dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, fila, False)
         Clic(dgv, r.X + 5, r.Y + r.Height \ 2)
     End Sub
 
     ''' <summary>Cada "columna|texto" tecleado de verdad (xdotool) en su celda de la fila, tras un clic en ella.</summary>
-    Private Shared Sub Teclear(ByVal dgv As DataGridView, ByVal fila As Integer, ParamArray celdas() As String)
+    Friend Shared Sub Teclear(ByVal dgv As DataGridView, ByVal fila As Integer, ParamArray celdas() As String)
         For Each celda In celdas
             ClicCelda(dgv, fila, celda.Split("|"c)(0))
             Process.Start("xdotool", "type --delay 30 """ & celda.Split("|"c)(1) & """").WaitForExit()

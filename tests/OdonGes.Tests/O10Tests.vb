@@ -1,0 +1,28 @@
+Imports Xunit
+
+''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
+Public Class O10Tests
+    ' O10.1: dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
+    <Fact>
+    Sub MedicamentosGuardadosUnoTrasOtro()
+        Preparar()
+        Using f As New FrmMedicamentos
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Dim salvar = Ctl(Of Button)(f, "BtnSalvar")
+            Dialogos.Contestar(Enumerable.Repeat(Resultado(DialogResult.OK), 6).ToArray)   ' el aviso con el nombre de cada medicamento guardado como nuevo
+            O9Tests.Teclear(dgv, 0, "medicamento|PARACETAMOL", "pauta|6 h")
+            O9Tests.Clic(salvar)
+            O9Tests.ClicCelda(dgv, 1, "medicamento")        ' el foco, que se quedó en Salvar, vuelve a la rejilla
+            O9Tests.Teclear(dgv, 1, "medicamento|IBUPROFENO", "pauta|8 h")
+            O9Tests.Clic(salvar)
+            O9Tests.ClicCelda(dgv, 0, "pauta")
+            O9Tests.Teclear(dgv, 0, "pauta|4 h")
+            O9Tests.ClicCelda(dgv, 0, "medicamento")
+            O9Tests.Clic(salvar)
+            Assert.Equal(2, Dialogos.Vistos.Count)
+        End Using
+        Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM recetas")))
+        Assert.Equal("4 h", CStr(Consulta("SELECT pauta FROM recetas WHERE medicamento='PARACETAMOL'")))
+    End Sub
+End Class
