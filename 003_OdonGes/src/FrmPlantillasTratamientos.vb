@@ -713,10 +713,10 @@ Public Class FrmPlantillasTratamientos
         BtnSalvarGrupo.Enabled = False
         BtnCancelarGrupo.Enabled = False
 
-        ' GetChanges returns a separate table holding only the changed rows. Deleted rows are not
-        ' handled here because the Borrar buttons delete directly in the database.
-        Dim dtCambios As DataTable = dtGrupos.GetChanges
-        For Each filabd As DataRow In dtCambios.Rows
+        ' The grid's own added and changed rows: each one saved is marked unchanged, so the next save
+        ' does not insert it again. Deleted rows are not handled here because the Borrar buttons
+        ' delete directly in the database.
+        For Each filabd As DataRow In dtGrupos.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
 
 
             If filabd.RowState = DataRowState.Added Then

@@ -25,4 +25,26 @@ Public Class O10Tests
         Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM recetas")))
         Assert.Equal("4 h", CStr(Consulta("SELECT pauta FROM recetas WHERE medicamento='PARACETAMOL'")))
     End Sub
+
+    ' O10.2: un grupo nuevo guardado y renombrado después queda una vez, con su nombre nuevo, y la lista de tratamientos sigue a mano.
+    <Fact>
+    Sub GrupoGuardadoYRenombrado()
+        Preparar()
+        Using f As New FrmPlantillasTratamientos
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos")
+            Dim nueva = grupos.Rows.Count - 1
+            Dim salvar = Ctl(Of Button)(f, "BtnSalvarGrupo")
+            Dialogos.Contestar()
+            O9Tests.Teclear(grupos, nueva, "c_Grupo|OR", "Grupo|ORTODONCIA")
+            O9Tests.ClicCelda(grupos, 0, "Grupo")
+            O9Tests.Clic(salvar)
+            O9Tests.Teclear(grupos, nueva, "Grupo|ORTODONCIA INFANTIL")
+            O9Tests.ClicCelda(grupos, 0, "Grupo")
+            O9Tests.Clic(salvar)
+            Assert.Empty(Dialogos.Vistos)
+            Assert.True(Ctl(Of DataGridView)(f, "DGVsubGrupos").Enabled)
+        End Using
+        Assert.Equal("1 ORTODONCIA INFANTIL", CStr(Consulta("SELECT COUNT(*) & ' ' & MAX(grupo) FROM O_Tratamientos_Grupos WHERE c_grupo='OR'")))
+    End Sub
 End Class
