@@ -198,6 +198,9 @@ Public Class FrmAsociados
     End Sub
 
     Private Sub DGV_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.DoubleClick
+        ' Mono's grid leaves the current row where it was when a row header is pressed: the row double-clicked is made current.
+        Dim raton As MouseEventArgs = TryCast(e, MouseEventArgs)
+        If raton IsNot Nothing AndAlso DGV.HitTest(raton.X, raton.Y).RowIndex >= 0 Then DGV.CurrentCell = DGV.Rows(DGV.HitTest(raton.X, raton.Y).RowIndex).Cells("descripcion")
         MostrarArchivo(DGV.CurrentCell.RowIndex)
     End Sub
 End Class

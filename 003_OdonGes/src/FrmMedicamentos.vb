@@ -370,6 +370,9 @@ Public Class FrmMedicamentos
     ''' <remarks></remarks>
     Private Sub DGV_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.DoubleClick
         If DobleClickRetornaFila Then
+            ' Mono's grid leaves the current row where it was when a row header is pressed: the row double-clicked is made current.
+            Dim raton As MouseEventArgs = TryCast(e, MouseEventArgs)
+            If raton IsNot Nothing AndAlso DGV.HitTest(raton.X, raton.Y).RowIndex >= 0 Then DGV.CurrentCell = DGV.Rows(DGV.HitTest(raton.X, raton.Y).RowIndex).Cells("medicamento")
             ' Closed once the grid is done with the click: Mono's grid reads its position after DoubleClick.
             BeginInvoke(New MethodInvoker(AddressOf BtnAceptar.PerformClick))
         End If

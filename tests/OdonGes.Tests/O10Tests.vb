@@ -47,4 +47,23 @@ Public Class O10Tests
         End Using
         Assert.Equal("1 ORTODONCIA INFANTIL", CStr(Consulta("SELECT COUNT(*) & ' ' & MAX(grupo) FROM O_Tratamientos_Grupos WHERE c_grupo='OR'")))
     End Sub
+
+    ' O10.3: en el selector de medicamentos, abierto como lo abre la receta (BtnRecetas; la ventana principal, su madre,
+    ' no se muestra en las pruebas), el doble clic en la cabecera de la segunda fila elige esa fila.
+    <Fact>
+    Sub MedicamentoElegidoPorLaCabeceraDeSuFila()
+        Preparar()
+        Consulta("INSERT INTO recetas (medicamento, pauta) VALUES ('AMOXICILINA 500 MG', '8 h')")
+        Consulta("INSERT INTO recetas (medicamento, pauta) VALUES ('IBUPROFENO 600 MG', '12 h')")
+        Using selector As New FrmMedicamentos With {.DobleClickRetornaFila = True}
+            selector.Show() : selector.Location = Point.Empty : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(selector, "DGV")
+            Dim r = dgv.GetRowDisplayRectangle(1, False)
+            Dim p = dgv.PointToScreen(New Point(5, r.Y + r.Height \ 2))
+            Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click --repeat 2 --delay 80 1").WaitForExit()
+            Esperar()
+            Assert.False(selector.Visible)
+            Assert.Equal("IBUPROFENO 600 MG", CStr(selector.filaRetornada("medicamento")))
+        End Using
+    End Sub
 End Class
