@@ -1,0 +1,69 @@
+Imports Xunit
+
+''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
+Public Class O10Tests
+    ' O10.1: dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
+    <Fact>
+    Sub MedicamentosGuardadosUnoTrasOtro()
+        Preparar()
+        Using f As New FrmMedicamentos
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Dim salvar = Ctl(Of Button)(f, "BtnSalvar")
+            Dialogos.Contestar(Enumerable.Repeat(Resultado(DialogResult.OK), 6).ToArray)   ' el aviso con el nombre de cada medicamento guardado como nuevo
+            O9Tests.Teclear(dgv, 0, "medicamento|PARACETAMOL", "pauta|6 h")
+            O9Tests.Clic(salvar)
+            O9Tests.ClicCelda(dgv, 1, "medicamento")        ' el foco, que se quedó en Salvar, vuelve a la rejilla
+            O9Tests.Teclear(dgv, 1, "medicamento|IBUPROFENO", "pauta|8 h")
+            O9Tests.Clic(salvar)
+            O9Tests.ClicCelda(dgv, 0, "pauta")
+            O9Tests.Teclear(dgv, 0, "pauta|4 h")
+            O9Tests.ClicCelda(dgv, 0, "medicamento")
+            O9Tests.Clic(salvar)
+            Assert.Equal(2, Dialogos.Vistos.Count)
+        End Using
+        Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM recetas")))
+        Assert.Equal("4 h", CStr(Consulta("SELECT pauta FROM recetas WHERE medicamento='PARACETAMOL'")))
+    End Sub
+
+    ' O10.2: un grupo nuevo guardado y renombrado después queda una vez, con su nombre nuevo, y la lista de tratamientos sigue a mano.
+    <Fact>
+    Sub GrupoGuardadoYRenombrado()
+        Preparar()
+        Using f As New FrmPlantillasTratamientos
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos")
+            Dim nueva = grupos.Rows.Count - 1
+            Dim salvar = Ctl(Of Button)(f, "BtnSalvarGrupo")
+            Dialogos.Contestar()
+            O9Tests.Teclear(grupos, nueva, "c_Grupo|OR", "Grupo|ORTODONCIA")
+            O9Tests.ClicCelda(grupos, 0, "Grupo")
+            O9Tests.Clic(salvar)
+            O9Tests.Teclear(grupos, nueva, "Grupo|ORTODONCIA INFANTIL")
+            O9Tests.ClicCelda(grupos, 0, "Grupo")
+            O9Tests.Clic(salvar)
+            Assert.Empty(Dialogos.Vistos)
+            Assert.True(Ctl(Of DataGridView)(f, "DGVsubGrupos").Enabled)
+        End Using
+        Assert.Equal("1 ORTODONCIA INFANTIL", CStr(Consulta("SELECT COUNT(*) & ' ' & MAX(grupo) FROM O_Tratamientos_Grupos WHERE c_grupo='OR'")))
+    End Sub
+
+    ' O10.3: en el selector de medicamentos, abierto como lo abre la receta (BtnRecetas; la ventana principal, su madre,
+    ' no se muestra en las pruebas), el doble clic en la cabecera de la segunda fila elige esa fila.
+    <Fact>
+    Sub MedicamentoElegidoPorLaCabeceraDeSuFila()
+        Preparar()
+        Consulta("INSERT INTO recetas (medicamento, pauta) VALUES ('AMOXICILINA 500 MG', '8 h')")
+        Consulta("INSERT INTO recetas (medicamento, pauta) VALUES ('IBUPROFENO 600 MG', '12 h')")
+        Using selector As New FrmMedicamentos With {.DobleClickRetornaFila = True}
+            selector.Show() : selector.Location = Point.Empty : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(selector, "DGV")
+            Dim r = dgv.GetRowDisplayRectangle(1, False)
+            Dim p = dgv.PointToScreen(New Point(5, r.Y + r.Height \ 2))
+            Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click --repeat 2 --delay 80 1").WaitForExit()
+            Esperar()
+            Assert.False(selector.Visible)
+            Assert.Equal("IBUPROFENO 600 MG", CStr(selector.filaRetornada("medicamento")))
+        End Using
+    End Sub
+End Class
