@@ -8,6 +8,8 @@ Partial Public Class FrmAgenda
     'La fecha se carga en el load del formulario y se pasa a las funciones
 
     Private Sub DGV_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellClick
+        ' El DataGridView de Mono lanza CellClick con cualquier botón: el derecho solo abre el menú (DGV_MouseDown).
+        If Control.MouseButtons = MouseButtons.Right Then Exit Sub
         Dim f As ClasePaciente
         Select Case DGV.Columns(e.ColumnIndex).Name
             Case "borrar"

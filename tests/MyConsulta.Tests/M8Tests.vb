@@ -2,13 +2,6 @@ Imports Xunit
 
 ''' <summary>M8: el menú del botón derecho de la agenda y la tecla Supr en la lista de espera, con ratón y teclado de verdad.</summary>
 Public Class M8Tests
-    ' Un clic de verdad (xdotool, botón 1 o 3) en ese punto del control.
-    Private Shared Sub Clic(ByVal c As Control, ByVal x As Integer, ByVal y As Integer, Optional ByVal boton As Integer = 1)
-        Dim p = c.PointToScreen(New Point(x, y))
-        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click " & boton).WaitForExit()
-        Esperar()
-    End Sub
-
     ' Cortar, copiar, pegar y cada estado elegidos con el botón derecho quedan así tras pulsar en otra hora.
     <Fact>
     Sub ElMenuDelBotonDerechoNoDejaUnaEdicionQueLoDeshaga()
