@@ -107,6 +107,13 @@ Partial Public Class FrmAgenda
                 Me.Close()
         End Select
     End Sub
+    ' Con una casilla de la rejilla en edición (Mono la empieza al pulsar la casilla actual), el DataGridView de Mono da
+    ' las teclas que quiere su caja de edición (todas menos las flechas) a esa caja sin pasarlas antes por el KeyPreview
+    ' del formulario: F5, AvPág, RePág e Inicio no llegaban. La caja se las da aquí igual.
+    Private Sub DGV_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DGV.EditingControlShowing
+        RemoveHandler e.Control.KeyDown, AddressOf FrmAgenda_KeyDown
+        AddHandler e.Control.KeyDown, AddressOf FrmAgenda_KeyDown
+    End Sub
     ''' <summary>
     ''' Appends one tab-separated line to Citas.txt: sign, date, hour, agenda, patient, phone and
     ''' mobile, then reason. Signo marks the kind of change, as "- " for deletion. Write errors are

@@ -1,7 +1,12 @@
 Imports Xunit
 
-''' <summary>M9: el botón derecho en B/C/E de la agenda.</summary>
+''' <summary>M9: el botón derecho en B/C/E de la agenda y sus teclas con la rejilla en edición.</summary>
 Public Class M9Tests
+    Private Shared Sub Xdotool(ByVal orden As String)
+        Process.Start("xdotool", orden).WaitForExit()
+        Esperar(800)
+    End Sub
+
     ' Un clic en la casilla de esa columna y fila de la rejilla.
     Private Shared Sub ClicCasilla(ByVal dgv As DataGridView, ByVal columna As String, ByVal fila As Integer, Optional ByVal boton As Integer = 1)
         Dim r = dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, fila, False)
@@ -49,6 +54,32 @@ Public Class M9Tests
             Next
             Assert.Equal(2, Dialogos.Vistos.Count)              ' las notas y "Borrar la cita"
             Assert.Equal("1/" & (Today.Year - 1000), cita())
+        Finally
+            agenda.Close()
+        End Try
+    End Sub
+
+    ' Con la casilla de una hora libre en edición (Mono la empieza al pulsar la casilla actual), F5 recarga y AvPág,
+    ' Inicio y RePág cambian el día.
+    <Fact>
+    Sub LasTeclasDeLaAgendaLleganDesdeLaRejilla()
+        Preparar()
+        Dim agenda = AbrirAgenda()
+        Try
+            Dim dgv = Ctl(Of DataGridView)(agenda, "DGV")
+            Dim fila = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("hora").Value = "10:15").Index
+            ClicCasilla(dgv, "paciente", fila)
+            ClicCasilla(dgv, "paciente", fila)
+            Assert.True(dgv.IsCurrentCellInEditMode)
+            Citar(Today, "11:00", "PEREZ RUIZ LUIS")           ' otro puesto la escribe
+            Xdotool("key F5")
+            Assert.Contains("PEREZ RUIZ LUIS", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr("" & r.Cells("paciente").Value)))
+            Xdotool("key Next")
+            Assert.True(CDate(agenda.FechaSeleccionada) > Today)
+            Xdotool("key Home")
+            Assert.Equal(Today, CDate(agenda.FechaSeleccionada))
+            Xdotool("key Prior")
+            Assert.True(CDate(agenda.FechaSeleccionada) < Today)
         Finally
             agenda.Close()
         End Try
