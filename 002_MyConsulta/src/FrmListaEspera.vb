@@ -443,8 +443,9 @@ Public Class FrmListaEspera
     Private Sub DGV_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.RowLeave
         If DGV.Rows(e.RowIndex).Tag = "MODIFICADO" Then
             DGV.Rows(e.RowIndex).Tag = ""
-            ' "NUEVA" is set by UserAddedRow and forces an insert for the row just added.
-            If DGV.Tag = "NUEVA" Then
+            ' "NUEVA" is set by UserAddedRow and forces an insert for the row just added. Mono's grid raises UserAddedRow
+            ' as soon as its new row is pressed (a right-click for Pegar is enough), so a stored row is updated all the same.
+            If DGV.Tag = "NUEVA" And IsDBNull(DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value) Then
                 _InsertarFila(DGV.Rows(e.RowIndex))
                 DGV.Tag = ""
             ElseIf IsDBNull(DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value) Or _

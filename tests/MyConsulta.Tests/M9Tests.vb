@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>M9: el botón derecho en B/C/E de la agenda y sus teclas con la rejilla en edición.</summary>
+''' <summary>M9: el botón derecho en B/C/E de la agenda, sus teclas con la rejilla en edición y la fila nueva de la lista de espera.</summary>
 Public Class M9Tests
     Private Shared Sub Xdotool(ByVal orden As String)
         Process.Start("xdotool", orden).WaitForExit()
@@ -85,4 +85,44 @@ Public Class M9Tests
         End Try
     End Sub
 
+    ' Lista de espera (su botón): pegar en la fila nueva y luego cambiar el teléfono de un paciente no añade otro.
+    <Fact>
+    Sub TrasPegarEnLaFilaNuevaCambiarUnPacienteNoLoDuplica()
+        Preparar()
+        Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('GARCIA LOPEZ ANA', '')")
+        Dim lista = AbrirLista()
+        Try
+            Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+            Menu(lista, dgv, 0, "CopiarCitaToolStripMenuItem")
+            Menu(lista, dgv, dgv.NewRowIndex, "PegarCitaToolStripMenuItem")
+            Esperar(1000)
+            Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+            ClicCasilla(dgv, "motivoC", 0)
+            Xdotool("type --delay 30 600111222")
+            ClicCasilla(dgv, "nombre", 1)                         ' otra fila
+            Esperar(1000)
+            Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+            Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE motivoC='600111222'")))
+        Finally
+            lista.Close()
+        End Try
+    End Sub
+
+    ' La lista de espera, abierta con su botón de la ventana principal.
+    Private Shared Function AbrirLista() As FrmListaEspera
+        Dim ventana = Principal()
+        ventana.Bounds = Screen.PrimaryScreen.Bounds
+        Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width
+        Dim boton = CType(ventana.GetType.GetProperty("ToolStripButtonListaEspera", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem)
+        Clic(boton.Owner, boton.Bounds.X + boton.Width \ 2, boton.Bounds.Y + boton.Height \ 2)
+        Esperar(1000)
+        Return ventana.MdiChildren.OfType(Of FrmListaEspera).Last
+    End Function
+
+    ' Botón derecho en el nombre de esa fila y clic en ese elemento de su menú.
+    Private Shared Sub Menu(ByVal f As Form, ByVal dgv As DataGridView, ByVal fila As Integer, ByVal elemento As String)
+        ClicCasilla(dgv, "nombre", fila, 3)
+        Dim item = CType(f.GetType.GetProperty(elemento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripItem)
+        Clic(item.Owner, item.Bounds.X + 10, item.Bounds.Y + item.Bounds.Height \ 2)
+    End Sub
 End Class
