@@ -1,0 +1,57 @@
+Imports Xunit
+
+''' <summary>N9 (issue 40, puntos 2 y 3): el signo de los pagos en el cierre de caja, lo que queda por debajo de un céntimo en las listas.</summary>
+Public Class N9CajaTests
+    ''' <summary>Un clic del ratón de verdad (xdotool) en el centro del control.</summary>
+    Private Shared Sub Clic(ByVal control As Control)
+        Dim p = control.PointToScreen(New Point(control.Width \ 2, control.Height \ 2))
+        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+        Esperar(1500)
+    End Sub
+
+    ''' <summary>
+    ''' Dos ventas en efectivo (40,12 y 30,80), una con tarjeta (23,06) y un gasto pagado en efectivo (72,60): el cierre
+    ''' resta el gasto (en caja 21,38, efectivo −1,68) y guarda lo mismo al cerrar.
+    ''' </summary>
+    <Fact>
+    Sub CierreDeCajaRestaElGastoEnEfectivo()
+        Puesto()
+        Factura("40,12", "40,12")
+        Factura("30,80", "30,80")
+        Factura("23,06", "23,06", "TARJ")
+        Factura("72,60", "72,60", "EFEC", 2, "G")   ' gasto al proveedor genérico
+        Dim cierre As New FrmCerrarCaja With {.Operario = "ADMIN"}
+        cierre.Show() : Esperar()
+        Assert.Equal({"21,38", "-1,68"}, {"LabTotalCaja", "LabTotalEfectivoEnCaja"}.Select(Function(n) Ctl(Of Label)(cierre, n).Text))
+        Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.No))   ' ¿Cerrar Caja?, ¿Imprimir?
+        Clic(Ctl(Of Button)(cierre, "BtnCerrarCaja"))
+        Assert.Equal({21.38, -1.68}, {"total caja", "efec"}.Select(Function(c) Math.Round(CDbl(Consulta("SELECT [" & c & "] FROM cierres")), 2)))
+        cierre.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Con 85,24 cobrados en efectivo y un gasto de 80,00 ya pagado de la caja, pagar otro de 20,00 en efectivo avisa de
+    ''' que no hay saldo (quedan 5,24); contestado que no, el gasto queda sin pagar.
+    ''' </summary>
+    <Fact>
+    Sub GastoEnEfectivoCuentaLoYaPagadoDeLaCaja()
+        Puesto()
+        Factura("85,24", "85,24")
+        Factura("80", "80", "EFEC", 3, "G")
+        Dim gasto = Factura("20", , , 3, "G")
+        Dim tpv As New FrmTPV With {.Id_Operario = "1", .ModoTPV = False, .NumeroDocumento = gasto.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Esperar(1500)
+        Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                     Ctl(Of Button)(f, "BtnEfectivo").PerformClick()
+                                                                     Ctl(Of Button)(f, "ComAceptarOperacion").PerformClick()
+                                                                     Ctl(Of Button)(f, "ComCancelarOperacion").PerformClick()
+                                                                     Ctl(Of Button)(f, "ComCancelar").PerformClick()
+                                                                 End Sub)),
+                           Resultado(DialogResult.Yes), Resultado(DialogResult.No))   ' ¿Sacar efectivo de la caja?, ¿Aún así continuar?
+        Clic(Ctl(Of Button)(tpv, "BtnCobroPago"))
+        Assert.Equal(3, Dialogos.Vistos.Count)
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM movimientos WHERE id_documento=(SELECT id_documento FROM documentos WHERE numdoc='" & gasto.NumDoc & "')")))
+        tpv.Close()
+    End Sub
+End Class
