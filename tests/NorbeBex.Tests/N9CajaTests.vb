@@ -54,4 +54,24 @@ Public Class N9CajaTests
         Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM movimientos WHERE id_documento=(SELECT id_documento FROM documentos WHERE numdoc='" & gasto.NumDoc & "')")))
         tpv.Close()
     End Sub
+
+    ''' <summary>
+    ''' Dos facturas de 40,125 al cliente genérico, una pagada con 40,12 y otra con 5,00: un documento nuevo suyo dice que
+    ''' tiene un pendiente, y su lista (un clic en el aviso) da solo la de 5,00.
+    ''' </summary>
+    <Fact>
+    Sub MenosDeUnCentimoNoQuedaPendiente()
+        Puesto()
+        Factura("40,125", "40,12")
+        Dim debe = Factura("40,125", "5")
+        Dim tpv = N7Tests.NuevoDocumento("F", "1")
+        Esperar(1500)
+        Dim aviso = Ctl(Of Label)(tpv, "LabOtrosPendientes")
+        Assert.Equal("Tiene 1 documentos pendientes", aviso.Text)
+        Clic(aviso)
+        Dim lista = Application.OpenForms.OfType(Of FrmVistaH).Single
+        Dim filas = Ctl(Of DataGridView)(lista, "DGV").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
+        Assert.Equal({debe.NumDoc}, filas.Select(Function(r) CStr(r.Cells("numdoc").Value)))
+        lista.Close() : tpv.Close()
+    End Sub
 End Class
