@@ -266,6 +266,7 @@ Partial Public Class FrmCobrosPagos
                 BtnValeDevolucion.Visible = (pConfiguracion.PermitirPagoVALE And pConfiguracion.PermitirUsuarioPago("VALE"))
 
                 BtnEntregasAcuenta.Visible = (pConfiguracion.PermitirPagoACUE And pConfiguracion.PermitirUsuarioPago("ACUE"))
+                EC = New ClaseEntregasAcuenta
 
                 '-------------------------------
 
