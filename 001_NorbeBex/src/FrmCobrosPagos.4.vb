@@ -32,7 +32,7 @@ Partial Public Class FrmCobrosPagos
                         ' The amount becomes a SQL literal with the decimal comma swapped for a
                         ' dot. The match is by document number and exact outflow amount, and TOP 1
                         ' removes only one entry when several share both.
-                        Comando.CommandText = "SELECT TOP 1 Id_entrega FROM entregas_a_cuenta WHERE numDoc = ? AND salida = " & DGV.CurrentRow.Cells("importe").Value.ToString.Replace(",", ".")
+                        Comando.CommandText = "SELECT TOP 1 Id_entrega FROM entregas_a_cuenta WHERE numDoc = ? AND salida = " & Math.Abs(CDbl(DGV.CurrentRow.Cells("importe").Value)).ToString.Replace(",", ".")
                         Comando.Parameters.AddWithValue("@numDoc", ElDocumento.NumDoc & "")
                         Dim Eli As Long = Comando.ExecuteScalar
                         If IsNumeric(Eli) Then
@@ -85,7 +85,7 @@ Partial Public Class FrmCobrosPagos
                     Dim ConEC As Boolean = False
                     'compruebo si tiene entrega a cuenta
                     If InStr(DGV.CurrentRow.Cells("notas").Value, "E.C.") > 0 Then
-                        Comando.CommandText = "SELECT TOP 1 Id_entrega FROM entregas_a_cuenta WHERE numDoc = ? AND salida = " & DGV.CurrentRow.Cells("importe").Value.ToString.Replace(",", ".")
+                        Comando.CommandText = "SELECT TOP 1 Id_entrega FROM entregas_a_cuenta WHERE numDoc = ? AND salida = " & Math.Abs(CDbl(DGV.CurrentRow.Cells("importe").Value)).ToString.Replace(",", ".")
                         Comando.Parameters.AddWithValue("@numDoc", ElDocumento.NumDoc & "")
                         Dim Eli As Long = Comando.ExecuteScalar
                         If IsNumeric(Eli) Then

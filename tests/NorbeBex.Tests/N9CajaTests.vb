@@ -74,4 +74,36 @@ Public Class N9CajaTests
         Assert.Equal({debe.NumDoc}, filas.Select(Function(r) CStr(r.Cells("numdoc").Value)))
         lista.Close() : tpv.Close()
     End Sub
+
+    ''' <summary>
+    ''' Un gasto del proveedor que tiene 100,00 entregados a cuenta, pagado con su E.C. en el panel de pago; la fila de ese
+    ''' pago borrada con Supr (y confirmado) quita también la salida de la entrega a cuenta.
+    ''' </summary>
+    <Fact>
+    Sub BorrarUnPagoDesdeEntregaAcuentaQuitaSuSalida()
+        Puesto()
+        Consulta("UPDATE operarios SET pagos='EFEC.1 TARJ.1 TALO.1 TRAN.1 RECI.1 ACUE.1 ANUL.0'")
+        pConfiguracion.CodigoOperario = 1
+        Call New ModuleBas.ClaseEntregasAcuenta().InsertarEntregaAcuentaBD(Now, 100, 0, 3, "", "GASTO GENERICO.", "EFEC", "")
+        Dim gasto = Factura("30", , , 3, "G")
+        Dim tpv As New FrmTPV With {.Id_Operario = "1", .ModoTPV = False, .NumeroDocumento = gasto.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Esperar(1500)
+        Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub() Array.ForEach({"BtnEntregasAcuenta", "BtnECefectivo", "BtnAceptarEC"}, Sub(b) Clic(Ctl(Of Button)(f, b))))))
+        Clic(Ctl(Of Button)(tpv, "BtnCobroPago"))
+        Assert.Equal(70.0, CDbl(Consulta("SELECT SUM(entrada) - SUM(salida) FROM entregas_a_cuenta")))
+        Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                     Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+                                                                     Dim celda = dgv.GetCellDisplayRectangle(dgv.Columns("notas").Index, 0, False)
+                                                                     Dim p = dgv.PointToScreen(New Point(celda.X + celda.Width \ 2, celda.Y + celda.Height \ 2))
+                                                                     Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1 key Delete").WaitForExit()
+                                                                     Esperar(3000)
+                                                                     Clic(Ctl(Of Button)(f, "ComCancelar"))
+                                                                 End Sub)),
+                           Resultado(DialogResult.Yes), Resultado(DialogResult.OK))   ' ¿Borrar el asiento?, Se ha borrado también la salida de E.C.
+        Clic(Ctl(Of Button)(tpv, "BtnCobroPago"))
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM movimientos")))
+        Assert.Equal(100.0, CDbl(Consulta("SELECT SUM(entrada) - SUM(salida) FROM entregas_a_cuenta")))
+        tpv.Close()
+    End Sub
 End Class
