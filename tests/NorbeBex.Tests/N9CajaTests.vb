@@ -1,0 +1,109 @@
+Imports Xunit
+
+''' <summary>N9 (issue 40, puntos 2 y 3): el signo de los pagos en el cierre de caja, lo que queda por debajo de un céntimo en las listas.</summary>
+Public Class N9CajaTests
+    ''' <summary>Un clic del ratón de verdad (xdotool) en el centro del control.</summary>
+    Private Shared Sub Clic(ByVal control As Control)
+        Dim p = control.PointToScreen(New Point(control.Width \ 2, control.Height \ 2))
+        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+        Esperar(1500)
+    End Sub
+
+    ''' <summary>
+    ''' Dos ventas en efectivo (40,12 y 30,80), una con tarjeta (23,06) y un gasto pagado en efectivo (72,60): el cierre
+    ''' resta el gasto (en caja 21,38, efectivo −1,68) y guarda lo mismo al cerrar.
+    ''' </summary>
+    <Fact>
+    Sub CierreDeCajaRestaElGastoEnEfectivo()
+        Puesto()
+        Factura("40,12", "40,12")
+        Factura("30,80", "30,80")
+        Factura("23,06", "23,06", "TARJ")
+        Factura("72,60", "72,60", "EFEC", 2, "G")   ' gasto al proveedor genérico
+        Dim cierre As New FrmCerrarCaja With {.Operario = "ADMIN"}
+        cierre.Show() : Esperar()
+        Assert.Equal({"21,38", "-1,68"}, {"LabTotalCaja", "LabTotalEfectivoEnCaja"}.Select(Function(n) Ctl(Of Label)(cierre, n).Text))
+        Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.No))   ' ¿Cerrar Caja?, ¿Imprimir?
+        Clic(Ctl(Of Button)(cierre, "BtnCerrarCaja"))
+        Assert.Equal({21.38, -1.68}, {"total caja", "efec"}.Select(Function(c) Math.Round(CDbl(Consulta("SELECT [" & c & "] FROM cierres")), 2)))
+        cierre.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Con 85,24 cobrados en efectivo y un gasto de 80,00 ya pagado de la caja, pagar otro de 20,00 en efectivo avisa de
+    ''' que no hay saldo (quedan 5,24); contestado que no, el gasto queda sin pagar.
+    ''' </summary>
+    <Fact>
+    Sub GastoEnEfectivoCuentaLoYaPagadoDeLaCaja()
+        Puesto()
+        Factura("85,24", "85,24")
+        Factura("80", "80", "EFEC", 3, "G")
+        Dim gasto = Factura("20", , , 3, "G")
+        Dim tpv As New FrmTPV With {.Id_Operario = "1", .ModoTPV = False, .NumeroDocumento = gasto.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Esperar(1500)
+        Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                     Ctl(Of Button)(f, "BtnEfectivo").PerformClick()
+                                                                     Ctl(Of Button)(f, "ComAceptarOperacion").PerformClick()
+                                                                     Ctl(Of Button)(f, "ComCancelarOperacion").PerformClick()
+                                                                     Ctl(Of Button)(f, "ComCancelar").PerformClick()
+                                                                 End Sub)),
+                           Resultado(DialogResult.Yes), Resultado(DialogResult.No))   ' ¿Sacar efectivo de la caja?, ¿Aún así continuar?
+        Clic(Ctl(Of Button)(tpv, "BtnCobroPago"))
+        Assert.Equal(3, Dialogos.Vistos.Count)
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM movimientos WHERE id_documento=(SELECT id_documento FROM documentos WHERE numdoc='" & gasto.NumDoc & "')")))
+        tpv.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Dos facturas de 40,125 al cliente genérico, una pagada con 40,12 y otra con 5,00: un documento nuevo suyo dice que
+    ''' tiene un pendiente, y su lista (un clic en el aviso) da solo la de 5,00.
+    ''' </summary>
+    <Fact>
+    Sub MenosDeUnCentimoNoQuedaPendiente()
+        Puesto()
+        Factura("40,125", "40,12")
+        Dim debe = Factura("40,125", "5")
+        Dim tpv = N7Tests.NuevoDocumento("F", "1")
+        Esperar(1500)
+        Dim aviso = Ctl(Of Label)(tpv, "LabOtrosPendientes")
+        Assert.Equal("Tiene 1 documentos pendientes", aviso.Text)
+        Clic(aviso)
+        Dim lista = Application.OpenForms.OfType(Of FrmVistaH).Single
+        Dim filas = Ctl(Of DataGridView)(lista, "DGV").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
+        Assert.Equal({debe.NumDoc}, filas.Select(Function(r) CStr(r.Cells("numdoc").Value)))
+        lista.Close() : tpv.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Un gasto del proveedor que tiene 100,00 entregados a cuenta, pagado con su E.C. en el panel de pago; la fila de ese
+    ''' pago borrada con Supr (y confirmado) quita también la salida de la entrega a cuenta.
+    ''' </summary>
+    <Fact>
+    Sub BorrarUnPagoDesdeEntregaAcuentaQuitaSuSalida()
+        Puesto()
+        Consulta("UPDATE operarios SET pagos='EFEC.1 TARJ.1 TALO.1 TRAN.1 RECI.1 ACUE.1 ANUL.0'")
+        pConfiguracion.CodigoOperario = 1
+        Call New ModuleBas.ClaseEntregasAcuenta().InsertarEntregaAcuentaBD(Now, 100, 0, 3, "", "GASTO GENERICO.", "EFEC", "")
+        Dim gasto = Factura("30", , , 3, "G")
+        Dim tpv As New FrmTPV With {.Id_Operario = "1", .ModoTPV = False, .NumeroDocumento = gasto.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Esperar(1500)
+        Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub() Array.ForEach({"BtnEntregasAcuenta", "BtnECefectivo", "BtnAceptarEC"}, Sub(b) Clic(Ctl(Of Button)(f, b))))))
+        Clic(Ctl(Of Button)(tpv, "BtnCobroPago"))
+        Assert.Equal(70.0, CDbl(Consulta("SELECT SUM(entrada) - SUM(salida) FROM entregas_a_cuenta")))
+        Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                     Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+                                                                     Dim celda = dgv.GetCellDisplayRectangle(dgv.Columns("notas").Index, 0, False)
+                                                                     Dim p = dgv.PointToScreen(New Point(celda.X + celda.Width \ 2, celda.Y + celda.Height \ 2))
+                                                                     Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1 key Delete").WaitForExit()
+                                                                     Esperar(3000)
+                                                                     Clic(Ctl(Of Button)(f, "ComCancelar"))
+                                                                 End Sub)),
+                           Resultado(DialogResult.Yes), Resultado(DialogResult.OK))   ' ¿Borrar el asiento?, Se ha borrado también la salida de E.C.
+        Clic(Ctl(Of Button)(tpv, "BtnCobroPago"))
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM movimientos")))
+        Assert.Equal(100.0, CDbl(Consulta("SELECT SUM(entrada) - SUM(salida) FROM entregas_a_cuenta")))
+        tpv.Close()
+    End Sub
+End Class
