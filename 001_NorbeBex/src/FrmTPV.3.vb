@@ -408,7 +408,7 @@ Partial Public Class FrmTPV
 
         For Each Item In DGV.Rows
             ' Rows painted DarkGray are left out of every total, and their cells are not filled
-            ' in; so is a line of Mono's grid with no row of the table (left by Enter on its new-row line).
+            ' in; so is a line of Mono's grid with no row of the table (one its new-row line can leave).
             If Not Item.IsNewRow AndAlso Item.DataBoundItem IsNot Nothing AndAlso Item.DefaultCellStyle.BackColor <> Color.DarkGray Then
                 ' Empty cells get defaults here: quantity 1, price 0 and discount 0. This happens
                 ' before the arithmetic below.

@@ -3,10 +3,18 @@ Imports System.IO
 Partial Public Class FrmTPV
     Inherits System.Windows.Forms.Form
 
+    ' Mono's bound grid, entered on its new-row line, adds a table row and leaves one more line with none: Enter on
+    ' the line above it goes to a blank table row instead (while typing in a cell; else DGV_KeyDown).
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If keyData = Keys.Enter AndAlso DGV.EditingControl IsNot Nothing AndAlso msg.HWnd = DGV.EditingControl.Handle AndAlso DGV.CurrentCellAddress.Y = DGV.NewRowIndex - 1 Then NuevaFila()
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     Private Sub DGV_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
         ' Counts consecutive Escape presses and keeps its value between calls; any key other than
         ' F1, F9 or Escape resets it to 0.
         Static i As Integer
+        If e.KeyCode = Keys.Enter AndAlso DGV.CurrentCellAddress.Y = DGV.NewRowIndex - 1 Then NuevaFila() ' (ProcessCmdKey)
         Select Case e.KeyCode
             Case Keys.F1
                 TexCB.Focus()

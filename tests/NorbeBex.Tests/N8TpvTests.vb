@@ -3,7 +3,7 @@ Imports Xunit
 ''' <summary>N8 (issue 35, puntos 3 a 5): filas vacías en la rejilla de una venta, un gasto sin líneas, un total con medio céntimo.</summary>
 Public Class N8TpvTests
     ''' <summary>Teclea (xdotool) el código en la caja Artículo y pulsa Intro.</summary>
-    Private Shared Sub Articulo(ByVal tpv As FrmTPV, ByVal codigo As String)
+    Friend Shared Sub Articulo(ByVal tpv As FrmTPV, ByVal codigo As String)
         Ctl(Of TextBox)(tpv, "TexCB").Focus()
         Process.Start("xdotool", "type --delay 30 " & codigo).WaitForExit()
         Process.Start("xdotool", "key Return").WaitForExit()
@@ -11,30 +11,35 @@ Public Class N8TpvTests
     End Sub
 
     ''' <summary>Un clic de ratón (xdotool) en el centro de esa celda de la rejilla.</summary>
-    Private Shared Sub ClicEnCelda(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String)
+    Friend Shared Sub ClicEnCelda(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String)
         Dim celda = dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, fila, False)
         Dim centro = dgv.PointToScreen(New Point(celda.X + celda.Width \ 2, celda.Y + celda.Height \ 2))
         Process.Start("xdotool", "mousemove " & centro.X & " " & centro.Y & " click 1").WaitForExit()
         Esperar(1000)
     End Sub
 
-    ''' <summary>
-    ''' Intro en la rejilla de una venta sobre su línea nueva deja una fila vacía en la tabla (Mono): los artículos se siguen
-    ''' añadiendo, la B de esa fila la marca sin error y la factura se guarda con sus dos artículos.
-    ''' </summary>
-    <Fact>
-    Sub IntroEnLaRejillaDeUnaVentaDejaAñadirArticulosYborrarLaFilaVacia()
+    ''' <summary>Una factura nueva de una cuenta ANA GARCIA, con los artículos A1 (CONSULTA, 30) y B1 (LIMPIEZA, 10) en el almacén.</summary>
+    Friend Shared Function FacturaDeAna() As FrmTPV
         Puesto()
         Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('A1', 'CONSULTA', 30, 0)")
         Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('B1', 'LIMPIEZA', 10, 0)")
         Dim ana = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "")
-        Dim tpv = N7Tests.NuevoDocumento("F", ana.ToString)
+        Return N7Tests.NuevoDocumento("F", ana.ToString)
+    End Function
+
+    ''' <summary>
+    ''' Intro en la rejilla de una venta desde su última línea deja filas vacías en la tabla: los artículos se siguen
+    ''' añadiendo, la B de una la marca sin error y la factura se guarda con sus dos artículos.
+    ''' </summary>
+    <Fact>
+    Sub IntroEnLaRejillaDeUnaVentaDejaAñadirArticulosYborrarLaFilaVacia()
+        Dim tpv = FacturaDeAna()
         Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
         Articulo(tpv, "A1")
         ClicEnCelda(dgv, 0, "descripcion")
-        Process.Start("xdotool", "key Return key Return").WaitForExit()   ' a la línea nueva, y la cierra
+        Process.Start("xdotool", "key Return key Return").WaitForExit()   ' dos líneas en blanco, cada una con su fila (N9)
         Esperar(1000)
-        Assert.Equal(2, CType(dgv.DataSource, DataTable).Rows.Count)
+        Assert.Equal(3, CType(dgv.DataSource, DataTable).Rows.Count)
         Articulo(tpv, "B1")
         Assert.Equal("Total: 40,00", Ctl(Of Label)(tpv, "LabTotalConIgic").Text)
         AddHandler Application.ThreadException, AddressOf Application_ThreadException   ' como MDI_Load: el error, en un MsgBox
