@@ -87,6 +87,9 @@ Public Class FrmListaEspera
 
     Private Sub DGV_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellEndEdit
         DGV.Rows(e.RowIndex).Tag = "MODIFICADO"
+        ' Mono's grid, on leaving a cell of the row typed into "*", cancels that row if it is not yet in the table (and ends on
+        ' an ArgumentOutOfRangeException): the row is committed here.
+        BindingContext(tListaEspera).EndCurrentEdit()
     End Sub
     ''' <summary>
     ''' Overload used by paste, taking values from ppAgenda instead of grid cells.

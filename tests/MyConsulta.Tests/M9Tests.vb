@@ -108,6 +108,53 @@ Public Class M9Tests
         End Try
     End Sub
 
+    ' El programa de verdad (su bucle de mensajes lleva el tabulador de la rejilla) con dos pacientes en la lista de espera:
+    ' uno nuevo escrito en la fila "*" (nombre, teléfono, fecha y hora, con el tabulador) queda una vez y entero, y el programa sigue.
+    <Fact>
+    Sub UnPacienteEscritoEnLaFilaNuevaQuedaEnteroYElProgramaSigue()
+        Dim carpeta = NuevaInstalacion()
+        Dim puerto = PuertoLibre()                  ' la web de registro de los datos iniciales
+        Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/web-registro.sh") & """ " & puerto) With {.WorkingDirectory = carpeta, .UseShellExecute = False}).WaitForExit()
+        Using p As New Programa("MyConsulta.exe", carpeta, "", New Dictionary(Of String, String) From {{"http_proxy", "http://127.0.0.1:" & puerto}, {"no_proxy", "127.0.0.1,localhost"}})
+            Assert.True(p.EsperarVentana("Usuarios", 60), "entrada")
+            Threading.Thread.Sleep(2000)
+            p.Teclas("Return")                      ' el médico sembrado, sin clave
+            Assert.True(p.EsperarVentana("Datos Iniciales"), "datos iniciales")
+            Threading.Thread.Sleep(2000)
+            p.Escribir("Clinica Prueba") : p.Teclas("Tab") : p.Escribir("B12345678") : p.Teclas("Tab")
+            p.Escribir("prueba@ejemplo.es") : p.Teclas("Tab", "Tab", "Tab", "Tab", "Tab", "space")
+            Xdotool("windowmove " & Ventana(p, "Interna: MyConsulta") & " 1300 600")          ' su mensajería, fuera
+            Dim principal = Ventana(p, "^MyConsulta$")
+            Xdotool("windowsize " & principal & " 1280 1000 windowmove " & principal & " 0 0")
+            Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('GARCIA LOPEZ ANA', '600111222')")
+            Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('ROS VIDAL PIA', '600333444')")
+            Xdotool("mousemove 50 43 click 1")      ' el botón de la lista de espera
+            Assert.True(p.EsperarVentana("Lista de espera"), "lista")
+            Xdotool("mousemove 313 212 click 1")    ' la fila "*", bajo los dos pacientes
+            For Each texto In {"PEREZ RUIZ LUIS", "600555666", "20/12/2026", "10:30"}
+                p.Escribir(texto) : p.Teclas("Tab")
+            Next
+            Xdotool("mousemove 313 168 click 1")    ' otra fila
+            Threading.Thread.Sleep(1500)
+            Assert.False(p.Proceso.HasExited)
+            Assert.Equal(3, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+            Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='PEREZ RUIZ LUIS' AND motivoC='600555666' AND fecha=#12/20/2026# AND hora='10:30'")))
+        End Using
+        Process.Start("bash", "-c ""fuser -k " & puerto & "/tcp >/dev/null 2>&1""").WaitForExit()
+    End Sub
+
+    ' La ventana visible del programa con ese título, en cuanto sale: las de las otras pruebas (de este proceso: otra
+    ' conexión X, otra base de identificadores, como en Programa.Cerrar) no cuentan.
+    Private Shared Function Ventana(ByVal p As Programa, ByVal titulo As String) As String
+        Dim propias = Application.OpenForms.Cast(Of Form).Select(Function(f) f.Handle.ToInt64 And Not &H1FFFFFL).ToList
+        Dim limite = Now.AddSeconds(30)
+        Do
+            Dim x = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name """ & titulo & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault(Function(v) Not propias.Contains(CLng(v) And Not &H1FFFFFL))
+            If x IsNot Nothing Or Now > limite Then Return x
+            Threading.Thread.Sleep(300)
+        Loop
+    End Function
+
     ' La lista de espera, abierta con su botón de la ventana principal.
     Private Shared Function AbrirLista() As FrmListaEspera
         Dim ventana = Principal()
