@@ -27,15 +27,25 @@ Partial Public Class Programa
     ''' que las pruebas muestran en su propio proceso (las de otra conexión X: otra base de identificadores) no cuentan.
     ''' </summary>
     Public Sub Cerrar(ByVal titulo As String)
-        Dim propias = Application.OpenForms.Cast(Of Form).Select(Function(f) f.Handle.ToInt64 And Not &H1FFFFFL).ToList
-        Dim ventana = Xdotool("search --onlyvisible --name """ & titulo & """").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(v) CLng(v)).First(Function(v) Not propias.Contains(v And Not &H1FFFFFL))
+        Dim id = Ventana(titulo)
         Dim pantalla = XOpenDisplay(IntPtr.Zero)
         Dim mensaje(23) As Long                     ' XClientMessageEvent: tipo, …, ventana, message_type, formato, datos
-        mensaje(0) = 33 : mensaje(4) = ventana : mensaje(5) = XInternAtom(pantalla, "WM_PROTOCOLS", 0)
+        mensaje(0) = 33 : mensaje(4) = id : mensaje(5) = XInternAtom(pantalla, "WM_PROTOCOLS", 0)
         mensaje(6) = 32 : mensaje(7) = XInternAtom(pantalla, "WM_DELETE_WINDOW", 0)
-        XSendEvent(pantalla, ventana, 0, 0, mensaje)
+        XSendEvent(pantalla, id, 0, 0, mensaje)
         XCloseDisplay(pantalla)
     End Sub
+
+    ''' <summary>La ventana visible de ese título, en cuanto sale (0 si no en esos segundos), sin contar las del proceso de las pruebas.</summary>
+    Public Function Ventana(ByVal titulo As String, Optional ByVal segundos As Integer = 30) As Long
+        Dim propias = Application.OpenForms.Cast(Of Form).Select(Function(f) f.Handle.ToInt64 And Not &H1FFFFFL).ToList
+        Dim limite = Now.AddSeconds(segundos)
+        Do
+            Dim v = Xdotool("search --onlyvisible --name """ & titulo & """").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(x) CLng(x)).FirstOrDefault(Function(x) Not propias.Contains(x And Not &H1FFFFFL))
+            If v <> 0 OrElse Now > limite Then Return v
+            Threading.Thread.Sleep(300)
+        Loop
+    End Function
 
     <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(ByVal nombre As IntPtr) As IntPtr
     End Function

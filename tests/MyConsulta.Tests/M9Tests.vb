@@ -123,8 +123,8 @@ Public Class M9Tests
             Threading.Thread.Sleep(2000)
             p.Escribir("Clinica Prueba") : p.Teclas("Tab") : p.Escribir("B12345678") : p.Teclas("Tab")
             p.Escribir("prueba@ejemplo.es") : p.Teclas("Tab", "Tab", "Tab", "Tab", "Tab", "space")
-            Xdotool("windowmove " & Ventana(p, "Interna: MyConsulta") & " 1300 600")          ' su mensajería, fuera
-            Dim principal = Ventana(p, "^MyConsulta$")
+            Xdotool("windowmove " & p.Ventana("Interna: MyConsulta") & " 1300 600")          ' su mensajería, fuera
+            Dim principal = p.Ventana("^MyConsulta$")
             Xdotool("windowsize " & principal & " 1280 1000 windowmove " & principal & " 0 0")
             Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('GARCIA LOPEZ ANA', '600111222')")
             Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('ROS VIDAL PIA', '600333444')")
@@ -142,18 +142,6 @@ Public Class M9Tests
         End Using
         Process.Start("bash", "-c ""fuser -k " & puerto & "/tcp >/dev/null 2>&1""").WaitForExit()
     End Sub
-
-    ' La ventana visible del programa con ese título, en cuanto sale: las de las otras pruebas (de este proceso: otra
-    ' conexión X, otra base de identificadores, como en Programa.Cerrar) no cuentan.
-    Private Shared Function Ventana(ByVal p As Programa, ByVal titulo As String) As String
-        Dim propias = Application.OpenForms.Cast(Of Form).Select(Function(f) f.Handle.ToInt64 And Not &H1FFFFFL).ToList
-        Dim limite = Now.AddSeconds(30)
-        Do
-            Dim x = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name """ & titulo & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault(Function(v) Not propias.Contains(CLng(v) And Not &H1FFFFFL))
-            If x IsNot Nothing Or Now > limite Then Return x
-            Threading.Thread.Sleep(300)
-        Loop
-    End Function
 
     ' La lista de espera, abierta con su botón de la ventana principal.
     Private Shared Function AbrirLista() As FrmListaEspera
