@@ -187,7 +187,9 @@ Public Class FrmUDP
             '***************** Nuestro agregado en HiloRecibiendoDatos para poder sacar la IPOrigen y el Mensaje para analizarlo
             DireccIP = SocketPuntoRemoto.Address.ToString
             ContenidoMensaje = DatosRecibidos.ToString
-            Me.TxtDatosRecibidos.Invoke(New System.EventHandler(AddressOf InterpretaComando))
+            ' Al hilo de la interfaz por el formulario: TxtDatosRecibidos, oculto, no tiene ventana con Mono y su Invoke
+            ' correría aquí, donde MDI sería otra instancia, sin las ventanas abiertas.
+            Me.Invoke(New System.EventHandler(AddressOf InterpretaComando))
             '************** Fin de agregado nuestro
         Loop While Not Saliendo
     End Sub

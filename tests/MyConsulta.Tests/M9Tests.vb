@@ -2,19 +2,19 @@ Imports Xunit
 
 ''' <summary>M9: el botón derecho en B/C/E de la agenda, sus teclas con la rejilla en edición y la fila nueva de la lista de espera.</summary>
 Public Class M9Tests
-    Private Shared Sub Xdotool(ByVal orden As String)
+    Friend Shared Sub Xdotool(ByVal orden As String)
         Process.Start("xdotool", orden).WaitForExit()
         Esperar(800)
     End Sub
 
     ' Un clic en la casilla de esa columna y fila de la rejilla.
-    Private Shared Sub ClicCasilla(ByVal dgv As DataGridView, ByVal columna As String, ByVal fila As Integer, Optional ByVal boton As Integer = 1)
+    Friend Shared Sub ClicCasilla(ByVal dgv As DataGridView, ByVal columna As String, ByVal fila As Integer, Optional ByVal boton As Integer = 1)
         Dim r = dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, fila, False)
         Clic(dgv, r.X + r.Width \ 2, r.Y + r.Height \ 2, boton)
     End Sub
 
     ' La agenda del médico sembrado, abierta con su botón de la ventana principal (el día de hoy).
-    Private Shared Function AbrirAgenda() As FrmAgenda
+    Friend Shared Function AbrirAgenda() As FrmAgenda
         Dim ventana = Principal()
         ventana.Bounds = Screen.PrimaryScreen.Bounds
         Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width      ' su mensajería sale delante
@@ -25,7 +25,7 @@ Public Class M9Tests
         Return ventana.MdiChildren.OfType(Of FrmAgenda).Last
     End Function
 
-    Private Shared Sub Citar(ByVal dia As Date, ByVal hora As String, ByVal nombre As String)
+    Friend Shared Sub Citar(ByVal dia As Date, ByVal hora As String, ByVal nombre As String)
         Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre, EstadoFinal) VALUES (#" & dia.Month & "/" & dia.Day & "/" & dia.Year & "#, '" & hora & "', 1, 1, '" & nombre & "', '0')")
     End Sub
 
@@ -144,7 +144,7 @@ Public Class M9Tests
     End Sub
 
     ' La lista de espera, abierta con su botón de la ventana principal.
-    Private Shared Function AbrirLista() As FrmListaEspera
+    Friend Shared Function AbrirLista() As FrmListaEspera
         Dim ventana = Principal()
         ventana.Bounds = Screen.PrimaryScreen.Bounds
         Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width
