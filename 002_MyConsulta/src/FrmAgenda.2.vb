@@ -384,6 +384,7 @@ Partial Public Class FrmAgenda
             "fecha=#" & fecha.ToShortDateString & "# WHERE IDcita=" & fila.Cells("IDcita").Value
         Dim cmdAdd As New OleDbCommand(strSQL, pConexion)
         cmdAdd.ExecuteNonQuery()
+        If fila.Cells("paciente").Value <> "''" Then FrmUDP.Orden_Refrescar_AgendaCitas(C_Medico, C_Agenda, FechaSeleccionada) ' ya borrada, como se anotó
         Return True
     End Function
 

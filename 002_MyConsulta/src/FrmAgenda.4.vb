@@ -261,6 +261,7 @@ Partial Public Class FrmAgenda
                 If ff.Cells("paciente").Value <> "''" Then
                     ' The text log records only real appointments, never the "''" marker or notes.
                     If OKconsulta Then SalvarCitaTXT("+ ", ff, NombreMedico & "." & LisSubAgendas.Text)
+                    If OKconsulta Then FrmUDP.Orden_Refrescar_AgendaCitas(C_Medico, C_Agenda, FechaSeleccionada) ' las agendas de este día en otros puestos
                 End If
             Else
                 ' On a failed save the icons are not touched, and the paciente cell is reselected

@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports Xunit
 
-''' <summary>M10: las órdenes de refresco entre puestos (FrmUDP, difusión UDP al puerto 59900): llegan a las ventanas abiertas.</summary>
+''' <summary>M10: las órdenes de refresco entre puestos (FrmUDP, difusión UDP al puerto 59900): llegan a las ventanas abiertas y la agenda las manda.</summary>
 Public Class M10UdpTests
     ' Otro puesto escribe en la lista de espera y en la agenda de hoy y manda sus órdenes, como FrmUDP: las dos ventanas
     ' abiertas recargan.
@@ -28,8 +28,44 @@ Public Class M10UdpTests
         End Try
     End Sub
 
+    ' Una cita escrita en la agenda (clic, nombre, clic en otra hora) y luego borrada (B, Sí) mandan cada una la orden que recarga las
+    ' agendas de ese médico, agenda y día; la oye otro programa en el puerto de FrmUDP.
+    <Fact>
+    Sub CitarYBorrarEnLaAgendaMandanSuOrden()
+        Preparar()
+        Dim agenda = M9Tests.AbrirAgenda()
+        Dim oyente As New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
+        Try
+            oyente.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
+            oyente.Bind(New IPEndPoint(IPAddress.Any, 59900))
+            Dim orden = ";TODOS;REFRESCAR|FRMAGENDA|1|1|" & agenda.FechaSeleccionada & ";"
+            Dim dgv = Ctl(Of DataGridView)(agenda, "DGV")
+            Dim fila = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("hora").Value = "11:00").Index
+            M9Tests.ClicCasilla(dgv, "paciente", fila)
+            M9Tests.Xdotool("type --delay 30 ""PEREZ RUIZ LUIS""")
+            M9Tests.ClicCasilla(dgv, "paciente", fila + 2)         ' otra hora: la cita se guarda
+            Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_citacion WHERE Nombre='PEREZ RUIZ LUIS' AND Year(fecha) > 1900")))
+            Assert.Contains(orden, Oido(oyente))
+            Dialogos.Contestar(Resultado(DialogResult.Yes))        ' ¿borrar la cita?
+            M9Tests.ClicCasilla(dgv, "borrar", fila)
+            Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM agenda_citacion WHERE Year(fecha) > 1900")))
+            Assert.Contains(orden, Oido(oyente))
+        Finally
+            oyente.Close() : agenda.Close()
+        End Try
+    End Sub
+
     ' Los textos de esa columna de la rejilla del formulario.
     Private Shared Function Textos(ByVal f As Form, ByVal columna As String) As IEnumerable(Of String)
         Return Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr("" & r.Cells(columna).Value))
+    End Function
+
+    ' Los datagramas llegados al oyente desde la última vez.
+    Private Shared Function Oido(ByVal s As Socket) As String
+        Dim texto = "", datos(255) As Byte
+        Do While s.Available > 0
+            texto &= Text.Encoding.Default.GetString(datos, 0, s.Receive(datos)) & vbLf
+        Loop
+        Return texto
     End Function
 End Class
