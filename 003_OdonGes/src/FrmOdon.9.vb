@@ -222,9 +222,9 @@ Partial Public Class FrmOdon
         ElseIf DGV.Columns(e.ColumnIndex).Name = "fase" Then
             PanCambioFaseDGV.Tag = e.RowIndex
             PanCambioFaseDGV.Left = e.Location.X + 180
-            ' Top is counted from the first visible row and assumes equal row heights. Row 12,
-            ' with row 10 first visible and 22-pixel rows, gives DGV.Top + 44.
-            PanCambioFaseDGV.Top = DGV.Top + (e.RowIndex - DGV.FirstDisplayedCell.RowIndex) * DGV.CurrentRow.Height
+            ' Top is the clicked row's displayed place less the header height, so the panel sits
+            ' beside that row however the grid is scrolled (Mono's grid keeps no FirstDisplayedCell).
+            PanCambioFaseDGV.Top = DGV.Top + DGV.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, True).Y - DGV.ColumnHeadersHeight
             PanCambioFaseDGV.Show()
             PanCambioFaseDGV.BringToFront()
         ElseIf DGV.Columns(e.ColumnIndex).Name = "c_medico" Then

@@ -2,10 +2,10 @@ Imports Xunit
 
 ''' <summary>El odontograma (FrmOdon): las piezas desde O_Coordenadas, tratamientos por zona, raíz y pieza, y su facturación.</summary>
 Public Class OdontogramaTests
-    Private Shared Function Odontograma(ByVal cp As Long) As FrmOdon
+    Friend Shared Function Odontograma(ByVal cp As Long) As FrmOdon
         pPaciente.CP = cp
         Dim f As New FrmOdon With {.c_medico = 1, .Medico = "Doctor Uno"}
-        f.Show()
+        f.Show() : f.Location = Point.Empty
         Esperar()
         Return f
     End Function

@@ -1,0 +1,60 @@
+Imports Xunit
+
+''' <summary>O11: la fase de un tratamiento cambiada en la lista del odontograma.</summary>
+Public Class O11Tests
+    ''' <summary>Un paciente con su cuenta en BrinoLix y un tratamiento (CO04) por cada "fase,pieza,día de enero de 2030".</summary>
+    Private Shared Function PacienteConTratamientos(ParamArray tratamientos() As String) As Long
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO cuentas (tipo, nombre1, nif, cp) VALUES ('C', 'PEREZ ANA', '12345678Z', " & cp & ")", pCadenaConexionBrinoLix)
+        Consulta("UPDATE paciente SET nif='12345678Z', ID_cuenta=" & CLng(Consulta("SELECT MAX(id_cuenta) FROM cuentas", pCadenaConexionBrinoLix)) & " WHERE cp=" & cp)
+        For Each t In tratamientos
+            Dim d = t.Split(","c)
+            Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, " & d(0) & ", " & d(1) & ", #1/" & d(2) & "/2030#, '', 'CO04')")
+        Next
+        Return cp
+    End Function
+
+    ''' <summary>
+    ''' F (BtnFacturar) pulsado con el ratón en el odontograma del paciente, abierto de nuevo como lo abre su botón; en la
+    ''' factura, su botón Facturar con el ratón, Sí a facturar y esa respuesta a "¿Quiere ver el documento en BrinoLix?".
+    ''' </summary>
+    Private Shared Sub Facturar(ByVal cp As Long, ByVal verDocumento As DialogResult)
+        Dim facturar = Recordar(Sub(f)
+                                    Dim b = Ctl(Of Button)(f, "BtnFacturar")
+                                    Dim p = b.PointToScreen(New Point(b.Width \ 2, b.Height \ 2))
+                                    Process.Start("xdotool", "sleep 0.5 mousemove " & p.X & " " & p.Y & " click 1")
+                                End Sub)
+        Using f = OdontogramaTests.Odontograma(cp)
+            Dialogos.Contestar(facturar, Resultado(DialogResult.Yes), Resultado(verDocumento))
+            O9Tests.Clic(Ctl(Of Button)(f, "BtnFacturar"))
+            Assert.Equal(3, Dialogos.Vistos.Count)          ' la factura, una vez, y sus dos preguntas
+        End Using
+        LiberarModales()
+    End Sub
+
+    ' O11.1: un clic en la celda F de la segunda y de la tercera fila muestra el panel de fases junto a esa fila; la fase
+    ' elegida queda guardada y a la vista, y el tratamiento pasado de la fase 1 a la 4 se factura en BrinoLix.
+    <Fact>
+    Sub FaseCambiadaEnLaListaYFacturada()
+        Dim cp = PacienteConTratamientos("1,11,12", "1,21,11", "1,22,10")   ' la lista va de la más reciente a la más antigua
+        Using f = OdontogramaTests.Odontograma(cp)
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Dim panel = Ctl(Of Panel)(f, "PanCambioFaseDGV")
+            For Each cambio In {"1 BtnCambioF4", "2 BtnCambioF3"}
+                Dim fila = CInt(cambio.Split(" "c)(0))
+                O9Tests.ClicCelda(dgv, fila, "fase")
+                Dim r = dgv.GetRowDisplayRectangle(fila, False)
+                Assert.True(panel.Visible)
+                Assert.InRange(dgv.Top + r.Y + r.Height \ 2, panel.Top, panel.Bottom)
+                O9Tests.Clic(Ctl(Of Button)(f, cambio.Split(" "c)(1)))
+            Next
+            Assert.Equal({"1", "4", "3"}, dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("fase").Value)).ToArray)
+        End Using
+        Assert.Equal("1 4 3", String.Join(" ", {11, 21, 22}.Select(Function(p) Consulta("SELECT fase FROM O_Tratamientos WHERE pieza=" & p))))
+        Facturar(cp, DialogResult.No)
+        Dim factura = CLng(Consulta("SELECT Id_documento FROM documentos WHERE TipoD='F'", pCadenaConexionBrinoLix))
+        Assert.Equal(factura, CLng(Consulta("SELECT id_documento FROM O_Tratamientos WHERE pieza=21")))
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE id_documento>0")))
+    End Sub
+End Class
