@@ -321,10 +321,14 @@ Public Class FrmFacturar
             If MsgBox("¿Quiere ver el documento en BrinoLix?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = vbYes Then
                 Dim Pca As Process
                 For Each Pca In System.Diagnostics.Process.GetProcesses
-                    If Pca.ProcessName.ToLower.StartsWith("norbebex") Then
-                        Pca.CloseMainWindow()
-                        Pca.Dispose()
-                    End If
+                    Try
+                        If Pca.ProcessName.ToLower.StartsWith("norbebex") Then
+                            Pca.CloseMainWindow()
+                            Pca.Dispose()
+                        End If
+                    Catch ex As InvalidOperationException
+                        ' El proceso ha terminado después de GetProcesses: se pasa por alto
+                    End Try
                 Next
 
                 Dim Parametros As String

@@ -980,10 +980,14 @@ PreguntarOtroUsuario:
 
       Dim procesos() As Process = Process.GetProcesses
       For Each proceso As Process In procesos
-         If proceso.ProcessName.ToLower.StartsWith("norbebex") Then
-            proceso.CloseMainWindow()
-            proceso.Dispose()
-         End If
+         Try
+            If proceso.ProcessName.ToLower.StartsWith("norbebex") Then
+               proceso.CloseMainWindow()
+               proceso.Dispose()
+            End If
+         Catch ex As InvalidOperationException
+            ' El proceso ha terminado después de GetProcesses: se pasa por alto
+         End Try
       Next
       Dim parametros As String
 

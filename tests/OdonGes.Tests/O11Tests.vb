@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>O11: la fase de un tratamiento cambiada en la lista del odontograma.</summary>
+''' <summary>O11: la fase de un tratamiento cambiada en la lista del odontograma; BrinoLix abierto tras facturar y desde Crea Gestión mientras otros procesos nacen y acaban.</summary>
 Public Class O11Tests
     ''' <summary>Un paciente con su cuenta en BrinoLix y un tratamiento (CO04) por cada "fase,pieza,día de enero de 2030".</summary>
     Private Shared Function PacienteConTratamientos(ParamArray tratamientos() As String) As Long
@@ -56,5 +56,33 @@ Public Class O11Tests
         Dim factura = CLng(Consulta("SELECT Id_documento FROM documentos WHERE TipoD='F'", pCadenaConexionBrinoLix))
         Assert.Equal(factura, CLng(Consulta("SELECT id_documento FROM O_Tratamientos WHERE pieza=21")))
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE id_documento>0")))
+    End Sub
+
+    ' O11.2: con procesos cortos naciendo y acabando sin parar, "ver documento" abre cada vez NorbeBex con la factura, cuya
+    ' ventana se cierra tras su única factura, y Crea Gestión abre NorbeBex cada vez.
+    <Fact>
+    Sub BrinoLixAbiertoMientrasOtrosProcesosAcaban()
+        Dim cp = PacienteConTratamientos()
+        Dim norbebex = IO.Path.Combine(Application.StartupPath, "NorbeBex.exe")
+        Dim bucles = Enumerable.Range(1, 3).Select(Function(i) Process.Start("bash", "-c ""while :; do /bin/true; done""")).ToList
+        Try
+            For i = 1 To 3
+                Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 4, " & (10 + i) & ", #1/10/2030#, '', 'CO04')")
+                Facturar(cp, DialogResult.Yes)
+                Using p = Programa.Arrancado(norbebex & " /comando=4 /codoper=1 /documento=F" & Now.ToString("yy") & "00000" & i)
+                    Assert.NotNull(p)
+                End Using
+                Assert.Equal(i, CInt(Consulta("SELECT COUNT(*) FROM documentos WHERE TipoD='F'", pCadenaConexionBrinoLix)))
+                Assert.Equal(i, CInt(Consulta("SELECT COUNT(DISTINCT id_documento) FROM O_Tratamientos WHERE id_documento>0")))
+            Next
+            For i = 1 To 3
+                Pulsar(Ctl(Of Button)(Predeterminado(Of MDI)(), "BtnBrinolix"))    ' la ventana principal no se muestra en las pruebas
+                Using p = Programa.Arrancado(norbebex & " /comando=4 /codoper=1 /documento=0")
+                    Assert.NotNull(p)
+                End Using
+            Next
+        Finally
+            bucles.ForEach(Sub(b) b.Kill())
+        End Try
     End Sub
 End Class
