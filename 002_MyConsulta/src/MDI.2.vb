@@ -397,7 +397,7 @@ Partial Public Class MDI
             Case "ecografia" : Me.ToolStripButtonEcografia.PerformClick()
             Case "psiquiatria" : Me.ToolStripButtonPsiquiatria.PerformClick()
             Case "FrmPaciente" : ToolStripBtnPaciente.PerformClick()
-            Case "medicinag" : ToolStripButtonMedicinaGeneral_Click(sender, e)
+            Case "medicinag" : CargarVentanaMedicinaGeneral()
 
             ' Nothing is reopened for treatments, so the user has to click the treatment again
             ' once a patient is chosen.
