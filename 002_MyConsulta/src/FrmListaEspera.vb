@@ -64,6 +64,9 @@ Public Class FrmListaEspera
         Cn.Close()
         ' Bound once the table has its columns: Mono's grid makes no columns for ones added later.
         DGV.DataSource = tListaEspera
+        ' Mono's own new ("*") row keeps, once a patient typed into it is committed, a pending row of the table's view as
+        ' its new row: the next patient typed there overwrote the one before. A new patient is typed into an empty table row.
+        FilaNuevaEnTabla(DGV, tListaEspera)
 
         DGV.Columns("Id_ListaEspera").Visible = False
         DGV.Columns("nombre").Width = 300
@@ -87,9 +90,6 @@ Public Class FrmListaEspera
 
     Private Sub DGV_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellEndEdit
         DGV.Rows(e.RowIndex).Tag = "MODIFICADO"
-        ' Mono's grid, on leaving a cell of the row typed into "*", cancels that row if it is not yet in the table (and ends on
-        ' an ArgumentOutOfRangeException): the row is committed here.
-        BindingContext(tListaEspera).EndCurrentEdit()
     End Sub
     ''' <summary>
     ''' Overload used by paste, taking values from ppAgenda instead of grid cells.
@@ -451,7 +451,7 @@ Public Class FrmListaEspera
             If DGV.Tag = "NUEVA" And IsDBNull(DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value) Then
                 _InsertarFila(DGV.Rows(e.RowIndex))
                 DGV.Tag = ""
-            ElseIf IsDBNull(DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value) Or _
+            ElseIf IsDBNull(DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value) OrElse _
             DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value = 0 Then
                 _InsertarFila(DGV.Rows(e.RowIndex))
 

@@ -60,10 +60,10 @@ Public Class M7Tests
             lista.Show()
             Esperar()
             Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
-            Dim nombres = Function() dgv.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) "" & r.Cells("nombre").Value).ToList
+            Dim nombres = Function() dgv.Rows.Cast(Of DataGridViewRow).Take(dgv.Rows.Count - 1).Select(Function(r) "" & r.Cells("nombre").Value).ToList   ' sin la fila vacía del final
             dgv.CurrentCell = dgv.Rows(0).Cells("nombre")
             Menu(lista, "CopiarCitaToolStripMenuItem").PerformClick()
-            dgv.CurrentCell = dgv.Rows(dgv.NewRowIndex).Cells("nombre")
+            dgv.CurrentCell = dgv.Rows(dgv.Rows.Count - 1).Cells("nombre")
             Menu(lista, "PegarCitaToolStripMenuItem").PerformClick()
             Esperar(1000)
             Assert.Equal({"ANA GIL SOSA", "ANA GIL SOSA"}, nombres())

@@ -94,7 +94,7 @@ Public Class M9Tests
         Try
             Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
             Menu(lista, dgv, 0, "CopiarCitaToolStripMenuItem")
-            Menu(lista, dgv, dgv.NewRowIndex, "PegarCitaToolStripMenuItem")
+            Menu(lista, dgv, dgv.Rows.Count - 1, "PegarCitaToolStripMenuItem")     ' la fila vacía del final
             Esperar(1000)
             Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
             ClicCasilla(dgv, "motivoC", 0)
@@ -112,6 +112,19 @@ Public Class M9Tests
     ' uno nuevo escrito en la fila "*" (nombre, teléfono, fecha y hora, con el tabulador) queda una vez y entero, y el programa sigue.
     <Fact>
     Sub UnPacienteEscritoEnLaFilaNuevaQuedaEnteroYElProgramaSigue()
+        ConLaListaDelPrograma(Sub(p)
+                                  Escribir(p, 212, "PEREZ RUIZ LUIS", "600555666", "20/12/2026", "10:30")    ' la fila "*", bajo los dos pacientes
+                                  Assert.False(p.Proceso.HasExited)
+                                  Assert.Equal(3, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+                                  Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='PEREZ RUIZ LUIS' AND motivoC='600555666' AND fecha=#12/20/2026# AND hora='10:30'")))
+                              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' MyConsulta de verdad desde su arranque (el médico, los datos iniciales), con GARCIA LOPEZ ANA y ROS VIDAL PIA en la
+    ''' lista de espera, abierta con su botón en 0,0 de la pantalla: sus filas, en y = 168, 190, 212…
+    ''' </summary>
+    Friend Shared Sub ConLaListaDelPrograma(ByVal prueba As Action(Of Programa))
         Dim carpeta = NuevaInstalacion()
         Dim puerto = PuertoLibre()                  ' la web de registro de los datos iniciales
         Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/web-registro.sh") & """ " & puerto) With {.WorkingDirectory = carpeta, .UseShellExecute = False}).WaitForExit()
@@ -130,17 +143,19 @@ Public Class M9Tests
             Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('ROS VIDAL PIA', '600333444')")
             Xdotool("mousemove 50 43 click 1")      ' el botón de la lista de espera
             Assert.True(p.EsperarVentana("Lista de espera"), "lista")
-            Xdotool("mousemove 313 212 click 1")    ' la fila "*", bajo los dos pacientes
-            For Each texto In {"PEREZ RUIZ LUIS", "600555666", "20/12/2026", "10:30"}
-                p.Escribir(texto) : p.Teclas("Tab")
-            Next
-            Xdotool("mousemove 313 168 click 1")    ' otra fila
-            Threading.Thread.Sleep(1500)
-            Assert.False(p.Proceso.HasExited)
-            Assert.Equal(3, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
-            Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='PEREZ RUIZ LUIS' AND motivoC='600555666' AND fecha=#12/20/2026# AND hora='10:30'")))
+            prueba(p)
         End Using
         Process.Start("bash", "-c ""fuser -k " & puerto & "/tcp >/dev/null 2>&1""").WaitForExit()
+    End Sub
+
+    ''' <summary>Un paciente escrito como el usuario en la fila de esa altura: un clic, sus cuatro datos con el tabulador y un clic en otra fila.</summary>
+    Friend Shared Sub Escribir(ByVal p As Programa, ByVal y As Integer, ByVal nombre As String, ByVal telefono As String, ByVal fecha As String, ByVal hora As String)
+        Xdotool("mousemove 313 " & y & " click 1")
+        For Each texto In {nombre, telefono, fecha, hora}
+            p.Escribir(texto) : p.Teclas("Tab")
+        Next
+        Xdotool("mousemove 313 168 click 1")        ' otra fila
+        Threading.Thread.Sleep(1500)
     End Sub
 
     ' La lista de espera, abierta con su botón de la ventana principal.
