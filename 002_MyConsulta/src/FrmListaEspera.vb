@@ -49,6 +49,7 @@ Public Class FrmListaEspera
         End Try
     End Sub
     Private Sub _CargarDGV()
+        Dim celda As Point = DGV.CurrentCellAddress
         Dim Cn As New OleDb.OleDbConnection(pCadenaConexion)
         Dim da As New OleDb.OleDbDataAdapter("SELECT * FROM Agenda_ListaEspera ORDER BY Id_ListaEspera", Cn)
         Cn.Open()
@@ -76,6 +77,9 @@ Public Class FrmListaEspera
         DGV.Columns("fecha").Width = 90
         DGV.Columns("hora").Width = 60
 
+        ' Back to the cell it was on: Mono's grid leaves the hidden Id of the first row current, and the keys typed next went
+        ' there (this PC's own saves order a reload too, and Mono's grid saves on every cell change of a row being typed).
+        If celda.X > 0 AndAlso celda.Y < DGV.Rows.Count Then DGV.CurrentCell = DGV(celda.X, celda.Y)
 
     End Sub
 
