@@ -49,6 +49,7 @@ Public Class FrmListaEspera
         End Try
     End Sub
     Private Sub _CargarDGV()
+        Dim celda As Point = DGV.CurrentCellAddress
         Dim Cn As New OleDb.OleDbConnection(pCadenaConexion)
         Dim da As New OleDb.OleDbDataAdapter("SELECT * FROM Agenda_ListaEspera ORDER BY Id_ListaEspera", Cn)
         Cn.Open()
@@ -64,6 +65,9 @@ Public Class FrmListaEspera
         Cn.Close()
         ' Bound once the table has its columns: Mono's grid makes no columns for ones added later.
         DGV.DataSource = tListaEspera
+        ' Mono's own new ("*") row keeps, once a patient typed into it is committed, a pending row of the table's view as
+        ' its new row: the next patient typed there overwrote the one before. A new patient is typed into an empty table row.
+        FilaNuevaEnTabla(DGV, tListaEspera)
 
         DGV.Columns("Id_ListaEspera").Visible = False
         DGV.Columns("nombre").Width = 300
@@ -73,6 +77,9 @@ Public Class FrmListaEspera
         DGV.Columns("fecha").Width = 90
         DGV.Columns("hora").Width = 60
 
+        ' Back to the cell it was on: Mono's grid leaves the hidden Id of the first row current, and the keys typed next went
+        ' there (this PC's own saves order a reload too, and Mono's grid saves on every cell change of a row being typed).
+        If celda.X > 0 AndAlso celda.Y < DGV.Rows.Count Then DGV.CurrentCell = DGV(celda.X, celda.Y)
 
     End Sub
 
@@ -87,9 +94,6 @@ Public Class FrmListaEspera
 
     Private Sub DGV_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellEndEdit
         DGV.Rows(e.RowIndex).Tag = "MODIFICADO"
-        ' Mono's grid, on leaving a cell of the row typed into "*", cancels that row if it is not yet in the table (and ends on
-        ' an ArgumentOutOfRangeException): the row is committed here.
-        BindingContext(tListaEspera).EndCurrentEdit()
     End Sub
     ''' <summary>
     ''' Overload used by paste, taking values from ppAgenda instead of grid cells.
@@ -451,7 +455,7 @@ Public Class FrmListaEspera
             If DGV.Tag = "NUEVA" And IsDBNull(DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value) Then
                 _InsertarFila(DGV.Rows(e.RowIndex))
                 DGV.Tag = ""
-            ElseIf IsDBNull(DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value) Or _
+            ElseIf IsDBNull(DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value) OrElse _
             DGV.Rows(e.RowIndex).Cells("Id_ListaEspera").Value = 0 Then
                 _InsertarFila(DGV.Rows(e.RowIndex))
 
