@@ -10,6 +10,11 @@ Partial Public Class FrmTPV
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
+    ' A press on that line, too, goes to a blank table row (MouseDown comes before the grid takes the press).
+    Private Sub DGV_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DGV.MouseDown
+        If DGV.NewRowIndex >= 0 AndAlso DGV.HitTest(e.X, e.Y).RowIndex = DGV.NewRowIndex Then NuevaFila()
+    End Sub
+
     Private Sub DGV_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
         ' Counts consecutive Escape presses and keeps its value between calls; any key other than
         ' F1, F9 or Escape resets it to 0.
