@@ -59,8 +59,7 @@ Public Class N10TpvTests
         N8TpvTests.Articulo(tpv, "A1")
         N8TpvTests.Articulo(tpv, "B1")
         Ctl(Of Button)(tpv, "BtnCobroPago").PerformClick()     ' guarda; el pago, cancelado
-        Dialogos.Contestar(Resultado(DialogResult.OK))         ' "se deben pagar en el momento"; el pago, cancelado
-        tpv.Close()
+        tpv.Dispose()                                          ' cerrarla pediría pagar una compra del proveedor genérico
         tpv = New FrmTPV With {.Id_Operario = "1", .ModoTPV = False, .NumeroDocumento = CStr(Consulta("SELECT numdoc FROM documentos"))}
         Dialogos.Contestar()
         tpv.Show() : Application.DoEvents()
@@ -71,7 +70,6 @@ Public Class N10TpvTests
         Assert.Equal(1, Dialogos.Vistos.Count)
         Assert.Equal("GUANTES 1x9|MASCARILLAS 1x5|Portes 1x3,2", Lineas(dgv))
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM documentos_lineas WHERE descripcion = 'Portes' AND pc = 3.2")))
-        Dialogos.Contestar(Resultado(DialogResult.OK))
-        tpv.Close()
+        tpv.Dispose()
     End Sub
 End Class
