@@ -260,6 +260,9 @@ Partial Public Class FrmTPV
         ' Reached on every path that did not exit early, so the buttons are always refreshed.
         TimerPreparaBotones.Enabled = True
         MVcursor(Me, Cursors.Default)
+        ' Under Mono the focus does not come back to this form when the payment form closes: its active control (the grid)
+        ' took no keys, and a click on it does not select it again. Focusing the form gives the focus to that control.
+        Me.Focus()
     End Sub
 
     ''' <summary>

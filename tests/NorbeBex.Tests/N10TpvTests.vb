@@ -72,4 +72,19 @@ Public Class N10TpvTests
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM documentos_lineas WHERE descripcion = 'Portes' AND pc = 3.2")))
         tpv.Dispose()
     End Sub
+
+    ''' <summary>Tras Salvar (F9) y el cobro cancelado, lo tecleado tras un clic en la descripción y el precio de una línea entra en ella.</summary>
+    <Fact>
+    Sub TrasCancelarElCobroLaRejillaTomaLoTecleado()
+        Dim tpv = N8TpvTests.FacturaDeAna()
+        Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
+        N8TpvTests.Articulo(tpv, "A1")
+        N8TpvTests.Articulo(tpv, "B1")
+        Dialogos.Contestar()
+        Process.Start("xdotool", "key F9").WaitForExit()   ' Salvar: guarda y abre el cobro (cancelado)
+        Esperar(2000)
+        Teclear(dgv, 1, "Revision", "12")
+        Assert.Equal("CONSULTA 1x30|Revision 1x12", Lineas(dgv))
+        tpv.Close()
+    End Sub
 End Class
