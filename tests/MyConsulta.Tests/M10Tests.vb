@@ -27,6 +27,7 @@ Public Class M10Tests
         ventana.Bounds = Screen.PrimaryScreen.Bounds
         Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width
         Dialogos.Contestar(Sub(buscador)
+                               Esperar(1000)                   ' el buscador ya en pantalla, donde va el clic
                                Clic(Ctl(Of TextBox)(buscador, "TexBuscar"), 5, 5)
                                Process.Start("xdotool", "type --delay 30 MEDINA").WaitForExit()
                                Process.Start("xdotool", "key Return").WaitForExit()
