@@ -197,6 +197,8 @@ Public Class FrmUDP
     'Sub que se ejecutará cuando llegue un mensaje UDP "Mensajería Interna"
     Protected Sub InterpretaComando(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim formato(), formatoAcciones() As String, accion As String, fac, fv As Long
+        ' Una orden que quedó en cola al cerrar el programa llega con MDI ya cerrado: MDI la crearía de nuevo.
+        If Saliendo Then Exit Sub
         If Me.TxtDatosRecibidos.TextLength = 0 Then
             Me.TxtDatosRecibidos.Text = DireccIP & ">" & ContenidoMensaje
         Else
