@@ -7,6 +7,7 @@ Public Class AgendaTests
     Private ReadOnly Viernes As Date = Today.AddDays(((DayOfWeek.Friday - Today.DayOfWeek) + 7) Mod 7 + 7)
 
     Private Function AbrirAgenda() As FrmAgenda
+        Principal()             ' su mensajería (FrmUDP) se carga antes: la agenda avisa a los demás puestos de cada cita
         Dim f As New FrmAgenda With {.C_Medico = 1, .FechaSel = Viernes}
         f.Show()
         Esperar()

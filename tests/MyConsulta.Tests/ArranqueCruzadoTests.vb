@@ -13,6 +13,7 @@ Public Class ArranqueCruzadoTests
         Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre, cp, EstadoFinal) VALUES (#" & dia.Month & "/" & dia.Day & "/" & dia.Year & "#, '09:00', 1, 1, 'AAAAAAA PACIENTE DE PRUEBAS', 1, '3')")
         Dim cita = CLng(Consulta("SELECT MAX(IDcita) FROM agenda_citacion"))
         Dialogos.Contestar(Sub(f) Ctl(Of Button)(f, "BtnFacturar").PerformClick())
+        Principal()             ' su mensajería (FrmUDP) se carga antes: la agenda avisa a los demás puestos de cada cita
         Using f As New FrmAgenda With {.C_Medico = 1, .FechaSel = dia}
             f.Show()
             Esperar()

@@ -33,6 +33,7 @@ Public Class M7Tests
         Preparar()
         Dim lunes = Today.AddDays(((DayOfWeek.Monday - Today.DayOfWeek) + 7) Mod 7 + 7)      ' la agenda sembrada salta los fines de semana
         Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre, EstadoFinal) VALUES (#" & lunes.Month & "/" & lunes.Day & "/" & lunes.Year & "#, '09:30', 1, 1, 'ANA GIL SOSA', '0')")
+        Principal()             ' su mensajería (FrmUDP) se carga antes: la agenda avisa a los demás puestos de cada cita
         Using agenda As New FrmAgenda With {.C_Medico = 1, .FechaSel = lunes}
             agenda.Show()
             Esperar()

@@ -8,6 +8,7 @@ Public Class M8Tests
         Preparar()
         Dim viernes = Today.AddDays(((DayOfWeek.Friday - Today.DayOfWeek) + 7) Mod 7 + 7)
         Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre, EstadoFinal) VALUES (#" & viernes.Month & "/" & viernes.Day & "/" & viernes.Year & "#, '10:00', 1, 1, 'AAAAAAA PACIENTE DE PRUEBAS', '0')")
+        Principal()             ' su mensajería (FrmUDP) se carga antes: la agenda avisa a los demás puestos de cada cita
         Using f As New FrmAgenda With {.C_Medico = 1, .FechaSel = viernes}
             f.Show()
             f.Bounds = Screen.PrimaryScreen.Bounds
