@@ -139,6 +139,7 @@ Partial Public Class FrmTPV
             ' restored and nothing is charged.
             If VerificarDatosYsalvarDocumento(False) = False Then
                 MVcursor(Me, Cursors.Default)
+                Me.Focus() ' the grid takes keys again after its box (as after the payment form, below)
                 Exit Sub
             End If
         End If

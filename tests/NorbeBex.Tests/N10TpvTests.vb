@@ -87,4 +87,25 @@ Public Class N10TpvTests
         Assert.Equal("CONSULTA 1x30|Revision 1x12", Lineas(dgv))
         tpv.Close()
     End Sub
+
+    ''' <summary>
+    ''' Salvar (F9) en una factura sin líneas: tras el aviso "no tiene lineas", una línea tecleada tras un clic en "*" y un
+    ''' artículo de la caja Artículo entran, y el siguiente F9 guarda las dos.
+    ''' </summary>
+    <Fact>
+    Sub TrasElAvisoDeSinLineasLaRejillaTomaLoTecleado()
+        Dim tpv = N8TpvTests.FacturaDeAna()
+        Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
+        Dialogos.Contestar(Resultado(DialogResult.OK))
+        Process.Start("xdotool", "key F9").WaitForExit()   ' "El documento no tiene lineas"
+        Esperar(2000)
+        Teclear(dgv, dgv.NewRowIndex, "Hola", "3")
+        N8TpvTests.Articulo(tpv, "A1")
+        Dialogos.Contestar()
+        Process.Start("xdotool", "key F9").WaitForExit()   ' guarda; el cobro, cancelado
+        Esperar(2000)
+        Assert.Equal("Hola 1x3|CONSULTA 1x30", Lineas(dgv))
+        Assert.Equal(33.0, CDbl(Consulta("SELECT SUM(pvp) FROM documentos_lineas")))
+        tpv.Close()
+    End Sub
 End Class
