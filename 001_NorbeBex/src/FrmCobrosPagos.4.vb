@@ -183,13 +183,13 @@ Partial Public Class FrmCobrosPagos
     End Sub
 
     ''' <summary>
-    ''' Sending DEL to the grid routes the deletion through DGV_UserDeletingRow, with its
-    ''' confirmation and database deletes. The DoEvents calls let the queued keystroke be handled
-    ''' before the row count is read.
+    ''' The Delete key, given to the grid's KeyDown, routes the deletion through DGV_UserDeletingRow, with its
+    ''' confirmation and database deletes. The DoEvents calls let the grid settle before the row
+    ''' count is read.
     ''' </summary>
     Private Sub BtnBorrarFila_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrarFila.Click
         DGV.Focus()
-        SendKeys.Send("{DEL}")
+        DGV_KeyDown(DGV, New KeyEventArgs(Keys.Delete))
         Application.DoEvents()
         Application.DoEvents()
         Application.DoEvents()

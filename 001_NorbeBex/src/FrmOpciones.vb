@@ -404,10 +404,10 @@ Public Class FrmOpciones
 
     Private Sub BtnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrar.Click
         DGV.Focus()
-        ' Sends Delete to the grid so the removal passes through the confirmation in
+        ' Gives Delete to the grid's KeyDown so the removal passes through the confirmation in
         ' UserDeletingRow. The grid accepts it only in edit mode, the only time this button is
         ' visible.
-        SendKeys.Send("{DEL}")
+        DGV_KeyDown(DGV, New KeyEventArgs(Keys.Delete))
     End Sub
 
     Private Sub DGV_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellContentClick

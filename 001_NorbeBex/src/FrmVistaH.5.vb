@@ -312,11 +312,11 @@ Partial Public Class FrmVistaH
     End Sub
 
     Private Sub BtnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrar.Click
-        ' Deletion is done by sending the Delete key to the grid, so it follows the grid's own
-        ' delete rules. Focus must move to the grid first, or the key would go to the button.
+        ' Deletion is done by giving the Delete key to the grid's KeyDown, so it follows the grid's own
+        ' delete rules.
         If IsNothing(DGV.CurrentRow) Then Exit Sub
         DGV.Focus()
-        SendKeys.Send("{DEL}")
+        DGV_KeyDown(DGV, New KeyEventArgs(Keys.Delete))
     End Sub
 
     Private Sub BtnCerrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCerrar.Click

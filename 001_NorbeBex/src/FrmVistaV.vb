@@ -982,7 +982,7 @@ Public Class FrmVistaV
                 End If
             Case Keys.Enter
                 ' Enter moves to the next field, as Tab does.
-                SendKeys.Send("{TAB}")
+                Me.SelectNextControl(Caja, True, True, True, True)
         End Select
     End Sub
 

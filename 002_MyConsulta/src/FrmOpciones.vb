@@ -442,9 +442,9 @@ Public Class FrmOpciones
 
 
         DGV.Focus()
-        ' Sending DEL makes the deletion go through DGV_UserDeletingRow, so the confirmation and
+        ' Giving Delete to the grid's KeyDown makes the deletion go through DGV_UserDeletingRow, so the confirmation and
         ' the database delete both apply.
-        SendKeys.Send("{DEL}")
+        DGV_KeyDown(DGV, New KeyEventArgs(Keys.Delete))
 
     End Sub
 

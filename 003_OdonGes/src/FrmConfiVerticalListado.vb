@@ -114,8 +114,8 @@ Public Class FrmConfiVerticalListado
 
   Private Sub BtnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrar.Click
     DGV.Focus()
-    ' Sending DEL to the focused grid routes the delete through DGV_UserDeletingRow, so the button
+    ' Giving Delete to the grid's KeyDown routes the delete through DGV_UserDeletingRow, so the button
     ' gets the same confirmation as the keyboard.
-    SendKeys.Send("{DEL}")
+    DGV_KeyDown(DGV, New KeyEventArgs(Keys.Delete))
   End Sub
 End Class

@@ -464,8 +464,8 @@ Public Class FrmMedicamentos
 
     Private Sub BtnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrar.Click
         DGV.Focus()
-        ' Focus goes to the grid first so the Delete key reaches it. Deleting this way goes
+        ' The Delete key goes to the grid's KeyDown. Deleting this way goes
         ' through the confirmation in UserDeletingRow.
-        SendKeys.Send("{DEL}")
+        DGV_KeyDown(DGV, New KeyEventArgs(Keys.Delete))
     End Sub
 End Class

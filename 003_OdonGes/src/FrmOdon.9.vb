@@ -134,10 +134,10 @@ Partial Public Class FrmOdon
         DGV.Rows(PanCambioFaseDGV.Tag).Cells("fecha").Value = Now.ToShortDateString
         PanCambioFaseDGV.Visible = False
         SalvarCambioDGV(DGV.CurrentRow)
-        ' Focus must return to the grid before SendKeys, which sends the RIGHT key to the focused
-        ' control.
+        ' Focus returns to the grid, and its current cell moves one column to the right, as the RIGHT key would.
         DGV.Focus()
-        SendKeys.Send("{RIGHT}")
+        Dim Sig As DataGridViewColumn = DGV.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.DisplayIndex > DGV.CurrentCell.OwningColumn.DisplayIndex).OrderBy(Function(c) c.DisplayIndex).FirstOrDefault
+        If Sig IsNot Nothing Then DGV.CurrentCell = DGV.CurrentRow.Cells(Sig.Index)
     End Sub
 
     Private Sub DGV_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DGV.CellMouseUp

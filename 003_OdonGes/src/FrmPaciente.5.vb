@@ -232,7 +232,7 @@ Partial Public Class FrmPaciente
         TexAntecedentes.KeyPress, TexNIF.KeyPress, Texdireccion.KeyPress, TexCpostal.KeyPress, _
         TexProvincia.KeyPress, TexLocalidad.KeyPress, TexTelefono.KeyPress, TexCorreoE.KeyPress, TexProfesion.KeyPress, _
         TexAseguradora.KeyPress, TexNotas.KeyPress, TexMovil.KeyPress
-        ' Return is swallowed here and turned into a TAB on KeyUp. Both handler lists must name
+        ' Return is swallowed here and moves to the next box on KeyUp. Both handler lists must name
         ' the same boxes.
         If Asc(e.KeyChar) = Keys.Return Then
             e.Handled = True
@@ -244,7 +244,7 @@ Partial Public Class FrmPaciente
         TexProvincia.KeyUp, TexLocalidad.KeyUp, TexTelefono.KeyUp, TexCorreoE.KeyUp, TexProfesion.KeyUp, _
         TexAseguradora.KeyUp, TexNotas.KeyUp, TexMovil.KeyUp
         If e.KeyCode = Keys.Return Then
-            SendKeys.Send("{TAB}")
+            Me.SelectNextControl(sender, True, True, True, True)
         End If
 
     End Sub

@@ -243,9 +243,8 @@ Partial Public Class FrmVistaH
     End Sub
 
     Private Sub BtnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrar.Click
-        ' The grid needs focus first so the DEL keystroke reaches it and not the button.
         DGV.Focus()
-        SendKeys.Send("{DEL}")
+        DGV_KeyDown(DGV, New KeyEventArgs(Keys.Delete))
     End Sub
 
     Private Sub BtnCerrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCerrar.Click
