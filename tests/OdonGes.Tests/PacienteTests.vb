@@ -1,13 +1,19 @@
 Imports Xunit
 
-''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; un paciente nuevo desde una cita.</summary>
+''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; Intro pasa a la caja siguiente; un paciente nuevo desde una cita.</summary>
 Public Class PacienteTests
-    <Fact>
-    Sub FichaSeAbreSeCambiaYSeGuardaAlCerrar()
+    ''' <summary>El paciente PEREZ GARCIA ANA, con DNI (sin él la ficha no se guarda), como paciente en pantalla.</summary>
+    Private Shared Function PacienteConDni() As Long
         Preparar()
         Dim cp = NuevoPaciente("PEREZ GARCIA ANA")
         Consulta("UPDATE paciente SET nif='12345678Z' WHERE cp=" & cp)
         pPaciente.CP = cp
+        Return cp
+    End Function
+
+    <Fact>
+    Sub FichaSeAbreSeCambiaYSeGuardaAlCerrar()
+        Dim cp = PacienteConDni()
         Dialogos.Contestar()
         Using f As New FrmPaciente
             f.Show()
@@ -22,6 +28,33 @@ Public Class PacienteTests
         Assert.Equal("", String.Join(";", Dialogos.Vistos))
         Assert.Equal("La Laguna", CStr(Consulta("SELECT localidad FROM paciente WHERE cp=" & cp)))
         Assert.Equal(Today.ToShortDateString & ": ", CStr(Consulta("SELECT notas FROM paciente WHERE cp=" & cp)))
+    End Sub
+
+    ' La ficha abierta por su botón de la ventana principal: Intro en Apellidos y Nombre pasa a la caja siguiente
+    ' (F. Nacimiento), con teclas de verdad; Salvar guarda lo tecleado en las dos.
+    <Fact>
+    Sub IntroEnElNombrePasaALaCajaSiguiente()
+        Dim cp = PacienteConDni()
+        Dialogos.Contestar()
+        Dim principal = Predeterminado(Of MDI)()
+        Pulsar(Ctl(Of Button)(principal, "BtnPacientes"))
+        Using contenedor As New Form With {.IsMdiContainer = True, .StartPosition = FormStartPosition.Manual, .Location = Point.Empty, .Size = New Size(1000, 700)},
+              f = principal.MdiChildren.OfType(Of FrmPaciente).Single
+            contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
+            f.MdiParent = contenedor
+            f.Show()
+            Esperar()
+            O9Tests.Clic(Ctl(Of TextBox)(f, "TexNombre"))
+            Process.Start("xdotool", "key End type --delay 30 "" LUISA""").WaitForExit()
+            Process.Start("xdotool", "key Return").WaitForExit()
+            Esperar()
+            Process.Start("xdotool", "type --delay 30 ""03-04-1975""").WaitForExit()
+            Esperar()
+            O9Tests.Clic(Ctl(Of Button)(f, "BtnSalvarDatos"))
+        End Using
+        Assert.Empty(Dialogos.Vistos)
+        Assert.Equal("PEREZ GARCIA ANA LUISA", CStr(Consulta("SELECT nombre FROM paciente WHERE cp=" & cp)))
+        Assert.Equal(New Date(1975, 4, 3), CDate(Consulta("SELECT fechaN FROM paciente WHERE cp=" & cp)))
     End Sub
 
     ' Una cita sin paciente: el botón Paciente abre la ficha con sus datos y, guardada, la cita queda con su código.
