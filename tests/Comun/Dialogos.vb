@@ -5,12 +5,15 @@
 Public Module Dialogos
     Private ReadOnly Pendientes As New Queue(Of Action(Of Form))
     Private ReadOnly Contestados As New HashSet(Of Form)
+    Private Ultima As Date
     Private WithEvents Reloj As New Timer With {.Interval = 150}
     ''' <summary>Título y textos de cada diálogo contestado, en orden.</summary>
     Public ReadOnly Vistos As New List(Of String)
+    ''' <summary>Título y textos de cada diálogo contestado que seguía abierto 20 s después de la última respuesta: se cierra (Cancelar).</summary>
+    Private ReadOnly SinCerrar As New List(Of String)
 
     Public Sub Contestar(ParamArray acciones() As Action(Of Form))
-        Pendientes.Clear() : Vistos.Clear() : Contestados.Clear()
+        Pendientes.Clear() : Vistos.Clear() : Contestados.Clear() : SinCerrar.Clear()
         For Each a In acciones : Pendientes.Enqueue(a) : Next
         Reloj.Start()
     End Sub
@@ -29,17 +32,32 @@ Public Module Dialogos
                End Sub
     End Function
 
+    ''' <summary>Falla si un diálogo contestado se quedó abierto: dice cuál y sus textos.</summary>
+    Public Sub NingunoSinCerrar()
+        Xunit.Assert.True(SinCerrar.Count = 0, "Contestado y sin cerrar: " & String.Join(vbLf, SinCerrar))
+    End Sub
+
     Public Function Controles(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Controles(h)))
     End Function
 
+    Private Function Textos(ByVal f As Form) As String
+        Return f.Text & ": " & String.Join(" | ", Controles(f).Select(Function(c) c.Text).Where(Function(t) t <> ""))
+    End Function
+
     Private Sub Reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Reloj.Tick
+        If Now > Ultima.AddSeconds(20) Then
+            For Each f In Contestados.Where(Function(c) c.Modal AndAlso c.Visible).ToList
+                SinCerrar.Add(Textos(f)) : f.DialogResult = DialogResult.Cancel : Ultima = Now
+            Next
+        End If
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not f.Modal OrElse Not f.Visible OrElse Contestados.Contains(f) Then Continue For
-            Contestados.Add(f)
-            Vistos.Add(f.Text & ": " & String.Join(" | ", Controles(f).Select(Function(c) c.Text).Where(Function(t) t <> "")))
+            Contestados.Add(f) : Ultima = Now
+            Vistos.Add(Textos(f))
             If Pendientes.Count = 0 Then Reloj.Stop() : f.DialogResult = DialogResult.Cancel : Exit Sub
             Pendientes.Dequeue()(f)
+            Ultima = Now
             Exit Sub
         Next
     End Sub

@@ -19,6 +19,22 @@ Public Module Ventanas
     End Sub
 
     ''' <summary>
+    ''' Un clic de verdad (xdotool) en ese punto del control, otra vez hasta que le llega (su MouseDown), 20 s a lo sumo: un
+    ''' diálogo recién abierto puede no estar aún en pantalla.
+    ''' </summary>
+    Public Sub ClicQueLlegue(ByVal c As Control, ByVal x As Integer, ByVal y As Integer)
+        Dim llego = False, limite = Now.AddSeconds(20)
+        Dim marcar As MouseEventHandler = Sub(s, e) llego = True
+        AddHandler c.MouseDown, marcar
+        Do
+            Dim p = c.PointToScreen(New Point(x, y))
+            Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+            Esperar()
+        Loop Until llego OrElse Now > limite
+        RemoveHandler c.MouseDown, marcar
+    End Sub
+
+    ''' <summary>
     ''' El texto (pdftotext, de poppler-utils) de los PDF que la impresora PDF (stubs/impresora-pdf.sh) deja en ~/PDF
     ''' desde ese momento; espera a que aparezca alguno con el texto buscado (un PDF tardío de otra prueba no basta).
     ''' </summary>

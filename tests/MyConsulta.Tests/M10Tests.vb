@@ -27,14 +27,17 @@ Public Class M10Tests
         ventana.Bounds = Screen.PrimaryScreen.Bounds
         Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width
         Dialogos.Contestar(Sub(buscador)
-                               Esperar(1000)                   ' el buscador ya en pantalla, donde va el clic
-                               Clic(Ctl(Of TextBox)(buscador, "TexBuscar"), 5, 5)
+                               Dim caja = Ctl(Of TextBox)(buscador, "TexBuscar")
+                               ClicQueLlegue(caja, 5, 5)                ' la caja, ya en pantalla, toma las teclas
                                Process.Start("xdotool", "type --delay 30 MEDINA").WaitForExit()
-                               Process.Start("xdotool", "key Return").WaitForExit()
+                               Dim limite = Now.AddSeconds(10)
+                               Do : Esperar(100) : Loop Until caja.Text = "MEDINA" OrElse Now > limite
+                               If caja.Text = "MEDINA" Then Process.Start("xdotool", "key Return").WaitForExit()
                            End Sub)
         Dim boton = CType(ventana.GetType.GetProperty("ToolStripButtonMedicinaGeneral", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem)
         Clic(boton.Owner, boton.Bounds.X + boton.Width \ 2, boton.Bounds.Y + boton.Height \ 2)
         Esperar(1500)
+        Dialogos.NingunoSinCerrar()
         Dim visitas = ventana.MdiChildren.OfType(Of FrmMedicinaG_ListaConsulta).Where(Function(f) f.Visible).ToList
         Assert.Equal("MEDINA GIL ROSA", Ctl(Of Label)(visitas.Single, "LabPaciente").Text)
         visitas.Single.Close()

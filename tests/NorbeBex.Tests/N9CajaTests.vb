@@ -4,8 +4,7 @@ Imports Xunit
 Public Class N9CajaTests
     ''' <summary>Un clic del ratón de verdad (xdotool) en el centro del control.</summary>
     Private Shared Sub Clic(ByVal control As Control)
-        Dim p = control.PointToScreen(New Point(control.Width \ 2, control.Height \ 2))
-        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+        ClicQueLlegue(control, control.Width \ 2, control.Height \ 2)
         Esperar(1500)
     End Sub
 
@@ -91,17 +90,19 @@ Public Class N9CajaTests
         tpv.Show() : Esperar(1500)
         Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub() Array.ForEach({"BtnEntregasAcuenta", "BtnECefectivo", "BtnAceptarEC"}, Sub(b) Clic(Ctl(Of Button)(f, b))))))
         Clic(Ctl(Of Button)(tpv, "BtnCobroPago"))
+        Dialogos.NingunoSinCerrar()
         Assert.Equal(70.0, CDbl(Consulta("SELECT SUM(entrada) - SUM(salida) FROM entregas_a_cuenta")))
         Dialogos.Contestar(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
                                                                      Dim dgv = Ctl(Of DataGridView)(f, "DGV")
                                                                      Dim celda = dgv.GetCellDisplayRectangle(dgv.Columns("notas").Index, 0, False)
-                                                                     Dim p = dgv.PointToScreen(New Point(celda.X + celda.Width \ 2, celda.Y + celda.Height \ 2))
-                                                                     Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1 key Delete").WaitForExit()
+                                                                     ClicQueLlegue(dgv, celda.X + celda.Width \ 2, celda.Y + celda.Height \ 2)
+                                                                     Process.Start("xdotool", "key Delete").WaitForExit()
                                                                      Esperar(3000)
                                                                      Clic(Ctl(Of Button)(f, "ComCancelar"))
                                                                  End Sub)),
                            Resultado(DialogResult.Yes), Resultado(DialogResult.OK))   ' ¿Borrar el asiento?, Se ha borrado también la salida de E.C.
         Clic(Ctl(Of Button)(tpv, "BtnCobroPago"))
+        Dialogos.NingunoSinCerrar()
         Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM movimientos")))
         Assert.Equal(100.0, CDbl(Consulta("SELECT SUM(entrada) - SUM(salida) FROM entregas_a_cuenta")))
         tpv.Close()

@@ -22,12 +22,12 @@ Public Class O11Tests
     Private Shared Sub Facturar(ByVal cp As Long, ByVal verDocumento As DialogResult)
         Dim facturar = Recordar(Sub(f)
                                     Dim b = Ctl(Of Button)(f, "BtnFacturar")
-                                    Dim p = b.PointToScreen(New Point(b.Width \ 2, b.Height \ 2))
-                                    Process.Start("xdotool", "sleep 0.5 mousemove " & p.X & " " & p.Y & " click 1")
+                                    f.BeginInvoke(Sub() ClicQueLlegue(b, b.Width \ 2, b.Height \ 2))   ' fuera del temporizador: el clic pregunta
                                 End Sub)
         Using f = OdontogramaTests.Odontograma(cp)
             Dialogos.Contestar(facturar, Resultado(DialogResult.Yes), Resultado(verDocumento))
             O9Tests.Clic(Ctl(Of Button)(f, "BtnFacturar"))
+            Dialogos.NingunoSinCerrar()
             Assert.Equal(3, Dialogos.Vistos.Count)          ' la factura, una vez, y sus dos preguntas
         End Using
         LiberarModales()
