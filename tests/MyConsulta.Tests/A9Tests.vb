@@ -7,6 +7,7 @@ Public Class A9Tests
     <Fact>
     Sub BorrarPreguntaYConSiBorraLaClave()
         Preparar()
+        Consulta("INSERT INTO confi_vertical (clave, valor1) VALUES ('OCULTAR BOTON ECOGRAFIA', '0')")  ' la ventana principal de otra prueba no la siembra
         Dim ventana = Principal()
         ventana.Bounds = Screen.PrimaryScreen.Bounds
         Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width      ' su mensajería sale delante

@@ -12,8 +12,8 @@ Public Class ArranqueCruzadoTests
         Dim dia = Today.AddDays(((DayOfWeek.Friday - Today.DayOfWeek) + 7) Mod 7 + 7)
         Consulta("INSERT INTO agenda_citacion (fecha, hora, C_Medico, C_Agenda, Nombre, cp, EstadoFinal) VALUES (#" & dia.Month & "/" & dia.Day & "/" & dia.Year & "#, '09:00', 1, 1, 'AAAAAAA PACIENTE DE PRUEBAS', 1, '3')")
         Dim cita = CLng(Consulta("SELECT MAX(IDcita) FROM agenda_citacion"))
-        Dialogos.Contestar(Sub(f) Ctl(Of Button)(f, "BtnFacturar").PerformClick())
         Principal()             ' su mensajería (FrmUDP) se carga antes: la agenda avisa a los demás puestos de cada cita
+        Dialogos.Contestar(Sub(f) Ctl(Of Button)(f, "BtnFacturar").PerformClick())     ' tras Principal, que contesta sus propios diálogos
         Using f As New FrmAgenda With {.C_Medico = 1, .FechaSel = dia}
             f.Show()
             Esperar()
@@ -24,8 +24,10 @@ Public Class ArranqueCruzadoTests
         Using p = Programa.Arrancado("NorbeBex.exe /comando=3 /codoper=1 /cp=1 /idcita=" & cita & " /nombre=AAAAAAA@PACIENTE@DE@PRUEBAS")
             Assert.NotNull(p)
             Assert.True(p.EsperarVentana("^Consulta$", 60), "NorbeBex pregunta si este puesto cierra caja")
-            p.Teclas("Return", "Return")            ' Sí; el aviso de que se cierra
-            Assert.True(p.Terminado(), "NorbeBex acaba tras registrar el puesto")
+            p.Teclas("Return")                      ' Sí
+            Dim limite = Now.AddSeconds(30)
+            Do Until p.Terminado(2) OrElse Now > limite : p.Teclas("Return") : Loop    ' el aviso de que se cierra, cuando sale
+            Assert.True(p.Terminado(0), "NorbeBex acaba tras registrar el puesto")
         End Using
         Assert.NotNull(Consulta("SELECT id_maquina FROM confi_horizontal WHERE nombrePC='" & SystemInformation.ComputerName & "'", "Data Source=" & carpeta & "NorbeBex.accdb"))
     End Sub

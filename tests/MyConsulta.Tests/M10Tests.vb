@@ -32,7 +32,12 @@ Public Class M10Tests
                                Process.Start("xdotool", "type --delay 30 MEDINA").WaitForExit()
                                Dim limite = Now.AddSeconds(10)
                                Do : Esperar(100) : Loop Until caja.Text = "MEDINA" OrElse Now > limite
-                               If caja.Text = "MEDINA" Then Process.Start("xdotool", "key Return").WaitForExit()
+                               limite = Now.AddSeconds(10)
+                               Do While caja.Text = "MEDINA" AndAlso buscador.Visible AndAlso Now < limite   ' otra vez si otra ventana se llevó la tecla
+                                   ClicQueLlegue(caja, 5, 5)
+                                   Process.Start("xdotool", "key Return").WaitForExit()
+                                   Esperar(1000)
+                               Loop
                            End Sub)
         Dim boton = CType(ventana.GetType.GetProperty("ToolStripButtonMedicinaGeneral", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem)
         Clic(boton.Owner, boton.Bounds.X + boton.Width \ 2, boton.Bounds.Y + boton.Height \ 2)
