@@ -4,6 +4,8 @@ Partial Public Class Programa
     ''' <summary>Un programa que otro arrancó (NorbeBex desde MyConsulta u OdonGes), para manejarlo igual.</summary>
     Public Sub New(ByVal proceso As Process)
         Me.Proceso = proceso
+        ' Sus teclas también van a la ventana bajo el ratón: al centro, donde saldrán sus diálogos.
+        Xdotool("mousemove " & Screen.PrimaryScreen.Bounds.Width \ 2 & " " & Screen.PrimaryScreen.Bounds.Height \ 2)
     End Sub
 
     ''' <summary>El programa que otro arrancó con esa orden (NorbeBex.exe /comando=…), en cuanto aparece; Nothing si no.</summary>
