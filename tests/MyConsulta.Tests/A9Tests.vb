@@ -18,6 +18,7 @@ Public Class A9Tests
         Dim lista = Predeterminado(Of FrmConfiVerticalListado)()
         Try
             Esperar(1000)
+            lista.Location = Point.Empty        ' Mono escalona cada ventana nueva: tras otras pruebas su Borrar quedaba fuera de la pantalla
             Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
             Dim fila = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("clave").Value = "OCULTAR BOTON ECOGRAFIA").Index
             Clic(dgv, dgv.RowHeadersWidth \ 2, dgv.GetRowDisplayRectangle(fila, False).Y + dgv.Rows(fila).Height \ 2)     ' su cabecera
