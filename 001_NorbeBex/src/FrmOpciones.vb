@@ -195,7 +195,11 @@ Public Class FrmOpciones
             Dim Reg As UInt16
             cn.Open()
             Reg = cmd.ExecuteNonQuery
-            If Reg = 1 Then
+            If Reg = 1 AndAlso IsDBNull(DGV.CurrentRow.Cells("Id_OpcionesPre").Value) Then
+                ' The grid's new row gets the Id just written (on this connection), so Borrar deletes it from the table too.
+                cmd.CommandText = "SELECT @@IDENTITY;"
+                cmd.Parameters.Clear()
+                DGV.CurrentRow.Cells("Id_OpcionesPre").Value = cmd.ExecuteScalar
             End If
             If Reg = 1 Then
                 Return True
@@ -337,7 +341,11 @@ Public Class FrmOpciones
     End Sub
 
     Private Sub DGV_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellEndEdit
+        Dim nueva As Boolean = IsDBNull(DGV.CurrentRow.Cells("Id_OpcionesPre").Value)
         _Salvar("" & DGV.CurrentRow.Cells("descripcion").Value, Grupo)
+        ' Under Mono, Enter on the empty line finds no line below it: once the typed line is stored, the new empty line
+        ' becomes the current one, as Windows' new row does.
+        If nueva Then BeginInvoke(Sub() If DGV.CurrentCell IsNot Nothing AndAlso DGV.CurrentCell.RowIndex = e.RowIndex AndAlso e.RowIndex = DGV.Rows.Count - 2 Then DGV.CurrentCell = DGV.Rows(e.RowIndex + 1).Cells("descripcion"))
     End Sub
 
     Private Sub DGV_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.GotFocus
@@ -359,7 +367,8 @@ Public Class FrmOpciones
     Private Sub CheEditar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheEditar.CheckedChanged
         If CheEditar.Checked Then
             DGV.ReadOnly = False
-            DGV.AllowUserToAddRows = True
+            ' New options are typed on an empty table row: Mono's own new row loses them.
+            FilaNuevaEnTabla(DGV, Tabla)
             DGV.AllowUserToDeleteRows = True
             DGV.CellBorderStyle = Windows.Forms.DataGridViewCellBorderStyle.Single
             DGV.RowHeadersVisible = True
@@ -370,6 +379,7 @@ Public Class FrmOpciones
             DGV.ReadOnly = True
             DGV.AllowUserToAddRows = False
             DGV.AllowUserToDeleteRows = False
+            Tabla.Rows.RemoveAt(Tabla.Rows.Count - 1) ' FilaNuevaEnTabla's empty row
             DGV.CellBorderStyle = Windows.Forms.DataGridViewCellBorderStyle.None
             DGV.RowHeadersVisible = False
             DGV.Columns("descripcion").Width = DGV.Width - 16

@@ -145,6 +145,7 @@ Public Module BasMyConsulta
         Else
             Opciones.Show()
             Opciones.BringToFront()
+            TeclasEnEsperaConDoEvents(Opciones)
             Do While Opciones.Presente
                 Application.DoEvents()
             Loop

@@ -180,6 +180,8 @@ Public Class FrmOpciones
             CN.Open()
 
             resultado = CMD.ExecuteNonQuery
+            ' The grid's new row gets the Id just written (on this connection), so Borrar can delete it.
+            If resultado = 1 AndAlso id = "0" Then DGV.CurrentRow.Cells("ID").Value = New OleDbCommand("SELECT @@IDENTITY;", CN).ExecuteScalar
         End If
 
         If New_contado Then
@@ -331,6 +333,9 @@ Public Class FrmOpciones
             id = CType(DGV.CurrentRow.Cells("ID").Value, String)
         End If
         _Salvar(id, "" & DGV.CurrentRow.Cells("descripcion").Value, CmbGrupos.Text)
+        ' Under Mono, Enter on the empty line finds no line below it: once the typed line is stored, the new empty line
+        ' becomes the current one, as Windows' new row does.
+        If id = "0" Then BeginInvoke(Sub() If DGV.CurrentCell IsNot Nothing AndAlso DGV.CurrentCell.RowIndex = e.RowIndex AndAlso e.RowIndex = DGV.Rows.Count - 2 Then DGV.CurrentCell = DGV.Rows(e.RowIndex + 1).Cells("descripcion"))
     End Sub
 
     Private Sub DGV_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.GotFocus
@@ -362,6 +367,7 @@ Public Class FrmOpciones
         ' The grid is bound to a fresh table here, so the table filled on load is no longer the
         ' one shown.
         DGV.DataSource = DT
+        If CheEditar.Checked Then FilaNuevaEnTabla(DGV, DT)
 
     End Sub
 
@@ -369,7 +375,8 @@ Public Class FrmOpciones
         If CheEditar.Checked Then
 
             DGV.ReadOnly = False
-            DGV.AllowUserToAddRows = True
+            ' New options are typed on an empty table row: Mono's own new row loses them.
+            FilaNuevaEnTabla(DGV, DGV.DataSource)
             DGV.AllowUserToDeleteRows = True
             DGV.CellBorderStyle = DataGridViewCellBorderStyle.Single
 
@@ -394,6 +401,7 @@ Public Class FrmOpciones
             DGV.ReadOnly = True
             DGV.AllowUserToAddRows = False
             DGV.AllowUserToDeleteRows = False
+            DGV.DataSource.Rows.RemoveAt(DGV.DataSource.Rows.Count - 1) ' FilaNuevaEnTabla's empty row
             DGV.CellBorderStyle = DataGridViewCellBorderStyle.None
             DGV.RowHeadersVisible = False
             DGV.Columns("descripcion").Width = DGV.Width - 16

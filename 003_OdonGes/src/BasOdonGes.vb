@@ -180,6 +180,7 @@ Public Module BasOdonGes
         opciones.Titulo = titulo
         If sinBordes Then opciones.FormBorderStyle = FormBorderStyle.None
         opciones.Show()
+        TeclasEnEsperaConDoEvents(opciones)
         Do While opciones.Presente
             Application.DoEvents()
         Loop
