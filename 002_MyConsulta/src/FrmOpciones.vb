@@ -367,7 +367,6 @@ Public Class FrmOpciones
         ' The grid is bound to a fresh table here, so the table filled on load is no longer the
         ' one shown.
         DGV.DataSource = DT
-        If CheEditar.Checked Then FilaNuevaEnTabla(DGV, DT)
 
     End Sub
 
