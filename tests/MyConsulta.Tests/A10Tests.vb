@@ -57,23 +57,10 @@ Public Class A10Tests
         Dim limite = Now.AddSeconds(10), leido As String
         Do
             Threading.Thread.Sleep(200)
-            leido = EnUI(Function() String.Join(" ", Consultas("SELECT descripcion FROM opciones_predefinidas WHERE ventana='FrmAgendaNotas' AND campo='MotivoC' ORDER BY descripcion")))
+            leido = EnUI(Function() "" & Consulta("SELECT group_concat(descripcion, ' ') FROM (SELECT descripcion FROM opciones_predefinidas WHERE ventana='FrmAgendaNotas' AND campo='MotivoC' ORDER BY descripcion)"))
         Loop Until leido = esperado OrElse Now > limite
         estados.Add(leido)
     End Sub
-
-    Private Function Consultas(ByVal sql As String) As List(Of String)
-        Dim lista As New List(Of String)
-        Using cn = Conexion(pCadenaConexion)
-            cn.Open()
-            Dim cmd = cn.CreateCommand
-            cmd.CommandText = sql
-            Using r = cmd.ExecuteReader
-                Do While r.Read : lista.Add(CStr(r(0))) : Loop
-            End Using
-        End Using
-        Return lista
-    End Function
 
     Private Sub HacerDeUsuario(ByVal estados As List(Of String))
         Dim notas = Abierta(Of FrmAgendaNotas)()
