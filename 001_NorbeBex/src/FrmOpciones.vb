@@ -210,6 +210,7 @@ Public Class FrmOpciones
     Private Sub FrmOpciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Presente = True
+        If Not Modal Then TeclasEnEsperaConDoEvents(Me) ' shown with Show, it is waited for with DoEvents
 
         Me.Left = X
         Me.Top = Y
@@ -341,11 +342,7 @@ Public Class FrmOpciones
     End Sub
 
     Private Sub DGV_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellEndEdit
-        Dim nueva As Boolean = IsDBNull(DGV.CurrentRow.Cells("Id_OpcionesPre").Value)
         _Salvar("" & DGV.CurrentRow.Cells("descripcion").Value, Grupo)
-        ' Under Mono, Enter on the empty line finds no line below it: once the typed line is stored, the new empty line
-        ' becomes the current one, as Windows' new row does.
-        If nueva Then BeginInvoke(Sub() If DGV.CurrentCell IsNot Nothing AndAlso DGV.CurrentCell.RowIndex = e.RowIndex AndAlso e.RowIndex = DGV.Rows.Count - 2 Then DGV.CurrentCell = DGV.Rows(e.RowIndex + 1).Cells("descripcion"))
     End Sub
 
     Private Sub DGV_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.GotFocus

@@ -145,7 +145,6 @@ Public Module BasMyConsulta
         Else
             Opciones.Show()
             Opciones.BringToFront()
-            TeclasEnEsperaConDoEvents(Opciones)
             Do While Opciones.Presente
                 Application.DoEvents()
             Loop

@@ -236,6 +236,7 @@ Public Class FrmOpciones
 
         ' Presente stays True from load until the form starts closing.
         Presente = True
+        If Not Modal Then TeclasEnEsperaConDoEvents(Me) ' shown with Show, it is waited for with DoEvents
 
         LabGrupo.Text = My.Resources.Idioma.Grupo
         LabBuscar.Text = My.Resources.Idioma.Buscar
@@ -333,9 +334,6 @@ Public Class FrmOpciones
             id = CType(DGV.CurrentRow.Cells("ID").Value, String)
         End If
         _Salvar(id, "" & DGV.CurrentRow.Cells("descripcion").Value, CmbGrupos.Text)
-        ' Under Mono, Enter on the empty line finds no line below it: once the typed line is stored, the new empty line
-        ' becomes the current one, as Windows' new row does.
-        If id = "0" Then BeginInvoke(Sub() If DGV.CurrentCell IsNot Nothing AndAlso DGV.CurrentCell.RowIndex = e.RowIndex AndAlso e.RowIndex = DGV.Rows.Count - 2 Then DGV.CurrentCell = DGV.Rows(e.RowIndex + 1).Cells("descripcion"))
     End Sub
 
     Private Sub DGV_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.GotFocus

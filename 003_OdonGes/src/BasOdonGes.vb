@@ -180,7 +180,6 @@ Public Module BasOdonGes
         opciones.Titulo = titulo
         If sinBordes Then opciones.FormBorderStyle = FormBorderStyle.None
         opciones.Show()
-        TeclasEnEsperaConDoEvents(opciones)
         Do While opciones.Presente
             Application.DoEvents()
         Loop
