@@ -19,6 +19,31 @@ Public Module Ventanas
     End Sub
 
     ''' <summary>
+    ''' Para un hilo aparte que hace de usuario mientras el programa espera en sus bucles (ShowDialog, DoEvents): f en el
+    ''' hilo de la interfaz de esa ventana.
+    ''' </summary>
+    Public Function EnUI(Of T)(ByVal ventana As Control, ByVal f As Func(Of T)) As T
+        Return CType(ventana.Invoke(f), T)
+    End Function
+
+    ''' <summary>Desde ese hilo, un clic de verdad (xdotool) en ese punto del control.</summary>
+    Public Sub ClicDesdeHilo(ByVal c As Control, ByVal x As Integer, ByVal y As Integer)
+        Dim p = EnUI(c, Function() c.PointToScreen(New Point(x, y)))
+        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+        Threading.Thread.Sleep(500)
+    End Sub
+
+    ''' <summary>Desde ese hilo, la ventana de ese tipo ya visible; Nothing a los 20 s.</summary>
+    Public Function AbiertaDesdeHilo(Of T As Form)(ByVal ventana As Control) As T
+        Dim limite = Now.AddSeconds(20), f As T = Nothing
+        Do Until f IsNot Nothing OrElse Now > limite
+            Threading.Thread.Sleep(200)
+            f = EnUI(ventana, Function() Application.OpenForms.OfType(Of T).FirstOrDefault(Function(v) v.Visible))
+        Loop
+        Return f
+    End Function
+
+    ''' <summary>
     ''' Un clic de verdad (xdotool) en ese punto del control, otra vez hasta que le llega (su MouseDown), 20 s a lo sumo: un
     ''' diálogo recién abierto puede no estar aún en pantalla.
     ''' </summary>

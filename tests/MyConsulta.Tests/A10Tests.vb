@@ -1,14 +1,15 @@
 Imports Xunit
 
-''' <summary>A10 (issue 58): las opciones predefinidas escritas con Editar.</summary>
+''' <summary>A10 (issue 58) y A11 (issue 61): las opciones predefinidas escritas con Editar.</summary>
 Public Class A10Tests
     Private agenda As Form
 
     ' Citar › el botón de Motivo consulta abre las opciones sin ShowDialog y las espera con DoEvents. Con Editar, dos opciones
-    ' escritas con xdotool en la línea vacía y acabadas con Intro quedan en la tabla; la segunda, con Borrar y Sí, sale de ella.
-    ' Mientras el programa espera en sus bucles, un hilo aparte hace de usuario.
+    ' escritas con xdotool en la línea vacía quedan en la tabla: la primera acabada con Tab, la segunda tecleada enseguida
+    ' (sin clic) y acabada con Intro; la segunda, con Borrar y Sí, sale de ella. Mientras el programa espera en sus bucles,
+    ' un hilo aparte hace de usuario.
     <Fact>
-    Sub DosOpcionesEscritasConIntroQuedanYBorrarQuitaLaSegunda()
+    Sub DosOpcionesAcabadasConTabEIntroQuedanYBorrarQuitaLaSegunda()
         Preparar()
         agenda = M9Tests.AbrirAgenda()
         Dim dgv = Ctl(Of DataGridView)(agenda, "DGV")
@@ -33,55 +34,36 @@ Public Class A10Tests
         Assert.Equal("Confirmar borrado: Yes | No", Dialogos.Vistos.Last)
     End Sub
 
-    Private Function EnUI(Of T)(ByVal f As Func(Of T)) As T
-        Return CType(agenda.Invoke(f), T)
-    End Function
-
-    Private Sub ClicEn(ByVal c As Control, ByVal x As Integer, ByVal y As Integer)
-        Dim p = EnUI(Function() c.PointToScreen(New Point(x, y)))
-        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
-        Threading.Thread.Sleep(500)
-    End Sub
-
-    Private Function Abierta(Of T As Form)() As T
-        Dim limite = Now.AddSeconds(20), f As T = Nothing
-        Do Until f IsNot Nothing OrElse Now > limite
-            Threading.Thread.Sleep(200)
-            f = EnUI(Function() Application.OpenForms.OfType(Of T).FirstOrDefault(Function(v) v.Visible))
-        Loop
-        Return f
-    End Function
-
     ' Las opciones de Motivo consulta en la tabla, por orden, cuando son las esperadas o a los 10 s.
     Private Sub Estado(ByVal estados As List(Of String), ByVal esperado As String)
         Dim limite = Now.AddSeconds(10), leido As String
         Do
             Threading.Thread.Sleep(200)
-            leido = EnUI(Function() "" & Consulta("SELECT group_concat(descripcion, ' ') FROM (SELECT descripcion FROM opciones_predefinidas WHERE ventana='FrmAgendaNotas' AND campo='MotivoC' ORDER BY descripcion)"))
+            leido = EnUI(agenda, Function() "" & Consulta("SELECT group_concat(descripcion, ' ') FROM (SELECT descripcion FROM opciones_predefinidas WHERE ventana='FrmAgendaNotas' AND campo='MotivoC' ORDER BY descripcion)"))
         Loop Until leido = esperado OrElse Now > limite
         estados.Add(leido)
     End Sub
 
     Private Sub HacerDeUsuario(ByVal estados As List(Of String))
-        Dim notas = Abierta(Of FrmAgendaNotas)()
+        Dim notas = AbiertaDesdeHilo(Of FrmAgendaNotas)(agenda)
         Dim opciones As FrmOpciones = Nothing
         Try
-            ClicEn(EnUI(Function() Ctl(Of Button)(notas, "BtnMotivoC")), 5, 5)
-            opciones = Abierta(Of FrmOpciones)()
-            ClicEn(EnUI(Function() Ctl(Of CheckBox)(opciones, "CheEditar")), 5, 5)
-            Dim dgv = EnUI(Function() Ctl(Of DataGridView)(opciones, "DGV"))
-            Dim linea = Function(i As Integer) EnUI(Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, If(i < 0, dgv.Rows.Count - 1, i), False))
+            ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of Button)(notas, "BtnMotivoC")), 5, 5)
+            opciones = AbiertaDesdeHilo(Of FrmOpciones)(agenda)
+            ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of CheckBox)(opciones, "CheEditar")), 5, 5)
+            Dim dgv = EnUI(agenda, Function() Ctl(Of DataGridView)(opciones, "DGV"))
+            Dim linea = Function(i As Integer) EnUI(agenda, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, If(i < 0, dgv.Rows.Count - 1, i), False))
             Dim vacia = linea(-1)
-            ClicEn(dgv, vacia.X + 20, vacia.Y + vacia.Height \ 2)
+            ClicDesdeHilo(dgv, vacia.X + 20, vacia.Y + vacia.Height \ 2)
             Process.Start("xdotool", "type --delay 30 REVISION").WaitForExit()
-            Process.Start("xdotool", "key Return").WaitForExit()
+            Process.Start("xdotool", "key Tab").WaitForExit()
             Estado(estados, "REVISION")
             Process.Start("xdotool", "type --delay 30 ANALITICA").WaitForExit()
             Process.Start("xdotool", "key Return").WaitForExit()
             Estado(estados, "ANALITICA REVISION")
             Dim segunda = linea(1)
-            ClicEn(dgv, 10, segunda.Y + segunda.Height \ 2)                       ' su cabecera
-            ClicEn(EnUI(Function() Ctl(Of Button)(opciones, "BtnBorrar")), 5, 5)
+            ClicDesdeHilo(dgv, 10, segunda.Y + segunda.Height \ 2)                ' su cabecera
+            ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of Button)(opciones, "BtnBorrar")), 5, 5)
             Estado(estados, "REVISION")
         Finally
             agenda.Invoke(New MethodInvoker(Sub()

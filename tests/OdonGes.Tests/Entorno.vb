@@ -96,4 +96,20 @@ Module Entorno
         Modales.ForEach(Sub(f) f.Dispose())
         Modales.Clear()
     End Sub
+
+    ''' <summary>
+    ''' Un contenedor MDI mostrado en lugar de la ventana principal (que no se muestra en las pruebas), con la ventana hija T
+    ''' que abre ese botón de la principal: la hija, ya mostrada, está en su MdiChildren.
+    ''' </summary>
+    Function ContenedorDe(Of T As Form)(ByVal boton As String, Optional ByVal alto As Integer = 700) As Form
+        Dim principal = Predeterminado(Of MDI)()
+        Pulsar(Ctl(Of Button)(principal, boton))
+        Dim contenedor As New Form With {.IsMdiContainer = True, .StartPosition = FormStartPosition.Manual, .Location = Point.Empty, .Size = New Size(1000, alto)}
+        Dim f = principal.MdiChildren.OfType(Of T).Single
+        contenedor.Show()
+        f.MdiParent = contenedor
+        f.Show()
+        Esperar()
+        Return contenedor
+    End Function
 End Module

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
+''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
 Public Class O10Tests
     ' O10.1: dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
     <Fact>
@@ -24,6 +24,28 @@ Public Class O10Tests
         End Using
         Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM recetas")))
         Assert.Equal("4 h", CStr(Consulta("SELECT pauta FROM recetas WHERE medicamento='PARACETAMOL'")))
+    End Sub
+
+    ' A11 (issue 61): en Medicamentos, abierto por su botón de la ventana principal, dos medicamentos tecleados uno tras otro
+    ' en la línea vacía, cada uno acabado con Intro, quedan los dos al salvar (el segundo se escribía sobre el primero).
+    <Fact>
+    Sub DosMedicamentosAcabadosConIntroQuedanAlSalvar()
+        Preparar()
+        Dialogos.Contestar(Resultado(DialogResult.OK), Resultado(DialogResult.OK))   ' el aviso con el nombre de cada medicamento nuevo
+        Using contenedor = ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900), f = contenedor.MdiChildren.OfType(Of FrmMedicamentos).Single
+            TeclasEnEsperaConDoEvents(f)               ' la prueba espera con DoEvents: sus teclas pasan por PreProcessMessage, como en el bucle del programa
+            Esperar()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            O9Tests.ClicCelda(dgv, dgv.Rows.Count - 1, "medicamento")
+            For Each medicamento In {"IBUPROFENO 600", "AMOXICILINA 500"}
+                Process.Start("xdotool", "type --delay 30 """ & medicamento & """").WaitForExit()
+                Process.Start("xdotool", "key Return").WaitForExit()
+                Esperar()
+            Next
+            O9Tests.Clic(Ctl(Of Button)(f, "BtnSalvar"))
+            f.Close()
+        End Using
+        Assert.Equal("AMOXICILINA 500|IBUPROFENO 600", CStr(Consulta("SELECT group_concat(medicamento, '|') FROM (SELECT medicamento FROM recetas ORDER BY medicamento)")))
     End Sub
 
     ' O10.2: un grupo nuevo guardado y renombrado después queda una vez, con su nombre nuevo, y la lista de tratamientos sigue a mano.

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; Intro pasa a la caja siguiente; un paciente nuevo desde una cita.</summary>
+''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; Intro pasa a la caja siguiente; F1 y sus opciones; un paciente nuevo desde una cita.</summary>
 Public Class PacienteTests
     ''' <summary>El paciente PEREZ GARCIA ANA, con DNI (sin él la ficha no se guarda), como paciente en pantalla.</summary>
     Private Shared Function PacienteConDni() As Long
@@ -36,14 +36,7 @@ Public Class PacienteTests
     Sub IntroEnElNombrePasaALaCajaSiguiente()
         Dim cp = PacienteConDni()
         Dialogos.Contestar()
-        Dim principal = Predeterminado(Of MDI)()
-        Pulsar(Ctl(Of Button)(principal, "BtnPacientes"))
-        Using contenedor As New Form With {.IsMdiContainer = True, .StartPosition = FormStartPosition.Manual, .Location = Point.Empty, .Size = New Size(1000, 700)},
-              f = principal.MdiChildren.OfType(Of FrmPaciente).Single
-            contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
-            f.MdiParent = contenedor
-            f.Show()
-            Esperar()
+        Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
             O9Tests.Clic(Ctl(Of TextBox)(f, "TexNombre"))
             Process.Start("xdotool", "key End type --delay 30 "" LUISA""").WaitForExit()
             Process.Start("xdotool", "key Return").WaitForExit()
@@ -55,6 +48,42 @@ Public Class PacienteTests
         Assert.Empty(Dialogos.Vistos)
         Assert.Equal("PEREZ GARCIA ANA LUISA", CStr(Consulta("SELECT nombre FROM paciente WHERE cp=" & cp)))
         Assert.Equal(New Date(1975, 4, 3), CDate(Consulta("SELECT fechaN FROM paciente WHERE cp=" & cp)))
+    End Sub
+
+    ' A11 (issue 61): F1 en las Notas de la ficha abre las opciones con Show y las espera con DoEvents (BtnLista). Con Editar,
+    ' dos opciones escritas con xdotool, cada una acabada con Intro, quedan como dos (se juntaban en una). Mientras la ficha
+    ' espera en su bucle, un hilo aparte hace de usuario.
+    <Fact>
+    Sub F1EnNotasDosOpcionesAcabadasConIntroQuedanSeparadas()
+        PacienteConDni()
+        Dialogos.Contestar()
+        Dim leer = "SELECT group_concat(descripcion, '|') FROM (SELECT descripcion FROM Opciones_Predefinidas WHERE campo='Notas' ORDER BY descripcion)"
+        Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
+            Dim usuario = Threading.Tasks.Task.Run(
+                Sub()
+                    Dim opciones = AbiertaDesdeHilo(Of FrmOpciones)(f)
+                    Try
+                        ClicDesdeHilo(EnUI(f, Function() Ctl(Of CheckBox)(opciones, "CheEditar")), 5, 5)
+                        Dim dgv = EnUI(f, Function() Ctl(Of DataGridView)(opciones, "DGV"))
+                        Dim vacia = EnUI(f, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, dgv.Rows.Count - 1, False))
+                        ClicDesdeHilo(dgv, vacia.X + 20, vacia.Y + vacia.Height \ 2)
+                        For Each opcion In {"ALERGIA PENICILINA", "HIPERTENSO"}
+                            Process.Start("xdotool", "type --delay 30 """ & opcion & """").WaitForExit()
+                            Process.Start("xdotool", "key Return").WaitForExit()
+                        Next
+                        Dim limite = Now.AddSeconds(10)
+                        Do Until Now > limite OrElse "" & EnUI(f, Function() Consulta(leer)) = "ALERGIA PENICILINA|HIPERTENSO" : Threading.Thread.Sleep(200) : Loop
+                    Finally
+                        If opciones IsNot Nothing Then f.Invoke(New MethodInvoker(Sub() opciones.Close()))
+                    End Try
+                End Sub)
+            O9Tests.Clic(Ctl(Of TextBox)(f, "TexNotas"))
+            Process.Start("xdotool", "key F1").WaitForExit()
+            Dim fin = Now.AddSeconds(90)
+            Do Until usuario.IsCompleted OrElse Now > fin : Esperar(100) : Loop
+            Assert.True(usuario.IsCompleted)
+        End Using
+        Assert.Equal("ALERGIA PENICILINA|HIPERTENSO", "" & Consulta(leer))
     End Sub
 
     ' Una cita sin paciente: el botón Paciente abre la ficha con sus datos y, guardada, la cita queda con su código.
