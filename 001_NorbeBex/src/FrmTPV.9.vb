@@ -479,12 +479,13 @@ Partial Public Class FrmTPV
 
     Private Sub DGV_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGV.DataError
         Beep()
-        ' Only column 5, the quantity, gets a message and Cancel. Errors in other columns just
+        ' Only the quantity column gets a message and Cancel. Errors in other columns just
         ' beep.
-        If e.ColumnIndex = 5 Then
+        If e.ColumnIndex = DGV.Columns("cantidad").Index Then
 
             MsgBox("Error en la cantidad", MsgBoxStyle.Critical)
             e.Cancel = True
+            DGV.CancelEdit() ' the bad text goes, or the window manager's next activation commits it again
 
         End If
     End Sub

@@ -295,7 +295,7 @@ Public Class FrmOpciones
         Me.Top = Y + 10
     End Sub
 
-    Private Sub DGV_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellClick
+    Private Sub DGV_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DGV.CellMouseUp ' Mono's CellClick comes on the press: closing then gave the rest of it to the form below as a drag
         If CheEditar.Checked = False Then
             ValorRetornado = DGV.CurrentRow.Cells("descripcion").Value
             Me.Close()

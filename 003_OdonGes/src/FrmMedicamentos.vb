@@ -357,6 +357,7 @@ Public Class FrmMedicamentos
                        "1: Si requiere Receta Oficial.",
                        MsgBoxStyle.Information)
                 e.Cancel = True
+                DGV.CancelEdit() ' the bad text goes, or the window manager's next activation commits it again
         End Select
     End Sub
 

@@ -37,7 +37,7 @@ Public Class BasMyConsultaTests
                                opciones = o
                                Dim dgv = Ctl(Of DataGridView)(o, "DGV")
                                dgv.CurrentCell = dgv.Rows(0).Cells("descripcion")
-                               Evento(dgv, "CellClick", New DataGridViewCellEventArgs(dgv.CurrentCell.ColumnIndex, 0))
+                               Evento(dgv, "CellMouseUp", New DataGridViewCellMouseEventArgs(dgv.CurrentCell.ColumnIndex, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                            End Sub)
         MostarVentanaOpciones(caja, "Motivo", f)
         Assert.Equal("Acude por dolor de cabeza", caja.Text)
