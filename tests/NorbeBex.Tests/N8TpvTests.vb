@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>N8 (issue 35, puntos 3 a 5): filas vacías en la rejilla de una venta, un gasto sin líneas, un total con medio céntimo.</summary>
+''' <summary>N8 (issue 35, puntos 3 a 5): filas vacías en la rejilla de una venta, un gasto sin líneas, un total con medio céntimo; A12: una letra en la cantidad.</summary>
 Public Class N8TpvTests
     ''' <summary>Teclea (xdotool) el código en la caja Artículo y pulsa Intro.</summary>
     Friend Shared Sub Articulo(ByVal tpv As FrmTPV, ByVal codigo As String)
@@ -85,6 +85,25 @@ Public Class N8TpvTests
         Assert.Equal("40,12", pedido)
         Assert.Equal("Cobrado!", Ctl(Of Button)(tpv, "BtnCobroPago").Text)
         Assert.True(Ctl(Of Button)(tpv, "BtnImprimirDocumento").Enabled)
+        tpv.Close()
+    End Sub
+
+    ''' <summary>A12 (issue 64): una letra en CAN. da "Error en la cantidad" una vez (solo era un pitido); el número tecleado después se toma y el total lo sigue.</summary>
+    <Fact>
+    Sub LetraEnLaCantidadAvisaUnaVezYElNumeroSeToma()
+        Dim tpv = FacturaDeAna()
+        Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
+        Articulo(tpv, "A1")
+        Dialogos.Contestar(Resultado(DialogResult.OK))
+        ClicEnCelda(dgv, 0, "cantidad")
+        Process.Start("xdotool", "type x").WaitForExit()
+        ClicEnCelda(dgv, 0, "descripcion")
+        Assert.Equal(1, Dialogos.Vistos.Count)
+        ClicEnCelda(dgv, 0, "cantidad")
+        Process.Start("xdotool", "type 3").WaitForExit()
+        ClicEnCelda(dgv, 0, "descripcion")
+        Assert.Equal(1, Dialogos.Vistos.Count)
+        Assert.Equal("Total: 90,00", Ctl(Of Label)(tpv, "LabTotalConIgic").Text)
         tpv.Close()
     End Sub
 End Class

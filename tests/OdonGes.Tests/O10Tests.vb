@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
+''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; A12: un valor malo en ro; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
 Public Class O10Tests
     ' O10.1: dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
     <Fact>
@@ -46,6 +46,32 @@ Public Class O10Tests
             f.Close()
         End Using
         Assert.Equal("AMOXICILINA 500|IBUPROFENO 600", CStr(Consulta("SELECT group_concat(medicamento, '|') FROM (SELECT medicamento FROM recetas ORDER BY medicamento)")))
+    End Sub
+
+    ' A12 (issue 64): una letra en ro de Medicamentos, abierto por su botón de la ventana principal, acabada con Intro: un solo
+    ' aviso aunque la ventana principal vuelva a activarse, como hace el gestor de ventanas al cerrarse el aviso (aquí
+    ' Activate del contenedor, que lleva el foco a la hija como su WM_ACTIVATE; el valor malo volvía a guardarse y cada aviso
+    ' traía otro); un 1 tecleado después en la misma celda queda al salvar.
+    <Fact>
+    Sub ValorMaloEnRoAvisaUnaVezYElBuenoSeGuarda()
+        Preparar()
+        Consulta("INSERT INTO recetas (medicamento, pauta, ro) VALUES ('NOLOTIL', '8 h', 0), ('PARACETAMOL', '6 h', 0)")   ' uno solo se devolvería al abrir
+        Dialogos.Contestar(Enumerable.Repeat(Resultado(DialogResult.OK), 5).ToArray)
+        Using contenedor = ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900), f = contenedor.MdiChildren.OfType(Of FrmMedicamentos).Single
+            TeclasEnEsperaConDoEvents(f)
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            For Each valor In {"x", "1"}
+                O9Tests.Teclear(dgv, 0, "ro|" & valor)
+                Process.Start("xdotool", "key Return").WaitForExit()
+                Esperar()
+                contenedor.Activate()
+                Esperar()
+            Next
+            O9Tests.Clic(Ctl(Of Button)(f, "BtnSalvar"))
+            f.Close()
+        End Using
+        Assert.Equal(1, Dialogos.Vistos.Count)
+        Assert.Equal(1, CInt(Consulta("SELECT ro FROM recetas WHERE medicamento='NOLOTIL'")))
     End Sub
 
     ' O10.2: un grupo nuevo guardado y renombrado después queda una vez, con su nombre nuevo, y la lista de tratamientos sigue a mano.

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; Intro pasa a la caja siguiente; F1 y sus opciones; un paciente nuevo desde una cita.</summary>
+''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; Intro pasa a la caja siguiente; F1 y sus opciones (A12: elegida con un clic, sin mover la ficha); un paciente nuevo desde una cita.</summary>
 Public Class PacienteTests
     ''' <summary>El paciente PEREZ GARCIA ANA, con DNI (sin él la ficha no se guarda), como paciente en pantalla.</summary>
     Private Shared Function PacienteConDni() As Long
@@ -50,40 +50,69 @@ Public Class PacienteTests
         Assert.Equal(New Date(1975, 4, 3), CDate(Consulta("SELECT fechaN FROM paciente WHERE cp=" & cp)))
     End Sub
 
+    ''' <summary>
+    ''' F1 en las Notas de la ficha: mientras la ficha espera en su bucle, un hilo aparte hace de usuario en la ventana de
+    ''' opciones que se abre, y la cierra si sigue abierta.
+    ''' </summary>
+    Private Shared Sub F1EnNotas(ByVal f As FrmPaciente, ByVal usuario As Action(Of FrmOpciones))
+        Dim hilo = Threading.Tasks.Task.Run(
+            Sub()
+                Dim opciones = AbiertaDesdeHilo(Of FrmOpciones)(f)
+                Try
+                    usuario(opciones)
+                Finally
+                    If opciones IsNot Nothing Then f.Invoke(New MethodInvoker(Sub() If Not opciones.IsDisposed Then opciones.Close()))
+                End Try
+            End Sub)
+        O9Tests.Clic(Ctl(Of TextBox)(f, "TexNotas"))
+        Process.Start("xdotool", "key F1").WaitForExit()
+        Dim fin = Now.AddSeconds(90)
+        Do Until hilo.IsCompleted OrElse Now > fin : Esperar(100) : Loop
+        Assert.True(hilo.IsCompleted)
+    End Sub
+
     ' A11 (issue 61): F1 en las Notas de la ficha abre las opciones con Show y las espera con DoEvents (BtnLista). Con Editar,
-    ' dos opciones escritas con xdotool, cada una acabada con Intro, quedan como dos (se juntaban en una). Mientras la ficha
-    ' espera en su bucle, un hilo aparte hace de usuario.
+    ' dos opciones escritas con xdotool, cada una acabada con Intro, quedan como dos (se juntaban en una).
     <Fact>
     Sub F1EnNotasDosOpcionesAcabadasConIntroQuedanSeparadas()
         PacienteConDni()
         Dialogos.Contestar()
         Dim leer = "SELECT group_concat(descripcion, '|') FROM (SELECT descripcion FROM Opciones_Predefinidas WHERE campo='Notas' ORDER BY descripcion)"
         Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
-            Dim usuario = Threading.Tasks.Task.Run(
-                Sub()
-                    Dim opciones = AbiertaDesdeHilo(Of FrmOpciones)(f)
-                    Try
-                        ClicDesdeHilo(EnUI(f, Function() Ctl(Of CheckBox)(opciones, "CheEditar")), 5, 5)
-                        Dim dgv = EnUI(f, Function() Ctl(Of DataGridView)(opciones, "DGV"))
-                        Dim vacia = EnUI(f, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, dgv.Rows.Count - 1, False))
-                        ClicDesdeHilo(dgv, vacia.X + 20, vacia.Y + vacia.Height \ 2)
-                        For Each opcion In {"ALERGIA PENICILINA", "HIPERTENSO"}
-                            Process.Start("xdotool", "type --delay 30 """ & opcion & """").WaitForExit()
-                            Process.Start("xdotool", "key Return").WaitForExit()
-                        Next
-                        Dim limite = Now.AddSeconds(10)
-                        Do Until Now > limite OrElse "" & EnUI(f, Function() Consulta(leer)) = "ALERGIA PENICILINA|HIPERTENSO" : Threading.Thread.Sleep(200) : Loop
-                    Finally
-                        If opciones IsNot Nothing Then f.Invoke(New MethodInvoker(Sub() opciones.Close()))
-                    End Try
-                End Sub)
-            O9Tests.Clic(Ctl(Of TextBox)(f, "TexNotas"))
-            Process.Start("xdotool", "key F1").WaitForExit()
-            Dim fin = Now.AddSeconds(90)
-            Do Until usuario.IsCompleted OrElse Now > fin : Esperar(100) : Loop
-            Assert.True(usuario.IsCompleted)
+            F1EnNotas(f, Sub(opciones)
+                             ClicDesdeHilo(EnUI(f, Function() Ctl(Of CheckBox)(opciones, "CheEditar")), 5, 5)
+                             Dim dgv = EnUI(f, Function() Ctl(Of DataGridView)(opciones, "DGV"))
+                             Dim vacia = EnUI(f, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, dgv.Rows.Count - 1, False))
+                             ClicDesdeHilo(dgv, vacia.X + 20, vacia.Y + vacia.Height \ 2)
+                             For Each opcion In {"ALERGIA PENICILINA", "HIPERTENSO"}
+                                 Process.Start("xdotool", "type --delay 30 """ & opcion & """").WaitForExit()
+                                 Process.Start("xdotool", "key Return").WaitForExit()
+                             Next
+                             Dim limite = Now.AddSeconds(10)
+                             Do Until Now > limite OrElse "" & EnUI(f, Function() Consulta(leer)) = "ALERGIA PENICILINA|HIPERTENSO" : Threading.Thread.Sleep(200) : Loop
+                         End Sub)
         End Using
         Assert.Equal("ALERGIA PENICILINA|HIPERTENSO", "" & Consulta(leer))
+    End Sub
+
+    ' A12 (issue 64): F1 en Notas y, con Editar sin marcar, un clic en una opción: va a Notas, y la ficha y la ventana principal
+    ' siguen donde estaban (la ventana se cerraba con el botón aún pulsado, y el resto del clic arrastraba la de debajo).
+    <Fact>
+    Sub OpcionElegidaConUnClicNoMueveLaFicha()
+        Dim cp = PacienteConDni()
+        Consulta("INSERT INTO Opciones_Predefinidas (ventana, campo, descripcion, grupo) VALUES ('FrmPaciente" & cp & "', 'Notas', 'HIPERTENSO', '')")
+        Dialogos.Contestar()
+        Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
+            Dim antes = {contenedor.Location, f.Location}
+            F1EnNotas(f, Sub(opciones)
+                             Dim dgv = EnUI(f, Function() Ctl(Of DataGridView)(opciones, "DGV"))
+                             Dim celda = EnUI(f, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, 0, False))
+                             ClicDesdeHilo(dgv, celda.X + 20, celda.Y + celda.Height \ 2)
+                         End Sub)
+            Esperar()
+            Assert.EndsWith("HIPERTENSO", Ctl(Of TextBox)(f, "TexNotas").Text)
+            Assert.Equal(antes, {contenedor.Location, f.Location})
+        End Using
     End Sub
 
     ' Una cita sin paciente: el botón Paciente abre la ficha con sus datos y, guardada, la cita queda con su código.
