@@ -485,7 +485,7 @@ Partial Public Class FrmTPV
 
             MsgBox("Error en la cantidad", MsgBoxStyle.Critical)
             e.Cancel = True
-            DGV.CancelEdit() ' the bad text goes, or the window manager's next activation commits it again
+            DGV.CancelEdit() : DGV.Focus() ' the bad text goes, or the window manager's next activation commits it again; the keys come back to this cell
 
         End If
     End Sub

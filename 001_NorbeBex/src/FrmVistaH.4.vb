@@ -348,7 +348,7 @@ Partial Public Class FrmVistaH
         Dim mensaje As String = "Error en la columna: " & DGV.Columns(e.ColumnIndex).HeaderText & "." & vbCrLf
         mensaje &= e.Exception.Message
         MsgBox(mensaje, MsgBoxStyle.Critical, "Atención error")
-        DGV.CancelEdit() ' the bad text goes, or the window manager's next activation commits it again
+        DGV.CancelEdit() : DGV.Focus() ' the bad text goes, or the window manager's next activation commits it again; the keys come back to this cell
     End Sub
 
     Private Sub BtnVista_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) _

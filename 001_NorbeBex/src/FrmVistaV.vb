@@ -84,6 +84,7 @@ Public Class FrmVistaV
     End Sub
 
     Private Sub FrmVistaV_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        e.Cancel = False ' Mono validates every box on closing, and an empty number box (a Null field) refused it
         If HayCambios Then
             If PermitirModificar Then
                 If MsgBox("Ha habido cambios." & vbNewLine & "¿Desea guardar los cambios?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmar") = MsgBoxResult.Yes Then
@@ -384,7 +385,7 @@ Public Class FrmVistaV
                         End If
                         Des.Format = DateTimePickerFormat.Short
                         Des.Name = "_Dat" & Replace(DT.Columns.Item(I).ColumnName, " ", "_")
-                        Des.DataBindings.Add("text", DT, DT.Columns.Item(I).ColumnName)
+                        Des.DataBindings.Add("text", DT, DT.Columns.Item(I).ColumnName, True, DataSourceUpdateMode.OnValidation, Nothing, "d") ' the date alone: Mono's picker takes no time in its text
                         DT.Columns.Item(I).DefaultValue = Nothing
                         Des.Width = 100
                         Des.Location = New Point(TextX + anchoMaxTitulos, PosY)

@@ -427,7 +427,7 @@ Public Class FrmListaEspera
     ''' </summary>
     Private Sub DGV_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGV.DataError
         MsgBox("Error en la fecha. Pon una fecha válida o déjala en blanco.", MsgBoxStyle.Critical, "Atención")
-        DGV.CancelEdit() ' the bad text goes, or the window manager's next activation commits it again
+        DGV.CancelEdit() : DGV.Focus() ' the bad text goes, or the window manager's next activation commits it again; the keys come back to this cell
     End Sub
 
     Private Sub DGV_CellMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DGV.CellMouseUp

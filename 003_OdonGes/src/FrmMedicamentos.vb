@@ -149,12 +149,13 @@ Public Class FrmMedicamentos
         ''Si hay solo un valor retorna el valor sin desplegar la lista
         If DGV.Rows.Count = 2 Then
             ' Two grid rows mean one data row plus the empty new-row line. A single match is
-            ' returned through BtnAceptar at once, which also closes the form. Load goes through
-            ' here too, so a single matching row closes the form before it is shown.
+            ' returned through BtnAceptar, which also closes the form. Load goes through here too,
+            ' and Mono's MDI code throws when a child closes inside its Load, so BtnAceptar runs
+            ' once Load is done.
             DGV.Rows(0).Selected = True
             ' BtnAceptar reads DGV.CurrentRow, so the current cell must sit on that row.
             DGV.CurrentCell = DGV.Rows(0).Cells("medicamento")
-            BtnAceptar.PerformClick()
+            BeginInvoke(New MethodInvoker(AddressOf BtnAceptar.PerformClick))
 
         Else
             'Pone en la prop Visible a falso el campo '
@@ -357,7 +358,7 @@ Public Class FrmMedicamentos
                        "1: Si requiere Receta Oficial.",
                        MsgBoxStyle.Information)
                 e.Cancel = True
-                DGV.CancelEdit() ' the bad text goes, or the window manager's next activation commits it again
+                DGV.CancelEdit() : DGV.Focus() ' the bad text goes, or the window manager's next activation commits it again; the keys come back to this cell
         End Select
     End Sub
 

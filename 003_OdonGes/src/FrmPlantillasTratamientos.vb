@@ -885,7 +885,7 @@ Public Class FrmPlantillasTratamientos
     Private Sub DGVx_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGVgrupos.DataError, DGVsubGrupos.DataError
         ' Handling DataError replaces the grid's default exception dialog with this message.
         MsgBox("Error en los datos. Corriga el valor")
-        sender.CancelEdit() ' the bad text goes, or the window manager's next activation commits it again
+        sender.CancelEdit() : sender.Focus() ' the bad text goes, or the window manager's next activation commits it again; the keys come back to this cell
     End Sub
 
     Private Sub DGV2_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles DGVgrupos.CellPainting
