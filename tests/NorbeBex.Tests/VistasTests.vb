@@ -96,4 +96,28 @@ Public Class VistasTests
             lista.Close()
         Next
     End Sub
+
+    ' A13 (issue 67): F3 en un cobro de Movimientos › de Cobros realizados (MDI.4) abre su ficha entera, con la fecha del
+    ' cobro (el selector de fecha de Mono no toma en su texto la hora que le daba el enlace, y la ficha quedaba a medias), y
+    ' su Aceptar la cierra.
+    <Fact>
+    Sub F3EnUnCobroMuestraSuFecha()
+        Puesto()
+        Factura("100", "40")
+        Dim lista As New FrmVistaH With {.SqlString = "SELECT * FROM V_movimientos_de_cobro ORDER BY fecha", .Titulo = "Movimientos de cobros a Clientes", .NombreTabla = "V_movimientos_de_cobro",
+            .CampoClave = "id_movimiento", .CamposOcultos = "id_movimiento;id_cierre;id_cuenta", .CamposBloqueados = "", .TextoAbuscar = ""}
+        Dialogos.Contestar()
+        lista.Show() : Esperar()
+        Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+        dgv.CurrentCell = dgv.Rows(0).Cells("importe")
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(dgv.Columns("importe").Index, 0)})
+        GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lista, {New KeyEventArgs(Keys.F3)})
+        Esperar()
+        Dim ficha = Application.OpenForms.OfType(Of FrmVistaV).Single
+        Assert.Empty(Dialogos.Vistos)
+        Assert.Equal(Today.ToShortDateString, Ctl(Of DateTimePicker)(ficha, "_Datfecha").Text)
+        Ctl(Of Button)(ficha, "BtnAceptarSolo").PerformClick()      ' se cierra aunque numcaja esté vacío
+        Assert.True(ficha.IsDisposed)
+        lista.Close()
+    End Sub
 End Class

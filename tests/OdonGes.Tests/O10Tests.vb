@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; A12: un valor malo en ro; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
+''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; A12: un valor malo en ro; A13: un solo medicamento para la receta y las teclas tras el aviso; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
 Public Class O10Tests
     ' O10.1: dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
     <Fact>
@@ -112,6 +112,55 @@ Public Class O10Tests
             Esperar()
             Assert.False(selector.Visible)
             Assert.Equal("IBUPROFENO 600 MG", CStr(selector.filaRetornada("medicamento")))
+        End Using
+    End Sub
+
+    ' A13 (issue 67): con un solo medicamento en el catálogo, Seleccionar Medicamentos de la receta lo devuelve en cuanto se
+    ' abre (cerrada dentro de su Load, Mono lanzaba dos excepciones y la receta quedaba sin él) y la receta lo lleva.
+    <Fact>
+    Sub UnSoloMedicamentoPasaALaReceta()
+        Preparar()
+        Consulta("INSERT INTO recetas (medicamento, pauta, ro) VALUES ('NOLOTIL', '8 h', 1)")
+        ' La ventana principal, madre del selector, no se muestra en las pruebas (su Load y su Shown piden usuario y licencia):
+        ' se la tiene por visible y creada, como en el programa, y se crea su zona de hijas.
+        Dim principal = Predeterminado(Of MDI)()
+        For Each campo In {"is_visible", "is_created"}
+            GetType(Control).GetField(campo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(principal, True)
+        Next
+        principal.Size = New Size(1280, 1000) : principal.Controls.OfType(Of MdiClient).Single.CreateControl()
+        Using receta As New FrmReceta
+            receta.Show() : Esperar()
+            Dialogos.Contestar()
+            Ctl(Of Button)(receta, "BtnRecetas").PerformClick()
+            Assert.Empty(Dialogos.Vistos)
+            Assert.Equal("NOLOTIL", CStr(Ctl(Of DataGridView)(receta, "DGV").Rows(0).Cells("medicamento").Value))
+        End Using
+        principal.Dispose()     ' las pruebas siguientes tendrán otra, sin mostrar
+    End Sub
+
+    ' A13 (issue 67): tras el aviso de una letra en el Importe de un subgrupo de Tratamientos, abierto por su botón de la
+    ' ventana principal, y la principal activada otra vez como en A12, un número tecleado sin clic va a esa misma celda (iba
+    ' a la primera rejilla, la de los grupos, y cambiaba el código del primero).
+    <Fact>
+    Sub NumeroTecleadoTrasElAvisoVaALaMismaCelda()
+        Preparar()
+        Dialogos.Contestar(Enumerable.Repeat(Resultado(DialogResult.OK), 3).ToArray)
+        Using contenedor = ContenedorDe(Of FrmPlantillasTratamientos)("BtnTratamientos", 900), f = contenedor.MdiChildren.OfType(Of FrmPlantillasTratamientos).Single
+            TeclasEnEsperaConDoEvents(f)
+            Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos"), codigo = CStr(grupos.Rows(0).Cells("c_grupo").Value)
+            Dim dgv = Ctl(Of DataGridView)(f, "DGVsubGrupos")
+            O9Tests.Teclear(dgv, 0, "importe|x")
+            Process.Start("xdotool", "key Return").WaitForExit()
+            Esperar()
+            contenedor.Activate()
+            Esperar()
+            Process.Start("xdotool", "type --delay 30 60").WaitForExit()
+            Process.Start("xdotool", "key Return").WaitForExit()
+            Esperar()
+            Assert.Equal(1, Dialogos.Vistos.Count)
+            Assert.Equal(60.0, CDbl(dgv.Rows(0).Cells("importe").Value))
+            Assert.Equal(codigo, CStr(grupos.Rows(0).Cells("c_grupo").Value))
+            f.Close()
         End Using
     End Sub
 End Class
