@@ -210,7 +210,6 @@ Public Class FrmOpciones
     Private Sub FrmOpciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Presente = True
-        If Not Modal Then TeclasEnEsperaConDoEvents(Me) ' shown with Show, it is waited for with DoEvents
 
         Me.Left = X
         Me.Top = Y

@@ -236,7 +236,6 @@ Public Class FrmOpciones
 
         ' Presente stays True from load until the form starts closing.
         Presente = True
-        If Not Modal Then TeclasEnEsperaConDoEvents(Me) ' shown with Show, it is waited for with DoEvents
 
         LabGrupo.Text = My.Resources.Idioma.Grupo
         LabBuscar.Text = My.Resources.Idioma.Buscar

@@ -7,6 +7,7 @@ Module Entorno
         Dim carpeta As String = Path.Combine(Path.GetTempPath(), "norbebex_" & Guid.NewGuid.ToString("N")) & "/"
         Directory.CreateDirectory(carpeta)
         Directory.SetCurrentDirectory(carpeta)
+        TeclasEnEsperaConDoEvents()   ' como el arranque del programa (My.MyApplication)
         File.WriteAllText(carpeta & "Setup_NorbeBex.xml", "<configuracion><ruta>" & carpeta & "</ruta><C_UsuarioPorDefectoPrograma>1</C_UsuarioPorDefectoPrograma></configuracion>")
         If Not CargarSetUpPuestoXml() Then Throw New Exception("CargarSetUpPuestoXml")
         Return carpeta

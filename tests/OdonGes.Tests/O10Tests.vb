@@ -33,7 +33,6 @@ Public Class O10Tests
         Preparar()
         Dialogos.Contestar(Resultado(DialogResult.OK), Resultado(DialogResult.OK))   ' el aviso con el nombre de cada medicamento nuevo
         Using contenedor = ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900), f = contenedor.MdiChildren.OfType(Of FrmMedicamentos).Single
-            TeclasEnEsperaConDoEvents(f)               ' la prueba espera con DoEvents: sus teclas pasan por PreProcessMessage, como en el bucle del programa
             Esperar()
             Dim dgv = Ctl(Of DataGridView)(f, "DGV")
             O9Tests.ClicCelda(dgv, dgv.Rows.Count - 1, "medicamento")
@@ -58,7 +57,6 @@ Public Class O10Tests
         Consulta("INSERT INTO recetas (medicamento, pauta, ro) VALUES ('NOLOTIL', '8 h', 0), ('PARACETAMOL', '6 h', 0)")   ' uno solo se devolvería al abrir
         Dialogos.Contestar(Enumerable.Repeat(Resultado(DialogResult.OK), 5).ToArray)
         Using contenedor = ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900), f = contenedor.MdiChildren.OfType(Of FrmMedicamentos).Single
-            TeclasEnEsperaConDoEvents(f)
             Dim dgv = Ctl(Of DataGridView)(f, "DGV")
             For Each valor In {"x", "1"}
                 O9Tests.Teclear(dgv, 0, "ro|" & valor)
@@ -146,7 +144,6 @@ Public Class O10Tests
         Preparar()
         Dialogos.Contestar(Enumerable.Repeat(Resultado(DialogResult.OK), 3).ToArray)
         Using contenedor = ContenedorDe(Of FrmPlantillasTratamientos)("BtnTratamientos", 900), f = contenedor.MdiChildren.OfType(Of FrmPlantillasTratamientos).Single
-            TeclasEnEsperaConDoEvents(f)
             Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos"), codigo = CStr(grupos.Rows(0).Cells("c_grupo").Value)
             Dim dgv = Ctl(Of DataGridView)(f, "DGVsubGrupos")
             O9Tests.Teclear(dgv, 0, "importe|x")
