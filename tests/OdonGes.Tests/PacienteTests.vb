@@ -71,6 +71,17 @@ Public Class PacienteTests
         Assert.True(hilo.IsCompleted)
     End Sub
 
+    ''' <summary>Desde el hilo que hace de usuario: un clic en la línea vacía de la rejilla y cada texto tecleado, acabado con Intro.</summary>
+    Private Shared Sub TeclearEnLineaVacia(ByVal f As Form, ByVal dgv As DataGridView, ByVal columna As String, ParamArray textos() As String)
+        Dim vacia = EnUI(f, Function() dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, dgv.Rows.Count - 1, False))
+        ClicDesdeHilo(dgv, vacia.X + 5, vacia.Y + vacia.Height \ 2)
+        For Each texto In textos
+            Process.Start("xdotool", "type --delay 30 """ & texto & """").WaitForExit()
+            Process.Start("xdotool", "key Return").WaitForExit()
+            Threading.Thread.Sleep(500)
+        Next
+    End Sub
+
     ' A11 (issue 61): F1 en las Notas de la ficha abre las opciones con Show y las espera con DoEvents (BtnLista). Con Editar,
     ' dos opciones escritas con xdotool, cada una acabada con Intro, quedan como dos (se juntaban en una).
     <Fact>
@@ -81,18 +92,31 @@ Public Class PacienteTests
         Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
             F1EnNotas(f, Sub(opciones)
                              ClicDesdeHilo(EnUI(f, Function() Ctl(Of CheckBox)(opciones, "CheEditar")), 5, 5)
-                             Dim dgv = EnUI(f, Function() Ctl(Of DataGridView)(opciones, "DGV"))
-                             Dim vacia = EnUI(f, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, dgv.Rows.Count - 1, False))
-                             ClicDesdeHilo(dgv, vacia.X + 20, vacia.Y + vacia.Height \ 2)
-                             For Each opcion In {"ALERGIA PENICILINA", "HIPERTENSO"}
-                                 Process.Start("xdotool", "type --delay 30 """ & opcion & """").WaitForExit()
-                                 Process.Start("xdotool", "key Return").WaitForExit()
-                             Next
+                             TeclearEnLineaVacia(f, EnUI(f, Function() Ctl(Of DataGridView)(opciones, "DGV")), "descripcion", "ALERGIA PENICILINA", "HIPERTENSO")
                              Dim limite = Now.AddSeconds(10)
                              Do Until Now > limite OrElse "" & EnUI(f, Function() Consulta(leer)) = "ALERGIA PENICILINA|HIPERTENSO" : Threading.Thread.Sleep(200) : Loop
                          End Sub)
         End Using
         Assert.Equal("ALERGIA PENICILINA|HIPERTENSO", "" & Consulta(leer))
+    End Sub
+
+    ' A14 (issue 70): mientras la ficha espera con DoEvents a sus opciones (F1 en Notas), en Medicamentos, abierto por su botón
+    ' de la ventana principal, dos medicamentos acabados con Intro quedan como dos al salvar (el DoEvents de Mono no pasaba
+    ' Intro por PreProcessMessage en ninguna ventana: se juntaban en una celda).
+    <Fact>
+    Sub DosMedicamentosConIntroMientrasLaFichaEspera()
+        PacienteConDni()
+        Dialogos.Contestar(Resultado(DialogResult.OK), Resultado(DialogResult.OK))   ' el aviso con el nombre de cada medicamento nuevo
+        Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
+            F1EnNotas(f, Sub(opciones)
+                             Dim otro = EnUI(f, Function() ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900))
+                             Dim m = EnUI(f, Function() otro.MdiChildren.OfType(Of FrmMedicamentos).Single)
+                             TeclearEnLineaVacia(f, EnUI(f, Function() Ctl(Of DataGridView)(m, "DGV")), "medicamento", "IBUPROFENO 600", "AMOXICILINA 500")
+                             ClicDesdeHilo(EnUI(f, Function() Ctl(Of Button)(m, "BtnSalvar")), 5, 5)
+                             f.Invoke(New MethodInvoker(Sub() otro.Dispose()))
+                         End Sub)
+        End Using
+        Assert.Equal("AMOXICILINA 500|IBUPROFENO 600", "" & Consulta("SELECT group_concat(medicamento, '|') FROM (SELECT medicamento FROM recetas ORDER BY medicamento)"))
     End Sub
 
     ' A12 (issue 64): F1 en Notas y, con Editar sin marcar, un clic en una opción: va a Notas, y la ficha y la ventana principal
