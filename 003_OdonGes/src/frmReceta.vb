@@ -334,7 +334,10 @@ Public Class FrmReceta
         ' An MDI child cannot be shown modally, so the loop pumps messages until the picker is
         ' hidden and then reads its chosen row.
         Dim Medicamentos As FrmMedicamentos = New FrmMedicamentos
-        Medicamentos.MdiParent = MDI
+        ' A prescription that is no MDI child (MyConsulta shows it over FrmOpaca, an evolution with
+        ' the main window disabled) owns the picker: it opens above the overlay, and it loads, which
+        ' a child of a disabled main window does not (its Load's PerformClick does nothing then).
+        If Me.IsMdiChild Then Medicamentos.MdiParent = MDI Else Medicamentos.Owner = Me
         Medicamentos.DobleClickRetornaFila = True
         Medicamentos.Show()
         While Medicamentos.Visible
