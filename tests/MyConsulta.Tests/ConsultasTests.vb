@@ -69,6 +69,38 @@ Public Class ConsultasTests
         End Using
     End Sub
 
+    ' Issue 73: en la receta de una evolución (que deshabilita la ventana principal y la muestra sobre FrmOpaca), Seleccionar
+    ' Medicamentos abre la lista cargada y encima, sin aviso; el doble clic en uno lo lleva a la receta, que vuelve a estar
+    ' encima, y al tratamiento (la lista, hija de la principal deshabilitada, quedaba sin columnas y con un aviso).
+    <Fact>
+    Sub MedicamentoElegidoEnLaRecetaDeUnaEvolucion()
+        Preparar()
+        Principal().Size = New Size(1280, 1000)     ' maximizada, como bajo un gestor de ventanas: la receta se centra en ella
+        Consulta("INSERT INTO recetas (medicamento, ro) VALUES ('AMOXICILINA 500', 1)")
+        Consulta("INSERT INTO recetas (medicamento, ro) VALUES ('IBUPROFENO 600', 1)")
+        Using evolucion As New FrmMedicinaG_Evolucion
+            evolucion.Show() : Esperar()
+            Threading.Tasks.Task.Run(
+                Sub()
+                    Dim receta = AbiertaDesdeHilo(Of FrmReceta)(evolucion)
+                    Try
+                        ClicDesdeHilo(EnUI(evolucion, Function() Ctl(Of Button)(receta, "BtnRecetas")), 5, 5)
+                        Dim dgv = Ctl(Of DataGridView)(AbiertaDesdeHilo(Of FrmMedicamentos)(evolucion), "DGV")
+                        Dim p = EnUI(evolucion, Function() dgv.PointToScreen(New Point(5, dgv.GetRowDisplayRectangle(1, False).Y + 10)))
+                        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click --repeat 2 --delay 80 1").WaitForExit()
+                        Threading.Thread.Sleep(1000)
+                        ClicDesdeHilo(EnUI(evolucion, Function() Ctl(Of Button)(receta, "BtnCerrar")), 5, 5)
+                    Finally
+                        evolucion.Invoke(New MethodInvoker(Sub() Application.OpenForms.OfType(Of Form).Where(Function(f) TypeOf f Is FrmMedicamentos OrElse f Is receta).ToList.ForEach(Sub(f) f.Close())))
+                    End Try
+                End Sub)
+            Dialogos.Contestar()
+            Ctl(Of Button)(evolucion, "BtnRecetas").PerformClick()
+            Assert.Empty(Dialogos.Vistos)
+            Assert.Contains("IBUPROFENO 600", Ctl(Of TextBox)(evolucion, "TexTratamiento").Text)
+        End Using
+    End Sub
+
     ' M2: "Generador de Especialidades" (Herramientas) añade las dos tablas de la especialidad, y su consulta muestra la evolución.
     <Fact>
     Sub GeneradorDeEspecialidadesAñadeSusDosTablas()

@@ -126,7 +126,7 @@ Public Class O10Tests
             GetType(Control).GetField(campo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(principal, True)
         Next
         principal.Size = New Size(1280, 1000) : principal.Controls.OfType(Of MdiClient).Single.CreateControl()
-        Using receta As New FrmReceta
+        Using receta As New FrmReceta With {.MdiParent = principal}     ' hija, como la abre la ficha
             receta.Show() : Esperar()
             Dialogos.Contestar()
             Ctl(Of Button)(receta, "BtnRecetas").PerformClick()
