@@ -77,6 +77,27 @@ Public Class VistasTests
         Assert.Equal(25.0, CDbl(Consulta("SELECT [importe medico] FROM V_COMISIONES_OPERARIOS WHERE id_operario=1")))
     End Sub
 
+    ' Issue 73: en la ficha de un médico (F3 en Herramientas › Configuración › Médicos) el nombre es una caja de una línea
+    ' (TEXT(50) en NorbeBex.sql); Enter tras lo tecleado al final pasa al campo siguiente y lo guardado no lleva salto de línea.
+    <Fact>
+    Sub EnterEnElNombreDeUnMedicoNoGuardaSaltoDeLinea()
+        Puesto()
+        Consulta("INSERT INTO medicos_externos (c_medico, nombre, tanto) VALUES (1, 'DRA DIAZ', 10)")
+        Dim id = CInt(Consulta("SELECT id FROM medicos_externos WHERE c_medico=1"))
+        Dim ficha As New FrmVistaV With {.Titulo = "Médicos", .NombreTabla = "medicos_externos", .CampoClave = "Id", .valorCampoClave = id, .PermitirModificar = True,
+            .CamposOcultos = "Id", .CamposBloqueados = "", .SqlString = "SELECT [Id], [c_medico], [nombre], [tanto] FROM [medicos_externos] WHERE [Id] = " & id}
+        ficha.Show() : Esperar()
+        Dim nombre = Ctl(Of TextBox)(ficha, "_Texnombre")
+        Assert.False(nombre.Multiline)
+        ClicQueLlegue(nombre, nombre.Width - 5, 5)      ' tras el texto
+        Process.Start("xdotool", "type --delay 30 "" H2""").WaitForExit()
+        Process.Start("xdotool", "key Return").WaitForExit()
+        Esperar()
+        Assert.Same(Ctl(Of TextBox)(ficha, "_Numtanto"), ficha.ActiveControl)
+        Ctl(Of Button)(ficha, "BtnAceptar").PerformClick()
+        Assert.Equal("DRA DIAZ H2", CStr(Consulta("SELECT nombre FROM medicos_externos WHERE id=" & id)))
+    End Sub
+
     <Fact>
     Sub ListasDeExplotacionLeenSusVistas()
         Puesto()
