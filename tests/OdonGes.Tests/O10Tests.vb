@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; A12: un valor malo en ro; A13: un solo medicamento para la receta y las teclas tras el aviso; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
+''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; A12: un valor malo en ro; A13: un solo medicamento para la receta y las teclas tras el aviso; A15: Esc tras cancelar una edición cierra la ventana; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
 Public Class O10Tests
     ' O10.1: dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
     <Fact>
@@ -45,6 +45,20 @@ Public Class O10Tests
             f.Close()
         End Using
         Assert.Equal("AMOXICILINA 500|IBUPROFENO 600", CStr(Consulta("SELECT group_concat(medicamento, '|') FROM (SELECT medicamento FROM recetas ORDER BY medicamento)")))
+    End Sub
+
+    ' A15 (issue 73): en Medicamentos, abierto por su botón de la ventana principal, Esc cancela lo tecleado en una celda y
+    ' otro Esc cierra la ventana (su CancelButton), como en Windows; en Mono el segundo no hacía nada.
+    <Fact>
+    Sub EscTrasCancelarLaEdicionCierraLaVentana()
+        Preparar()
+        Using contenedor = ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900), f = contenedor.MdiChildren.OfType(Of FrmMedicamentos).Single
+            O9Tests.Teclear(Ctl(Of DataGridView)(f, "DGV"), 0, "medicamento|IBUPROFENO")
+            Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()
+            Assert.False(f.IsDisposed)
+            Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()
+            Assert.True(f.IsDisposed)
+        End Using
     End Sub
 
     ' A12 (issue 64): una letra en ro de Medicamentos, abierto por su botón de la ventana principal, acabada con Intro: un solo
