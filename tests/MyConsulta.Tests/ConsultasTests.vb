@@ -70,8 +70,10 @@ Public Class ConsultasTests
     End Sub
 
     ' Issue 73: en la receta de una evolución (que deshabilita la ventana principal y la muestra sobre FrmOpaca), Seleccionar
-    ' Medicamentos abre la lista cargada y encima, sin aviso; el doble clic en uno lo lleva a la receta, que vuelve a estar
-    ' encima, y al tratamiento (la lista, hija de la principal deshabilitada, quedaba sin columnas y con un aviso).
+    ' Medicamentos abre la lista cargada y encima, sin aviso; en ella, tras Salvar un medicamento nuevo (su aviso y Salvar
+    ' deshabilitado con el foco dejan la ventana sin foco), un clic en una celda y lo tecleado llegan a ella; el doble clic en
+    ' uno lo lleva a la receta, que vuelve a estar encima, y al tratamiento (la lista, hija de la principal deshabilitada,
+    ' quedaba sin columnas y con un aviso; Mono no daba el foco a la rejilla, que seguía siendo el control activo).
     <Fact>
     Sub MedicamentoElegidoEnLaRecetaDeUnaEvolucion()
         Preparar()
@@ -85,7 +87,14 @@ Public Class ConsultasTests
                     Dim receta = AbiertaDesdeHilo(Of FrmReceta)(evolucion)
                     Try
                         ClicDesdeHilo(EnUI(evolucion, Function() Ctl(Of Button)(receta, "BtnRecetas")), 5, 5)
-                        Dim dgv = Ctl(Of DataGridView)(AbiertaDesdeHilo(Of FrmMedicamentos)(evolucion), "DGV")
+                        Dim m = AbiertaDesdeHilo(Of FrmMedicamentos)(evolucion), dgv = Ctl(Of DataGridView)(m, "DGV")
+                        For Each paso In {"medicamento|2|PARACETAMOL 1 G", "", "diagnostico|0|OTITIS", ""}     ' "": Salvar
+                            If paso = "" Then ClicDesdeHilo(EnUI(evolucion, Function() Ctl(Of Button)(m, "BtnSalvar")), 5, 5) : Threading.Thread.Sleep(1000) : Continue For
+                            Dim c = paso.Split("|"c), celda = EnUI(evolucion, Function() dgv.GetCellDisplayRectangle(dgv.Columns(c(0)).Index, CInt(c(1)), False))
+                            ClicDesdeHilo(dgv, celda.X + 5, celda.Y + celda.Height \ 2)
+                            Process.Start("xdotool", "type --delay 30 """ & c(2) & """").WaitForExit()
+                            Process.Start("xdotool", "key Return").WaitForExit()
+                        Next
                         Dim p = EnUI(evolucion, Function() dgv.PointToScreen(New Point(5, dgv.GetRowDisplayRectangle(1, False).Y + 10)))
                         Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click --repeat 2 --delay 80 1").WaitForExit()
                         Threading.Thread.Sleep(1000)
@@ -94,10 +103,11 @@ Public Class ConsultasTests
                         evolucion.Invoke(New MethodInvoker(Sub() Application.OpenForms.OfType(Of Form).Where(Function(f) TypeOf f Is FrmMedicamentos OrElse f Is receta).ToList.ForEach(Sub(f) f.Close())))
                     End Try
                 End Sub)
-            Dialogos.Contestar()
+            Dialogos.Contestar(Resultado(DialogResult.OK))      ' el aviso con el nombre del medicamento nuevo
             Ctl(Of Button)(evolucion, "BtnRecetas").PerformClick()
-            Assert.Empty(Dialogos.Vistos)
+            Assert.Single(Dialogos.Vistos)
             Assert.Contains("IBUPROFENO 600", Ctl(Of TextBox)(evolucion, "TexTratamiento").Text)
+            Assert.Equal("AMOXICILINA 500:OTITIS|IBUPROFENO 600:|PARACETAMOL 1 G:", "" & Consulta("SELECT group_concat(medicamento || ':' || ifnull(diagnostico, ''), '|') FROM (SELECT * FROM recetas ORDER BY medicamento)"))
         End Using
     End Sub
 
