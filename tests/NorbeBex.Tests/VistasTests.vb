@@ -59,15 +59,20 @@ Public Class VistasTests
         central.Close()
     End Sub
 
-    <Fact>
-    Sub TantoDeUnMedicoCambiadoEnSuFichaCuentaEnSusComisiones()
-        Puesto()
+    ''' <summary>Explotación › Médicos (MDI.6): la ficha del médico DR LOPEZ (tanto 10), como la abre FrmVistaH.BtnVista.</summary>
+    Private Function FichaDeMedico() As FrmVistaV
         Consulta("INSERT INTO medicos_externos (c_medico, nombre, tanto) VALUES (1, 'DR LOPEZ', 10)")
         Dim id = CInt(Consulta("SELECT id FROM medicos_externos WHERE c_medico=1"))
-        ' Explotación › Médicos (MDI.6): la ficha del médico elegido, como la abre FrmVistaH.BtnVista
         Dim ficha As New FrmVistaV With {.Titulo = "Médicos", .NombreTabla = "medicos_externos", .CampoClave = "Id", .valorCampoClave = id, .PermitirModificar = True,
             .CamposOcultos = "Id", .CamposBloqueados = "", .SqlString = "SELECT [Id], [c_medico], [nombre], [tanto] FROM [medicos_externos] WHERE [Id] = " & id}
         ficha.Show() : Application.DoEvents()
+        Return ficha
+    End Function
+
+    <Fact>
+    Sub TantoDeUnMedicoCambiadoEnSuFichaCuentaEnSusComisiones()
+        Puesto()
+        Dim ficha = FichaDeMedico()
         Dim tanto = Ctl(Of TextBox)(ficha, "_Numtanto")
         tanto.Focus() : tanto.Text = "12,5"
         Ctl(Of Button)(ficha, "BtnAceptar").Focus()   ' al salir de la caja el valor pasa a la fila
@@ -82,11 +87,7 @@ Public Class VistasTests
     <Fact>
     Sub EnterEnElNombreDeUnMedicoNoGuardaSaltoDeLinea()
         Puesto()
-        Consulta("INSERT INTO medicos_externos (c_medico, nombre, tanto) VALUES (1, 'DRA DIAZ', 10)")
-        Dim id = CInt(Consulta("SELECT id FROM medicos_externos WHERE c_medico=1"))
-        Dim ficha As New FrmVistaV With {.Titulo = "Médicos", .NombreTabla = "medicos_externos", .CampoClave = "Id", .valorCampoClave = id, .PermitirModificar = True,
-            .CamposOcultos = "Id", .CamposBloqueados = "", .SqlString = "SELECT [Id], [c_medico], [nombre], [tanto] FROM [medicos_externos] WHERE [Id] = " & id}
-        ficha.Show() : Esperar()
+        Dim ficha = FichaDeMedico()
         Dim nombre = Ctl(Of TextBox)(ficha, "_Texnombre")
         Assert.False(nombre.Multiline)
         ClicQueLlegue(nombre, nombre.Width - 5, 5)      ' tras el texto
@@ -95,7 +96,23 @@ Public Class VistasTests
         Esperar()
         Assert.Same(Ctl(Of TextBox)(ficha, "_Numtanto"), ficha.ActiveControl)
         Ctl(Of Button)(ficha, "BtnAceptar").PerformClick()
-        Assert.Equal("DRA DIAZ H2", CStr(Consulta("SELECT nombre FROM medicos_externos WHERE id=" & id)))
+        Assert.Equal("DR LOPEZ H2", CStr(Consulta("SELECT nombre FROM medicos_externos WHERE c_medico=1")))
+    End Sub
+
+    ' A15 (issue 73): el tanto escrito en la ficha y, con el foco aún en su caja, Ctrl+S (pintado en Aceptar) lo guardan y la
+    ' cierran como el botón (Mono no registraba el atajo que el diseñador da tras poner el elemento en su barra: la ficha seguía
+    ' con "...Hay cambios...").
+    <Fact>
+    Sub CtrlSEnLaFichaDeUnMedicoGuarda()
+        Puesto()
+        Dim ficha = FichaDeMedico()
+        Dim tanto = Ctl(Of TextBox)(ficha, "_Numtanto")
+        ClicQueLlegue(tanto, 5, 5)
+        tanto.Text = "12,5"
+        Process.Start("xdotool", "key ctrl+s").WaitForExit()
+        Esperar(1500)
+        Assert.Equal(12.5, CDbl(Consulta("SELECT tanto FROM medicos_externos WHERE c_medico=1")))
+        Assert.True(ficha.IsDisposed)
     End Sub
 
     <Fact>
