@@ -17,5 +17,6 @@ Public Class MenusTests
         Assert.True(menu.DropDown.Visible)
         Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()
         Assert.False(menu.DropDown.Visible)
+        Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()     ' y otro Esc deja la barra, que aún tenía las teclas
     End Sub
 End Class
