@@ -8,7 +8,6 @@ Module Entorno
         Directory.CreateDirectory(carpeta)
         Directory.SetCurrentDirectory(carpeta)
         TeclasEnEsperaConDoEvents()   ' como el arranque del programa (My.MyApplication)
-        AtajosDeMenus()
         SalvarSetupPuestoXml(carpeta, "1")
         File.WriteAllText(carpeta & "Setup_NorbeBex.xml", "<configuracion><ruta>" & carpeta & "</ruta><C_UsuarioPorDefectoPrograma>1</C_UsuarioPorDefectoPrograma></configuracion>")
         CargarSetUpPuestoXml()
