@@ -793,13 +793,13 @@ PreguntarOtroUsuario:
          If renglon("nombre").ToString.Trim <> "" Then
             Dim comando2 As DbCommand = pFabricaBrinoLix.CreateCommand()
             comando2.Connection = pConexionBrinoLix
-            comando2.CommandText = "UPDATE medicos_externos SET nombre = ?, tanto=" & renglon("tanto") & " WHERE c_medico=" & renglon("c_medico")
+            comando2.CommandText = "UPDATE medicos_externos SET nombre = ?, tanto=" & renglon("tanto").ToString.Replace(",", ".") & " WHERE c_medico=" & renglon("c_medico")
             Dim parametroNombre As DbParameter = comando2.CreateParameter()
             parametroNombre.Value = renglon("nombre")
             comando2.Parameters.Add(parametroNombre)
 
             If comando2.ExecuteNonQuery() = 0 Then
-               comando2.CommandText = "INSERT INTO medicos_externos (c_medico,nombre,tanto) VALUES (" & renglon("c_medico") & ",?," & renglon("tanto") & ")"
+               comando2.CommandText = "INSERT INTO medicos_externos (c_medico,nombre,tanto) VALUES (" & renglon("c_medico") & ",?," & renglon("tanto").ToString.Replace(",", ".") & ")"
                comando2.ExecuteNonQuery()
             End If
          End If

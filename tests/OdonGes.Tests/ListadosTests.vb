@@ -31,6 +31,17 @@ Public Class ListadosTests
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Agenda_Usuarios")))
     End Sub
 
+    ' Al cerrar la lista de usuarios, los de la agenda pasan a los médicos de NorbeBex, también con un tanto con decimales.
+    <Fact>
+    Sub UsuariosConTantoDecimalPasanANorbeBex()
+        Preparar()
+        Consulta("UPDATE Agenda_Usuarios SET tanto=12.5 WHERE C_Medico=1")
+        Consulta("INSERT INTO Agenda_Usuarios (Nombre,AgendaCitas,tanto) VALUES ('Doctor Dos',1,10)")
+        Pulsar(Ctl(Of Button)(Predeterminado(Of MDI)(), "BtnUsuarios"))   ' sin la principal a la vista, la lista no espera
+        Assert.Equal(12.5, CDbl(Consulta("SELECT tanto FROM medicos_externos WHERE c_medico=1", pCadenaConexionBrinoLix)))
+        Assert.Equal(10.0, CDbl(Consulta("SELECT tanto FROM medicos_externos WHERE c_medico=2", pCadenaConexionBrinoLix)))
+    End Sub
+
     ' Listados › Fase 4 sin facturar: los tratamientos terminados sin factura, con su total, y la lista impresa.
     <Fact>
     Sub Fase4SinFacturarConSuTotalEImpresa()
