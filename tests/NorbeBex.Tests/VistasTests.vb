@@ -99,20 +99,43 @@ Public Class VistasTests
         Assert.Equal("DR LOPEZ H2", CStr(Consulta("SELECT nombre FROM medicos_externos WHERE c_medico=1")))
     End Sub
 
-    ' A15 (issue 73): el tanto escrito en la ficha y, con el foco aún en su caja, Ctrl+S (pintado en Aceptar) lo guardan y la
-    ' cierran como el botón (Mono no registraba el atajo que el diseñador da tras poner el elemento en su barra: la ficha seguía
-    ' con "...Hay cambios...").
+    ' A15 (issue 73): el tanto escrito en la ficha que F3 abre desde Herramientas › Configuración › Médicos y, con el foco aún en
+    ' su caja, Ctrl+S (pintado en Aceptar) lo guardan y la cierran como el botón (Mono no registraba el atajo que el diseñador
+    ' da tras poner el elemento en su barra). A16 (issue 76): la S, que se suelta con la lista ya a la vista, no empieza a
+    ' editar su celda (ni sale el aviso de error de la columna).
     <Fact>
-    Sub CtrlSEnLaFichaDeUnMedicoGuarda()
+    Sub CtrlSEnLaFichaNoEditaLaListaDeMedicos()
         Puesto()
-        Dim ficha = FichaDeMedico()
-        Dim tanto = Ctl(Of TextBox)(ficha, "_Numtanto")
-        ClicQueLlegue(tanto, 5, 5)
-        tanto.Text = "12,5"
-        Process.Start("xdotool", "key ctrl+s").WaitForExit()
-        Esperar(1500)
-        Assert.Equal(12.5, CDbl(Consulta("SELECT tanto FROM medicos_externos WHERE c_medico=1")))
-        Assert.True(ficha.IsDisposed)
+        Consulta("INSERT INTO medicos_externos (c_medico, nombre, tanto) VALUES (1, 'DR LOPEZ', 10)")
+        Dim principal = Predeterminado(Of MDI)()
+        CType(GetType(MDI).GetProperty("MenMedicos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(principal), ToolStripMenuItem).PerformClick()
+        Dim lista = principal.MdiChildren.OfType(Of FrmVistaH).Single
+        Using contenedor As New Form With {.IsMdiContainer = True, .Size = New Size(1000, 700)}
+            contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
+            lista.MdiParent = contenedor
+            lista.Show()
+            Esperar()
+            Dim rejilla = Ctl(Of DataGridView)(lista, "DGV")
+            Dim celda = rejilla.GetCellDisplayRectangle(rejilla.Columns("tanto").Index, 0, False)
+            ClicQueLlegue(rejilla, celda.X + 10, celda.Y + 5)
+            Process.Start("xdotool", "key F3").WaitForExit()
+            Esperar(1500)
+            Dim tanto = Ctl(Of TextBox)(Application.OpenForms.OfType(Of FrmVistaV).Single, "_Numtanto")
+            ClicQueLlegue(tanto, 5, 5)
+            tanto.Text = "12,5"
+            Dialogos.Contestar()
+            Dim ficha = tanto.FindForm
+            Process.Start("xdotool", "keydown ctrl+s").WaitForExit()
+            Dim limite = Now.AddSeconds(5)
+            Do Until ficha.IsDisposed OrElse Now > limite : Application.DoEvents() : Loop  ' antes de que la tecla pulsada se repita
+            contenedor.Activate() : Esperar(100)       ' la lista recibe las teclas, como en la ventana principal
+            Process.Start("xdotool", "keyup s keyup ctrl").WaitForExit()
+            Esperar()
+            Assert.Equal(12.5, CDbl(Consulta("SELECT tanto FROM medicos_externos WHERE c_medico=1")))
+            Assert.False(rejilla.IsCurrentCellInEditMode)
+            Assert.Empty(Dialogos.Vistos)
+            lista.Close()
+        End Using
     End Sub
 
     <Fact>
