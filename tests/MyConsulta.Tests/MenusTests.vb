@@ -19,4 +19,29 @@ Public Class MenusTests
         Assert.False(menu.DropDown.Visible)
         Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()     ' y otro Esc deja la barra, que aún tenía las teclas
     End Sub
+
+    ' Issue 76 (3): en la espera, tras Alt+H y un Esc (la barra sigue con las teclas, como en Windows), un clic en una celda
+    ' de Medicamentos acaba el modo menú, como en el bucle de mensajes, y lo tecleado llega a ella; el DoEvents de Mono
+    ' dejaba las teclas en la barra hasta otro Esc.
+    <Fact>
+    Sub ClicEnUnaCeldaTrasAltHYEscLeDaLasTeclasMientrasSeEspera()
+        Preparar()
+        Dim ventana = Principal()
+        ventana.Bounds = Screen.PrimaryScreen.Bounds
+        Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width
+        Using m As New FrmMedicamentos With {.MdiParent = ventana}     ' como la abre la receta de Menú › Recetas
+            m.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(m, "DGV")
+            Dim escribir = Sub(columna As String, texto As String)
+                               Dim celda = dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, 0, False)
+                               Clic(dgv, celda.X + 5, celda.Y + celda.Height \ 2)
+                               Process.Start("xdotool", "type " & texto).WaitForExit() : Esperar()
+                           End Sub
+            escribir("pauta", "p")
+            Process.Start("xdotool", "key alt+h").WaitForExit() : Esperar()
+            Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()
+            escribir("diagnostico", "d")
+            Assert.Equal("d", dgv.CurrentCell.EditedFormattedValue)
+        End Using
+    End Sub
 End Class
