@@ -449,7 +449,8 @@ Public Class FrmListaEspera
     ''' Saves a modified row when the user moves off it.
     ''' </summary>
     Private Sub DGV_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.RowLeave
-        If DGV.Rows(e.RowIndex).Tag = "MODIFICADO" Then
+        ' La última fila es la vacía (FilaNuevaEnTabla): sin nada escrito, no hay nada que guardar (como en FormClosing).
+        If DGV.Rows(e.RowIndex).Tag = "MODIFICADO" And e.RowIndex < DGV.Rows.Count - 1 Then
             DGV.Rows(e.RowIndex).Tag = ""
             ' "NUEVA" is set by UserAddedRow and forces an insert for the row just added. Mono's grid raises UserAddedRow
             ' as soon as its new row is pressed (a right-click for Pegar is enough), so a stored row is updated all the same.

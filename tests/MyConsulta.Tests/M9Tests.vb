@@ -108,6 +108,16 @@ Public Class M9Tests
         End Try
     End Sub
 
+    ' A16 (issue 76, 2): en la lista de espera del programa, un clic en la línea vacía, otro (empieza la edición) y un clic
+    ' en otra fila, sin escribir nada, no guardan ningún paciente (Mono pone en la celda lo que da su caja vacía).
+    <Fact>
+    Sub LaLineaVaciaEntradaYDejadaSinEscribirNoSeGuarda()
+        ConLaListaDelPrograma(Sub(p)
+                                  Xdotool("mousemove 313 212 click 1 sleep 1 click 1 sleep 1 mousemove 313 168 click 1 sleep 1.5")
+                                  Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+                              End Sub)
+    End Sub
+
     ' El programa de verdad (su bucle de mensajes lleva el tabulador de la rejilla) con dos pacientes en la lista de espera:
     ' uno nuevo escrito en la fila "*" (nombre, teléfono, fecha y hora, con el tabulador) queda una vez y entero, y el programa sigue.
     <Fact>
