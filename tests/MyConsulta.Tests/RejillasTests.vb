@@ -39,4 +39,22 @@ Public Class RejillasTests
         Assert.Contains("AR", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("NombreCorto").Value)))
         f.Close()
     End Sub
+
+    ' Issue 76: lo tecleado nada más abrir Medicamentos, sin un clic, empieza el medicamento de la línea vacía; Mono dejaba la
+    ' celda actual en la columna id, que se oculta, y lo escrito iba a ella y la rejilla ya no dejaba salir.
+    <Fact>
+    Sub LoTecleadoAlAbrirMedicamentosEmpiezaElMedicamento()
+        Preparar()
+        Dim ventana = Principal()
+        ventana.Bounds = Screen.PrimaryScreen.Bounds
+        Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width      ' su mensajería sale delante
+        Using m As New FrmMedicamentos With {.MdiParent = ventana}     ' como la abre la receta de Menú › Recetas
+            m.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(m, "DGV")
+            dgv.Focus() : Esperar()
+            Process.Start("xdotool", "type NOLOTIL").WaitForExit() : Esperar()
+            Assert.Equal("medicamento", dgv.CurrentCell.OwningColumn.Name)
+            Assert.Equal("NOLOTIL", dgv.CurrentCell.EditedFormattedValue)
+        End Using
+    End Sub
 End Class
