@@ -7,10 +7,7 @@ Public Class MenusTests
     ' al menú desplegado.
     <Fact>
     Sub AltHDespliegaHerramientasYEscLoRecogeMientrasSeEspera()
-        Preparar()
-        Dim ventana = Principal()
-        ventana.Bounds = Screen.PrimaryScreen.Bounds
-        Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width      ' su mensajería sale delante
+        Dim ventana = PrincipalEnPantalla()
         Dim menu = CType(ventana.GetType.GetProperty("MenHerramientas", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripMenuItem)
         ventana.Focus() : Esperar()     ' el foco en la ventana, como un clic del usuario (el de otra prueba puede quedar en una ventana ya cerrada)
         Process.Start("xdotool", "key alt+h").WaitForExit() : Esperar()
@@ -25,12 +22,7 @@ Public Class MenusTests
     ' dejaba las teclas en la barra hasta otro Esc.
     <Fact>
     Sub ClicEnUnaCeldaTrasAltHYEscLeDaLasTeclasMientrasSeEspera()
-        Preparar()
-        Dim ventana = Principal()
-        ventana.Bounds = Screen.PrimaryScreen.Bounds
-        Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width
-        Using m As New FrmMedicamentos With {.MdiParent = ventana}     ' como la abre la receta de Menú › Recetas
-            m.Show() : Esperar()
+        Using m = MedicamentosEnPantalla()
             Dim dgv = Ctl(Of DataGridView)(m, "DGV")
             Dim escribir = Sub(columna As String, texto As String)
                                Dim celda = dgv.GetCellDisplayRectangle(dgv.Columns(columna).Index, 0, False)

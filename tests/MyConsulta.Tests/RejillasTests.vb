@@ -44,12 +44,7 @@ Public Class RejillasTests
     ' celda actual en la columna id, que se oculta, y lo escrito iba a ella y la rejilla ya no dejaba salir.
     <Fact>
     Sub LoTecleadoAlAbrirMedicamentosEmpiezaElMedicamento()
-        Preparar()
-        Dim ventana = Principal()
-        ventana.Bounds = Screen.PrimaryScreen.Bounds
-        Predeterminado(Of FrmUDP).Left = Screen.PrimaryScreen.Bounds.Width      ' su mensajería sale delante
-        Using m As New FrmMedicamentos With {.MdiParent = ventana}     ' como la abre la receta de Menú › Recetas
-            m.Show() : Esperar()
+        Using m = MedicamentosEnPantalla()
             Dim dgv = Ctl(Of DataGridView)(m, "DGV")
             dgv.Focus() : Esperar()
             Process.Start("xdotool", "type NOLOTIL").WaitForExit() : Esperar()
