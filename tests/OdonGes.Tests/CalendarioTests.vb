@@ -141,4 +141,23 @@ Public Class CalendarioTests
             Assert.Equal("Fiesta local", CStr(festivos.Rows.Cast(Of DataRow).Single()("motivo")))
         End Using
     End Sub
+
+    ' Issue 76 (6): en Festivos, hija del MDI con su código de arrastre, "Afecta a" elegido con un clic en su lista
+    ' desplegada: la ventana se queda donde estaba y el festivo es de ese médico.
+    <Fact>
+    Sub FestivoDeUnMedicoElegidoConUnClicEnLaLista()
+        Preparar()
+        Using contenedor = ContenedorDe(Of FrmFestivos)("BtnFestivos")
+            Dim f = contenedor.MdiChildren.OfType(Of FrmFestivos).Single, donde = f.Location
+            Ctl(Of Button)(f, "BtnNuevo").PerformClick()
+            Ctl(Of TextBox)(f, "TexMotivo").Text = "Congreso"
+            Dim combo = Ctl(Of ComboBox)(f, "CmbNombre")
+            O9Tests.Clic(combo)                                                         ' la lista se abre debajo
+            O9Tests.Clic(combo, 20, combo.Height + combo.ItemHeight * 3 \ 2)           ' su segunda línea
+            Assert.Equal(donde, f.Location)
+            Assert.Equal("1 - Doctor Uno", combo.Text)
+            Ctl(Of Button)(f, "BtnAceptar").PerformClick()
+        End Using
+        Assert.Equal("1 Congreso", CStr(Consulta("SELECT c_medico & ' ' & motivo FROM agenda_festivos")))
+    End Sub
 End Class
