@@ -144,6 +144,16 @@ Public Module BasMyConsulta
             Opciones.ShowDialog()
         Else
             Opciones.Show()
+            If Formulario.Modal Then
+                ' Tras otro modal abierto desde este (un aviso, el diálogo de archivos), el RunLoop de Mono le quita su contexto
+                ' de bucle (Form.context), y con gestor de ventanas XplatUIX11 devuelve la activación al modal de arriba en cuanto
+                ' se activa una ventana de su mismo contexto, ninguno, como estas opciones, que no recibían teclas. Mientras se
+                ' esperan, ellas son el modal de arriba para Mono (su SetModal, el de ShowDialog, sin deshabilitar las demás).
+                Dim modal = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("SetModal", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+                Dim ventana As IntPtr = Opciones.Handle
+                modal.Invoke(Nothing, {ventana, True})
+                AddHandler Opciones.FormClosed, Sub() modal.Invoke(Nothing, {ventana, False})
+            End If
             Opciones.BringToFront()
             Do While Opciones.Presente
                 Application.DoEvents()
