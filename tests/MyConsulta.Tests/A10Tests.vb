@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>A10 (issue 58) y A11 (issue 61): las opciones predefinidas escritas con Editar.</summary>
+''' <summary>A10 (issue 58) y A11 (issue 61): las opciones predefinidas escritas con Editar; A16 (issue 76): desde un modal.</summary>
 Public Class A10Tests
     Private agenda As Form
 
@@ -10,28 +10,75 @@ Public Class A10Tests
     ' un hilo aparte hace de usuario.
     <Fact>
     Sub DosOpcionesAcabadasConTabEIntroQuedanYBorrarQuitaLaSegunda()
+        Dim estados As New List(Of String)
+        Citar(Sub() HacerDeUsuario(estados), Resultado(DialogResult.Yes))      ' Sí a "¿Borrar …?"
+        Assert.Equal({"REVISION", "ANALITICA REVISION", "REVISION"}, estados)
+        Assert.Equal("Confirmar borrado: Yes | No", Dialogos.Vistos.Last)
+    End Sub
+
+    ' A16 (issue 76, 5): con gestor de ventanas (openbox), tras el aviso de Nueva Cita al guardarla sin nombre, las opciones
+    ' de Motivo consulta reciben lo tecleado, y Esc, Esc las cierra con Nueva Cita abierta.
+    <Fact>
+    Sub TrasUnAvisoDeNuevaCitaLasOpcionesRecibenTeclasYEsc()
+        Dim estados As New List(Of String)
+        Dim gestor = Process.Start("bash", "-c 'exec openbox 2>/dev/null'")
+        Try
+            Citar(Sub() TeclearTrasUnAviso(estados), Resultado(DialogResult.OK))
+        Finally
+            gestor.Kill()
+        End Try
+        Assert.Equal({"REV", "False True"}, estados)
+        Assert.StartsWith("Datos incompletos", Dialogos.Vistos.Last)
+    End Sub
+
+    ' Citar › Nueva Cita (la hora libre de las 12:00), que se deja abierta mientras un hilo aparte hace de usuario; los
+    ' diálogos que abra después se contestan así.
+    Private Sub Citar(ByVal usuario As Action, ParamArray respuestas() As Action(Of Form))
         Preparar()
         agenda = M9Tests.AbrirAgenda()
         Dim dgv = Ctl(Of DataGridView)(agenda, "DGV")
         Dim fila = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("hora").Value = "12:00").Index
-        Dim estados As New List(Of String)
-        Dialogos.Contestar(Sub(notas)
-                               ' la cita se deja abierta; luego Sí a "¿Borrar …?"
-                           End Sub, Resultado(DialogResult.Yes))
-        Dim usuario = Threading.Tasks.Task.Run(Sub() HacerDeUsuario(estados))
+        Dialogos.Contestar(New Action(Of Form)() {Sub(notas)
+                                                      ' Nueva Cita se deja abierta
+                                                  End Sub}.Concat(respuestas).ToArray)
+        Dim hilo = Threading.Tasks.Task.Run(usuario)
         Try
             M9Tests.ClicCasilla(dgv, "paciente", fila, 3)
             Dim citar = CType(agenda.GetType.GetProperty("MenCitarUno", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(agenda), ToolStripItem)
             Clic(citar.Owner, citar.Bounds.X + citar.Width \ 2, citar.Bounds.Y + citar.Height \ 2)
             Dim limite = Now.AddSeconds(90)
-            Do Until usuario.IsCompleted OrElse Now > limite : Esperar(100) : Loop
+            Do Until hilo.IsCompleted OrElse Now > limite : Esperar(100) : Loop
         Finally
             Predeterminado(Of FrmAgendaNotas).Dispose()
             agenda.Close()
         End Try
-        Assert.True(usuario.IsCompleted)
-        Assert.Equal({"REVISION", "ANALITICA REVISION", "REVISION"}, estados)
-        Assert.Equal("Confirmar borrado: Yes | No", Dialogos.Vistos.Last)
+        Assert.True(hilo.IsCompleted)
+    End Sub
+
+    ' Guardar sin nombre ("Datos incompletos"), abrir las opciones de Motivo consulta, teclear en su Buscar y Esc, Esc.
+    Private Sub TeclearTrasUnAviso(ByVal estados As List(Of String))
+        Dim notas = AbiertaDesdeHilo(Of FrmAgendaNotas)(agenda)
+        Dim opciones As FrmOpciones = Nothing
+        Try
+            ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of Button)(notas, "BtnAceptar")), 5, 5)
+            Dim limite = Now.AddSeconds(20)
+            Do Until EnUI(agenda, Function() Dialogos.Vistos.Count) = 2 OrElse Now > limite : Threading.Thread.Sleep(200) : Loop
+            ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of Button)(notas, "BtnMotivoC")), 5, 5)
+            opciones = AbiertaDesdeHilo(Of FrmOpciones)(agenda)
+            Threading.Thread.Sleep(1000)                    ' el gestor de ventanas la activa
+            Process.Start("xdotool", "type --delay 30 REV").WaitForExit()
+            Threading.Thread.Sleep(500)
+            estados.Add(EnUI(agenda, Function() Ctl(Of TextBox)(opciones, "TexBuscar").Text))
+            If estados(0) <> "REV" Then Exit Sub            ' las teclas fueron a Nueva Cita: un Esc la cerraría
+            Process.Start("xdotool", "key Escape Escape").WaitForExit()
+            Threading.Thread.Sleep(1000)
+            estados.Add(EnUI(agenda, Function() opciones.Visible & " " & notas.Visible))
+        Finally
+            agenda.Invoke(New MethodInvoker(Sub()
+                                                If opciones IsNot Nothing Then opciones.Presente = False : opciones.Dispose() ' sin teclas, Close no la cierra
+                                                notas.Close()
+                                            End Sub))
+        End Try
     End Sub
 
     ' Las opciones de Motivo consulta en la tabla, por orden, cuando son las esperadas o a los 10 s.
