@@ -205,6 +205,7 @@ Public Class FrmOpciones
         Dim CMD As OleDbCommand
         Dim DA As OleDbDataAdapter
         Dim DT As DataTable
+        Dim SQL As String ' the form's SQL is the list's query, which Enter in Buscar searches with
 
         SQL = "SELECT Grupo FROM Opciones_Predefinidas WHERE ventana='" & Replace("" & Ventana, "'", "''") & "' AND  campo='" & Replace("" & Campo, "'", "''") & "' GROUP BY grupo  ORDER BY grupo"
 

@@ -31,6 +31,15 @@ Public Class A10Tests
         Assert.StartsWith("Datos incompletos", Dialogos.Vistos.Last)
     End Sub
 
+    ' A17 (issue 79, 2): con Editar, CONTROL, la primera opción de la lista (y de su grupo); sin Editar, CONTROL en Buscar con
+    ' Intro la encuentra (Buscar usaba la consulta de los grupos, y daba una línea en blanco).
+    <Fact>
+    Sub BuscarConIntroTrasLaPrimeraOpcionLaEncuentra()
+        Dim estados As New List(Of String)
+        Citar(Sub() BuscarTrasLaPrimeraOpcion(estados))
+        Assert.Equal({"CONTROL", "CONTROL"}, estados)
+    End Sub
+
     ' Citar › Nueva Cita (la hora libre de las 12:00), que se deja abierta mientras un hilo aparte hace de usuario; los
     ' diálogos que abra después se contestan así.
     Private Sub Citar(ByVal usuario As Action, ParamArray respuestas() As Action(Of Form))
@@ -91,7 +100,9 @@ Public Class A10Tests
         estados.Add(leido)
     End Sub
 
-    Private Sub HacerDeUsuario(ByVal estados As List(Of String))
+    ' Citar › el botón de Motivo consulta, Editar y un clic en su línea vacía; después, lo que el usuario haga en esas
+    ' opciones y su rejilla; al final se cierran, con Nueva Cita.
+    Private Sub EnLaLineaVaciaDeLasOpciones(ByVal usuario As Action(Of FrmOpciones, DataGridView))
         Dim notas = AbiertaDesdeHilo(Of FrmAgendaNotas)(agenda)
         Dim opciones As FrmOpciones = Nothing
         Try
@@ -99,24 +110,45 @@ Public Class A10Tests
             opciones = AbiertaDesdeHilo(Of FrmOpciones)(agenda)
             ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of CheckBox)(opciones, "CheEditar")), 5, 5)
             Dim dgv = EnUI(agenda, Function() Ctl(Of DataGridView)(opciones, "DGV"))
-            Dim linea = Function(i As Integer) EnUI(agenda, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, If(i < 0, dgv.Rows.Count - 1, i), False))
-            Dim vacia = linea(-1)
+            Dim vacia = EnUI(agenda, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, dgv.Rows.Count - 1, False))
             ClicDesdeHilo(dgv, vacia.X + 20, vacia.Y + vacia.Height \ 2)
-            Process.Start("xdotool", "type --delay 30 REVISION").WaitForExit()
-            Process.Start("xdotool", "key Tab").WaitForExit()
-            Estado(estados, "REVISION")
-            Process.Start("xdotool", "type --delay 30 ANALITICA").WaitForExit()
-            Process.Start("xdotool", "key Return").WaitForExit()
-            Estado(estados, "ANALITICA REVISION")
-            Dim segunda = linea(1)
-            ClicDesdeHilo(dgv, 10, segunda.Y + segunda.Height \ 2)                ' su cabecera
-            ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of Button)(opciones, "BtnBorrar")), 5, 5)
-            Estado(estados, "REVISION")
+            usuario(opciones, dgv)
         Finally
             agenda.Invoke(New MethodInvoker(Sub()
                                                 If opciones IsNot Nothing Then opciones.Close()
                                                 notas.Close()
                                             End Sub))
         End Try
+    End Sub
+
+    Private Sub HacerDeUsuario(ByVal estados As List(Of String))
+        EnLaLineaVaciaDeLasOpciones(Sub(opciones, dgv)
+                                        Process.Start("xdotool", "type --delay 30 REVISION").WaitForExit()
+                                        Process.Start("xdotool", "key Tab").WaitForExit()
+                                        Estado(estados, "REVISION")
+                                        TeclearConIntro("ANALITICA")
+                                        Estado(estados, "ANALITICA REVISION")
+                                        Dim segunda = EnUI(agenda, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, 1, False))
+                                        ClicDesdeHilo(dgv, 10, segunda.Y + segunda.Height \ 2)                ' su cabecera
+                                        ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of Button)(opciones, "BtnBorrar")), 5, 5)
+                                        Estado(estados, "REVISION")
+                                    End Sub)
+    End Sub
+
+    Private Shared Sub TeclearConIntro(ByVal texto As String)
+        Process.Start("xdotool", "type --delay 30 " & texto).WaitForExit()
+        Process.Start("xdotool", "key Return").WaitForExit()
+    End Sub
+
+    Private Sub BuscarTrasLaPrimeraOpcion(ByVal estados As List(Of String))
+        EnLaLineaVaciaDeLasOpciones(Sub(opciones, dgv)
+                                        TeclearConIntro("CONTROL")
+                                        Estado(estados, "CONTROL")
+                                        ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of CheckBox)(opciones, "CheEditar")), 5, 5)
+                                        ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of TextBox)(opciones, "TexBuscar")), 5, 5)
+                                        TeclearConIntro("CONTROL")
+                                        Threading.Thread.Sleep(1000)
+                                        estados.Add(EnUI(agenda, Function() String.Join("|", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) "" & r.Cells("descripcion").Value))))
+                                    End Sub)
     End Sub
 End Class
