@@ -102,7 +102,7 @@ Public Class VistasTests
     ' A15 (issue 73): el tanto escrito en la ficha que F3 abre desde Herramientas › Configuración › Médicos y, con el foco aún en
     ' su caja, Ctrl+S (pintado en Aceptar) lo guardan y la cierran como el botón (Mono no registraba el atajo que el diseñador
     ' da tras poner el elemento en su barra). A16 (issue 76): la S, que se suelta con la lista ya a la vista, no empieza a
-    ' editar su celda (ni sale el aviso de error de la columna).
+    ' editar su celda (ni sale el aviso de error de la columna); A17 (issue 79): ni sus repeticiones, pulsada 1 s más.
     <Fact>
     Sub CtrlSEnLaFichaNoEditaLaListaDeMedicos()
         Puesto()
@@ -128,7 +128,7 @@ Public Class VistasTests
             Process.Start("xdotool", "keydown ctrl+s").WaitForExit()
             Dim limite = Now.AddSeconds(5)
             Do Until ficha.IsDisposed OrElse Now > limite : Application.DoEvents() : Loop  ' antes de que la tecla pulsada se repita
-            contenedor.Activate() : Esperar(100)       ' la lista recibe las teclas, como en la ventana principal
+            contenedor.Activate() : Esperar(1000)      ' la lista recibe las teclas, como en la ventana principal, y las repeticiones
             Process.Start("xdotool", "keyup s keyup ctrl").WaitForExit()
             Esperar()
             Assert.Equal(12.5, CDbl(Consulta("SELECT tanto FROM medicos_externos WHERE c_medico=1")))
