@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; A12: un valor malo en ro; A13: un solo medicamento para la receta y las teclas tras el aviso; A15: Esc tras cancelar una edición cierra la ventana; el doble clic en la cabecera de una fila del selector de medicamentos.</summary>
+''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; A12: un valor malo en ro; A13: un solo medicamento para la receta y las teclas tras el aviso; A15: Esc tras cancelar una edición cierra la ventana; el doble clic en la cabecera de una fila del selector de medicamentos; A17: Cancelar de subgrupos tecleados.</summary>
 Public Class O10Tests
     ' O10.1: dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
     <Fact>
@@ -173,5 +173,24 @@ Public Class O10Tests
             Assert.Equal(codigo, CStr(grupos.Rows(0).Cells("c_grupo").Value))
             f.Close()
         End Using
+    End Sub
+
+    ' A17 (issue 79): Cancelar tras dos subgrupos tecleados en la línea vacía, el segundo acabado con Intro, los quita sin
+    ' aviso (la rejilla de Mono leía la fila de debajo de la que salía): queda una línea vacía y los grupos se pueden usar.
+    <Fact>
+    Sub CancelarSubgruposTecleadosLosQuitaSinAviso()
+        Preparar()
+        Dialogos.Contestar()
+        Using contenedor = ContenedorDe(Of FrmPlantillasTratamientos)("BtnTratamientos", 900), f = contenedor.MdiChildren.OfType(Of FrmPlantillasTratamientos).Single
+            Dim dgv = Ctl(Of DataGridView)(f, "DGVsubGrupos"), filas = dgv.Rows.Count
+            O9Tests.Teclear(dgv, filas - 1, "c_SubGrupo|OR01")
+            Process.Start("xdotool", "key Return type --delay 30 OR02").WaitForExit()
+            O9Tests.Clic(Ctl(Of Button)(f, "BtnCancelarSubGrupo"))
+            Assert.Empty(Dialogos.Vistos)
+            Assert.Equal(filas, dgv.Rows.Count)
+            Assert.True(Ctl(Of DataGridView)(f, "DGVgrupos").Enabled)
+            f.Close()
+        End Using
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo LIKE 'OR%'")))
     End Sub
 End Class
