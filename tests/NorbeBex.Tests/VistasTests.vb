@@ -103,24 +103,37 @@ Public Class VistasTests
     ' su caja, Ctrl+S (pintado en Aceptar) lo guardan y la cierran como el botón (Mono no registraba el atajo que el diseñador
     ' da tras poner el elemento en su barra). A16 (issue 76): la S, que se suelta con la lista ya a la vista, no empieza a
     ' editar su celda (ni sale el aviso de error de la columna); A17 (issue 79): ni sus repeticiones, pulsada 1 s más.
+    ''' <summary>
+    ''' La lista de ese elemento del menú (Herramientas › Configuración) en una ventana principal que se ve, y F3 en la
+    ''' columna de su primera fila: la ficha que abre.
+    ''' </summary>
+    Private Function FichaDeLaPrimeraFila(ByVal contenedor As Form, ByVal menu As String, ByVal columna As String) As FrmVistaV
+        Dim principal = Predeterminado(Of MDI)()
+        CType(GetType(MDI).GetProperty(menu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(principal), ToolStripMenuItem).PerformClick()
+        Dim lista = principal.MdiChildren.OfType(Of FrmVistaH).Single
+        contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
+        lista.MdiParent = contenedor
+        lista.Show()
+        Esperar()
+        Dim rejilla = Ctl(Of DataGridView)(lista, "DGV")
+        Dim celda = rejilla.GetCellDisplayRectangle(rejilla.Columns(columna).Index, 0, False)
+        ClicQueLlegue(rejilla, celda.X + 10, celda.Y + 5)
+        Process.Start("xdotool", "key F3").WaitForExit()
+        Esperar(1500)
+        Return Application.OpenForms.OfType(Of FrmVistaV).Single
+    End Function
+
+    ' A15 (issue 73): el tanto escrito en la ficha que F3 abre desde Herramientas › Configuración › Médicos y, con el foco aún en
+    ' su caja, Ctrl+S (pintado en Aceptar) lo guardan y la cierran como el botón (Mono no registraba el atajo que el diseñador
+    ' da tras poner el elemento en su barra). A16 (issue 76): la S, que se suelta con la lista ya a la vista, no empieza a
+    ' editar su celda (ni sale el aviso de error de la columna); A17 (issue 79): ni sus repeticiones, pulsada 1 s más.
     <Fact>
     Sub CtrlSEnLaFichaNoEditaLaListaDeMedicos()
         Puesto()
         Consulta("INSERT INTO medicos_externos (c_medico, nombre, tanto) VALUES (1, 'DR LOPEZ', 10)")
-        Dim principal = Predeterminado(Of MDI)()
-        CType(GetType(MDI).GetProperty("MenMedicos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(principal), ToolStripMenuItem).PerformClick()
-        Dim lista = principal.MdiChildren.OfType(Of FrmVistaH).Single
         Using contenedor As New Form With {.IsMdiContainer = True, .Size = New Size(1000, 700)}
-            contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
-            lista.MdiParent = contenedor
-            lista.Show()
-            Esperar()
-            Dim rejilla = Ctl(Of DataGridView)(lista, "DGV")
-            Dim celda = rejilla.GetCellDisplayRectangle(rejilla.Columns("tanto").Index, 0, False)
-            ClicQueLlegue(rejilla, celda.X + 10, celda.Y + 5)
-            Process.Start("xdotool", "key F3").WaitForExit()
-            Esperar(1500)
-            Dim tanto = Ctl(Of TextBox)(Application.OpenForms.OfType(Of FrmVistaV).Single, "_Numtanto")
+            Dim tanto = Ctl(Of TextBox)(FichaDeLaPrimeraFila(contenedor, "MenMedicos", "tanto"), "_Numtanto")
+            Dim rejilla = Ctl(Of DataGridView)(contenedor.MdiChildren.Single, "DGV")
             ClicQueLlegue(tanto, 5, 5)
             tanto.Text = "12,5"
             Dialogos.Contestar()
@@ -134,7 +147,32 @@ Public Class VistasTests
             Assert.Equal(12.5, CDbl(Consulta("SELECT tanto FROM medicos_externos WHERE c_medico=1")))
             Assert.False(rejilla.IsCurrentCellInEditMode)
             Assert.Empty(Dialogos.Vistos)
-            lista.Close()
+            contenedor.MdiChildren.Single.Close()
+        End Using
+    End Sub
+
+    ' A18 (issue 82): un error en lo que hace un atajo (Ctrl+N en esa ficha, en una base hecha antes de que la clave de bancos
+    ' fuera de la base) sale en el aviso del programa, como tras un clic, y el programa sigue (Mono lo acababa).
+    <Fact>
+    Sub UnErrorEnElAtajoDeLaFichaSaleEnSuAvisoYElProgramaSigue()
+        Puesto()
+        Consulta("DROP TABLE bancos")
+        Consulta("CREATE TABLE bancos (id_banco LONG PRIMARY KEY, banco TEXT(70))")
+        Consulta("INSERT INTO bancos (id_banco, banco) VALUES (0, 'CAJA CENTRAL')")
+        Dim errores = IO.Path.Combine(Application.StartupPath, "Errores_BrinoLix.txt")
+        Dim antes = If(IO.File.Exists(errores), IO.File.ReadAllText(errores).Length, 0)
+        AddHandler Application.ThreadException, AddressOf Application_ThreadException
+        Using contenedor As New Form With {.IsMdiContainer = True, .Size = New Size(1000, 700)}
+            Dim ficha = FichaDeLaPrimeraFila(contenedor, "MenBancosYcajas", "banco")
+            Dialogos.Contestar(Resultado(DialogResult.OK))
+            Process.Start("xdotool", "key ctrl+n").WaitForExit()
+            Esperar(1500)
+            RemoveHandler Application.ThreadException, AddressOf Application_ThreadException
+            Assert.Single(Dialogos.Vistos)
+            Assert.Contains("Value '0' is already present", IO.File.ReadAllText(errores).Substring(antes))
+            Assert.False(ficha.IsDisposed)
+            ficha.Close()
+            contenedor.MdiChildren.Single.Close()
         End Using
     End Sub
 
