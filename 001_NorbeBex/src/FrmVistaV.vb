@@ -160,6 +160,11 @@ Public Class FrmVistaV
         ' FillSchema adds the column metadata that Fill alone does not set, such as MaxLength and
         ' AutoIncrement. String box sizes and the INSERT column choice both depend on it.
         DT = Da1.FillSchema(DT, SchemaType.Mapped)
+        ' A key that the database makes (AutoIncrement) counts down from -1 in new rows, until SalvarDatos
+        ' reads the stored one back: counting from 0 it clashed with a loaded record 0 (CAJA CENTRAL).
+        For Each Col As DataColumn In DT.Columns
+            If Col.AutoIncrement Then Col.AutoIncrementSeed = -1 : Col.AutoIncrementStep = -1
+        Next
 
         I = 0
         Dim GH As Graphics = CreateGraphics()

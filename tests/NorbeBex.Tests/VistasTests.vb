@@ -151,6 +151,31 @@ Public Class VistasTests
         End Using
     End Sub
 
+    ' A18 (issue 82): Nuevo en la ficha de CAJA CENTRAL (id 0) de Herramientas › Configuración › Bancos y Cajas da una ficha en
+    ' blanco; su clave, que hace la base, no era la 0 de la fila cargada; con un nombre y Ctrl+S, un banco nuevo con id nuevo.
+    <Fact>
+    Sub NuevoEnLaFichaDeCajaCentralAñadeUnBanco()
+        Puesto()
+        AddHandler Application.ThreadException, AddressOf Application_ThreadException   ' como MDI_Load: el error, en un MsgBox
+        Using contenedor As New Form With {.IsMdiContainer = True, .Size = New Size(1000, 700)}
+            Dim ficha = FichaDeLaPrimeraFila(contenedor, "MenBancosYcajas", "banco")
+            Dialogos.Contestar()
+            ClicQueLlegue(Ctl(Of Button)(ficha, "BtnNuevo"), 10, 10)
+            Dim banco = Ctl(Of TextBox)(ficha, "_Texbanco")
+            Assert.Equal("", banco.Text)
+            ClicQueLlegue(banco, 5, 5)
+            Process.Start("xdotool", "type --delay 30 ""BANCO NUEVO""").WaitForExit()
+            Process.Start("xdotool", "key ctrl+s").WaitForExit()
+            Esperar(1500)
+            RemoveHandler Application.ThreadException, AddressOf Application_ThreadException
+            Assert.Empty(Dialogos.Vistos)
+            Assert.Equal(21, CInt(Consulta("SELECT id_banco FROM bancos WHERE banco='BANCO NUEVO'")))
+            Assert.Equal("CAJA CENTRAL", CStr(Consulta("SELECT banco FROM bancos WHERE id_banco=0")))
+            Assert.Equal(22, CInt(Consulta("SELECT COUNT(*) FROM bancos")))
+            contenedor.MdiChildren.Single.Close()
+        End Using
+    End Sub
+
     ' A18 (issue 82): un error en lo que hace un atajo (Ctrl+N en esa ficha, en una base hecha antes de que la clave de bancos
     ' fuera de la base) sale en el aviso del programa, como tras un clic, y el programa sigue (Mono lo acababa).
     <Fact>
