@@ -99,10 +99,6 @@ Public Class VistasTests
         Assert.Equal("DR LOPEZ H2", CStr(Consulta("SELECT nombre FROM medicos_externos WHERE c_medico=1")))
     End Sub
 
-    ' A15 (issue 73): el tanto escrito en la ficha que F3 abre desde Herramientas › Configuración › Médicos y, con el foco aún en
-    ' su caja, Ctrl+S (pintado en Aceptar) lo guardan y la cierran como el botón (Mono no registraba el atajo que el diseñador
-    ' da tras poner el elemento en su barra). A16 (issue 76): la S, que se suelta con la lista ya a la vista, no empieza a
-    ' editar su celda (ni sale el aviso de error de la columna); A17 (issue 79): ni sus repeticiones, pulsada 1 s más.
     ''' <summary>
     ''' La lista de ese elemento del menú (Herramientas › Configuración) en una ventana principal que se ve, y F3 en la
     ''' columna de su primera fila: la ficha que abre.
