@@ -40,6 +40,15 @@ Public Class A10Tests
         Assert.Equal({"CONTROL", "CONTROL"}, estados)
     End Sub
 
+    ' A19 (issue 85, 1): un Ctrl+S rápido guarda Nueva Cita y la cierra; la S que se teclea después, en la Nueva Cita de la
+    ' hora siguiente, llega (el filtro de teclas esperaba aún el WM_KEYUP de la S del atajo, que no llegó, y se la comía).
+    <Fact>
+    Sub LaSTrasUnCtrlSQueCierraNuevaCitaLlega()
+        Citar(AddressOf DosCitasSeguidas, Sub(notas)
+                                          End Sub)
+        Assert.Equal("PEREZ UNO|SANZ GIL ANA", CStr(Consulta("SELECT group_concat(Nombre, '|') FROM (SELECT Nombre FROM agenda_citacion ORDER BY hora)")))
+    End Sub
+
     ' Citar › Nueva Cita (la hora libre de las 12:00), que se deja abierta mientras un hilo aparte hace de usuario; los
     ' diálogos que abra después se contestan así.
     Private Sub Citar(ByVal usuario As Action, ParamArray respuestas() As Action(Of Form))
@@ -62,6 +71,30 @@ Public Class A10Tests
             agenda.Close()
         End Try
         Assert.True(hilo.IsCompleted)
+    End Sub
+
+    ' Un nombre y Ctrl+S en la Nueva Cita de las 12:00; después, botón derecho en las 12:15 › Citar, otro nombre y Ctrl+S.
+    Private Sub DosCitasSeguidas()
+        For Each nombre In {"PEREZ UNO", "SANZ GIL ANA"}
+            Dim notas = AbiertaDesdeHilo(Of FrmAgendaNotas)(agenda)
+            ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of TextBox)(notas, "TexNombre")), 5, 5)
+            Process.Start("xdotool", "type --delay 30 """ & nombre & """").WaitForExit()
+            Process.Start("xdotool", "key ctrl+s").WaitForExit()
+            Dim limite = Now.AddSeconds(20)
+            Do While EnUI(agenda, Function() notas.Visible) AndAlso Now < limite : Threading.Thread.Sleep(200) : Loop
+            If nombre <> "PEREZ UNO" Then Exit For
+            Threading.Thread.Sleep(1000)
+            Dim dgv = EnUI(agenda, Function() Ctl(Of DataGridView)(agenda, "DGV"))
+            Dim p = EnUI(agenda, Function()
+                                     Dim r = dgv.GetCellDisplayRectangle(dgv.Columns("paciente").Index, dgv.Rows.Cast(Of DataGridViewRow).First(Function(f) "" & f.Cells("hora").Value = "12:15").Index, False)
+                                     Return dgv.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
+                                 End Function)
+            Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 3").WaitForExit()
+            Threading.Thread.Sleep(500)
+            Dim citar = CType(agenda.GetType.GetProperty("MenCitarUno", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(agenda), ToolStripItem)
+            Dim b = EnUI(agenda, Function() citar.Bounds)
+            ClicDesdeHilo(EnUI(agenda, Function() citar.Owner), b.X + b.Width \ 2, b.Y + b.Height \ 2)
+        Next
     End Sub
 
     ' Guardar sin nombre ("Datos incompletos"), abrir las opciones de Motivo consulta, teclear en su Buscar y Esc, Esc.
