@@ -5,14 +5,8 @@ Public Class ListadosTests
     <Fact>
     Sub UsuarioDeLaListaSeAbreYSeCambia()
         Preparar()
-        Dim principal = Predeterminado(Of MDI)()
-        Pulsar(Ctl(Of Button)(principal, "BtnUsuarios"))
-        Dim lista = principal.MdiChildren.OfType(Of FrmVistaH).Last
         Using contenedor As New Form With {.IsMdiContainer = True}
-            contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
-            lista.MdiParent = contenedor
-            lista.Show()
-            Esperar()
+            Dim lista = ListaDeUsuarios(contenedor)
             Dim rejilla = Ctl(Of DataGridView)(lista, "DGV")
             rejilla.CurrentCell = rejilla.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
             Ctl(Of Button)(lista, "BtnVista").PerformClick()
@@ -30,6 +24,43 @@ Public Class ListadosTests
         Assert.Equal("Doctor Uno Ruiz", CStr(Consulta("SELECT Nombre FROM Agenda_Usuarios WHERE C_Medico=1")))
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Agenda_Usuarios")))
     End Sub
+
+    ' A19 (issue 85, 2): F3 en la lista de usuarios, Nuevo, un nombre, dos casillas marcadas seguidas con el ratón en el mismo
+    ' punto de cada una, un clic en el nombre y Ctrl+S: se guardan las dos (Mono daba el segundo clic por doble clic, que no
+    ' da el foco, y la segunda casilla no pasaba su valor a la fila).
+    <Fact>
+    Sub DosCasillasMarcadasSeguidasEnUnUsuarioNuevoSeGuardan()
+        Preparar()
+        Using contenedor As New Form With {.IsMdiContainer = True, .Size = New Size(1000, 700)}
+            Dim lista = ListaDeUsuarios(contenedor)
+            Ctl(Of Button)(lista, "BtnVista").PerformClick() : Esperar()
+            Dim ficha = Application.OpenForms.OfType(Of FrmVistaV).Single
+            ClicQueLlegue(Ctl(Of Button)(ficha, "BtnNuevo"), 10, 10)
+            Dim nombre = Ctl(Of TextBox)(ficha, "_TexNombre")
+            ClicQueLlegue(nombre, 5, 5)
+            Process.Start("xdotool", "type --delay 30 ""Doctor Dos""").WaitForExit()
+            Dim a = Ctl(Of CheckBox)(ficha, "_CheAgendaCitas").PointToScreen(New Point(6, 8)), r = Ctl(Of CheckBox)(ficha, "_CheRecetas").PointToScreen(New Point(6, 8))
+            Process.Start("xdotool", String.Format("mousemove {0} {1} click 1 mousemove {2} {3} click 1", a.X, a.Y, r.X, r.Y)).WaitForExit()
+            Esperar()
+            ClicQueLlegue(nombre, 5, 5)
+            Process.Start("xdotool", "key ctrl+s").WaitForExit()
+            Esperar(1500)
+            Assert.Equal("-1 -1", CStr(Consulta("SELECT AgendaCitas || ' ' || Recetas FROM Agenda_Usuarios WHERE Nombre='Doctor Dos'")))
+            lista.Dispose()
+        End Using
+    End Sub
+
+    ' La lista de usuarios que abre el botón de la ventana principal, dentro de ese contenedor.
+    Private Function ListaDeUsuarios(ByVal contenedor As Form) As FrmVistaH
+        Dim principal = Predeterminado(Of MDI)()
+        Pulsar(Ctl(Of Button)(principal, "BtnUsuarios"))
+        Dim lista = principal.MdiChildren.OfType(Of FrmVistaH).Last
+        contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
+        lista.MdiParent = contenedor
+        lista.Show()
+        Esperar()
+        Return lista
+    End Function
 
     ' Al cerrar la lista de usuarios, los de la agenda pasan a los médicos de NorbeBex, también con un tanto con decimales.
     <Fact>
