@@ -1037,6 +1037,9 @@ Public Class FrmVistaV
                 End If
             Next
         End If
+        ' Mono's CurrencyManager passes a change of the current row to its boxes only while it holds an edit it began
+        ' itself, and the move above ended it: the boxes are given the preset values, as Windows shows them.
+        cm.Refresh()
 
     End Sub
 

@@ -40,6 +40,23 @@ Public Class RejillasTests
         f.Close()
     End Sub
 
+    ' A19 (issue 85, 3): Menú › Medicamentos, F3 y Nuevo: la ficha nueva muestra el RMO 1 que se guarda (Mono no daba a sus
+    ' cajas lo que Nuevo escribe en la fila nueva tras ir a ella).
+    <Fact>
+    Sub NuevoEnLaFichaDeMedicamentosMuestraSuRMO()
+        Dim ventana = PrincipalEnPantalla()
+        CType(GetType(MDI).GetProperty("MenMedicamentos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ventana), ToolStripItem).PerformClick()
+        Esperar()
+        Dim lista = ventana.MdiChildren.OfType(Of FrmVistaH).Last
+        Ctl(Of Button)(lista, "BtnVista").PerformClick() : Esperar()
+        Dialogos.Contestar()
+        Using ficha = Application.OpenForms.OfType(Of FrmVistaV).Single
+            Ctl(Of Button)(ficha, "BtnNuevo").PerformClick()
+            Assert.Equal("1", Ctl(Of TextBox)(ficha, "_NumRMO").Text)
+        End Using
+        lista.Close()
+    End Sub
+
     ' Issue 76: lo tecleado nada más abrir Medicamentos, sin un clic, empieza el medicamento de la línea vacía; Mono dejaba la
     ' celda actual en la columna id, que se oculta, y lo escrito iba a ella y la rejilla ya no dejaba salir.
     <Fact>
