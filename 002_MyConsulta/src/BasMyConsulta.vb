@@ -144,7 +144,7 @@ Public Module BasMyConsulta
             Opciones.ShowDialog()
         Else
             Opciones.Show()
-            If Formulario.Modal Then
+            If Formulario.Modal AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then ' XplatUI sólo es de Mono
                 ' Tras otro modal abierto desde este (un aviso, el diálogo de archivos), el RunLoop de Mono le quita su contexto
                 ' de bucle (Form.context), y con gestor de ventanas XplatUIX11 devuelve la activación al modal de arriba en cuanto
                 ' se activa una ventana de su mismo contexto, ninguno, como estas opciones, que no recibían teclas. Mientras se
