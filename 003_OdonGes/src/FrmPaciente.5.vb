@@ -390,7 +390,6 @@ Partial Public Class FrmPaciente
         BtnNumero.PerformClick()
         TexNIF.Focus()
 
-        ' A hidden BtnNuevo is how LabAlertas_Click recognises a new patient not yet saved.
         BtnNuevo.Visible = False
         BtnRecetas.Visible = False
         BtnOdontograma.Visible = False
@@ -429,7 +428,7 @@ Partial Public Class FrmPaciente
     ''' for the alerts. If either step fails, the dialog is not opened.
     ''' </summary>
     Private Sub LabAlertas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabAlertas.Click
-        If Not BtnNuevo.Visible Then
+        If pPaciente.CP = 0 Then
             If VerificarDatos() Then
                 If InsertarPaciente() Then
                     Timer400.Enabled = False

@@ -50,6 +50,24 @@ Public Class PacienteTests
         Assert.Equal(New Date(1975, 4, 3), CDate(Consulta("SELECT fechaN FROM paciente WHERE cp=" & cp)))
     End Sub
 
+    ' A21 (issue 91): en la ficha de un paciente guardado, con Localidad cambiada y sin salvar, un clic en Alertas abre las
+    ' suyas sin guardar otra copia del paciente (con el cambio, Nuevo quedaba oculto y se tomaba por un paciente nuevo).
+    <Fact>
+    Sub AlertasDeUnPacienteCambiadoNoLoGuardanOtraVez()
+        Dim cp = PacienteConDni()
+        Dialogos.Contestar(Resultado(DialogResult.Cancel))
+        Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
+            O9Tests.Clic(Ctl(Of TextBox)(f, "TexLocalidad"))
+            Process.Start("xdotool", "type --delay 30 ""Madrid""").WaitForExit()
+            O9Tests.Clic(Ctl(Of Label)(f, "LabAlertas"))
+            Assert.Equal(cp, pPaciente.CP)
+            O9Tests.Clic(Ctl(Of Button)(f, "BtnSalvarDatos"))
+        End Using
+        Assert.StartsWith("Alertas", Dialogos.Vistos(0))
+        Assert.Equal(1, CInt(Consulta("SELECT count(*) FROM paciente WHERE nif='12345678Z'")))
+        Assert.Equal("Madrid", CStr(Consulta("SELECT localidad FROM paciente WHERE cp=" & cp)))
+    End Sub
+
     ''' <summary>
     ''' F1 en las Notas de la ficha: mientras la ficha espera en su bucle, un hilo aparte hace de usuario en la ventana de
     ''' opciones que se abre, y la cierra si sigue abierta.
