@@ -68,6 +68,38 @@ Public Class PacienteTests
         Assert.Equal("Madrid", CStr(Consulta("SELECT localidad FROM paciente WHERE cp=" & cp)))
     End Sub
 
+    ' A21 (issue 91, 1): un Ctrl+S guarda las alertas de la ficha y cierra su ventana; la S se suelta con el foco de X fuera del
+    ' programa (None, como el gestor de ventanas lo tiene entre ese cierre y la activación de la ficha), y Mono no lee ese
+    ' soltar; el Ctrl, ya de vuelta. La S tecleada luego en Buscar otro Paciente llega: el filtro la tomaba por la del atajo.
+    <Fact>
+    Sub LaSTrasUnCtrlSQueCierraLasAlertasLlega()
+        Dim cp = PacienteConDni()
+        Dim foco = Sub(ventana As Integer) Process.Start("python3", "-c ""import ctypes; x = ctypes.CDLL('libX11.so.6'); x.XOpenDisplay.restype = ctypes.c_void_p; d = ctypes.c_void_p(x.XOpenDisplay(None)); x.XSetInputFocus(d, " & ventana & ", 1, 0); x.XCloseDisplay(d)""").WaitForExit()
+        Dialogos.Contestar(Sub(alertas)
+                           End Sub)                                   ' la ventana de las alertas queda para el hilo
+        Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
+            Dim hilo = Threading.Tasks.Task.Run(
+                Sub()
+                    Dim alertas = AbiertaDesdeHilo(Of FrmVistaV)(f)
+                    EnUI(f, Function() Ctl(Of TextBox)(alertas, "_Texalerta3").Focus())
+                    Process.Start("xdotool", "type --delay 30 ASMA").WaitForExit()
+                    Process.Start("xdotool", "keydown ctrl keydown s").WaitForExit()
+                    Do While EnUI(f, Function() alertas.Visible) : Threading.Thread.Sleep(50) : Loop
+                    foco(0)
+                    Process.Start("xdotool", "keyup s").WaitForExit()
+                    foco(EnUI(f, Function() contenedor.Handle.ToInt32))
+                    Process.Start("xdotool", "keyup ctrl").WaitForExit()
+                End Sub)
+            O9Tests.Clic(Ctl(Of Label)(f, "LabAlertas"))
+            Do Until hilo.IsCompleted : Esperar(100) : Loop
+            O9Tests.Clic(Ctl(Of TextBox)(f, "TexBuscarPaciente"))
+            Process.Start("xdotool", "type --delay 30 s1").WaitForExit()
+            Esperar()
+            Assert.Equal("s1", Ctl(Of TextBox)(f, "TexBuscarPaciente").Text)
+        End Using
+        Assert.Equal("ASMA", CStr(Consulta("SELECT alerta3 FROM paciente WHERE cp=" & cp)))
+    End Sub
+
     ''' <summary>
     ''' F1 en las Notas de la ficha: mientras la ficha espera en su bucle, un hilo aparte hace de usuario en la ventana de
     ''' opciones que se abre, y la cierra si sigue abierta.
