@@ -75,29 +75,58 @@ Public Class PacienteTests
     Sub LaSTrasUnCtrlSQueCierraLasAlertasLlega()
         Dim cp = PacienteConDni()
         Dim foco = Sub(ventana As Integer) Process.Start("python3", "-c ""import ctypes; x = ctypes.CDLL('libX11.so.6'); x.XOpenDisplay.restype = ctypes.c_void_p; d = ctypes.c_void_p(x.XOpenDisplay(None)); x.XSetInputFocus(d, " & ventana & ", 1, 0); x.XCloseDisplay(d)""").WaitForExit()
-        Dialogos.Contestar(Sub(alertas)
-                           End Sub)                                   ' la ventana de las alertas queda para el hilo
         Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
-            Dim hilo = Threading.Tasks.Task.Run(
-                Sub()
-                    Dim alertas = AbiertaDesdeHilo(Of FrmVistaV)(f)
-                    EnUI(f, Function() Ctl(Of TextBox)(alertas, "_Texalerta3").Focus())
-                    Process.Start("xdotool", "type --delay 30 ASMA").WaitForExit()
-                    Process.Start("xdotool", "keydown ctrl keydown s").WaitForExit()
-                    Do While EnUI(f, Function() alertas.Visible) : Threading.Thread.Sleep(50) : Loop
-                    foco(0)
-                    Process.Start("xdotool", "keyup s").WaitForExit()
-                    foco(EnUI(f, Function() contenedor.Handle.ToInt32))
-                    Process.Start("xdotool", "keyup ctrl").WaitForExit()
-                End Sub)
-            O9Tests.Clic(Ctl(Of Label)(f, "LabAlertas"))
-            Do Until hilo.IsCompleted : Esperar(100) : Loop
+            AsmaEnLasAlertas(f, Sub(alertas)
+                                    Process.Start("xdotool", "keydown ctrl keydown s").WaitForExit()
+                                    Do While EnUI(f, Function() alertas.Visible) : Threading.Thread.Sleep(50) : Loop
+                                    foco(0)
+                                    Process.Start("xdotool", "keyup s").WaitForExit()
+                                    foco(EnUI(f, Function() contenedor.Handle.ToInt32))
+                                    Process.Start("xdotool", "keyup ctrl").WaitForExit()
+                                End Sub)
             O9Tests.Clic(Ctl(Of TextBox)(f, "TexBuscarPaciente"))
             Process.Start("xdotool", "type --delay 30 s1").WaitForExit()
             Esperar()
             Assert.Equal("s1", Ctl(Of TextBox)(f, "TexBuscarPaciente").Text)
         End Using
         Assert.Equal("ASMA", CStr(Consulta("SELECT alerta3 FROM paciente WHERE cp=" & cp)))
+    End Sub
+
+    ' A22 (issue 94): con gestor de ventanas (openbox), el Ctrl+S que guarda las alertas, tenido más que el retardo de la
+    ' repetición y soltado antes el Ctrl: las repeticiones de la S no llegan a Buscar otro Paciente, que tenía el foco.
+    <Fact>
+    Sub UnCtrlSTenidoSoltandoAntesElCtrlNoTecleaLaS()
+        Dim cp = PacienteConDni()
+        Dim gestor = Process.Start("bash", "-c 'exec openbox 2>/dev/null'")
+        Try
+            Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
+                O9Tests.Clic(Ctl(Of TextBox)(f, "TexBuscarPaciente"))
+                AsmaEnLasAlertas(f, Sub(alertas) Process.Start("xdotool", "keydown ctrl keydown s sleep 1 keyup ctrl sleep 0.3 keyup s").WaitForExit())
+                Esperar()
+                Assert.Equal("", Ctl(Of TextBox)(f, "TexBuscarPaciente").Text)
+            End Using
+        Finally
+            gestor.Kill()
+        End Try
+        Assert.Equal("ASMA", CStr(Consulta("SELECT alerta3 FROM paciente WHERE cp=" & cp)))
+    End Sub
+
+    ''' <summary>
+    ''' Un clic en Alertas de la ficha F: el hilo que hace de usuario teclea ASMA en alerta3 y da Teclas, que la guardan y la
+    ''' cierran (con la ventana de las alertas); vuelve cuando el hilo acaba.
+    ''' </summary>
+    Private Shared Sub AsmaEnLasAlertas(ByVal f As FrmPaciente, ByVal teclas As Action(Of FrmVistaV))
+        Dialogos.Contestar(Sub(alertas)
+                           End Sub)                                   ' la ventana de las alertas queda para el hilo
+        Dim hilo = Threading.Tasks.Task.Run(
+            Sub()
+                Dim alertas = AbiertaDesdeHilo(Of FrmVistaV)(f)
+                EnUI(f, Function() Ctl(Of TextBox)(alertas, "_Texalerta3").Focus())
+                Process.Start("xdotool", "type --delay 30 ASMA").WaitForExit()
+                teclas(alertas)
+            End Sub)
+        O9Tests.Clic(Ctl(Of Label)(f, "LabAlertas"))
+        Do Until hilo.IsCompleted : Esperar(100) : Loop
     End Sub
 
     ''' <summary>
