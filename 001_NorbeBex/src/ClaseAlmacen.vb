@@ -14,7 +14,7 @@ Public Class ClaseAlmacen
 
       Do
          ' The draw is never below 1, so a code made only of zeros is never produced.
-         RndNum = rndGen.Next(1, (10 ^ longitud) - 1)
+         RndNum = rndGen.Next(1, 10 ^ longitud)
          ' Left-pads with zeros to the current length. For example, 42 with longitud 4 gives
          ' "0042".
          RndNumStr = New String("0"c, longitud - RndNum.ToString.Length) + RndNum.ToString
@@ -81,6 +81,7 @@ Public Class ClaseAlmacen
          Dim tabladatos As New DataTable
 
          adapter.Fill(tabladatos)
+         Conexion.Close()
          Return tabladatos
 
       End Get
@@ -151,6 +152,8 @@ Public Class ClaseAlmacen
          datosArticulo.Read()
          ' Articles without stock control are left unchanged and count as success.
          If datosArticulo("controlstock") = False Then
+            datosArticulo.Close()
+            Conexion.Close()
             Return True
          End If
 
@@ -168,10 +171,9 @@ Public Class ClaseAlmacen
                      " WHERE codArt=?;"
             Else
                If nuevoPrecioMedio < 0 Then nuevoPrecioMedio = 0
-               ' With zero or negative stock on hand, pc is set to 0 rather than to the incoming
-               ' price.
+               ' With zero or negative stock on hand, pc takes the incoming price.
                If datosArticulo("cantidad") <= 0 Then  ' Artículos sin stock
-                  nuevoPrecioMedio = 0
+                  nuevoPrecioMedio = precioU
                Else ''Actualización precio ponderado
                   ' For example, 10 units at 2.00 plus 5 at 3.20 gives (20 + 16) / 15 = 2.40,
                   ' rounded to decimalesPC places.
@@ -202,7 +204,7 @@ Public Class ClaseAlmacen
             End If
 
             If NcantidadAsalir < datosArticulo("cantMinima") Then
-               If masOmenos = "+" Then
+               If masOmenos = "-" Then
                   '' Artículo por debajo del mínimo si está activado en el clasificador
                   If InStr(ArticulosBajoMinimoString, "#" & codigoArticulo & "#") = 0 Then
                      FrmMsgBox.TextoCheckBox = "No volver al mostrar esta advertencia"
@@ -234,6 +236,8 @@ Public Class ClaseAlmacen
          End If
       Else
          ' Código no encontrado>> El codigo no existe
+         datosArticulo.Close()
+         Conexion.Close()
          Beep()
          MsgBox("No existe articiulooooo")
          Return False
