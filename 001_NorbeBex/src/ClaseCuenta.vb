@@ -26,8 +26,10 @@ Public Class ClaseCuenta
             Dim Debe As Single
             Dim Haber As Single
             Dim Diferencia As Single
+            Dim Valor As Object
 
             Connection.Open()
+            Try
 
             ' Only documents of type 'F' with a positive amount count as invoiced. Rows with
             ' importe <= 0 never enter Debe.
@@ -36,8 +38,9 @@ Public Class ClaseCuenta
 
             Dim Rs As OleDbCommand = New OleDbCommand(strselect, Connection)
 
-            ' SUM over no rows yields DBNull here, and CSng raises InvalidCastException on DBNull.
-            Debe = CSng(Rs.ExecuteScalar)
+            ' SUM over no rows yields DBNull here, which is read as 0.
+            Valor = Rs.ExecuteScalar
+            Debe = If(IsDBNull(Valor), 0!, CSng(Valor))
 
             ' Payments are the movements of every document of the account, not only of its
             ' invoices.
@@ -48,9 +51,12 @@ Public Class ClaseCuenta
 
             Rs = New OleDbCommand(strselect, Connection)
 
-            Haber = CSng(Rs.ExecuteScalar)
+            Valor = Rs.ExecuteScalar
+            Haber = If(IsDBNull(Valor), 0!, CSng(Valor))
 
-            Connection.Close()
+            Finally
+                Connection.Close()
+            End Try
 
             ' Both sums are Single, so large totals lose cents.
             Diferencia = Haber - Debe
@@ -535,15 +541,23 @@ Public Class ClaseCuenta
 
         Resultado = Command.ExecuteNonQuery()
         Connection.Close()
-        ' The new id is looked up by tipo, nombre1 and nif, even when cp was the key. The first
-        ' such row is returned, or 0 if none is found.
-        qSel = "SELECT * FROM CUENTAS WHERE tipo=? AND nombre1=? AND nif=?"
+        ' The new id is looked up by cp when cp was the key, otherwise by tipo, nombre1 and nif.
+        ' The first such row is returned, or 0 if none is found.
+        If Val(cp) > 0 Then
+            qSel = "SELECT * FROM CUENTAS WHERE cp=?"
+        Else
+            qSel = "SELECT * FROM CUENTAS WHERE tipo=? AND nombre1=? AND nif=?"
+        End If
 
         Command.CommandText = qSel
         Command.Parameters.Clear()
-        Command.Parameters.AddWithValue("tipo", If(tipoCP, ""))
-        Command.Parameters.AddWithValue("nombre1", If(Nombre, ""))
-        Command.Parameters.AddWithValue("nif", If(NiF, ""))
+        If Val(cp) > 0 Then
+            Command.Parameters.AddWithValue("cp", Val(cp))
+        Else
+            Command.Parameters.AddWithValue("tipo", If(tipoCP, ""))
+            Command.Parameters.AddWithValue("nombre1", If(Nombre, ""))
+            Command.Parameters.AddWithValue("nif", If(NiF, ""))
+        End If
         Connection.Open()
         Rs = Command.ExecuteReader
         If Rs.HasRows Then
