@@ -17,6 +17,7 @@ Public Class ClaseDibujo
         Ancho = G.MeasureString(numero, MiFonte).ToSize.Width
         Alto = G.MeasureString(numero, MiFonte).ToSize.Height
         G.DrawString(numero, MiFonte, Brushes.White, x + 1 + ((diametro - Ancho) / 2), y + ((diametro - Alto) / 2))
+        MiFonte.Dispose()
 
 
     End Sub
@@ -45,6 +46,7 @@ Public Class ClaseDibujo
         Ancho = G.MeasureString(numero, MiFonte).ToSize.Width
         Alto = G.MeasureString(numero, MiFonte).ToSize.Height
         G.DrawString(numero, MiFonte, Brushes.White, x + 1 + ((diametro - Ancho) / 2), y + ((diametro - Alto) / 2))
+        MiFonte.Dispose()
 
 
     End Sub
@@ -68,6 +70,8 @@ Public Class ClaseDibujo
         Else
             G.DrawString(Titulo, MiFont, Brushes.White, 6, 6)
         End If
+        MiFont.Dispose()
+        lapiz.Dispose()
 
     End Sub
 
