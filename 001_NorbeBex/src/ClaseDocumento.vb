@@ -130,7 +130,7 @@ Public Class ClaseDocumento
         TipoDestino = TipoDestino.ToUpper
 
         Dim ConcargarNumeroNombreExtra As String
-        If _NombreExtra = _Lineas.Rows(0)("descripcion") Then
+        If _Lineas IsNot Nothing AndAlso _Lineas.Rows.Count > 0 AndAlso _NombreExtra = _Lineas.Rows(0)("descripcion") Then
             ConcargarNumeroNombreExtra = ""
         Else
             ConcargarNumeroNombreExtra = _NombreExtra
@@ -153,7 +153,7 @@ Public Class ClaseDocumento
                 NumDocDestino = _GeneraNumero(TipoDestino, True, T, base, cmd2)
             End If
             cmd2.CommandText = "INSERT INTO DOCUMENTOS(NumDoc,Nombre,TipoD,AñoD,NumD,Anulado,fecha,importe,igic,descuento,pc,id_maquina,Id_cuenta,impresora,Id_Operario) " & _
-                                            "VALUES('" & NumDocDestino & "','" & Replace(ConcargarNumeroNombreExtra, "'", "''") & "','" & TipoDestino & "','" & _AñoD & "', " & _NumD & _
+                                            "VALUES('" & NumDocDestino & "','" & Replace(ConcargarNumeroNombreExtra, "'", "''") & "','" & TipoDestino & "','" & Mid(NumDocDestino, 2, 2) & "', " & CLng(Mid(NumDocDestino, 4)) & _
                                              ", " & _Anulado & _
                                             ",'" & Now.ToString & "', " & _
                                             _TotalConIgic.ToString.Replace(",", ".") & ", " & _
@@ -166,10 +166,6 @@ Public Class ClaseDocumento
             IdNuevoDocumento = cmd2.ExecuteScalar
 
             If (TipoDestino = "F") Then
-                If (pConfiguracion.VerticalClave("POR DEFECTO DOCUMENTO CON NUMERO DE FACTURA", "0") = "1") Then
-                    Dim d As New ClaseDocumento(NumDocDestino)
-                    d.GenerarNumeroDeFactura()
-                End If
                 If (_TipoDcorto = "A") Then
                     cmd2.CommandText = "INSERT INTO DOCUMENTOS_LINEAS  (Id_Documento,Id_Articulo,CodArticulo,Descripcion,DETALLES,cantidad,PVP,descuento,igic,importe) " & _
                                                               "VALUES(" & IdNuevoDocumento & "," & " " & "0" & "," & "'" & "" & "'," & "'" & "SEGUN NUESTRO ALBARAN: " & _NumDoc & "'," _
@@ -214,6 +210,12 @@ Public Class ClaseDocumento
             cmd2.ExecuteNonQuery()
             T.Commit()
             base.Close()
+            If (TipoDestino = "F") Then
+                If (pConfiguracion.VerticalClave("POR DEFECTO DOCUMENTO CON NUMERO DE FACTURA", "0") = "1") Then
+                    Dim d As New ClaseDocumento(NumDocDestino)
+                    d.GenerarNumeroDeFactura()
+                End If
+            End If
             Return NumDocDestino
 
         Catch ex As Exception
@@ -570,6 +572,7 @@ Public Class ClaseDocumento
 
         Catch ex As Exception
             T.Rollback()
+            cnn.Close()
             SalvarError(ex.Message & " en GuardarNuevoDocumento")
             Return False
         End Try
@@ -840,10 +843,10 @@ Public Class ClaseDocumento
                 Select Case TipoDocCorto
                     Case "F", "A"
                         _modificaAlmacen(linea("codArt"), Math.Abs(cantidad), "+", linea("precio"), T, cn, cmd)
-                        _InsertArt_Mov(idarticulo, cantidad, linea("precio"), 0, T, cn, cmd)
+                        _InsertArt_Mov(idarticulo, Math.Abs(cantidad), linea("precio"), 0, T, cn, cmd)
                     Case "C"
                         _modificaAlmacen(linea("codArt"), Math.Abs(cantidad), "-", linea("precio"), T, cn, cmd)
-                        _InsertArt_Mov(idarticulo, cantidad, linea("precio"), 1, T, cn, cmd)
+                        _InsertArt_Mov(idarticulo, Math.Abs(cantidad), linea("precio"), 1, T, cn, cmd)
                 End Select
 
             End If
@@ -935,7 +938,7 @@ Public Class ClaseDocumento
             Return True
         Catch ex As Exception
 
-            Return False
+            Throw
         End Try
     End Function
 
@@ -1225,11 +1228,11 @@ Public Class ClaseDocumento
             cmd.ExecuteNonQuery()
             cmd.CommandText = "DELETE FROM bancos_movimientos WHERE documento LIKE '%" & Me._NumDoc & "%';"
             cmd.ExecuteNonQuery()
-            If DevolverNumeroFactura = True Then If Me._Factura <> "" Then _DevolverNumero("NUMFACO", _Factura)
             cmd.CommandText = "DELETE FROM documentos WHERE Id_documento=" & _Id_documento & ";"
             cmd.ExecuteNonQuery()
             T.Commit()
             cn.Close()
+            If DevolverNumeroFactura = True Then If Me._Factura <> "" Then _DevolverNumero("NUMFACO", _Factura)
             Return True
 
         Catch ex As Exception
@@ -1323,7 +1326,7 @@ Public Class ClaseDocumento
 
                     If dt.Rows(0)("cantidad") <= 0 Then
 
-                        nuevoPC = 0
+                        nuevoPC = precioU
                     Else
 
                         nuevoPC = (((dt.Rows(0)("pc") * dt.Rows(0)("cantidad")) + (precioU * cantidad)) / (dt.Rows(0)("cantidad") + cantidad))
@@ -1341,7 +1344,7 @@ Public Class ClaseDocumento
                     cantidadsin = dt.Rows(0)("cantidad") - cantidad
                 End If
                 If cantidadsin < dt.Rows(0)("cantMinima") Then
-                    If masOmenos = "+" Then
+                    If masOmenos = "-" Then
                         If InStr(ArticulosBajoMinimoString, "#" & codigoArticulo & "#") = 0 Then
                             FrmMsgBox.TextoCheckBox = "No volver al mostrar esta advertencia"
                             FrmMsgBox.TextoBoton2 = "Aceptar"
@@ -1482,7 +1485,7 @@ Public Class ClaseDocumento
                 Case 3
                     numDocAfact = "0" & numDocAfact
                 Case 4
-                    numDocAfact = ""
+                    numDocAfact = Trim(numDocAfact)
                 Case Else
                     MsgBox("Erroneo longitud de factura", MsgBoxStyle.Critical)
             End Select
