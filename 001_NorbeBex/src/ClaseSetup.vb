@@ -79,7 +79,7 @@ Public Class ClaseSetup
                 cmd.CommandText = "SELECT MAX(id_maquina) AS maximo FROM confi_horizontal"
                 dr = cmd.ExecuteReader
                 dr.Read()
-                nMaquina = dr("maximo") + 1
+                If IsDBNull(dr("maximo")) Then nMaquina = 1 Else nMaquina = dr("maximo") + 1
                 dr.Close()
                 cmd.CommandText = "INSERT INTO Confi_horizontal  (NombrePC,Id_maquina,registro) VALUES(?," & nMaquina.ToString & ",'123')"
                 cmd.Parameters.AddWithValue("?", System.Windows.Forms.SystemInformation.ComputerName)
@@ -154,10 +154,12 @@ Public Class ClaseSetup
             da.Fill(t)
             cn.Close()
             cn.Open()
-            ' When no operator matches, only a message is shown. The previous _rowOperario stays
-            ' in use, and the flags below are computed from it.
+            ' When no operator matches, only a message is shown, and the current operator, its id
+            ' and the flags below are kept.
             If t.Rows.Count = 0 Then
                 MsgBox("No se encuentra Id_Operario")
+                cn.Close()
+                Exit Property
             Else
                 _rowOperario = t.Rows(0)
             End If
@@ -170,6 +172,7 @@ Public Class ClaseSetup
             If InStr(_rowOperario("PAGOS").ToString, "TRAN") > 0 Then PermitirPagoTRAN = True Else PermitirPagoTRAN = False
             If InStr(_rowOperario("PAGOS").ToString, "RECI") > 0 Then PermitirPagoRECI = True Else PermitirPagoRECI = False
             If InStr(_rowOperario("PAGOS").ToString, "VALE") > 0 Then PermitirPagoVALE = True Else PermitirPagoVALE = False
+            If InStr(_rowOperario("PAGOS").ToString, "ACUE") > 0 Then PermitirPagoACUE = True Else PermitirPagoACUE = False
             If InStr(_rowOperario("PAGOS").ToString, "ANUL") > 0 Then PermitirPagoANUL = True Else PermitirPagoANUL = False
             '
             If InStr(_rowOperario("COBROS").ToString, "EFEC") > 0 Then PermitirCobroEFEC = True Else PermitirCobroEFEC = False
@@ -178,6 +181,7 @@ Public Class ClaseSetup
             If InStr(_rowOperario("COBROS").ToString, "TRAN") > 0 Then PermitirCobroTRAN = True Else PermitirCobroTRAN = False
             If InStr(_rowOperario("COBROS").ToString, "RECI") > 0 Then PermitirCobroRECI = True Else PermitirCobroRECI = False
             If InStr(_rowOperario("COBROS").ToString, "VALE") > 0 Then PermitirCobroVALE = True Else PermitirCobroVALE = False
+            If InStr(_rowOperario("COBROS").ToString, "ACUE") > 0 Then PermitirCobroACUE = True Else PermitirCobroACUE = False
             If InStr(_rowOperario("COBROS").ToString, "ANUL") > 0 Then PermitirCobroANUL = True Else PermitirCobroANUL = False
         End Set
     End Property
@@ -210,7 +214,7 @@ Public Class ClaseSetup
                     Dim i As Integer
                     Dim chpbancs() As String
                     Dim j As Integer
-                    chps = Split(_rowOperario(COBRO_PAGO), " ")
+                    chps = Split(_rowOperario(COBRO_PAGO).ToString, " ")
                     For i = 0 To chps.Length - 1
                         If forma = Mid(chps(i), 1, 4) Then
                             chpbancs = Split(chps(i), ".")
@@ -343,7 +347,7 @@ Public Class ClaseSetup
     End Property
     Public ReadOnly Property OperarioEsAdministrador As Boolean
         Get
-            If IsNothing(_rowOperario("nivel")) Then
+            If IsDBNull(_rowOperario("nivel")) Then
                 Return False
             Else
                 ' Level 0 is treated as administrator, and any other level is not.
@@ -466,7 +470,7 @@ Public Class ClaseSetup
             ' parameter. NombreCampo is inserted as written, so it must be a real column of
             ' Confi_horizontal.
             If IsNumeric(value) Then
-                cmd.CommandText = "UPDATE Confi_horizontal SET " & NombreCampo & "=" & value & " WHERE id_maquina=" & _rowConfi_horizontal("id_maquina")
+                cmd.CommandText = "UPDATE Confi_horizontal SET " & NombreCampo & "=" & CDec(value).ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE id_maquina=" & _rowConfi_horizontal("id_maquina")
             Else
                 cmd.CommandText = "UPDATE Confi_horizontal SET " & NombreCampo & "=?" & " WHERE id_maquina=" & _rowConfi_horizontal("id_maquina")
                 cmd.Parameters.AddWithValue("?", "" & value)
