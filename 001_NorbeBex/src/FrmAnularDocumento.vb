@@ -21,8 +21,8 @@ Public Class FrmAnularDocumento
             ' Counts down because closing a form removes it from OpenForms; counting up would skip
             ' forms or run past the end.
             For contador = System.Windows.Forms.Application.OpenForms.Count - 1 To 0 Step -1
-                If System.Windows.Forms.Application.OpenForms.Item(contador).GetType.ToString = "NorbeBex.FrmTPV" Then System.Windows.Forms.Application.OpenForms.Item(contador).Close()
-                If System.Windows.Forms.Application.OpenForms.Item(contador).GetType.ToString = "NorbeBex.FrmVistaH" Then System.Windows.Forms.Application.OpenForms.Item(contador).Close()
+                nombreform = System.Windows.Forms.Application.OpenForms.Item(contador).GetType.ToString
+                If nombreform = "NorbeBex.FrmTPV" OrElse nombreform = "NorbeBex.FrmVistaH" Then System.Windows.Forms.Application.OpenForms.Item(contador).Close()
             Next
             ' The dialog stays open if voiding fails.
             If DocumentoAanular.AnularDocumento(DocumentoAanular.NumDoc, CheAlmacen.Checked, CheFactura.Checked) = True Then
