@@ -8,7 +8,9 @@ Partial Public Class FrmArticulosEdicion
         ' Callers blank the picture themselves.
         If TexImagen.Text = "" Then Exit Sub
         Try
-            PicImagen.Image = System.Drawing.Image.FromFile(TexImagen.Text)
+            Using Img As System.Drawing.Image = System.Drawing.Image.FromFile(TexImagen.Text)
+                PicImagen.Image = New System.Drawing.Bitmap(Img)
+            End Using
         Catch ex As Exception
             MsgBox("No se encuentra: " & ex.Message)
             Try : PicImagen.Image = PicEnBlanco.Image : Catch : End Try
@@ -44,7 +46,7 @@ Partial Public Class FrmArticulosEdicion
                 If Not IO.Directory.Exists(Ruta) Then IO.Directory.CreateDirectory(Ruta)
                 ' The file is named after the item code, so pasting again for the same code
                 ' overwrites the same file.
-                Dato = Ruta & TexCodArt.Text & ".png"
+                Dato = IO.Path.Combine(Ruta, TexCodArt.Text & ".png")
                 PicImagen.Image.Save(Dato)
                 ' Setting the path makes TexImagen_TextChanged load the picture again from the
                 ' saved file.
@@ -63,7 +65,7 @@ Partial Public Class FrmArticulosEdicion
             If MsgBox("¿Salvar cambios?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 ' A zero result from SalvarDatos cancels the close so the form stays open. The
                 ' steps below still run either way.
-                If SalvarDatos() = 0 Then e.Cancel = True
+                If SalvarDatos() = 0 Then e.Cancel = True : Visible = True
             End If
         End If
         ' Barcodes are saved whenever the list changed, whatever the answer to the save prompt.
@@ -127,8 +129,8 @@ Partial Public Class FrmArticulosEdicion
         If CheControlStock.Checked Then
             LabCantidadmin.Visible = True : LabExistencias.Visible = True
             ' This fires only when the checked state changes. Any switch to checked overwrites the
-            ' minimum quantity with 5, including switches made by BorrarCajasTexto and
-            ' CargarDatos.
+            ' minimum quantity with 5, including switches made by BorrarCajasTexto; CargarDatos
+            ' sets the stored minimum after the switch.
             TexCantMinima.Visible = True : TexCantMinima.Text = 5 : TexCantidad.Visible = True
         Else
             LabCantidadmin.Visible = False : LabExistencias.Visible = False
@@ -314,6 +316,7 @@ Partial Public Class FrmArticulosEdicion
         ' CLng throws when the id text is not numeric.
         Comando.Parameters.AddWithValue("@Id_articulo", CLng(Id_articulo))
         ConexionAux.Open()
+        Try
         Dim Lector As OleDb.OleDbDataReader
         Lector = Comando.ExecuteReader()
         If Lector.HasRows Then
@@ -355,7 +358,7 @@ Partial Public Class FrmArticulosEdicion
             LabID_Cuenta.Text = "" & Lector("Id_cuenta")
             TexCodArtPro.Text = "" & Lector("CodArtPro") : TexSimilares.Text = "" & Lector("Similares")
             TexImagen.Text = "" & Lector("Imagen") : LabF_Modificado.Text = "" & Lector("F_modificado")
-            TexCantMinima.Text = "" & Lector("CantMinima") : CheControlStock.Checked = Lector("ControlStock")
+            CheControlStock.Checked = Lector("ControlStock") : TexCantMinima.Text = "" & Lector("CantMinima")
             LabId_articulo.Text = Lector("Id_articulo") : TexCantidad.Text = Lector("cantidad")
             CargarDatos = LabId_articulo.Text : HayCambios = False
             NoEjecutarChangeEvent = False
@@ -366,8 +369,13 @@ Partial Public Class FrmArticulosEdicion
         End If
         ' A blank account is treated as 0, meaning no supplier, and then no lookup is made.
         If LabID_Cuenta.Text = "" Then LabID_Cuenta.Text = 0
-        If LabID_Cuenta.Text > 0 Then CargarProveedor(LabID_Cuenta.Text)
-        ConexionAux.Close()
+        If LabID_Cuenta.Text > 0 Then CargarProveedor(LabID_Cuenta.Text) Else LabProveedor.Text = ""
+        Catch
+            NoEjecutarChangeEvent = False
+            Throw
+        Finally
+            ConexionAux.Close()
+        End Try
         CargarCB(TexCodArt.Text)
     End Function
 
