@@ -48,7 +48,6 @@ Partial Public Class FrmArticulosEdicion
         End If
         If Trim(TexCantidad.Text) = "" Then
             TexCantidad.Text = "0"
-            Exit Function
         End If
         ' Non-numeric prices become 0, because PVP1-3 are written into the SQL as literals. The
         ' UPDATE uses them without checking them again.
@@ -94,8 +93,8 @@ Partial Public Class FrmArticulosEdicion
 
             SQL = SQL & "?,"                                         'Ubicacion
             Cmd.Parameters.AddWithValue("?", TexUbicacion.Text)
-            ' The picker text is written as an Access date literal between # signs.
-            SQL = SQL & "#" & DTPfechaC.Text & "#,"                  'Fecha de caducidad
+            ' The picker date is written as an Access date literal, month first, between # signs.
+            SQL = SQL & "#" & DTPfechaC.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,"                  'Fecha de caducidad
             SQL = SQL & "?,"                                         'Marca
             Cmd.Parameters.AddWithValue("?", TexMarca.Text)
             SQL = SQL & "?,"                                         'Http
@@ -114,7 +113,7 @@ Partial Public Class FrmArticulosEdicion
             Cmd.Parameters.AddWithValue("?", TexSimilares.Text)
             SQL = SQL & "?,"
             Cmd.Parameters.AddWithValue("?", TexImagen.Text)
-            SQL = SQL & "#" & Now().ToShortDateString & "#,"
+            SQL = SQL & "#" & Now.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,"
             SQL = SQL & "?,"
             Cmd.Parameters.AddWithValue("?", Val(TexCantMinima.Text))
 
@@ -178,7 +177,7 @@ Partial Public Class FrmArticulosEdicion
             SQL = SQL & "IGICcompra=" & Replace(TexIGICcompra.Tag, ",", ".") & ","  'igic de compra
             SQL = SQL & "Ubicacion=?,"
             Cmd.Parameters.AddWithValue("?", TexUbicacion.Text)
-            SQL = SQL & "F_Caducidad=#" & DTPfechaC.Text & "#,"
+            SQL = SQL & "F_Caducidad=#" & DTPfechaC.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,"
             SQL = SQL & "Marca=?,"
             Cmd.Parameters.AddWithValue("?", TexMarca.Text)
             SQL = SQL & "Http=?,"
@@ -192,7 +191,7 @@ Partial Public Class FrmArticulosEdicion
             Cmd.Parameters.AddWithValue("?", TexSimilares.Text)
             SQL = SQL & "Imagen=?,"
             Cmd.Parameters.AddWithValue("?", TexImagen.Text)
-            SQL = SQL & "F_modificado=#" & Now().ToShortDateString & "#,"
+            SQL = SQL & "F_modificado=#" & Now.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,"
             SQL = SQL & "CantMinima=?,"
             Cmd.Parameters.AddWithValue("?", Val(TexCantMinima.Text))
             SQL = SQL & "ControlStock=" & Val(CheControlStock.Checked) & ",id_almacen=?"
@@ -221,7 +220,7 @@ Partial Public Class FrmArticulosEdicion
     End Function
 
     Private Sub TexCantMinima_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TexCantMinima.KeyUp
-        SoloNumero(e.KeyCode, TexPVP, "", False, False)
+        SoloNumero(e.KeyCode, TexCantMinima, "", False, False)
     End Sub
 
     Private Sub TexCB_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TexCB.KeyUp
@@ -274,6 +273,7 @@ Partial Public Class FrmArticulosEdicion
             Case "TexPVP"                                   'Se ha cambiado el pvp
                 Try
                     'Poner los PVP directamente
+                    TexPVP.Tag = 0
                     pvp = Replace(TexPVP.Text, ".", ",")
                     TexPVP.Tag = Math.Round(pvp, ModuleBas.decimalesPVP)       'el valor de pvp en Tag
                     'Calcular PVP+IGIC y ponerlos
