@@ -150,17 +150,23 @@ Partial Public Class FrmArticulosEdicion
 
     Private Sub BtnNuevo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnNuevo.Paint
         'Pintamos en btnNuevo
-        e.Graphics.DrawString("Ctrl+N", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using f As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("Ctrl+N", f, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub BtnCancelar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnCancelar.Paint
         'Pintamos en btnCancelar
-        e.Graphics.DrawString("Esc", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using f As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("Esc", f, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub BtnAceptar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnAceptar.Paint
         'Pintamos en btnAceptar
-        e.Graphics.DrawString("Ctrl+S", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using f As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("Ctrl+S", f, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub TexExistencias_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TexCantidad.Click
@@ -256,7 +262,7 @@ Partial Public Class FrmArticulosEdicion
 
     Private Sub PicImagen_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PicImagen.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            ContextMenuStripImagen.Show()
+            ContextMenuStripImagen.Show(PicImagen, e.Location)
         End If
     End Sub
 
