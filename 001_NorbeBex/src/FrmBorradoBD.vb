@@ -126,6 +126,7 @@ Public Class FrmBorradoBD
     Private Sub BtnBancos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBancos.Click
         If MsgBox("Borrar los movimientos de bancos y cajas?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             MVcursor(Me, Cursors.WaitCursor)
+            Try
             cn.Open()
             cmd.CommandText = "DELETE FROM bancos_movimientos"
 
@@ -153,6 +154,10 @@ Public Class FrmBorradoBD
                 BtnBancos.Enabled = False
                 MVcursor(Me, Cursors.Default)
             End If
+            Finally
+                If cn.State <> System.Data.ConnectionState.Closed Then cn.Close()
+                MVcursor(Me, Cursors.Default)
+            End Try
             MVcursor(Me, Cursors.Default)
         End If
 
@@ -494,7 +499,7 @@ Public Class FrmBorradoBD
     ''' <summary>
     ''' Same steps as the individual buttons, with these differences: no confirmations, account 4
     ''' gets a longer name, cp is numbered, the cuentas updates are not wrapped in Try,
-    ''' documentos_asociados is not touched, and a few confi_vertical keys are set at the end.
+    ''' and a few confi_vertical keys are set at the end.
     ''' Returns 1 as an Object, since the function has no As clause.
     ''' </summary>
     Function BorrrarToda()
@@ -503,6 +508,7 @@ Public Class FrmBorradoBD
 
         cmd.Connection = cn
 
+        Try
         cmd.CommandText = "DELETE FROM agenda"
         cn.Open()
         cmd.ExecuteNonQuery()
@@ -741,6 +747,11 @@ Public Class FrmBorradoBD
         cmd.ExecuteNonQuery()
         cn.Close()
 
+        cmd.CommandText = "DELETE FROM documentos_asociados"
+        cn.Open()
+        cmd.ExecuteNonQuery()
+        cn.Close()
+
         BtnDocumentos.Enabled = False
 
 
@@ -814,6 +825,9 @@ Public Class FrmBorradoBD
         cn.Close()
 
         Return 1
+        Finally
+            cn.Dispose()
+        End Try
     End Function
 
 End Class
