@@ -182,7 +182,7 @@ Public Class FrmBuscarPacientesEnCuentas
     Private Sub BtnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAceptar.Click
         Try
             ' With no current row the lookup throws, and the caller gets Nothing.
-            filaRetornada = dt.Rows(DGV.CurrentRow.Cells(0).RowIndex)
+            filaRetornada = CType(DGV.CurrentRow.DataBoundItem, DataRowView).Row
         Catch ex As Exception
             filaRetornada = Nothing
         End Try
