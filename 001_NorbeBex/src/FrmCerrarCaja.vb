@@ -102,16 +102,17 @@ Public Class FrmCerrarCaja
 
         If MsgBox("¿Desea Cerrar Caja en " & pConfiguracion.NombreBanco(ID_TPV) & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmar") = MsgBoxResult.No Then Return
 
-        ' Reloads the client figures into the labels, so the ticket and the cash checks below use
-        ' receipts even if payments were on screen.
+        ' Reloads the client figures into the grid and labels, so the ticket and the cash checks
+        ' below use receipts even if payments were on screen.
+        CalculosCierreCaja("C", ID_TPV)
         MostrarLabelsCierreCaja("C", True)
         ActualizaDermaGesFinal(DocumentoSinFactura)
-        LabCajaCerrada.Visible = True
-        LabCajaCerrada.BringToFront()
 
 
         '1 - SALVO LA FILA EN LA TABLA DE CIERRES
         If SalvarCierreDeCaja() = 0 Then Return
+        LabCajaCerrada.Visible = True
+        LabCajaCerrada.BringToFront()
 
 
         '2 - ACTUALIZO EL CAMPO ID_CIERRE de los MOVIMIENTOS PENDIENTES
@@ -343,6 +344,7 @@ Public Class FrmCerrarCaja
         Dim DA As OleDbDataAdapter
         Dim SQLite As String
 
+        Con.Close()
         Con = New OleDbConnection(pCadenaConexion)
 
         ' Select    
@@ -373,6 +375,8 @@ Public Class FrmCerrarCaja
             DB.Tables("CONTADOR").Rows.Add()
             ' Grabamos los cambios en la BD
             DA.Update(DB, "CONTADOR")
+            DB.Clear()
+            DA.Fill(DB, "CONTADOR")
         End If
 
 
@@ -559,6 +563,7 @@ Public Class FrmCerrarCaja
         Dim DAnotas As New OleDbDataAdapter(SQLstring, Con)
         Dim DTnotas As New DataTable
         DAnotas.Fill(DTnotas)
+        Con.Close()
         Return DTnotas
     End Function
 
@@ -903,7 +908,9 @@ Public Class FrmCerrarCaja
         ' Removing from the end keeps the indexes valid. LabOculto and LabOcultoD are removed too,
         ' but they still serve as layout templates below.
         For I As Integer = n - 1 To 0 Step -1
+            Dim Quitado As Control = GroupOperarios.Controls(I)
             GroupOperarios.Controls.RemoveAt(I)
+            If Quitado.Name.StartsWith("LabImporte") OrElse Quitado.Name.StartsWith("LabOperario") Then Quitado.Dispose()
         Next
 
         If TipoCP = "P" Then
