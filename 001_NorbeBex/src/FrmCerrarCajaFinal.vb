@@ -116,9 +116,11 @@ Public Class FrmCerrarCajaFinal
         Dim Ydocumento As Integer = CInt(pConfiguracion.VerticalClave("Y MM ARQUEO DE CAJA", "0"))
         ' An X offset of zero also switches to the smaller font.
         If Xdocumento = 0 Then
+            LetraFicha.Dispose()
             LetraFicha = New Font("COURIER NEW", 9, FontStyle.Bold)
         End If
         e.Graphics.DrawString(L, LetraFicha, Brushes.Black, Xdocumento, Ydocumento)
+        LetraFicha.Dispose()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
