@@ -131,8 +131,9 @@ Public Class FrmClaveEntrada
 
         Dim p As Integer = InStr(Texclave.Text, ".")
         Dim Clave As String = ""
-        If p > 0 Then
-            Id_OperarioRetornado = Mid(Texclave.Text, 1, p - 1)
+        Dim IdTecleado As Integer
+        If p > 0 AndAlso Integer.TryParse(Mid(Texclave.Text, 1, p - 1), IdTecleado) Then
+            Id_OperarioRetornado = IdTecleado
             TexUsuario.Text = "OPERARIO"
             Clave = Mid(Texclave.Text, p + 1)
         Else
@@ -184,6 +185,7 @@ Public Class FrmClaveEntrada
         Dim myPen As Pen = New Pen(Drawing.Color.Gray, Ancho)
         Dim rect As Rectangle = New Rectangle(Ancho / 2, Ancho / 2, Me.Width - Ancho, Me.Height - Ancho)
         e.Graphics.DrawRectangle(myPen, rect)
+        myPen.Dispose()
     End Sub
 
     Private Sub FrmClave_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
