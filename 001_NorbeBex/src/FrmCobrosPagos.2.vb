@@ -9,6 +9,8 @@ Partial Public Class FrmCobrosPagos
         Dim ImporteDelAsiento As Single
         Dim ImporteADistribuir As Single
         Dim ContabilizarBanco As Boolean
+        Dim ValeAConsumir As String = ""
+        Dim ImporteConsumidoVale As Single
 
 
         ModuleBas.MVcursor(Me, Cursors.WaitCursor)
@@ -16,7 +18,7 @@ Partial Public Class FrmCobrosPagos
         ' An empty or zero amount means pay the whole pending amount.
         If Val(TexEntregado.Tag) = 0 Then
             TexEntregado.Tag = LabImportePendiente.Tag
-            TexEntregado.Text = Format(TexEntregado.Text, "N2")
+            TexEntregado.Text = Format(TexEntregado.Tag, "N2")
         End If
 
         ' -1 means no bank has been chosen, and nothing is recorded.
@@ -80,7 +82,12 @@ Partial Public Class FrmCobrosPagos
                     ' A negative pending amount means money is owed back, so a new voucher is
                     ' issued instead of one being redeemed.
                     If LabImportePendiente.Tag < 0 Then
+                        TexVale.Text = ""
                         InsertarValeDevolucionEnBD(TexEntregado.Tag, ElDocumento.CodigoDeLaCuenta, TexNotas.Text)
+                        If TexVale.Text = "" Then
+                            ModuleBas.MVcursor(Me, Cursors.Default)
+                            Exit Sub
+                        End If
                     Else
                         ' Both "VD123" and "123" give the voucher number. Str adds a leading
                         ' space, and Val ignores it. Text that is not numeric gives 0 and is
@@ -109,6 +116,7 @@ Partial Public Class FrmCobrosPagos
                         If Not dr.HasRows Then
                             dr.Close()
                             cn.Close()
+                            ModuleBas.MVcursor(Me, Cursors.Default)
                             MsgBox("No existe el Vale Devolución nº " & IdValeDevolucion)
                             Exit Sub
                         End If
@@ -118,6 +126,8 @@ Partial Public Class FrmCobrosPagos
                         If DateDiff(DateInterval.Day, CDate(dr("fecha")), Now) > pConfiguracion.VerticalClave("DIAS CADUCIDAD VALE DEVOLUCION", "60") Then
                             ModuleBas.MVcursor(Me, Cursors.Default)
                             If MsgBox("¡Vale Devolución caducado!" & vbCrLf & "¿Admitir el vale?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then
+                                dr.Close()
+                                cn.Close()
                                 Exit Sub
                             End If
                         End If
@@ -147,6 +157,8 @@ Partial Public Class FrmCobrosPagos
                         ' numeric, e.g. 12,5 becomes 12.5.
                         comando.CommandText = "UPDATE VALES_DEVOLUCIONES SET consumido=consumido+" & Consumido.ToString.Replace(",", ".") & " WHERE Id_vale=" & IdValeDevolucion
                         comando.ExecuteNonQuery()
+                        ValeAConsumir = IdValeDevolucion
+                        ImporteConsumidoVale = Consumido
                         cn.Close()
                         'para imprimir
                         comando.CommandText = "SELECT * FROM VALES_DEVOLUCIONES WHERE Id_vale=" & IdValeDevolucion
@@ -161,6 +173,8 @@ Partial Public Class FrmCobrosPagos
                             'Generar el string de impresión
                             GenerarStringImpresion(dr("Id_vale"), dr("fecha"), dr("nombre"), Sobrante)
                         End If
+                        dr.Close()
+                        cn.Close()
                     End If
                 Case "ACUE" 'A cuenta
                     MsgBox("las entregas a cuenta ya no se hacen aqui")
@@ -194,6 +208,15 @@ Partial Public Class FrmCobrosPagos
 
                 'el TPV puede venir generado de la clase DOCUMENTO
                 If Id_TPV = -1 Then
+                    If ValeAConsumir <> "" Then
+                        Dim cnVale As New OleDbConnection(pCadenaConexion)
+                        Dim cmVale As New OleDbCommand("UPDATE VALES_DEVOLUCIONES SET consumido=consumido-? WHERE Id_vale=?", cnVale)
+                        cmVale.Parameters.AddWithValue("@consumido", ImporteConsumidoVale)
+                        cmVale.Parameters.AddWithValue("@Id_vale", CInt(Val(ValeAConsumir)))
+                        cnVale.Open()
+                        cmVale.ExecuteNonQuery()
+                        cnVale.Close()
+                    End If
                     ModuleBas.MVcursor(Me, Cursors.Default)
                     MsgBox("No ha seleccionado ningún TPV. La operación no se puede terminar", MsgBoxStyle.Critical)
                     Exit Sub
@@ -337,7 +360,7 @@ Partial Public Class FrmCobrosPagos
 
 
         'GENERAR unas cuantas lineas en blanco medio de linea
-        For F = 0 To pConfiguracion.VerticalClave("LINEAS EN BLANCO FINAL IMPRESORA TICKETS", "5")
+        For F = 1 To pConfiguracion.VerticalClave("LINEAS EN BLANCO FINAL IMPRESORA TICKETS", "5")
             sTicketDevolucion += "." & vbCrLf
         Next
 
@@ -387,23 +410,33 @@ Partial Public Class FrmCobrosPagos
     ''' This draws the keyboard shortcut hint in the button's corner.
     ''' </summary>
     Private Sub ComCobroEfectivo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnEfectivo.Paint
-        e.Graphics.DrawString("1", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, 4)
+        Using fnt As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("1", fnt, Brushes.Black, 4, 4)
+        End Using
     End Sub
 
     Private Sub ComCobroTarjeta_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnTarjeta.Paint
-        e.Graphics.DrawString("2", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, 4)
+        Using fnt As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("2", fnt, Brushes.Black, 4, 4)
+        End Using
     End Sub
 
     Private Sub CheNOticket_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles CheNOticket.Paint
-        e.Graphics.DrawString("F9", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, 4)
+        Using fnt As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("F9", fnt, Brushes.Black, 4, 4)
+        End Using
     End Sub
 
     Private Sub ComCancelarEfectivo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ComCancelarOperacion.Paint
-        e.Graphics.DrawString("ESC", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, 4)
+        Using fnt As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("ESC", fnt, Brushes.Black, 4, 4)
+        End Using
     End Sub
 
     Private Sub ComCancelar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ComCancelar.Paint
-        e.Graphics.DrawString("ESC", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, 4)
+        Using fnt As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("ESC", fnt, Brushes.Black, 4, 4)
+        End Using
     End Sub
 
     Private Sub ComPagoRecibo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRecibo.Click
