@@ -1,5 +1,18 @@
+Imports System.Collections.Generic
+
 Partial Public Class FrmCobrosPagos
     Inherits System.Windows.Forms.Form
+
+    ' Payment methods already posted while this form is open, so they are not posted twice.
+    Private MetodosRegistrados As New List(Of String)
+
+    Private Function RegistrarMetodo(ByVal Metodo As String, ByVal Importe As Object, _
+    ByVal Concepto As String, ByVal ConceptoSalida As String) As Boolean
+        If MetodosRegistrados.Contains(Metodo) Then Return True
+        If Not NuevoMovimiento_Y_EntregaAcuenta(Metodo, Importe, Concepto, ConceptoSalida) Then Return False
+        MetodosRegistrados.Add(Metodo)
+        Return True
+    End Function
 
     Private Sub BtnAceptarEC_Click(ByVal sender As Object, _
    ByVal e As System.EventArgs) Handles BtnAceptarEC.Click
@@ -17,7 +30,7 @@ Partial Public Class FrmCobrosPagos
             '-----------------------------------------------------------------------------
             If Math.Round(TexECefectivo.Tag, decimalesPVP) > 0 Then
                 'facturamos la cantidad
-                If Not NuevoMovimiento_Y_EntregaAcuenta("EFEC", TexECefectivo.Tag, _
+                If Not RegistrarMetodo("EFEC", TexECefectivo.Tag, _
                 "Pago desde E.C.EFECTIVO", "Salida E.C. EFEC") Then
                     ' Each payment method is posted on its own. Methods already posted above stay
                     ' recorded when a later one fails and the handler exits.
@@ -28,8 +41,8 @@ Partial Public Class FrmCobrosPagos
             '------------------------------------------------------------------------------
             If Math.Round(TexECrecibo.Tag, decimalesPVP) > 0 Then
                 'facturamos la cantidad
-                If Not NuevoMovimiento_Y_EntregaAcuenta("RECI", TexECrecibo.Tag, _
-                "Pago desde E.C.RECIBO", "Salida E.C. EFEC") Then
+                If Not RegistrarMetodo("RECI", TexECrecibo.Tag, _
+                "Pago desde E.C.RECIBO", "Salida E.C. RECI") Then
                     MsgBox("No se pudo registrar movimiento. Intentalo de nuevo en unos segundos", vbCritical)
                     Exit Sub
                 End If
@@ -37,7 +50,7 @@ Partial Public Class FrmCobrosPagos
             '-------------------------------------------------------------------------------
             If Math.Round(TexECtalon.Tag, decimalesPVP) > 0 Then
                 'facturamos la cantidad
-                If Not NuevoMovimiento_Y_EntregaAcuenta("TALO", TexECtalon.Tag, _
+                If Not RegistrarMetodo("TALO", TexECtalon.Tag, _
                     "Pago desde E.C.TALON", "Salida E.C. TALO") Then
                     MsgBox("No se pudo registrar movimiento. Intentalo de nuevo en unos segundos", vbCritical)
                     Exit Sub
@@ -46,7 +59,7 @@ Partial Public Class FrmCobrosPagos
             '-------------------------------------------------------------------------------
             If Math.Round(TexECtarjeta.Tag, decimalesPVP) > 0 Then
                 'facturamos la cantidad
-                If Not NuevoMovimiento_Y_EntregaAcuenta("TARJ", TexECtarjeta.Tag, _
+                If Not RegistrarMetodo("TARJ", TexECtarjeta.Tag, _
                     "Pago desde E.C.TARJETA", "Salida E.C. TARJ") Then
                     MsgBox("No se pudo registrar movimiento. Intentalo de nuevo en unos segundos", vbCritical)
                     Exit Sub
@@ -56,7 +69,7 @@ Partial Public Class FrmCobrosPagos
             '-------------------------------------------------------------------------------
             If Math.Round(TexECtransferencia.Tag, decimalesPVP) > 0 Then
                 'facturamos la cantidad
-                If Not NuevoMovimiento_Y_EntregaAcuenta("TRAN", TexECtransferencia.Tag, _
+                If Not RegistrarMetodo("TRAN", TexECtransferencia.Tag, _
                     "Pago desde E.C.TRANSFERENCIA", "Salida E.C. TRAN") Then
                     MsgBox("No se pudo registrar movimiento. Intentalo de nuevo en unos segundos", vbCritical)
                     Exit Sub
@@ -137,24 +150,24 @@ Partial Public Class FrmCobrosPagos
             Next
 
             'llegados a este punto hemos de repartir la devolucion entre varios documentos
-            Dim Faltante As Single = Math.Abs(LabImportePendiente.Tag)
+            Dim Faltante As Decimal = Math.Abs(CDec(LabImportePendiente.Tag))
             ' Collects the document numbers for the confirmation message.
             Dim Docus As String = ""
             For Each Fila As DataRow In MiTabla.Rows
 
-                ' The second pass applies the whole pending amount of each document that still
-                ' fits, in row order. For example, with a refund of 100 and pending amounts of 60,
-                ' 30 and 50, it posts 60 and 30 and skips 50. The remaining 10 is not posted
-                ' anywhere.
-                If Fila("pendiente") <= Faltante Then
+                ' The second pass applies to each document, in row order, as much of the remaining
+                ' refund as its pending amount allows. For example, with a refund of 100 and pending
+                ' amounts of 60, 30 and 50, it posts 60, 30 and 10.
+                If Math.Round(Faltante, decimalesPVP) > 0 Then
+                    Dim Parte As Decimal = Math.Min(CDec(Fila("pendiente")), Faltante)
                     Dim ClasDoc As New ClaseDocumento(Fila("numDoc"))
-                    ClasDoc.NuevoMovimiento(Fila("pendiente"), "DEVO", "DEVOLUCION " & Fila("numDoc"), _
+                    ClasDoc.NuevoMovimiento(Parte, "DEVO", "DEVOLUCION " & Fila("numDoc"), _
                     Now.ToString, 0, pConfiguracion.Horizontal("id_tpv"), -1)
-                    Faltante -= Fila("pendiente")
+                    Faltante -= Parte
                     Docus &= " " & Fila("numDoc")
 
                     'le anotamos a la factura el movimiento contrario pero sin motivo
-                    Me.ElDocumento.NuevoMovimiento(Fila("pendiente"), "DEVO", "DEVOLUCION " & Fila("numDoc"), _
+                    Me.ElDocumento.NuevoMovimiento(Math.Sign(CDec(LabImportePendiente.Tag)) * Parte, "DEVO", "DEVOLUCION " & Fila("numDoc"), _
                     Now.ToString, 0, pConfiguracion.Horizontal("id_tpv"), -1)
 
                 End If
