@@ -443,6 +443,8 @@ Partial Public Class FrmCobrosPagos
         Dim objPen As System.Drawing.Pen = New System.Drawing.Pen(Color.Black, 4)
         Dim objBrush As New System.Drawing.SolidBrush(ElDocumento.ColorDocumento)
         e.Graphics.FillRectangle(objBrush, Frm)
+        objBrush.Dispose()
+        objPen.Dispose()
 
         Dim PintaFormi As New ClaseDibujo
 
