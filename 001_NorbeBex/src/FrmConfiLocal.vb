@@ -2,10 +2,10 @@ Public Class FrmConfiLocal
     Dim hayCambios As Boolean = False
 
     Private Sub FrmConfiLocal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim cn As Common.DbConnection = Nothing
+        Dim dr As Common.DbDataReader = Nothing
         Try
-            Dim cn As Common.DbConnection
             Dim cm As Common.DbCommand
-            Dim dr As Common.DbDataReader
 
             CargarSetUpPuestoXml()
 
@@ -31,18 +31,21 @@ Public Class FrmConfiLocal
             ' On failure the list stays empty, but the path can still be typed and saved.
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             MsgBox("Hay que introducir los valores manulamente y pulsar el botón Salvar en la siguiente ventana", MsgBoxStyle.MsgBoxHelp)
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If cn IsNot Nothing Then cn.Close()
         End Try
     End Sub
 
     Private Sub CmbOperario_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbOperario.SelectedIndexChanged
         Dim lista() As String
 
-        ' Items are built in Load as "nombre (id_operario)", so the text after the first "("
+        ' Items are built in Load as "nombre (id_operario)", so the text after the last "("
         ' without ")" is the id, e.g. "Ana (12)" gives "12".
         lista = Split(CmbOperario.Text, "(")
-        lista(1) = lista(1).Replace(")", "")
+        lista(UBound(lista)) = lista(UBound(lista)).Replace(")", "")
 
-        LabC_operario.Text = lista(1)
+        LabC_operario.Text = lista(UBound(lista))
     End Sub
 
     Private Sub FrmConfiLocal_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
@@ -78,7 +81,7 @@ Public Class FrmConfiLocal
             TexRuta.Text = TexRuta.Text & "\"
         End If
 
-        If Dir(TexRuta.Text) = "" Then
+        If Not System.IO.Directory.Exists(TexRuta.Text) Then
             Beep()
             MsgBox("No existe la ruta")
             Exit Sub
