@@ -23,12 +23,12 @@ Public Class FrmConfigurarCorreo
     End Sub
 
     Private Function enviarEmail(ByVal DeCorreo As String, ByVal ParaCorreo As String, ByVal Asunto As String, ByVal Mensaje As String, ByVal ModoHtml As Boolean, ByVal MostrarErrorDescripcion As Boolean) As Boolean
-        Dim SMTP As New Net.Mail.SmtpClient
+        Dim SMTP As Net.Mail.SmtpClient
         Dim oEmail As Net.Mail.MailMessage
-        Dim intPuertoSaliente As Int16
+        Dim intPuertoSaliente As Integer
 
         ' Val gives 0 for text that doesn't start with a number, so the host-only constructor is
-        ' used. A value above 32767 does not fit Int16 and throws here, outside any Try.
+        ' used. A value too large for Integer throws here, outside any Try.
         intPuertoSaliente = Val(TexPuertoSaliente.Text)
         If intPuertoSaliente > 0 Then
             SMTP = New Net.Mail.SmtpClient(TexHostSaliente.Text, intPuertoSaliente)
@@ -45,10 +45,11 @@ Public Class FrmConfigurarCorreo
             oEmail = New Net.Mail.MailMessage(DeCorreo, ParaCorreo, Asunto, Mensaje)
         Catch ex As Exception
             MsgBox(ex.Message)
+            SMTP.Dispose()
             Return False
         End Try
 
-        oEmail.IsBodyHtml = True
+        oEmail.IsBodyHtml = ModoHtml
         SMTP.Credentials = New System.Net.NetworkCredential(TexCorreoUsuario.Text, TexCorreoClave.Text)
 
         Try
@@ -62,6 +63,9 @@ Public Class FrmConfigurarCorreo
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
             End If
             Return False
+        Finally
+            oEmail.Dispose()
+            SMTP.Dispose()
         End Try
     End Function
 
