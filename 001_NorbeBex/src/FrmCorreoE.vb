@@ -101,6 +101,7 @@ Public Class FrmCorreoE
             MyMsg = New System.Net.Mail.MailMessage(DeCorreo, ParaCorreo, Asunto, Mensaje)
         Catch vError As Exception
             LabMsg.Text = vError.Message
+            Correo.Dispose()
             Return False
         End Try
 
@@ -121,6 +122,8 @@ Public Class FrmCorreoE
                     ' call.
                     If MsgBox("¿Enviar de todos modos el correo?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmar") = MsgBoxResult.No Then
                         Me.CanceladoPorUsuario = True
+                        MyMsg.Dispose()
+                        Correo.Dispose()
                         Return False
                     End If
                 End Try
@@ -142,6 +145,9 @@ Public Class FrmCorreoE
         Catch excep As Exception
             'Ocurrió un error al enviar el correo electrónico.
             Return False
+        Finally
+            MyMsg.Dispose()
+            Correo.Dispose()
         End Try
 
     End Function
@@ -257,7 +263,7 @@ Public Class FrmCorreoE
                     TexEnviados.ScrollToCaret()
                     ' Replace removes every occurrence of this text from the pending list, so
                     ' repeated entries of the same address all leave the list at once.
-                    TexListaMasivos.Text = TexListaMasivos.Text.Replace(mMasivos(indice), "") ' Quitar de pendientes
+                    TexListaMasivos.Text = System.Text.RegularExpressions.Regex.Replace(TexListaMasivos.Text, "(?<=^|;)" & System.Text.RegularExpressions.Regex.Escape(mMasivos(indice)) & "(?=;|$)", "") ' Quitar de pendientes
                     TexListaMasivos.Text = TexListaMasivos.Text.Replace(";;", ";")  ' Quitar puntos y comas consecutivos
                 Else
                     Beep()
@@ -365,6 +371,7 @@ Public Class FrmCorreoE
     End Sub
 
     Private Sub FrmCorreoE_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+        RemoveHandler Me.Paint, AddressOf FrmCorreoE_Paint
         Me.TexMensaje.Focus()
     End Sub
 End Class
