@@ -28,6 +28,7 @@ Public Class FrmCuentas
                 Case vbYes
                     If SalvarDatos() = 0 Then
                         e.Cancel = True
+                        Me.Visible = True
                     End If
                 Case vbNo
                     'No hay nada que hacer
@@ -455,8 +456,10 @@ Public Class FrmCuentas
 
             Cnn.Close()
             Cmd.Parameters.Clear()
-            ' The new row's id is read as the largest Id_Cuenta in the table.
-            Cmd.CommandText = "SELECT MAX(Id_Cuenta) AS ultimo FROM cuentas"
+            ' The new row's id is read as the largest Id_Cuenta with this name and NIF.
+            Cmd.CommandText = "SELECT MAX(Id_Cuenta) AS ultimo FROM cuentas WHERE nombre1=? AND nif=?"
+            AgregarParametro(Cmd, TexNombre1.Text)
+            AgregarParametro(Cmd, TexNIF.Text)
 
 
             Cnn.Open()
@@ -536,6 +539,7 @@ Public Class FrmCuentas
             Try
                 Cnn.Open()
                 Cmd.ExecuteNonQuery()
+                Cnn.Close()
                 HayCambios = False
                 LabFecha.Text = Now.ToShortDateString
 
@@ -550,9 +554,9 @@ Public Class FrmCuentas
 
         End If
 
-        ' On every path that reaches here, pending-change state is cleared, whether or not the
-        ' save worked.
-        HayCambios = False
+        ' On every path that reaches here, pending-change state is cleared only if the save
+        ' worked.
+        If SalvarDatos <> 0 Then HayCambios = False
 
     End Function
 
@@ -765,7 +769,11 @@ Public Class FrmCuentas
         Me.OpenFileDialog1.Filter = "Todos los documentos|*.*"
         Dim Ruta As String = pConfiguracion.VerticalClave("RUTA DOCUMENTOS ASOCIADOS", "")
 
-        OpenFileDialog1.InitialDirectory = Application.ExecutablePath
+        If Ruta <> "" Then
+            OpenFileDialog1.InitialDirectory = Ruta
+        Else
+            OpenFileDialog1.InitialDirectory = Application.StartupPath
+        End If
         ' Cleared first so that a cancelled dialog leaves FileName empty and TexRuta untouched.
         Me.OpenFileDialog1.FileName = ""
         Me.OpenFileDialog1.ShowDialog()
