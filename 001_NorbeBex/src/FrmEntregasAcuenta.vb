@@ -192,7 +192,7 @@ Public Class FrmEntregasAcuenta
             sTicket = sTicket & ValoresFrasePie(a).Item("valor1") & vbCrLf
         Next
         'Dejamos unas lineas en blanco
-        For a As Integer = 0 To CInt(pConfiguracion.VerticalClave("LINEAS EN BLANCO FINAL IMPRESORA TICKETS", "5"))
+        For a As Integer = 1 To CInt(pConfiguracion.VerticalClave("LINEAS EN BLANCO FINAL IMPRESORA TICKETS", "5"))
             sTicket = sTicket & "." & vbCrLf
         Next
         ' Selects the configured ticket printer by its exact name. If none matches, PDentreagas
@@ -292,15 +292,21 @@ Public Class FrmEntregasAcuenta
 
     End Sub
     Private Sub BtnNuevo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnNuevo.Paint
-        e.Graphics.DrawString("Ctrl+N", New System.Drawing.Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using fuente As New System.Drawing.Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("Ctrl+N", fuente, Brushes.Black, 2, 2)
+        End Using
 
     End Sub
     Private Sub BtnCancelar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnCancelar.Paint
-        e.Graphics.DrawString("Esc", New System.Drawing.Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using fuente As New System.Drawing.Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("Esc", fuente, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub BtnAceptar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnAceptar.Paint
-        e.Graphics.DrawString("Ctrl+S", New System.Drawing.Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using fuente As New System.Drawing.Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("Ctrl+S", fuente, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub NuevoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NuevoToolStripMenuItem.Click
