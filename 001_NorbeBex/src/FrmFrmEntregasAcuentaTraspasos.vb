@@ -54,6 +54,7 @@ Public Class FrmFrmEntregasAcuentaTraspasos
                     BtnTecladoEFEC.Enabled = True
                 Else
                     TexEFEC.Enabled = False
+                    TexEFEC.Text = ""
                     BtnEFEC.Text = ""
                     BtnEFEC.Enabled = False
                     BtnTecladoEFEC.Enabled = False
@@ -65,6 +66,7 @@ Public Class FrmFrmEntregasAcuentaTraspasos
                     BtnTecladoTARJ.Enabled = True
                 Else
                     TexTARJ.Enabled = False
+                    TexTARJ.Text = ""
                     BtnTARJ.Text = ""
                     BtnTARJ.Enabled = False
                     BtnTecladoTARJ.Enabled = False
@@ -76,6 +78,7 @@ Public Class FrmFrmEntregasAcuentaTraspasos
                     BtnTecladoTALO.Enabled = True
                 Else
                     TexTALO.Enabled = False
+                    TexTALO.Text = ""
                     BtnTALO.Text = ""
                     BtnTALO.Enabled = False
                     BtnTecladoTALO.Enabled = False
@@ -87,6 +90,7 @@ Public Class FrmFrmEntregasAcuentaTraspasos
                     BtnTecladoTRAN.Enabled = True
                 Else
                     TexTRAN.Enabled = False
+                    TexTRAN.Text = ""
                     BtnTRAN.Text = ""
                     BtnTRAN.Enabled = False
                     BtnTecladoTRAN.Enabled = False
@@ -98,6 +102,7 @@ Public Class FrmFrmEntregasAcuentaTraspasos
                     BtnTecladoRECI.Enabled = True
                 Else
                     TexRECI.Enabled = False
+                    TexRECI.Text = ""
                     BtnRECI.Text = ""
                     BtnRECI.Enabled = False
                     BtnTecladoRECI.Enabled = False
@@ -165,13 +170,17 @@ Public Class FrmFrmEntregasAcuentaTraspasos
             MsgBox("Falta el importe del traspaso", MsgBoxStyle.Critical)
             Exit Sub
         End If
-        ' The conversion uses the current culture, which matches the culture the N2 text was
-        ' written in.
-        Importe = CType(TexImporte.Text, Single)
-        ' Only the summed total is checked against the origin's total balance. A per-method amount
-        ' is never compared with the figure on that method's button.
+        ' The total is taken from the sum of the method boxes, rounded to two decimals as N2 text
+        ' in the current culture and parsed back in that same culture.
+        Importe = CType(Format(CSng(TexImporte.Tag), "N2"), Single)
+        ' The summed total is checked against the origin's total balance, and each per-method
+        ' amount against the figure on that method's button.
         If Importe > LabDisponible.Tag Then
             MsgBox("El importe de traspaso no puede se mayor que el disponible.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        If SuperaDisponible(TexEFEC, BtnEFEC) OrElse SuperaDisponible(TexTARJ, BtnTARJ) OrElse SuperaDisponible(TexTALO, BtnTALO) OrElse SuperaDisponible(TexTRAN, BtnTRAN) OrElse SuperaDisponible(TexRECI, BtnRECI) Then
+            MsgBox("El importe de una forma de pago no puede ser mayor que su disponible.", MsgBoxStyle.Critical)
             Exit Sub
         End If
         ' Each INSERT commits on its own on this one connection. If a later insert throws, the
@@ -283,6 +292,10 @@ Public Class FrmFrmEntregasAcuentaTraspasos
         Me.Close()
     End Sub
 
+    Private Function SuperaDisponible(ByVal Caja As TextBox, ByVal Boton As Button) As Boolean
+        Return IsNumeric(Caja.Text) AndAlso (Not IsNumeric(Boton.Text) OrElse CDbl(Caja.Text) > CDbl(Boton.Text))
+    End Function
+
     Private Sub BtnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancelar.Click
         Me.Close()
     End Sub
@@ -362,7 +375,7 @@ Public Class FrmFrmEntregasAcuentaTraspasos
             TexImporte.Tag = TexImporte.Tag + TexRECI.Tag
         End If
 
-        ' BtnAceptar parses this N2 text, not the Tag, so the cap uses the total rounded to two
+        ' BtnAceptar rounds the Tag to N2 the same way, so the cap uses the total rounded to two
         ' decimals. For example, 10 + 5.5 is shown and compared as 15.50.
         TexImporte.Text = Format(TexImporte.Tag, "N2")
     End Sub
