@@ -140,6 +140,7 @@ Public Class FrmImprimeCB
         DS.Clear()
 
         oDataAdapter.Fill(DS, "Tabla1")
+        oConexion.Close()
         DGV.DataSource = DS.Tables("Tabla1")
 
         If RadioButton1.Checked Then
