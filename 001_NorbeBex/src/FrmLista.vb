@@ -73,6 +73,7 @@ Public Class FrmLista
             End If
         End If
         FrmOpaca.Close()
+        FrmL.Dispose()
     End Sub
 
     Private Sub FrmLista_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
@@ -168,10 +169,10 @@ Public Class FrmLista
 
             'Pasa a tomar el nombre del campo a filtar
             Dim NumeroCaracterWHERE As Integer
-            NumeroCaracterWHERE = InStr(SQLstring, "FROM")
+            NumeroCaracterWHERE = InStr(1, SQLstring, "FROM", CompareMethod.Text)
             ' Takes the single selected column from a query shaped "SELECT col FROM ...". For
             ' "SELECT Nombre FROM Clientes", FROM is at 15, so Mid(s, 7, 7) gives " Nombre" with
-            ' its leading space. If "FROM" is not found in that exact case, InStr returns 0 and
+            ' its leading space. If "FROM" is not found in any case, InStr returns 0 and
             ' the negative length makes Mid raise an error.
             NombreCampo = Mid(SQLstring, 7, NumeroCaracterWHERE - 7 - 1)
 
@@ -214,7 +215,7 @@ Public Class FrmLista
                 Beep()
                 ' SQLstring itself is shortened, so the original condition and anything after
                 ' WHERE are dropped for this search and every later one.
-                SQLstring = Mid(SQLstring, 1, InStr(SQLstring, "WHERE") - 1)
+                SQLstring = Mid(SQLstring, 1, InStr(1, SQLstring, "WHERE", CompareMethod.Text) - 1)
                 cmd.CommandText = SQLstring.Trim & " " & filtro
             Else
                 cmd.CommandText = SQLstring & " " & filtro
@@ -224,18 +225,20 @@ Public Class FrmLista
 
         ' Items are cleared only after the query runs, so a failing query leaves the previous list
         ' in place.
-        cn.Open()
-        dr = cmd.ExecuteReader
+        Try
+            cn.Open()
+            dr = cmd.ExecuteReader
 
-        LisLista.Items.Clear()
+            LisLista.Items.Clear()
 
-        While dr.Read()
-            ' Only the first column of each row is listed.
-            LisLista.Items.Add(dr(0))
-        End While
+            While dr.Read()
+                ' Only the first column of each row is listed.
+                LisLista.Items.Add(dr(0))
+            End While
 
-
-        cn.Close()
+        Finally
+            cn.Close()
+        End Try
 
     End Sub
 
@@ -281,8 +284,9 @@ Public Class FrmLista
     Private Sub PanelBotones_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelBotones.Paint
         Dim r As Rectangle = New _
    Rectangle(0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
-        Dim rPen As System.Drawing.Pen = New Pen(System.Drawing.Brushes.LightBlue, 1.0F)
-        e.Graphics.DrawRectangle(rPen, r)
+        Using rPen As System.Drawing.Pen = New Pen(System.Drawing.Brushes.LightBlue, 1.0F)
+            e.Graphics.DrawRectangle(rPen, r)
+        End Using
 
 
     End Sub
