@@ -43,6 +43,7 @@ Public Class FrmMsgBox
             Button3.Text = TextoBoton3
             Button3.Visible = True
         End If
+        CheMensaje.Visible = False : CheMensaje.Checked = False
         If TextoCheckBox <> "" Then
             CheMensaje.Text = TextoCheckBox
             ' Width 604 and checkbox 109 give 247.5, which rounds to 248.
