@@ -97,7 +97,7 @@ Public Class FrmOpciones
                 If TexBuscar.Focused Then
                     BusquedaTipoGoogle(TexBuscar.Text, "", Tabla, CN, DA, Ventana, SQLString, "", False, "")
                 Else
-                    If Not CheEditar.Checked Then ' en modo de edicion no se sale
+                    If Not CheEditar.Checked AndAlso DGV.CurrentRow IsNot Nothing Then ' en modo de edicion no se sale
                         If Not Multiseleccion Then 'se retorna solo un dato
                             ValorRetornado = DGV.CurrentRow.Cells("descripcion").Value
                             Me.Close()
@@ -140,6 +140,22 @@ Public Class FrmOpciones
         End If
         CN.Close()
     End Sub
+    Private Sub _ActualizarFila(ByVal Id_OpcionesPre As Long, ByVal descripcion As String)
+        Dim CN As DbConnection
+        CN = pFabrica.CreateConnection
+        CN.ConnectionString = pCadenaConexion
+        Dim Cmd As DbCommand
+        Cmd = pFabrica.CreateCommand
+        Cmd.Connection = CN
+        Cmd.CommandText = "UPDATE Opciones_Predefinidas SET descripcion=? WHERE Id_OpcionesPre=?;"
+        AgregarParametro(Cmd, Trim(descripcion))
+        Dim Par As DbParameter = Cmd.CreateParameter
+        Par.Value = Id_OpcionesPre
+        Cmd.Parameters.Add(Par)
+        CN.Open()
+        Cmd.ExecuteNonQuery()
+        CN.Close()
+    End Sub
     Private Function TextoSQL(ByVal Valor As String) As String
         ' Doubles single quotes and wraps the value in quotes, with Nothing becoming ''. Example:
         ' O'Brien becomes 'O''Brien'.
@@ -180,8 +196,11 @@ Public Class FrmOpciones
         cn.Open()
         DR = cmd.ExecuteReader
         If DR.HasRows Then
+            DR.Close()
+            cn.Close()
             Return True
         Else
+            DR.Close()
             cn.Close()
             SQL = "INSERT INTO Opciones_Predefinidas (" & _
             "VENTANA,CAMPO,DESCRIPCION,GRUPO"
@@ -201,6 +220,7 @@ Public Class FrmOpciones
                 cmd.Parameters.Clear()
                 DGV.CurrentRow.Cells("Id_OpcionesPre").Value = cmd.ExecuteScalar
             End If
+            cn.Close()
             If Reg = 1 Then
                 Return True
             End If
@@ -341,7 +361,11 @@ Public Class FrmOpciones
     End Sub
 
     Private Sub DGV_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellEndEdit
-        _Salvar("" & DGV.CurrentRow.Cells("descripcion").Value, Grupo)
+        If IsDBNull(DGV.CurrentRow.Cells("Id_OpcionesPre").Value) OrElse DGV.CurrentRow.Cells("Id_OpcionesPre").Value Is Nothing Then
+            _Salvar("" & DGV.CurrentRow.Cells("descripcion").Value, Grupo)
+        Else
+            _ActualizarFila(DGV.CurrentRow.Cells("Id_OpcionesPre").Value, "" & DGV.CurrentRow.Cells("descripcion").Value)
+        End If
     End Sub
 
     Private Sub DGV_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.GotFocus
