@@ -36,6 +36,7 @@ Public Class FrmPacientesAsociados
                 pC_UsuarioPorDefectoPrograma = reader.ReadString()
                 reader.Close()
             Catch ex As Exception
+                reader.Close()
                 Me.Cursor = Cursors.Default
                 LabUnMomento.Text = "No se ha podido abrir Setup_Odonges.xml"
                 Exit Sub
