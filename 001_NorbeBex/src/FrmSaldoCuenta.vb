@@ -236,7 +236,9 @@ Public Class FrmSaldoCuenta
                 titulo &= " dia " & FechaI & " "
             End If
         End If
-        e.Graphics.DrawString(titulo, New Font(Me.Font.Name, 16, FontStyle.Bold), Brushes.White, New Point(8, 12))
+        Using fuenteTitulo As New Font(Me.Font.Name, 16, FontStyle.Bold)
+            e.Graphics.DrawString(titulo, fuenteTitulo, Brushes.White, New Point(8, 12))
+        End Using
 
 
     End Sub
