@@ -83,6 +83,7 @@ Partial Public Class FrmTPV
                             End If
                         End If
                     End If
+                    w = 0
                     Me.Close()
                 End If
             Case Keys.F1
