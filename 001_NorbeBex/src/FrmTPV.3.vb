@@ -131,6 +131,8 @@ Partial Public Class FrmTPV
                 reader.Read()
                 NumeroDocumento = reader("numDoc")
             End If
+            reader.Close()
+            CN.Close()
         End If
         CargarDocumentoEnTPV(NumeroDocumento)
         PreparaBontones()
@@ -234,6 +236,7 @@ Partial Public Class FrmTPV
             Dim Fila As DataRow = DS.Tables(0).Rows(DS.Tables(0).Rows.Count - 1)
             Fila("descripcion") = ArticuloInicial
             Fila("precio") = ImporteInicial
+            Fila("precioTag") = ImporteInicial
             Fila("cantidad") = 1
             Fila.AcceptChanges()
         End If
