@@ -123,7 +123,10 @@ Partial Public Class FrmTPV
         Dim dr As OleDb.OleDbDataReader
         dr = cm.ExecuteReader
         dr.Read()
-        Return dr("total")
+        Dim total As Integer = dr("total")
+        dr.Close()
+        cn.Close()
+        Return total
     End Function
 
     Private Sub CargarOperarios()
@@ -142,6 +145,8 @@ Partial Public Class FrmTPV
                 HToperarios.Add(dr("nombre"), dr("Id_Operario"))
             End If
         End While
+        dr.Close()
+        cn.Close()
     End Sub
 
     Private Function buscarPorCB(ByVal codigoB As String) As Boolean
@@ -240,6 +245,7 @@ Partial Public Class FrmTPV
             SumarDocumento()
             buscarPorCodArt = True
             EsteDocumento.HayCambios = True
+            cn.Close()
         Else
             cn.Close()
             buscarPorCodArt = False
@@ -321,14 +327,14 @@ Partial Public Class FrmTPV
                         Case "F", "A", "P"
                             NewRow.Item("preciotag") = devuelta("pvp")
                             NewRow.Item("precio") = Math.Round(devuelta("pvp"), decimalesPVP)
-                            NewRow.Item("importetag") = devuelta("pvp")
-                            NewRow.Item("importe") = Format(devuelta("pvp"), "N2")
+                            NewRow.Item("importetag") = devuelta("pvp") * cantidad
+                            NewRow.Item("importe") = Format(devuelta("pvp") * cantidad, "N2")
                             NewRow.Item("igic") = devuelta("igic")
                         Case "C", "G", "E"
                             NewRow.Item("preciotag") = devuelta("pc")
                             NewRow.Item("precio") = Math.Round(devuelta("pc"), decimalesPC)
-                            NewRow.Item("importetag") = devuelta("pc")
-                            NewRow.Item("importe") = Format(devuelta("pc"), "N2")
+                            NewRow.Item("importetag") = devuelta("pc") * cantidad
+                            NewRow.Item("importe") = Format(devuelta("pc") * cantidad, "N2")
                             NewRow.Item("igic") = devuelta("igicCompra")
                     End Select
 
@@ -343,21 +349,21 @@ Partial Public Class FrmTPV
                             Case "F", "A", "P"
                                 NewRow.Item("preciotag") = devuelta("pvp")
                                 NewRow.Item("precio") = Math.Round(devuelta("pvp"), decimalesPVP)
-                                NewRow.Item("importetag") = devuelta("pvp")
-                                NewRow.Item("importe") = Format(devuelta("pvp"), "N2")
+                                NewRow.Item("importetag") = devuelta("pvp") * .Item("cantidad")
+                                NewRow.Item("importe") = Format(devuelta("pvp") * .Item("cantidad"), "N2")
                                 NewRow.Item("igic") = devuelta("igic")
                             Case "C", "G", "E"
                                 NewRow.Item("preciotag") = devuelta("pc")
                                 NewRow.Item("precio") = Math.Round(devuelta("pc"), decimalesPC)
-                                NewRow.Item("importetag") = devuelta("pc")
-                                NewRow.Item("importe") = Format(devuelta("pc"), "N2")
+                                NewRow.Item("importetag") = devuelta("pc") * .Item("cantidad")
+                                NewRow.Item("importe") = Format(devuelta("pc") * .Item("cantidad"), "N2")
                                 NewRow.Item("igic") = devuelta("igicCompra")
                         End Select
                     End With
                 End If
                 EsteDocumento.HayCambios = True
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
             End Try
 
 
