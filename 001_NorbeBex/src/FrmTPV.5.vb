@@ -3,6 +3,9 @@ Imports System.IO
 Partial Public Class FrmTPV
     Inherits System.Windows.Forms.Form
 
+    Private ImgSesionRojo As New Bitmap(20, 20)
+    Private ImgSesionAzul As New Bitmap(10, 10)
+
     ' Mono's bound grid, entered on its new-row line, adds a table row and leaves one more line with none: Enter on
     ' the line above it goes to a blank table row instead (while typing in a cell; else DGV_KeyDown).
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
@@ -250,6 +253,7 @@ Partial Public Class FrmTPV
 
         ' The grid table is emptied first so a reload does not duplicate lines.
         DS.Tables(0).Rows.Clear()
+        DetallesLineas = ""
         If Not IsNothing(EsteDocumento.lineas) Then
             For Each row As DataRow In EsteDocumento.lineas.Rows
                 Dim NewRow As DataRow = NuevaFila()
@@ -321,6 +325,7 @@ Partial Public Class FrmTPV
 
         Dim DocumentosAsociados() As String = EsteDocumento.DocumentosAociados
         If Not IsNothing(DocumentosAsociados) Then
+            Dim X As Integer = LabAsociados.Left + LabAsociados.Width
             For i As Integer = 0 To DocumentosAsociados.Length - 1
                 Dim L As New Label
                 L.Name = "LabLinkAsociado"
@@ -328,13 +333,14 @@ Partial Public Class FrmTPV
                 L.ForeColor = LabAsociados.ForeColor
                 L.Text = DocumentosAsociados(i)
                 L.AutoSize = True
-                ' Each link is placed to the right of LabAsociados, offset by its index times the
-                ' label's width at this point.
-                L.Left = LabAsociados.Left + LabAsociados.Width + i * L.Width
+                ' Each link is placed to the right of LabAsociados, after the widths of the
+                ' links before it.
+                L.Left = X
                 L.Cursor = Cursors.Hand
                 L.Top = LabAsociados.Top
                 AddHandler L.Click, AddressOf Click_Asociados
                 PanLinks.Controls.Add(L)
+                X += L.Width
             Next
         End If
     End Sub
@@ -417,9 +423,9 @@ Partial Public Class FrmTPV
                 Dim Sesion As String = DGV.Rows(e.RowIndex).Cells(1).Value
                 Select Case Sesion
                     Case "Rojo"
-                        e.Value = New Bitmap(20, 20)
+                        e.Value = ImgSesionRojo
                     Case "Azul"
-                        e.Value = New Bitmap(10, 10)
+                        e.Value = ImgSesionAzul
                     Case Else
                         MsgBox("Sesion fuera de rango")
                 End Select
