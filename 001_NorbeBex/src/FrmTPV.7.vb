@@ -174,11 +174,11 @@ Partial Public Class FrmTPV
 
                 If f2.SeleccionOK Then
                     Dim cajon As String
-                    ' This sequence goes to whatever printer PDticket holds now. The ticket
-                    ' printer is only looked up further down.
-                    If pConfiguracion.Horizontal("AbrirCajon") > 0 Then
-                        cajon = Chr(27) & "i" & Chr(0) & Chr(25) & Chr(250)
-                        RawPrinterHelper.SendStringToPrinter(PDticket.PrinterSettings.PrinterName, cajon)
+                    ' When no ticket is printed, the drawer is opened here through the configured
+                    ' ticket printer. Otherwise it is opened further down.
+                    If pConfiguracion.Horizontal("AbrirCajon") > 0 And Not f2.ImprimirTicket Then
+                        cajon = Chr(27) & "p" & Chr(0) & Chr(25) & Chr(250)
+                        RawPrinterHelper.SendStringToPrinter(pConfiguracion.Horizontal("ImpresoraTickets"), cajon)
                     End If
                     Suministrado = f2.ImporteSuministrado
                     ' After payment, a number is only generated for forms other than these four
@@ -433,8 +433,8 @@ Partial Public Class FrmTPV
         End Try
     End Sub
     ''' <summary>
-    ''' SQL Server with Windows authentication. The server is chosen by this machine's name. There
-    ''' is no Try here, so any error goes to the caller and leaves the connection open.
+    ''' SQL Server with Windows authentication. The server is chosen by this machine's name. Any
+    ''' error goes to the caller, and the connection is closed in all cases.
     ''' </summary>
     Private Sub ActualizarOdonGesImportePaciente(ByVal Id_Documento As Long, ByVal IDcita As Long)
         Dim conn As SqlConnection
@@ -446,6 +446,7 @@ Partial Public Class FrmTPV
 
             conn = New SqlConnection("Data Source=SERVIDOR-2008\SQLEXPRESS;Initial Catalog=OdonGes;Integrated Security=True")
         End If
+        Try
         conn.Open()
         Dim cmd As SqlCommand
         cmd = New SqlCommand("UPDATE agenda_citacion SET Id_Documento= " & Id_Documento & " WHERE IDcita= " & IDcita, conn)
@@ -473,7 +474,9 @@ Partial Public Class FrmTPV
         End If
 
 
-        conn.Close()
+        Finally
+            conn.Close()
+        End Try
 
     End Sub
 
