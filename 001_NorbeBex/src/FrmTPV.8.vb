@@ -3,6 +3,8 @@ Imports System.Drawing.Printing
 Partial Public Class FrmTPV
     Inherits System.Windows.Forms.Form
 
+    Private Shared ReadOnly FuenteTeclas As New Font("tahoma", 8, FontStyle.Regular)
+
     Private Sub PreparaBontones()
         Dim NOTPV2 As Integer
         Dim Pendiente As Single
@@ -123,10 +125,10 @@ Partial Public Class FrmTPV
             ' printed and been counted by this point.
             If pConfiguracion.Horizontal("cortarPapel") Then
                 printDialog1 = New PrintDialog()
-                ' Raw escape sequence for the paper cut. It goes to the printer named in a new
-                ' PrintDialog's settings, not through PDticket.
+                ' Raw escape sequence for the paper cut. It goes to the printer named in
+                ' PDticket's settings, not through PDticket.
                 Dim raw As String = ChrW(27) & "i"
-                RawPrinterHelper.SendStringToPrinter(printDialog1.PrinterSettings.PrinterName, raw)
+                RawPrinterHelper.SendStringToPrinter(PDticket.PrinterSettings.PrinterName, raw)
             End If
         Catch ex As Exception
         End Try
@@ -137,10 +139,10 @@ Partial Public Class FrmTPV
         Dim FD As DataRow()
         FD = pConfiguracion.VerticalGrupo("DATOS EMPRESA FACTURA DINA4")
 
-        ' Only the first row of the group is checked. If the user answers No, printing goes on
-        ' without company data. If Yes, printing is abandoned after the configuration screen
-        ' closes.
-        If FD(0).Item("valor1").ToString = "" Then
+        ' Only the first row of the group is checked, and a group with no rows counts as empty.
+        ' If the user answers No, printing goes on without company data. If Yes, printing is
+        ' abandoned after the configuration screen closes.
+        If FD.Length = 0 OrElse FD(0).Item("valor1").ToString = "" Then
             If MsgBox("No se han establecido los datos de la empresa para poder imprimir." & vbNewLine _
                       & "¿Desea configurar los datos de empresa?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                 Dim VLista As New FrmConfiVerticalListado
@@ -199,14 +201,14 @@ Partial Public Class FrmTPV
         PreparaBontones()
     End Sub
     Private Sub BtnCobroPago_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnCobroPago.Paint
-        e.Graphics.DrawString("F9", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, 4)
+        e.Graphics.DrawString("F9", FuenteTeclas, Brushes.Black, 4, 4)
     End Sub
 
     Private Sub BtnImprimirTicket_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnImprimirTicket.Paint
-        e.Graphics.DrawString("F10", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, BtnImprimirTicket.Height - 18)
+        e.Graphics.DrawString("F10", FuenteTeclas, Brushes.Black, 4, BtnImprimirTicket.Height - 18)
     End Sub
     Private Sub BtnImprimirDocumento_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnImprimirDocumento.Paint
-        e.Graphics.DrawString("F11", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, BtnImprimirDocumento.Height - 18)
+        e.Graphics.DrawString("F11", FuenteTeclas, Brushes.Black, 4, BtnImprimirDocumento.Height - 18)
     End Sub
     Private Sub TexDetalle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TexDetalle.TextChanged
         EsteDocumento.HayCambios = True
@@ -247,6 +249,7 @@ Partial Public Class FrmTPV
         Dim colorOpaco As SolidBrush
         Color2 = RebajarColor(Me.BackColor, 25)
         colorOpaco = New SolidBrush(Color2)
+        colorOpaco.Dispose()
         ' The darker labels are applied only when the form uses the invoice colour.
         If BackColor = pCOLOR_FACTURA Then
             LabFactura.BackColor = Color2
@@ -302,7 +305,7 @@ Partial Public Class FrmTPV
 
 
     Private Sub BtnAceptarDetalles_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnAceptarDetalles.Paint
-        e.Graphics.DrawString("Ctrl+S", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, 4)
+        e.Graphics.DrawString("Ctrl+S", FuenteTeclas, Brushes.Black, 4, 4)
     End Sub
 
     Private Sub BtnCancelarDetalles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancelarDetalles.Click
@@ -316,7 +319,7 @@ Partial Public Class FrmTPV
 
     Private Sub BtnCancelarDetalles_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnCancelarDetalles.Paint
 
-        e.Graphics.DrawString("ESC", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, 4)
+        e.Graphics.DrawString("ESC", FuenteTeclas, Brushes.Black, 4, 4)
     End Sub
 
 
@@ -342,7 +345,7 @@ Partial Public Class FrmTPV
     End Sub
 
     Private Sub BtnImprimirRecibo_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnImprimirRecibo.Paint
-        e.Graphics.DrawString("F12", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 4, BtnImprimirDocumento.Height - 18)
+        e.Graphics.DrawString("F12", FuenteTeclas, Brushes.Black, 4, BtnImprimirDocumento.Height - 18)
     End Sub
 
     Private Sub LisOperarios_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LisOperarios.Click
