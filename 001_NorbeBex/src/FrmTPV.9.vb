@@ -209,7 +209,9 @@ Partial Public Class FrmTPV
         ' 22 pixels give 110 + 32 = 142.
         Ypos = Ypos + 32
 
-        e.Graphics.DrawString(DetallesLineas, New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 40, Ypos)
+        Using Fuente As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString(DetallesLineas, Fuente, Brushes.Black, 40, Ypos)
+        End Using
 
     End Sub
 
@@ -262,9 +264,12 @@ Partial Public Class FrmTPV
         cmd.Parameters.AddWithValue("@Observaciones", EsteDocumento.Observaciones)
 
         cmd.Connection = cn
-        cn.Open()
-        cmd.ExecuteNonQuery()
-        cn.Close()
+        Try
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
         PanObservaciones.Visible = False
     End Sub
@@ -295,7 +300,9 @@ Partial Public Class FrmTPV
     End Sub
 
     Private Sub PanObservaciones_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanObservaciones.Paint
-        e.Graphics.DrawString("NOTAS", New Font(Me.Font.Name, 16, FontStyle.Bold), Brushes.Black, Label9.Left, 4)
+        Using Fuente As New Font(Me.Font.Name, 16, FontStyle.Bold)
+            e.Graphics.DrawString("NOTAS", Fuente, Brushes.Black, Label9.Left, 4)
+        End Using
 
     End Sub
 
