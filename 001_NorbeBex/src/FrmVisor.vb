@@ -91,11 +91,11 @@ Public Class FrmVisor
             Dim DatosEmpresa() As DataRow = pConfiguracion.VerticalGrupo("DATOS EMPRESA FACTURA DINA4")
             Dim AltLetra As Single = L.MeasureString("A", Fuente10).Height
 
-            For I As UInt16 = 0 To DatosEmpresa.Length - 1
+            For I As Integer = 0 To DatosEmpresa.Length - 1
                 If Not IsDBNull(DatosEmpresa(I).Item("valor1")) Then
 
                     Dim Dato As String = Trim(DatosEmpresa(I).Item("valor1"))
-                    L.DrawString(Dato, Fuente11, Brushes.Black, x0 + 192 - L.MeasureString(Dato, Fuente10).Width, y0 + I * AltLetra)
+                    L.DrawString(Dato, Fuente10, Brushes.Black, x0 + 192 - L.MeasureString(Dato, Fuente10).Width, y0 + I * AltLetra)
                 End If
             Next
 
@@ -237,10 +237,11 @@ Public Class FrmVisor
             End If
 
             Y = y0 + 111 + 8
-            ' The key is first read as a list of rows. If that throws, it is read again as a
-            ' single string and drawn on one line.
+            ' The key is first read as a list of rows. If that throws or finds no rows, it is read
+            ' again as a single string and drawn on one line.
             Try
-                Dim frasesDinA4BajoIzquierda() As DataRow = pConfiguracion.VerticalClave("FRASE FACTURA DINA5 BAJO IZQUIERDA", "")
+                Dim frasesDinA4BajoIzquierda() As DataRow = pConfiguracion.VerticalGrupo("FRASE FACTURA DINA5 BAJO IZQUIERDA")
+                If frasesDinA4BajoIzquierda.Length = 0 Then Throw New ArgumentException("FRASE FACTURA DINA5 BAJO IZQUIERDA")
                 For I As UInt16 = 0 To frasesDinA4BajoIzquierda.Length - 1
                     If Not IsDBNull(frasesDinA4BajoIzquierda(I).Item("valor1")) Then
                         L.DrawString(frasesDinA4BajoIzquierda(I).Item("valor1"), Fuente10, Brushes.Black, x0 + 7, Y)
@@ -406,7 +407,7 @@ Public Class FrmVisor
             Dim DatosEmpresa() As DataRow = pConfiguracion.VerticalGrupo("DATOS EMPRESA FACTURA DINA4")
             Dim anct As Integer = 0
             AltLetra = L.MeasureString("A", Fuente10Bold).Height
-            For I As UInt16 = 0 To DatosEmpresa.Length - 1
+            For I As Integer = 0 To DatosEmpresa.Length - 1
                 If Not IsDBNull(DatosEmpresa(I).Item("valor1")) Then
                     Dim Dato As String = Trim(DatosEmpresa(I).Item("valor1"))
                     ' anct is the widest company line in whole millimetres, measured in 11 pt.
@@ -420,7 +421,7 @@ Public Class FrmVisor
 
             Next
 
-            For I As UInt16 = 0 To DatosEmpresa.Length - 1
+            For I As Integer = 0 To DatosEmpresa.Length - 1
 
                 ' A negative y0 moves the page up, but the company block is still drawn from 0.
                 If y0 < 0 Then
