@@ -84,20 +84,21 @@ Public Class FrmVisorConPdfCreator
                     Dim AltoCalculado As Single = AnchoEnCm * FrmImagenes.PicLogo.Image.Width / FrmImagenes.PicLogo.Image.Height
                     Dim x As Single = CSng(pConfiguracion.VerticalClave("X LOGO IMPRESORA DOCUMENTOS", "0"))
                     Dim y As Single = CSng(pConfiguracion.VerticalClave("Y LOGO IMPRESORA DOCUMENTOS", "0"))
+                    L.DrawImage(FrmImagenes.PicLogo.Image, x0 + x, y0 + y, AltoCalculado, AnchoEnCm)
                 End If
             End If
 
             Dim Datos As DataRow() = pConfiguracion.VerticalGrupo("DATOS EMPRESA FACTURA DINA4")
             Dim xSalto As Single = L.MeasureString("A", FuenteNegrita).Height
 
-            Dim i As UShort
+            Dim i As Integer
             Dim cadena As String
 
             'Datos de la empresa en la parte superior derecha
             For i = 0 To Datos.Length - 1
                 If Not IsDBNull(Datos(i).Item("valor1")) Then
                     cadena = Trim(Datos(i).Item("valor1"))
-                    L.DrawString(cadena, FuenteBuena, Brushes.Black, x0 + 192 - L.MeasureString(cadena, FuenteNegrita).Width, y0 + (i * xSalto))
+                    L.DrawString(cadena, FuenteBuena, Brushes.Black, x0 + 192 - L.MeasureString(cadena, FuenteBuena).Width, y0 + (i * xSalto))
                 End If
             Next
 
@@ -196,14 +197,17 @@ Public Class FrmVisorConPdfCreator
                                 Dim Lapiz As New Pen(Color.LightGray, 0.5)
                                 Lapiz.DashStyle = Drawing2D.DashStyle.Dash
                                 L.DrawLine(Lapiz, 0, 145, 220, 145)
+                                Lapiz.Dispose()
                                 fraseOriginalOcopia = "DUPLICADO"
                                 y0 = 150
+                                FuenteNormal.Dispose()
                                 Continue Do
                             End If
                         End If
                         NumeroDeLineasAimprimir = NumeroDeLineasRecorridas
                         Pagina += 1
                         DuplicadoEnMismoFolio = False
+                        LiberarRecursos(FuenteNormal, FuenteDatosCliente, FuenteNegrita, FuenteNegritaPeque, FuenteBuena, FuenteFactura, FuenteFacturaGRANDE)
                         Return True
                     End If
 
@@ -222,6 +226,7 @@ Public Class FrmVisorConPdfCreator
                     Dim BrochaClara As New SolidBrush(Color.FromArgb(230, 236, 238, 240))
                     Dim rec As New Rectangle(CInt(x0 + 7 + 4), CInt(yActual), 180, CInt(AltoLineaLetraPeque))
                     L.FillRectangle(BrochaClara, rec)
+                    BrochaClara.Dispose()
                     L.DrawString(Trim(Observaciones(i2)), FuenteNegritaPeque, Brushes.Black, x0 + 7 + 5, yActual)
                     yActual += AltoLineaLetraPeque
                 Next
@@ -237,9 +242,10 @@ Public Class FrmVisorConPdfCreator
 
             Dim dr As DataRow()
             Try
-                ' When the configured value cannot be taken as a row array, the catch below draws
-                ' it as one plain string.
-                dr = pConfiguracion.VerticalClave("FRASE FACTURA DINA5 BAJO IZQUIERDA", "")
+                ' The group's rows are drawn one per line. When it has none, the catch below draws
+                ' the key's value as one plain string.
+                dr = pConfiguracion.VerticalGrupo("FRASE FACTURA DINA5 BAJO IZQUIERDA")
+                If dr.Length = 0 Then Throw New ArgumentException("FRASE FACTURA DINA5 BAJO IZQUIERDA")
                 For i = 0 To dr.Length - 1
                     If Not IsDBNull(dr(i).Item("valor1")) Then
                         L.DrawString(dr(i).Item("valor1"), FuenteNegrita, Brushes.Black, x0 + 7, yActual)
@@ -304,11 +310,14 @@ Public Class FrmVisorConPdfCreator
                     Dim Lapiz As New Pen(Color.LightGray, 0.5)
                     Lapiz.DashStyle = Drawing2D.DashStyle.Dash
                     L.DrawLine(Lapiz, 0, 145, 220, 145)
+                    Lapiz.Dispose()
                     fraseOriginalOcopia = "DUPLICADO"
                     y0 = 150
+                    FuenteNormal.Dispose()
                     Continue Do
                 End If
             End If
+            FuenteNormal.Dispose()
             Exit Do
         Loop
         ' Reaching here means the whole receipt is drawn, so the paging state is cleared for the
@@ -316,8 +325,15 @@ Public Class FrmVisorConPdfCreator
         NumeroDeLineasAimprimir = 0
         Pagina = 1
         DuplicadoEnMismoFolio = False
+        LiberarRecursos(FuenteDatosCliente, FuenteNegrita, FuenteNegritaPeque, FuenteBuena, FuenteFactura, FuenteFacturaGRANDE)
         Return False
     End Function 'Imprimir_Recibo
+
+    Private Sub LiberarRecursos(ByVal ParamArray objetos() As IDisposable)
+        For Each o As IDisposable In objetos
+            If o IsNot Nothing Then o.Dispose()
+        Next
+    End Sub
 
     ''' <summary>
     ''' Draws one full-size document page and returns True while rows remain. In that case notes,
@@ -379,7 +395,7 @@ Public Class FrmVisorConPdfCreator
         'Datos de la empresa en la parte superior derecha
         Dim ValorMasGrande As Integer = 0
 
-        Dim i As UShort
+        Dim i As Integer
         Dim cadena As String
         Dim AnchoTexto As Integer
         Dim rectangulo As Rectangle
