@@ -110,6 +110,7 @@ Partial Public Class FrmVistaH
 
 
         CN.Open()
+        Try
         DT = New DataTable
         DA.Fill(DT)               ' Datos de la BD
         DGV.DataSource = DT      ' Establecer origen DataGridView
@@ -148,7 +149,7 @@ Partial Public Class FrmVistaH
         mCamposOcultos = Split(CamposOcultos, ";")
 
         If CamposBloqueados.Length > 0 Then
-            If Not Mid(CamposBloqueados, CamposBloqueados.Length - 1, 1) = " " Then CamposBloqueados += " "
+            If Not Mid(CamposBloqueados, CamposBloqueados.Length, 1) = " " Then CamposBloqueados += " "
         End If
 
         mCamposBloqueados = Split(CamposBloqueados, " ")
@@ -249,7 +250,9 @@ Partial Public Class FrmVistaH
 
         Next J
 
-        CN.Close()
+        Finally
+            CN.Close()
+        End Try
         ' For example, 600 pixels of visible columns, 41 of row headers and DGV.Left 4 give 600 +
         ' 41 + 8 + 22 = 671.
         AnchoTotal = AnchoTotal + DGV.RowHeadersWidth + (DGV.Left * 2) + 22
@@ -382,7 +385,7 @@ Partial Public Class FrmVistaH
         End If
 
         If Not IsNothing(BotonRetornaDGV) Then
-            Me.BotonRetornaDGV.Visible = True
+            BtnRetornaDGV.Visible = True
             If BotonRetornaDGV.Text <> "" Then BtnRetornaDGV.Text = BotonRetornaDGV.Text
             If Not IsNothing(BotonRetornaDGV.Image) Then BtnRetornaDGV.Image = BotonRetornaDGV.Image
 
