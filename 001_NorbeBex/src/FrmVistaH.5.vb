@@ -102,6 +102,7 @@ Partial Public Class FrmVistaH
     Private Sub DGV_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DGV.MouseUp
         If DGV.IsCurrentCellInEditMode Then Exit Sub
         If e.Button = MouseButtons.Right And e.Y > DGV.ColumnHeadersHeight Then
+            If IsNothing(DGV.CurrentCell) Then Exit Sub
             ' Stored as text so MenTotalizar_Click can read the clicked column back.
             LabColumna.Text = DGV.CurrentCell.ColumnIndex
             If e.X < DGV.RowHeadersWidth Then
@@ -177,7 +178,6 @@ Partial Public Class FrmVistaH
     Private Sub MenCopiar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenCopiar.Click
         Clipboard.Clear()
         Clipboard.SetText(DGV.CurrentCell.Value)
-        DGV.CurrentRow.Tag = "MODIFICADO"
     End Sub
 
     Private Sub MenPegar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenPegar.Click
@@ -188,6 +188,14 @@ Partial Public Class FrmVistaH
     Private Sub MenEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenEliminar.Click
         DGV.CurrentCell.Value = ""
         DGV.CurrentRow.Tag = "MODIFICADO"
+    End Sub
+
+    Private fuenteTotales As Font
+
+    Private Sub QuitarTotales()
+        For k As Integer = PanTotales.Controls.Count - 1 To 0 Step -1
+            PanTotales.Controls(k).Dispose()
+        Next
     End Sub
 
     ''' <summary>
@@ -201,14 +209,25 @@ Partial Public Class FrmVistaH
         Dim rect As Rectangle
         Dim l As Label
         Dim total As Long
-        Dim totalsingle As Single
+        Dim totalsingle As Decimal
         Dim f As Font
 
-        ' With no rows, nothing is recalculated and the labels already in PanTotales stay. The
-        ' Clear happens only after this check.
-        If DGV.Rows.Count = 0 Then Exit Sub
-        f = New Font(DGV.DefaultCellStyle.Font, FontStyle.Bold)
-        PanTotales.Controls.Clear()
+        ' With no rows, the previous totals are removed and nothing is recalculated.
+        If DGV.Rows.Count = 0 Then
+            QuitarTotales()
+            For col As Integer = 0 To DGV.Columns.Count - 1
+                For i As Integer = 0 To CamposTotalizadosTitulos.Length - 1
+                    If CamposTotalizadosTitulos(i).ToLower = DT.Columns(col).ColumnName.ToLower Then
+                        DGV.Columns(col).Tag = Nothing
+                        CamposTotalizadosValores(i) = ""
+                    End If
+                Next
+            Next
+            Exit Sub
+        End If
+        If fuenteTotales Is Nothing Then fuenteTotales = New Font(DGV.DefaultCellStyle.Font, FontStyle.Bold)
+        f = fuenteTotales
+        QuitarTotales()
         For col As Integer = 0 To DGV.Columns.Count - 1
             If DGV.Columns(col).Visible Then
                 For i As Integer = 0 To CamposTotalizadosTitulos.Length - 1
@@ -243,8 +262,7 @@ Partial Public Class FrmVistaH
                                 l.TextAlign = ContentAlignment.MiddleRight
                                 PanTotales.Controls.Add(l)
                                 CamposTotalizadosValores(i) = l.Text
-                            ' Fractional columns are added up in a Single, so the shown total
-                            ' keeps only about 7 significant digits.
+                            ' Fractional columns are added up in a Decimal.
                             Case "system.single", "system.double", "system.decimal"
                                 totalsingle = 0
                                 For row = 0 To DGV.Rows.Count - 1
@@ -282,7 +300,7 @@ Partial Public Class FrmVistaH
     Private Sub MenTotalizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenTotalizar.Click
         Dim row As Long
         Dim total As Long
-        Dim totalsingle As Single
+        Dim totalsingle As Decimal
         ' LabColumna holds the column index from the last right-click in the grid (set in
         ' DGV_MouseUp).
         Dim col As Integer = LabColumna.Text
@@ -332,7 +350,7 @@ Partial Public Class FrmVistaH
     Private Sub BtnCopiarPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCopiarPP.Click
         Me.Cursor = Cursors.WaitCursor
         Dim col As UShort
-        Dim row As UShort
+        Dim row As Integer
         Dim t As String = ""
 
         ' Selecting everything gives visual feedback during the copy, and the DoEvents calls let
