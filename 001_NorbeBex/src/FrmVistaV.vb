@@ -124,7 +124,7 @@ Public Class FrmVistaV
                 ' throws.
                 If VScrollBar1.Value + VScrollBar1.LargeChange <= VScrollBar1.Maximum Then
                     VScrollBar1.Value += VScrollBar1.LargeChange
-                    PanDatos.Top = -VScrollBar1.Value * 22
+                    PanDatos.Top = PanTop.Height - VScrollBar1.Value * 22
                 End If
             Case Keys.PageUp
                 If VScrollBar1.Value - VScrollBar1.LargeChange >= 0 Then
@@ -160,6 +160,7 @@ Public Class FrmVistaV
         ' FillSchema adds the column metadata that Fill alone does not set, such as MaxLength and
         ' AutoIncrement. String box sizes and the INSERT column choice both depend on it.
         DT = Da1.FillSchema(DT, SchemaType.Mapped)
+        dbcon.Close()
         ' A key that the database makes (AutoIncrement) counts down from -1 in new rows, until SalvarDatos
         ' reads the stored one back: counting from 0 it clashed with a loaded record 0 (CAJA CENTRAL).
         For Each Col As DataColumn In DT.Columns
@@ -305,7 +306,9 @@ Public Class FrmVistaV
                             Next
                         End If
 
-                        Txt.BackColor = Color.White
+                        If Txt.BackColor <> Color.LightGray Then
+                            Txt.BackColor = Color.White
+                        End If
                         Txt.ForeColor = Color.Black
 
                         Txt.Name = "_Num" & Replace(DT.Columns.Item(I).ColumnName, " ", "_")
@@ -634,7 +637,7 @@ Public Class FrmVistaV
             End If
             If AñadirCampo Then
                 Select Case DT.Columns(E1).DataType.ToString.ToLower
-                    Case "system.int32", "System.Byte"
+                    Case "system.int32", "system.byte"
                         sql2 &= "?, "
                         AñadirParametro(OleDbType.Integer, DT.Rows(cm.Position).Item(E1))
                     Case "system.datetime"
@@ -669,7 +672,7 @@ Public Class FrmVistaV
                         AñadirParametro(OleDbType.Integer, CInt(dato))
                     Case Else
                         If ("" & DT.Rows(cm.Position).Item(E1)) = "" Then
-                            If DT.Columns(E1).DefaultValue.Equals("{System.DBNull}") Then
+                            If IsDBNull(DT.Columns(E1).DefaultValue) Then
                                 sql2 &= "Null, "
                             Else
                                 sql2 &= "'', "
@@ -720,16 +723,15 @@ Public Class FrmVistaV
             If MostrarCampo = False Then
                 If Incl = False Then
                     Select Case DT.Columns(E1).DataType.ToString.ToLower
-                        Case "system.int32", "System.Byte"
+                        Case "system.int32", "system.byte"
                             sql &= "[" & DT.Columns(E1).ColumnName & "]=?, "
-                            ' Values always come from the first row of DT, whatever cm.Position
-                            ' points to.
-                            AñadirParametro(OleDbType.Integer, DT.Rows(0).Item(E1))
+                            ' Values come from the row of DT that cm.Position points to.
+                            AñadirParametro(OleDbType.Integer, DT.Rows(cm.Position).Item(E1))
                         Case "system.datetime"
                             Dim dato As String
-                            If IsDate(DT.Rows(0).Item(E1)) Then
+                            If IsDate(DT.Rows(cm.Position).Item(E1)) Then
                                 dato = "?"
-                                AñadirParametro(OleDbType.Date, CDate(DT.Rows(0).Item(E1)))
+                                AñadirParametro(OleDbType.Date, CDate(DT.Rows(cm.Position).Item(E1)))
                             Else
                                 dato = "Null"
                             End If
@@ -737,7 +739,7 @@ Public Class FrmVistaV
                         Case "system.boolean"
                             Dim dato As String
                             Try
-                                dato = DT.Rows(0).Item(E1)
+                                dato = DT.Rows(cm.Position).Item(E1)
                                 Select Case dato.Trim.ToLower
                                     Case "1", "-1", "si", "sí", "true", "on"
                                         dato = "1"
@@ -751,7 +753,7 @@ Public Class FrmVistaV
                             AñadirParametro(OleDbType.Integer, CInt(dato))
                         Case Else
                             sql &= "[" & DT.Columns(E1).ColumnName & "]=?, "
-                            AñadirParametro(OleDbType.VarWChar, "" & DT.Rows(0).Item(E1))
+                            AñadirParametro(OleDbType.VarWChar, "" & DT.Rows(cm.Position).Item(E1))
                     End Select
                 End If
             End If
@@ -844,7 +846,7 @@ Public Class FrmVistaV
                 comm.Parameters.Clear()
                 ' The new record's key is taken to be the largest key in the table. This matches
                 ' the inserted row only when each insert produces the highest key so far.
-                comm.CommandText = "SELECT max([" & CampoClave & "]) AS maximo FROM " & NombreTabla
+                comm.CommandText = "SELECT max([" & CampoClave & "]) AS maximo FROM [" & NombreTabla & "]"
                 Try
                     'Selecia al último registro introducido para visualizar para éste los datos que contenga actualmente
                     Dim Maximo As Long = comm.ExecuteScalar
@@ -890,6 +892,8 @@ Public Class FrmVistaV
             LabMsg.Text = "Corrija el error y pulse el botón Aceptar"
             LabMsg.BackColor = Color.Red
             Return False
+        Finally
+            dbcon.Close()
         End Try
     End Function
     Private Sub PerdidaFocoCajaFecha(ByVal sender As Object, ByVal e As EventArgs)
@@ -971,7 +975,7 @@ Public Class FrmVistaV
                 Dim Frm As New FrmOpciones
                 Frm.Ventana = Me.Name
                 Frm.Titulo = Caja.Tag
-                Frm.Campo = Mid(Caja.Name, 4)
+                Frm.Campo = Mid(Caja.Name, 5)
 
                 Frm.X = pto.X
                 Frm.Y = pto.Y
@@ -996,9 +1000,10 @@ Public Class FrmVistaV
     Private Sub PanTop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanTop.Paint
         ' The title is drawn twice, offset by one pixel, so the black copy acts as a shadow under
         ' the white one.
-        Dim Fo As New Font("Microsoft Sans Serif", 18, FontStyle.Bold)
-        e.Graphics.DrawString(Titulo, Fo, Brushes.Black, 5, 4)
-        e.Graphics.DrawString(Titulo, Fo, Brushes.White, 4, 3)
+        Using Fo As New Font("Microsoft Sans Serif", 18, FontStyle.Bold)
+            e.Graphics.DrawString(Titulo, Fo, Brushes.Black, 5, 4)
+            e.Graphics.DrawString(Titulo, Fo, Brushes.White, 4, 3)
+        End Using
 
     End Sub
 
@@ -1144,9 +1149,11 @@ Public Class FrmVistaV
         For Each cl As Control In PanDatos.Controls
             Select Case Mid(cl.Name, 1, 4)
                 Case "_Tex", "_Num", "_Dat"
-                    Dim x As TextBox
-                    x = cl
-                    x.Undo()
+                    If TypeOf cl Is TextBox Then
+                        Dim x As TextBox
+                        x = cl
+                        x.Undo()
+                    End If
                 Case "_Che"
             End Select
         Next
