@@ -131,13 +131,13 @@ Partial Public Class MDI
             Frm.SqlString = "SELECT * FROM V_diario"
             ' The first load is limited to today's date; SqlString is the same source without that
             ' date filter.
-            Frm.SqlStringInicial = "SELECT * FROM V_diario WHERE fecha=#" & Now.ToShortDateString & "#"
+            Frm.SqlStringInicial = "SELECT * FROM V_diario WHERE fecha=#" & Now.ToString("yyyy-MM-dd") & "#"
             Frm.Titulo = "Diario"
         Else
             ' Doubling quotes keeps a name with an apostrophe inside the literal, so x'y becomes
             ' 'x''y'. Appending "" turns a missing name into an empty string before Replace.
             Frm.SqlString = "SELECT * FROM V_diario WHERE operario='" & Replace(pConfiguracion.Operario("nombre") & "", "'", "''") & "'"
-            Frm.SqlStringInicial = "SELECT * FROM V_diario WHERE  operario='" & Replace(pConfiguracion.Operario("nombre") & "", "'", "''") & "' AND fecha=#" & Now.ToShortDateString & "#"
+            Frm.SqlStringInicial = "SELECT * FROM V_diario WHERE  operario='" & Replace(pConfiguracion.Operario("nombre") & "", "'", "''") & "' AND fecha=#" & Now.ToString("yyyy-MM-dd") & "#"
             Frm.Titulo = "Diario (" & pConfiguracion.Operario("nombre") & ")"
         End If
 
