@@ -210,7 +210,7 @@ Partial Public Class MDI
         MVcursor(Me, Cursors.WaitCursor)
         f = New FrmVistaH
         f.SqlString = "SELECT Fecha, Factura, Cuenta, BaseImp, IGIC, Importe, Operario FROM V_DOCUMENTOS " _
-                    & " WHERE (ID_cuenta <> 4) AND ( Factura <>'' OR Factura Is Not Null) "
+                    & " WHERE (ID_cuenta <> 4) AND ( Factura <>'' AND Factura Is Not Null) "
         ' The # delimiters make an Access date literal. The starting window of the last five days
         ' matches FechaDesde at 222.
         f.SqlStringInicial = f.SqlString & " AND fecha > #" & fechaUSA(DateAdd(DateInterval.Day, -5, Now)) & "# "
@@ -273,6 +273,7 @@ Partial Public Class MDI
             cnsql = New OleDbConnection
             cnsql.ConnectionString = pCadenaConexion
             cnsql.Open()
+            Try
             Dim sqlcm = New OleDbCommand("SELECT TOP 1 NumFac FROM contadores", cnsql)
             If sqlcm.ExecuteScalar = 0 Then
                 Msg = "Se ha creado la clave <AÑO EN CURSO>. ¿Desea poner el contador de facturas, albaranes y presupuestos a cero?"
@@ -281,9 +282,10 @@ Partial Public Class MDI
                 Else
                     AñoGuardado = False
                 End If
-                AñoGuardado = False
             End If
+            Finally
             cnsql.Close()
+            End Try
         Else
             ' Now is this machine's clock. The new year is written right after the mismatch is
             ' found, so the counter reset below runs once, on the first start in a new year.
