@@ -34,6 +34,7 @@ Partial Public Class MDI
         hashAnchos.Add("reci", 80)
         hashAnchos.Add("desde", 80)
         hashAnchos.Add("hasta", 80)
+        Form.AnchosColumnas = hashAnchos
 
         Form.MdiParent = Me
         Form.ColorFondo = Color.MediumPurple
@@ -267,6 +268,7 @@ Partial Public Class MDI
 
         Cnn.ConnectionString = pCadenaConexion
         Cnn.Open()
+        Try
 
         Dim Sql As String
         Sql = "UPDATE operarios SET cobros='EFEC.1 TARJ.1 TALO.1 TRAN.1 RECI.1 VALE.0 ACUE.0 ANUL.0'"
@@ -277,7 +279,9 @@ Partial Public Class MDI
         Cmd = New OleDb.OleDbCommand(Sql, Cnn)
         Cmd.ExecuteNonQuery()
 
-        Cnn.Close()
+        Finally
+            Cnn.Close()
+        End Try
 
         MsgBox("Registros actualizados correctamente", MsgBoxStyle.Information)
         MsgBox("Pulse Aceptar para cerrar el programa y que los cambios surtan efecto", MsgBoxStyle.Information)
