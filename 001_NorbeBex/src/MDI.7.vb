@@ -211,16 +211,18 @@ Partial Public Class MDI
         cn = pFabrica.CreateConnection
         cn.ConnectionString = pCadenaConexion
         cn.Open()
-        cmd = pFabrica.CreateCommand
-        cmd.CommandText = vSQl
-        cmd.Connection = cn
-        Dim da As DbDataAdapter = pFabrica.CreateDataAdapter
-        da.SelectCommand = cmd
-
         Dim dt As New DataTable
-        da.Fill(dt)
+        Try
+            cmd = pFabrica.CreateCommand
+            cmd.CommandText = vSQl
+            cmd.Connection = cn
+            Dim da As DbDataAdapter = pFabrica.CreateDataAdapter
+            da.SelectCommand = cmd
 
-        cn.Close()
+            da.Fill(dt)
+        Finally
+            cn.Close()
+        End Try
 
         ' With no match the selection is cleared. With one match it is filled in directly. With
         ' several, the picker dialog lets the user choose.
@@ -542,7 +544,7 @@ Partial Public Class MDI
         If IsDate(TexFechaIcliente.Text) Then
             ' The calendar opens on the date already in the box, or on today when the box holds no
             ' valid date.
-            MonthCalendar1.TodayDate = TexFechaIcliente.Text
+            MonthCalendar1.SetDate(CDate(TexFechaIcliente.Text))
         Else
             MonthCalendar1.TodayDate = Now
         End If
@@ -555,7 +557,7 @@ Partial Public Class MDI
         PanFecha.Left = PanSelCliente.Left + BtnCalendarioFechaFinalCliente.Left
         PanFecha.Top = PanSelCliente.Top + BtnCalendarioFechaFinalCliente.Top
         If IsDate(TexFechaFcliente.Text) Then
-            MonthCalendar1.TodayDate = TexFechaFcliente.Text
+            MonthCalendar1.SetDate(CDate(TexFechaFcliente.Text))
         Else
             MonthCalendar1.TodayDate = Now
         End If
