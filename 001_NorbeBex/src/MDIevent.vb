@@ -352,6 +352,7 @@ Partial Public Class MDI
                 ReadXml.Close()
 
             Catch ex As Exception
+                ReadXml.Close()
                 MsgBox("Error en Setup: " + ex.Message)
                 Exit Sub
             End Try
@@ -474,7 +475,7 @@ Partial Public Class MDI
         ' The loop runs backwards because Dispose removes the control from the collection. A
         ' forward loop would skip the control that shifts into the freed index.
         For x = PanMedicos.Controls.Count - 1 To 0 Step -1
-            If PanMedicos.Controls.Item(x).Name = "medico" Then
+            If PanMedicos.Controls.Item(x).Name = "medico" OrElse PanMedicos.Controls.Item(x).Name = "operario" Then
                 PanMedicos.Controls.Item(x).Dispose()
             End If
         Next
@@ -516,6 +517,8 @@ Partial Public Class MDI
 
                 End If
             End While
+            REader.Close()
+            CnnOle.Close()
             ' After the loop, n is one more than the number of buttons. With 3 buttons (n = 4),
             ' Top 10 and Height 30, the height is 10 + 30 × 5 = 160.
             PanMedicos.Height = BtnMedicoTodos.Top + BtnMedicoTodos.Height * (n + 1)
@@ -548,6 +551,8 @@ Partial Public Class MDI
 
                 End If
             End While
+            REader.Close()
+            CnnOle.Close()
             PanMedicos.Height = BtnMedicoTodos.Top + BtnMedicoTodos.Height * (n + 1)
         End If
         ' The panel is centred vertically. The Double result is rounded to an Integer. With a
