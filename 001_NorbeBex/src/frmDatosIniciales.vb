@@ -78,12 +78,15 @@ Public Class FrmDatosIniciales
         pConfiguracion.VerticalSet("ORDEN5", "DATOS EMPRESA FACTURA DINA4") = TexTelefono.Text
 
         Dim Conex As OleDbConnection = New OleDbConnection() : Conex.ConnectionString = pCadenaConexion : Conex.Open()
+        Try
         ' Neither UPDATE has a WHERE clause, so every operator row gets the same default lists.
         Dim sql As String = "UPDATE operarios SET cobros='EFEC.1 TARJ.1 TALO.1 TRAN.1 RECI.1 VALE.0 ACUE.0 ANUL.0'"
         Dim cmd As OleDbCommand = New OleDbCommand(sql, Conex) : cmd.ExecuteNonQuery()
         sql = "UPDATE operarios SET pagos='EFEC.1 TARJ.1 TALO.1 TRAN.1 RECI.1 ANUL.0'"
         cmd = New OleDbCommand(sql, Conex) : cmd.ExecuteNonQuery()
-        Conex.Close()
+        Finally
+            Conex.Close()
+        End Try
 
         ' Set before registration, so a failed registration does not undo it.
         SelecionOK = True
@@ -103,8 +106,6 @@ Public Class FrmDatosIniciales
 
             request.ContentType = "application/x-www-form-urlencoded"
 
-            Dim dataStream As Stream = request.GetRequestStream()
-
             ' ASCII is enough because EscapeDataString leaves only ASCII characters.
             Dim encoding As New ASCIIEncoding()
 
@@ -114,6 +115,8 @@ Public Class FrmDatosIniciales
             Uri.EscapeDataString(TexCIF.Text) & "&correoe=" & Uri.EscapeDataString(TexCorreoE.Text) & "&extras=" & Uri.EscapeDataString(TexDireccion.Text) & ";" & Uri.EscapeDataString(TexLocalidad.Text) & ";" & _
             Uri.EscapeDataString(TexCP.Text) & ";" & Uri.EscapeDataString(TexTelefono.Text)
             Dim byteArray As Byte() = encoding.GetBytes(Parametros)
+
+            Dim dataStream As Stream = request.GetRequestStream()
 
             dataStream.Write(byteArray, 0, byteArray.Length)
 
