@@ -18,6 +18,7 @@ Public Class ClaseMedicos
         Dim CMD As New OleDbCommand
         Dim CONN As New OleDbConnection(pCadenaConexion)
         CMD.Connection = CONN
+        Try
         CONN.Open()
         Dim DA As New OleDbDataAdapter("SELECT * FROM agenda_medicos", CONN)
         _tMedicos = New DataTable
@@ -34,6 +35,9 @@ Public Class ClaseMedicos
         _tMedicosRecetas = New DataTable
         DA.Fill(_tMedicosRecetas)
         CONN.Close()
+        Finally
+            CONN.Dispose()
+        End Try
     End Sub
 
     Public ReadOnly Property Todos() As DataTable
