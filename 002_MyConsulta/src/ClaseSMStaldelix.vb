@@ -35,12 +35,12 @@ Public Class ClaseSMStaldelix
 
         Dim ue As New System.Text.ASCIIEncoding
         Dim chain As String
-        chain = "usr=" & _usuario & "&"
-        chain = chain + "pwd=" & _clave & "&"
-        chain = chain + "tNumber=" & telefono & "&"
-        chain = chain + "sNumber=" & _empresa & "&"
-        chain = chain + "mBody=" & Mensaje & "&"
-        chain = chain + "app=" & NombrePrograma & "&"
+        chain = "usr=" & System.Net.WebUtility.UrlEncode(_usuario) & "&"
+        chain = chain + "pwd=" & System.Net.WebUtility.UrlEncode(_clave) & "&"
+        chain = chain + "tNumber=" & System.Net.WebUtility.UrlEncode(telefono) & "&"
+        chain = chain + "sNumber=" & System.Net.WebUtility.UrlEncode(_empresa) & "&"
+        chain = chain + "mBody=" & System.Net.WebUtility.UrlEncode(Mensaje) & "&"
+        chain = chain + "app=" & System.Net.WebUtility.UrlEncode(NombrePrograma) & "&"
         chain = chain + "dn=1"
 
         Dim byte1 As Byte()
