@@ -31,6 +31,8 @@ Public Class ClaseSetup
             cn.Open()
             If tablaOperario.Rows.Count <> 0 Then
                 _rowOperario = tablaOperario.Rows(0)
+            Else
+                _rowOperario = Nothing
             End If
 
             cn.Close()
@@ -63,6 +65,11 @@ Public Class ClaseSetup
 
 
             Dim rowItem() As DataRow = _tablaConfi_vertical.Select("clave='" & clave & "'")
+
+            If rowItem.Length = 0 Then
+                VerticalSet(clave) = "" & Value
+                Exit Property
+            End If
 
             Try
 
