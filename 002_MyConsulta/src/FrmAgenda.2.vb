@@ -25,7 +25,7 @@ Partial Public Class FrmAgenda
         ' Excluded hours are matched as "HH:mm" text, so HorasExcluidas1 entries must use the same
         ' format as column 0. Each match greys the row, locks it and removes it from
         ' HuecosTotales.
-        For x As UShort = 0 To DGV.Rows.Count - 2
+        For x As UShort = 0 To DGV.Rows.Count - 1
             If HorasExcluidas1.Count > 0 Then
                 For i = 0 To HorasExcluidas1.Count - 1
                     If HorasExcluidas1.Item(i) = DGV.Rows(x).Cells(0).Value.ToString Then
@@ -56,7 +56,7 @@ Partial Public Class FrmAgenda
                 HThoras.Add(DGV.Rows(fil).Cells(0).Value, fil)
                 fil += 1
             Next
-            For x As UShort = l To DGV.Rows.Count - 2
+            For x As UShort = l To DGV.Rows.Count - 1
                 If HorasExcluidas2.Count > 0 Then
                     For i = 0 To HorasExcluidas2.Count - 1
                         If HorasExcluidas2.Item(i) = DGV.Rows(x).Cells(0).Value.ToString Then
