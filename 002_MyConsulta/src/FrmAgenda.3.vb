@@ -76,6 +76,7 @@ Partial Public Class FrmAgenda
             Return False
         End Try
 
+        Try
         Do While Resul.Read
             'Colocamos los datos de fila por fila
 
@@ -168,9 +169,10 @@ Partial Public Class FrmAgenda
                 End If
             End If
         Loop
-
+        Finally
         Resul.Close()
         Conex.Close()
+        End Try
 
         ' Occupancy and cell colours are recalculated only after every record has been placed.
         CalculaOcupacionYcoloreaCeldas() : CalculaOcupacion20dias()
@@ -408,6 +410,7 @@ Partial Public Class FrmAgenda
             Catch ex As Exception
                 Conex.Close()
                 SalvarError(ex, "_SalvarCitaBaseDatos2: " & sql)
+                Return False
             End Try
 
         Else
