@@ -51,7 +51,7 @@ Partial Public Class FrmAgenda
                         FrmFacturar.ShowDialog()
                         pVentanaEnModal = False
                         If FrmFacturar.DNI <> f.DNI Then
-                            If FrmFacturar.DNI.Length >= 9 And FrmFacturar.DNI.Length < 9 Then
+                            If FrmFacturar.DNI.Length >= 9 Then
                                 f.DNI = FrmFacturar.DNI
                             End If
                         End If
