@@ -86,11 +86,10 @@ Partial Public Class FrmAgenda
         SalvarCitaTXT("- ", DGV.CurrentRow, NombreMedico & "." & LisSubAgendas.Text)
         _BorrarCitaBaseDatos(DGV.CurrentRow)
         Dim y As Integer
-        ' Only rows whose paciente is exactly "''" count as continuations of this appointment
+        ' Rows whose paciente contains "''" count as continuations of this appointment
         ' here, and the loop stops at the first row that is not one.
         For y = DGV.CurrentCellAddress.Y + 1 To DGV.Rows.Count - 1
-            If InStr(DGV.Rows(y).Cells("paciente").Value, "''") > 0 _
-            AndAlso DGV.Rows(y).Cells("paciente").Value.ToString.Length = 2 Then
+            If InStr(DGV.Rows(y).Cells("paciente").Value, "''") > 0 Then
                 _BorrarCitaBaseDatos(DGV.Rows(y))
             Else
                 Exit For
@@ -218,7 +217,7 @@ Partial Public Class FrmAgenda
         _BorrarCitaBaseDatos(DGV.CurrentRow)
 
         Dim y As UInt16
-        ' Unlike cancelling, any paciente containing "''" counts as a continuation here, whatever
+        ' As when cancelling, any paciente containing "''" counts as a continuation here, whatever
         ' its length.
         For y = DGV.CurrentCellAddress.Y + 1 To DGV.Rows.Count - 1
             If InStr(DGV.Rows(y).Cells("paciente").Value, "''") > 0 Then
@@ -275,6 +274,8 @@ Partial Public Class FrmAgenda
             ' On failure the list is left as it was, because it is only cleared after the fill
             ' succeeds.
             Exit Sub
+        Finally
+            cn.Close()
         End Try
         ' This local FechaSel hides the form's field of the same name. Going through
         ' ToShortDateString drops the time of day.
@@ -287,7 +288,7 @@ Partial Public Class FrmAgenda
             Dim DiaCode As String = ""
             ' Matched against lowercase day names in Spanish, English and French. A name not
             ' listed leaves DiaCode empty, and that day is never skipped.
-            Select Case DiaNombre
+            Select Case DiaNombre.ToLower
                 Case "lunes", "monday", "lundi"
                     DiaCode = "L"
                     If SaltarLunes Then GoTo SeSaltaElDia
@@ -344,9 +345,9 @@ SeSaltaElDia:
     End Sub
     Private Sub LisDisponibles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LisDisponibles.Click
         Try
-            ' Relies on each list line starting with the 8-character date. It is converted with
-            ' the current culture's date parsing.
-            _vFechaSel = Mid(LisDisponibles.Text, 1, 8)
+            ' Relies on each list line starting with the 8-character date. It is parsed with
+            ' the same dd/MM/yy pattern used to build the line.
+            _vFechaSel = Date.ParseExact(Mid(LisDisponibles.Text, 1, 8), "dd/MM/yy", Globalization.CultureInfo.CurrentCulture)
             CargarCitas(_vFechaSel, C_Medico, C_Agenda)
         Catch ex As Exception
             TrataError("lisDisponibles")
