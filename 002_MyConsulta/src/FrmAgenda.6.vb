@@ -77,7 +77,7 @@ Partial Public Class FrmAgenda
         ' left unchanged.
         If IsNothing(FrmBuscarPacientes.filaRetornada) = False Then
             DGV.CurrentRow.Cells("paciente").Value = FrmBuscarPacientes.filaRetornada.Item("nombre")
-            DGV.CurrentRow.Cells("motivoC").Value = FrmBuscarPacientes.filaRetornada.Item("telefono")
+            DGV.CurrentRow.Cells("telefono").Value = FrmBuscarPacientes.filaRetornada.Item("telefono")
             DGV.CurrentRow.Cells("cp").Value = FrmBuscarPacientes.filaRetornada.Item("cp")
             Call SalvarCita(DGV.CurrentRow)
         End If
@@ -91,7 +91,7 @@ Partial Public Class FrmAgenda
         Dim Resultado As Integer
         ' A linked cp means the name lookup is skipped. Without one, the lookup result decides the
         ' path: 0 matches, 1 match, or several.
-        If DGV.CurrentRow.Cells("cp").Value > 0 Then
+        If IsNumeric(DGV.CurrentRow.Cells("cp").Value) AndAlso DGV.CurrentRow.Cells("cp").Value > 0 Then
             ObjPaciente.CP = DGV.CurrentRow.Cells("cp").Value
             Resultado = 1
         Else
@@ -134,10 +134,15 @@ Partial Public Class FrmAgenda
 
                     For Each Fila2 As DataGridViewRow In DGV.Rows
                         If Fila2.Cells("llego").Tag = "2" Then
-                            Try
-                                Call PasarSiguienteEstadoYSalvarEstado(Fila2.Cells("llego"), Fila2.Cells("IDcita").Value)
-                            Catch ex As Exception
-                            End Try
+                            If Fila2.Cells("IDcita").Value = Nothing Then
+                                Fila2.Cells("llego").Tag = "0"
+                            Else
+                                Try
+                                    Call PasarSiguienteEstadoYSalvarEstado(Fila2.Cells("llego"), Fila2.Cells("IDcita").Value)
+                                Catch ex As Exception
+                                    MsgBox(ex.Message)
+                                End Try
+                            End If
                         End If
                     Next
                     DGV.CurrentRow.Cells("llego").Tag = "1"
@@ -448,7 +453,7 @@ Partial Public Class FrmAgenda
         FrmFacturar.ShowDialog()
         pVentanaEnModal = False
         If FrmFacturar.DNI <> ObjPaciente.DNI Then
-            If FrmFacturar.DNI.Length >= 9 And FrmFacturar.DNI.Length < 9 Then
+            If FrmFacturar.DNI.Length >= 9 Then
                 ObjPaciente.DNI = FrmFacturar.DNI
             End If
         End If
