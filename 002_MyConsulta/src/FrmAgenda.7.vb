@@ -601,6 +601,8 @@ Partial Public Class FrmAgenda
                 cont += 1
             End If
         End While
+        DBlector.Close()
+        DBConexion.Close()
 
         ' When no appointment qualifies, no bulk-send form is opened.
         If cont = 0 Then
