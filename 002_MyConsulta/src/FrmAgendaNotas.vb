@@ -55,6 +55,8 @@ Public Class FrmAgendaNotas
             If Not dr.HasRows Then
                 BasMyConsulta.SalvarError("Agenda Notas: El registro no exsiste")
                 MsgBox("Agenda Notas: El registro no exsiste", vbCritical)
+                dr.Close()
+                cn.Close()
                 Exit Sub
             End If
             dr.Read()
@@ -197,6 +199,8 @@ Public Class FrmAgendaNotas
             Catch ex As Exception
                 cn.Close()
                 BasMyConsulta.SalvarError(ex, "btnAceptar AgendaNotas: " & cmd.CommandText)
+                MsgBox(ex.Message, vbCritical)
+                Exit Sub
             End Try
             'si hay marcasdo varios huecos ademas del principal.
             If LabHoraF.Visible Then
@@ -253,6 +257,8 @@ Public Class FrmAgendaNotas
             Catch ex As Exception
                 cn.Close()
                 BasMyConsulta.SalvarError(ex, "UPDATE Agenda_citacion: " & cmd.CommandText)
+                MsgBox(ex.Message, vbCritical)
+                Exit Sub
             End Try
         End If
 
@@ -268,8 +274,8 @@ Public Class FrmAgendaNotas
         strLinea = Fecha & vbTab & Hora & vbTab & Agenda & vbTab & TexNombre.Text & vbTab & TexTelefono.Text & " " & TexMovil.Text & vbTab & TexMotivoC.Text
         ' The "+ " prefix marks an added or saved appointment in Citas.txt.
         SalvarCitaTXT("+ ", strLinea)
-        ' Database errors above are logged by SalvarError and not rethrown, so this point is
-        ' reached and SeleccionOK becomes True either way.
+        ' Errors in the main insert or update leave the Sub above. Errors in the extra slots are
+        ' only logged, so this point is still reached and SeleccionOK becomes True after them.
         SeleccionOK = True
         Me.Close()
     End Sub
@@ -363,6 +369,7 @@ Public Class FrmAgendaNotas
                         TexNombre.ReadOnly = True
                         TexNombre.BackColor = Color.LightGray
                     End If
+                    Fpaciente.Dispose()
 
                 Case 1
                     Dim Fpaciente As New FrmPaciente
@@ -384,6 +391,7 @@ Public Class FrmAgendaNotas
                         TexNombre.ReadOnly = True
                         TexNombre.BackColor = Color.LightGray
                     End If
+                    Fpaciente.Dispose()
 
                 Case Else
                     ' Disposing the default instance makes the next access create a fresh
@@ -426,8 +434,8 @@ Public Class FrmAgendaNotas
             If Not IsNothing(FrmBuscarPacientes.filaRetornada) Then
                 cp = CLng(FrmBuscarPacientes.filaRetornada("cp"))
                 TexNombre.Text = FrmBuscarPacientes.filaRetornada("nombre")
-                TexTelefono.Text = CStr(FrmBuscarPacientes.filaRetornada("telefono"))
-                TexMovil.Text = CStr(FrmBuscarPacientes.filaRetornada("movil"))
+                TexTelefono.Text = "" & FrmBuscarPacientes.filaRetornada("telefono")
+                TexMovil.Text = "" & FrmBuscarPacientes.filaRetornada("movil")
 
                 Dim cPaciente As New ClasePaciente
                 cPaciente.CP = CLng(FrmBuscarPacientes.filaRetornada("cp"))
@@ -443,11 +451,15 @@ Public Class FrmAgendaNotas
     End Sub
     Private Sub BtnAceptar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnAceptar.Paint
         ' This draws the Ctrl+S hint over the button image, because the button has no text.
-        e.Graphics.DrawString("Ctrl+S", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using f As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("Ctrl+S", f, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub BtnCancelar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnCancelar.Paint
-        e.Graphics.DrawString("Esc", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using f As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("Esc", f, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     ''' <summary>
@@ -521,8 +533,9 @@ Public Class FrmAgendaNotas
                 BtnSMS.Text = "SMS (" & ObtenerNumeroSMSenviados(idCita) & ")"
 
             End If
+            FSMSmensario.Dispose()
         Else
-            ' The SMS form is disposed here only when the number fails VerificaMovil.
+            ' The SMS form is also disposed here when the number fails VerificaMovil.
             FSMSmensario.Dispose()
         End If
     End Sub
