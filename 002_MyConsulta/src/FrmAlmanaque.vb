@@ -56,12 +56,17 @@ Public Class FrmAlmanaque
 
             SalvarError(ex, "CalculaHuecosTotalesYdiasLibres")
             ' On a failed query the function returns 0, since False converts to 0 as a UShort.
+            ConexionEnt.Close()
             Return False
 
         End Try
 
         ' Only the first setup row for this doctor and agenda is used.
-        Registro.Read()
+        If Not Registro.Read() Then
+            Registro.Close()
+            ConexionEnt.Close()
+            Return 0
+        End If
 
         ' The slots in a shift are its minutes divided by its interval. Example: 09:00 to 14:00
         ' with 15-minute slots gives 300 / 15 = 20. Storing the quotient in a UShort rounds it
@@ -118,6 +123,8 @@ Public Class FrmAlmanaque
 
         HTfestivos = New Hashtable
 
+        Registro.Close()
+        ConexionEnt.Close()
         Return TotalHuecos
 
     End Function
@@ -153,8 +160,7 @@ Public Class FrmAlmanaque
 
         Boton = sender
         ' The original colour is saved before the yellow highlight so that LostFocus can restore
-        ' it. LabFechaCorta keeps that colour, and BtnFestivo reads it to tell a normal day
-        ' (White) from a holiday (Pink).
+        ' it. LabFechaCorta keeps that colour.
         AntColor = Boton.BackColor
         LabFechaCorta.BackColor = Boton.BackColor
         Boton.BackColor = Color.Yellow
@@ -206,7 +212,11 @@ Public Class FrmAlmanaque
                 ' The red part is proportional to the booked share. Example: width 40 gives
                 ' TotalHuecosW 37. With 20 slots and 5 booked, Altura is 37 - 185 / 20 = 27.75,
                 ' stored as 28, so red fills the bottom 9 pixels.
-                Altura = TotalHuecosW - (TotalHuecosW * HTocupacion(Boton.Name)) / TotalHuecos
+                If TotalHuecos = 0 Then
+                    Altura = 0
+                Else
+                    Altura = TotalHuecosW - (TotalHuecosW * HTocupacion(Boton.Name)) / TotalHuecos
+                End If
                 ' An overbooked day would give a negative height, so the red bar is capped at the
                 ' full tube.
                 If Altura < 0 Then
@@ -228,6 +238,7 @@ Public Class FrmAlmanaque
             e.Graphics.DrawString(HTocupacion(Boton.Name), _font, Brushes.DarkRed, 1, LienzoWidth - 14)
             e.Graphics.DrawString(TotalHuecos - HTocupacion(Boton.Name), _font, Brushes.Green, 1, 0)
         End If
+        _font.Dispose()
     End Sub
 
     Private Sub FrmAlmanaque_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
@@ -286,6 +297,7 @@ Public Class FrmAlmanaque
         End Try
 
         AdaptadorOc.Fill(TablaOc)
+        ConexionOc.Close()
         HTocupacion = New Hashtable ' coleccion lista (dia, ocupacion)
 
 
@@ -344,6 +356,7 @@ Public Class FrmAlmanaque
         ConexionFe.Open()
         TablaFe = New DataTable
         AdaptadorFe.Fill(TablaFe)
+        ConexionFe.Close()
 
         For i = 0 To TablaFe.Rows.Count - 1 Step 1
             Fecha = TablaFe.Rows(i).Item("fecha")
@@ -599,6 +612,10 @@ Public Class FrmAlmanaque
         _mes = 1
         _dia = 1
 
+        NoEjecutarLisMes = True
+        LisMeses.SelectedIndex = 0
+        NoEjecutarLisMes = False
+
         ActualizaAlmanaque()
         CalculaOcupacionMes()
         FestivosMes()
@@ -681,9 +698,19 @@ Public Class FrmAlmanaque
         FrmFestivos = Nothing
         FrmFestivos.Fecha = _fecha
 
-        ' White means the focused day has no holiday, so the holiday form opens a new record.
+        ' White means the selected day has no holiday, so the holiday form opens a new record.
         ' Otherwise it works on the existing one.
-        If LabFechaCorta.BackColor = Color.White Then
+        Dim ColorDia As Color = Color.White
+        Dim CtrlDia As Object
+        For Each CtrlDia In Me.Controls
+            If Mid(CtrlDia.Name, 1, 6) = "Button" AndAlso CtrlDia.Text = Trim(_fecha.Day) Then
+                ColorDia = CtrlDia.BackColor
+                If CtrlDia.Focused Then
+                    ColorDia = AntColor
+                End If
+            End If
+        Next
+        If ColorDia = Color.White Then
             FrmFestivos.NuevoRegistro = True
         Else
             FrmFestivos.NuevoRegistro = False
