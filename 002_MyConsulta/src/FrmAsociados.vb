@@ -106,6 +106,7 @@ Public Class FrmAsociados
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             Dim A As New System.IO.StreamReader(OpenFileDialog1.FileName)
+            A.Close()
             LabRuta.Text = OpenFileDialog1.FileName
         End If
     End Sub
@@ -201,6 +202,6 @@ Public Class FrmAsociados
         ' Mono's grid leaves the current row where it was when a row header is pressed: the row double-clicked is made current.
         Dim raton As MouseEventArgs = TryCast(e, MouseEventArgs)
         If raton IsNot Nothing AndAlso DGV.HitTest(raton.X, raton.Y).RowIndex >= 0 Then DGV.CurrentCell = DGV.Rows(DGV.HitTest(raton.X, raton.Y).RowIndex).Cells("descripcion")
-        MostrarArchivo(DGV.CurrentCell.RowIndex)
+        If Not IsNothing(DGV.CurrentCell) Then MostrarArchivo(DGV.CurrentCell.RowIndex)
     End Sub
 End Class
