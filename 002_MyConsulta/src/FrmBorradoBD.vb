@@ -13,6 +13,10 @@ Public Class FrmBorradoBD
         cn.Open()
     End Sub
 
+    Private Sub FrmBorradoBD_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If cn IsNot Nothing Then cn.Dispose()
+    End Sub
+
     Private Sub BtnBorrarAgenda_Citacion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrarAgenda_Citacion.Click
         cmd = New OleDbCommand("DELETE * FROM agenda_citacion;", cn)
         cmd.ExecuteNonQuery()
