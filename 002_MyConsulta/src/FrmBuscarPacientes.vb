@@ -33,10 +33,10 @@ Public Class FrmBuscarPacientes
         ' Numeric text is taken as a patient code and matched exactly; other text is matched by
         ' name. Example: "123" gives WHERE cp = 123, "Gar" gives LIKE 'Gar%', or '%Gar%' when the
         ' checkbox is ticked.
-        If IsNumeric(Parte2) Then sql = sql + " WHERE cp = " + Parte2 + " " Else sql = sql + " WHERE nombre LIKE ?"
+        If IsNumeric(Parte2) Then sql = sql + " WHERE cp = ? " Else sql = sql + " WHERE nombre LIKE ?"
         sql += " ORDER BY nombre"
         Dim comando As New OleDb.OleDbCommand(sql, pConexion)
-        If Not IsNumeric(Parte2) Then comando.Parameters.AddWithValue("?", Parte1 + Parte2 + "%")
+        If IsNumeric(Parte2) Then comando.Parameters.AddWithValue("?", CDbl(Parte2)) Else comando.Parameters.AddWithValue("?", Parte1 + Parte2 + "%")
         Dim adaptador As New OleDb.OleDbDataAdapter(comando)
         dt = New DataTable
         adaptador.Fill(dt)
@@ -180,13 +180,14 @@ Public Class FrmBuscarPacientes
         Dim rectangulo As New Rectangle(0, 0, Me.ClientRectangle.Width, 56)
         e.Graphics.FillRectangle(Brushes.LightSlateGray, rectangulo)
 
-        Dim pen As New Pen(Brushes.Black, 4)
+        Using pen As New Pen(Brushes.Black, 4)
         e.Graphics.DrawLine(pen, 0, 0, Me.ClientRectangle.Width, 0)
         e.Graphics.DrawLine(pen, 0, 0, 0, Me.ClientRectangle.Height)
         ' Right and bottom lines are drawn at width - 1 and height - 1 so they fall inside the
         ' client area.
         e.Graphics.DrawLine(pen, Me.ClientRectangle.Width - 1, 0, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
         e.Graphics.DrawLine(pen, 0, Me.ClientRectangle.Height - 1, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+        End Using
 
     End Sub
 

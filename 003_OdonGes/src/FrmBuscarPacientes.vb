@@ -31,8 +31,8 @@ Public Class FrmBuscarPacientes
         Dim t As String
         Dim parametros As New List(Of String)
         ' A leading "%" turns a prefix search into a contains search, e.g. "%ana" becomes nombre
-        ' LIKE '%ana%'. In the phone branch only telefono gets the leading wildcard; movil and NIF
-        ' stay prefix matches.
+        ' LIKE '%ana%'. In the phone branch telefono and movil get the leading wildcard; NIF stays
+        ' a prefix match.
         If Mid(texto, 1, 1) = "%" Then
             buscar = "%"
             t = Mid(texto, 2)
@@ -41,15 +41,15 @@ Public Class FrmBuscarPacientes
             t = texto
         End If
 
-        ' Fewer than six digits is read as a patient code and matched exactly (e.g. "123" gives
-        ' cp=123). Six or more digits are matched as a prefix of phone, mobile or NIF.
+        ' A whole number of fewer than six digits is read as a patient code and matched exactly
+        ' (e.g. "123" gives cp=123). Other numbers are matched as a prefix of phone, mobile or NIF.
         If IsNumeric(t) Then
             If t.Length < 6 Then
                 sql += " WHERE cp=" & t
             Else
                 sql += " WHERE (telefono LIKE ? OR movil LIKE ? OR NIF LIKE ?)"
                 parametros.Add(buscar & t & "%")
-                parametros.Add(t & "%")
+                parametros.Add(buscar & t & "%")
                 parametros.Add(t & "%")
             End If
         Else
