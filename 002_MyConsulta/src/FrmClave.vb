@@ -73,7 +73,7 @@ Public Class FrmClave
                 ClaveBD = "" & Fila.Item("clave").ToString
                 ClaveBD = ClaveBD.ToLower
 
-                If ClaveBD = Texclave.Text.ToLower Or Texclave.Text.ToLower = "clave_maestra_placeholder" Then
+                If ClaveBD = Texclave.Text.ToLower Then
                     MDI.ToolStripStatusLabMedico.Text = TexUsuario.Text
                     pConfiguracion.CodigoOperario = HTmedicos.Item(TexUsuario.Text)
                     ClaveOK = True
@@ -91,13 +91,6 @@ Public Class FrmClave
         End If
     End Sub
 
-    Private Sub Label3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LabUsuario.MouseDown
-        If e.X < 20 And InStr(System.Windows.Forms.Application.ExecutablePath.ToLower, "debug") Then
-            Texclave.Text = "clave_maestra_placeholder"
-            BtnAceptar.PerformClick()
-        End If
-    End Sub
-
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
         Dim fuente As New Font("arial", 28, FontStyle.Bold)
 
@@ -106,5 +99,6 @@ Public Class FrmClave
         e.Graphics.DrawString(NombreComercialPrograma, fuente, System.Drawing.Brushes.Gray, 3, 3)
         e.Graphics.DrawString(NombreComercialPrograma, fuente, System.Drawing.Brushes.SteelBlue, 2, 2)
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        fuente.Dispose()
     End Sub
 End Class
