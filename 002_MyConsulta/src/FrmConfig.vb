@@ -19,16 +19,18 @@ Public Class FrmConfig
         Try
             Cnx.Open()
             Dap.Fill(Dt)
-            CmbMedicos_Agenda.DataSource = Dt
             CmbMedicos_Agenda.DisplayMember = "nombre"
             CmbMedicos_Agenda.ValueMember = "c_medico"
+            CmbMedicos_Agenda.DataSource = Dt
         Catch ex As Exception
+        Finally
+            Cnx.Dispose()
         End Try
 
         Try
             ' Binding the table already moved the selection to the first doctor; this puts back
-            ' the stored default.
-            CmbMedicos_Agenda.SelectedValue = pC_UsuarioPorDefectoPrograma
+            ' the stored default, as a value of the code column's type (the list matches with Equals).
+            CmbMedicos_Agenda.SelectedValue = Convert.ChangeType(pC_UsuarioPorDefectoPrograma, Dt.Columns("c_medico").DataType)
         Catch ex As Exception
         End Try
 
