@@ -21,6 +21,7 @@ Public Class FrmDatosIniciales
         End If
         If TexCorreoE.Text.Trim() = "" Or TexCorreoE.Text.Length < 5 Or InStr(TexCorreoE.Text, "@") = 0 Then
             MsgBox(My.Resources.Idioma.DI2, MsgBoxStyle.Critical)
+            TexCorreoE.Focus()
             Exit Sub
         End If
 
@@ -37,7 +38,7 @@ Public Class FrmDatosIniciales
         Dim postData As String
         Dim request As WebRequest
         Dim response As HttpWebResponse = Nothing
-        Dim reader As StreamReader
+        Dim reader As StreamReader = Nothing
         Dim data As Byte()
         Dim encoding As ASCIIEncoding
         Dim dataStream As Stream
@@ -71,7 +72,7 @@ Public Class FrmDatosIniciales
             StatusDescription = response.StatusDescription
 
             ' Open the stream using a StreamReader for easy access.
-            reader = New StreamReader(request.GetResponse().GetResponseStream())
+            reader = New StreamReader(response.GetResponseStream())
             ' Read the content.
             responseFromServer = reader.ReadToEnd()
             ' Clean up the streams.
@@ -81,6 +82,9 @@ Public Class FrmDatosIniciales
 
             Process.Start("http://www.vendor.example/RegistroAplicacion.aspx?" & postData)
 
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If response IsNot Nothing Then response.Close()
         End Try
         Me.Cursor = Cursors.Default
         Me.Close()
