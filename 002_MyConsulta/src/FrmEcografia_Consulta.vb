@@ -77,7 +77,7 @@ Public Class FrmEcografia_Consulta
         PanConclusion.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
 
         ' Activar el botón de fotos dobles si hay algún lado con foto
-        If verSiHayFotos(CP, "visitasG") Then
+        If verSiHayFotos(CP, "ecografia") Then
             BtnFotosDoble.Enabled = True
         Else
             BtnFotosDoble.Enabled = False
@@ -188,6 +188,7 @@ Public Class FrmEcografia_Consulta
             rs = cmd.ExecuteReader
         Catch ex As Exception
             SalvarError(ex, "Cargar Consulta Ecografia")
+            cnn.Close()
             Return
         End Try
         If rs.HasRows Then
@@ -245,6 +246,7 @@ Public Class FrmEcografia_Consulta
         QuitaSimbolosProhibidos(TexExploracion)
         QuitaSimbolosProhibidos(TexConclusion)
 
+        Try
         If ID_Ecografia > 0 Then  ' Actualizar
             sql = "UPDATE Ecografia SET " _
                 & "fecha= #" & tmpFecha & "#," _
@@ -263,20 +265,24 @@ Public Class FrmEcografia_Consulta
             cmd.CommandText = sql
             cnn.Open()
             Regs = CUShort(cmd.ExecuteNonQuery)
-            cnn.Close()
             If Regs = 1 Then ' Se ha insertado la consulta
-                ' Actualizamos ID_consulta
-                sql = "SELECT MAX(ID_Ecografia) AS maximo FROM Ecografia"
+                ' Actualizamos ID_consulta, en la misma conexión que hizo el INSERT
+                sql = "SELECT @@IDENTITY AS maximo"
                 cmd.CommandText = sql
-                cnn.Open()
                 Dim rs As OleDbDataReader
                 rs = cmd.ExecuteReader
                 rs.Read()
                 ID_Ecografia = CLng(rs("maximo"))
                 rs.Close()
-                cnn.Close()
             End If
+            cnn.Close()
         End If
+        Catch ex As Exception
+            SalvarError(ex, "Salvar Consulta Ecografia")
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            cnn.Close()
+            Return
+        End Try
         SalvarSQL(sql)
  
 
