@@ -287,7 +287,7 @@ Public Class FrmEspecialidad_Consulta
 
             ' Only the enabled state depends on the photo check. The designer leaves BtnFotosDoble
             ' hidden.
-            If verSiHayFotos(CP, "visitasG") Then
+            If verSiHayFotos(CP, "[ESP_" & NombreTabla & "]") Then
                 BtnFotosDoble.Enabled = True
             Else
                 BtnFotosDoble.Enabled = False
@@ -461,6 +461,8 @@ Public Class FrmEspecialidad_Consulta
         Try : Dr = cmd.ExecuteReader
         Catch ex As Exception
             SalvarError(ex, "Cargar Consulta")
+            cn.Close()
+            HayCambios = False
             Exit Sub
         End Try
 
@@ -565,22 +567,20 @@ Public Class FrmEspecialidad_Consulta
             Cn.Open()
             i = Cm.ExecuteNonQuery()
 
-            Cn.Close()
             If i = 1 Then
-                ' The new Id is taken as the highest id in the table. That is the inserted row
-                ' only if no other row was added between the two statements.
-                Sql2 = "SELECT MAX([Id_" & NombreTabla & "]) AS maximo FROM [ESP_" & NombreTabla & "]"
+                ' The new Id is read with @@IDENTITY on the same open connection that ran the
+                ' INSERT, so a row added meanwhile by another workstation is not taken.
+                Sql2 = "SELECT @@IDENTITY AS maximo"
                 ' The same command object is reused, so the six insert parameters are cleared
                 ' before the SELECT.
                 Cm.Parameters.Clear()
                 Cm.CommandText = Sql2
-                Cn.Open()
                 Dr = Cm.ExecuteReader
                 Dr.Read()
                 Id = Dr("maximo")
                 Dr.Close()
-                Cn.Close()
             End If
+            Cn.Close()
         End If
         SalvarSQL(Sql2)
 
@@ -698,7 +698,7 @@ Public Class FrmEspecialidad_Consulta
         If Not IsNothing(fRecetas.RetortoMedicamentos) Then
             If mon = 1 Then
                 If Len(Me.TexTratamiento.Text) > 2 Then
-                    If Mid(Me.TexTratamiento.Text, Len(Me.TexTratamiento.Text) - 2) = vbCrLf Then
+                    If Mid(Me.TexTratamiento.Text, Len(Me.TexTratamiento.Text) - 1) = vbCrLf Then
                         Me.TexTratamiento.Text = Me.TexTratamiento.Text & " " & Now.ToShortDateString() & ": " & MDI.ToolStripStatusLabelNombreCorto.Text & ": " & Replace(fRecetas.RetortoMedicamentos, vbCrLf, " , ")
                     Else
                         Me.TexTratamiento.Text = Me.TexTratamiento.Text & vbCrLf & Now.ToShortDateString() & ": " & MDI.ToolStripStatusLabelNombreCorto.Text & ": " & Replace(fRecetas.RetortoMedicamentos, vbCrLf, " , ")
@@ -879,7 +879,7 @@ Public Class FrmEspecialidad_Consulta
                 fRecetas.ShowDialog()
                 If Not IsNothing(fRecetas.RetortoMedicamentos) AndAlso Not fRecetas.RetortoMedicamentos.Trim = "" Then
                     If Len(celda.Value.ToString) > 2 Then
-                        If Mid(celda.Value.ToString, Len(celda.Value.ToString) - 2) = vbCrLf Then
+                        If Mid(celda.Value.ToString, Len(celda.Value.ToString) - 1) = vbCrLf Then
                             celda.Value = celda.Value & " " & Now.ToShortDateString() & ": " & MDI.ToolStripStatusLabelNombreCorto.Text & ": " & Replace(fRecetas.RetortoMedicamentos, vbCrLf, " , ")
                         Else
                             celda.Value = celda.Value & vbCrLf & Now.ToShortDateString() & ": " & MDI.ToolStripStatusLabelNombreCorto.Text & ": " & Replace(fRecetas.RetortoMedicamentos, vbCrLf, " , ")
@@ -986,7 +986,7 @@ Public Class FrmEspecialidad_Consulta
         Dim cmd As OleDb.OleDbCommand
         Dim cn As OleDb.OleDbConnection
 
-        If e.Button = Windows.Forms.MouseButtons.Right Then
+        If e.Button = Windows.Forms.MouseButtons.Right AndAlso e.RowIndex > -1 Then
             If MsgBox(Idioma.BorrarEvolucionDia & " " & DGVevo.Rows(e.RowIndex).Cells("fecha").Value & "?", vbQuestion + vbYesNo, Nothing) = vbYes Then
                 Me.Cursor = Cursors.WaitCursor
 
