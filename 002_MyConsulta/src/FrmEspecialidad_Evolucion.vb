@@ -94,7 +94,11 @@ Public Class FrmEspecialidad_Evolucion
                & TexTratamiento.Text & "')"
 
         Orden = New OleDbCommand(sSQL, pConexion)
-        Orden.ExecuteNonQuery()
+        Try
+            Orden.ExecuteNonQuery()
+        Finally
+            Orden.Dispose()
+        End Try
         SalvarSQL(sSQL)
         SeleccionOK = True
 
