@@ -69,6 +69,10 @@ Public Class FrmEspecialidad_ListaConsulta
         ' Cleared first so a reload does not append the same rows to DT again.
         DT.Clear()
         adaptador.Fill(DT)
+        CONEXION.Close()
+        For i As Integer = PanFondo.Controls.Count - 1 To 0 Step -1
+            If TypeOf PanFondo.Controls(i) Is DataGridView Then PanFondo.Controls(i).Dispose()
+        Next
         Alto = 0
 
         For Each dr As DataRow In DT.Rows
@@ -112,7 +116,7 @@ Public Class FrmEspecialidad_ListaConsulta
             DGV.Columns("Diagnostico").Width = 200
             ' Tratamiento takes what remains of the MDI width. Example: client 1200, PanLeft 200,
             ' Fecha 100 gives 1200-200-100-600-16 = 284.
-            DGV.Columns("Tratamiento").Width = MDI.ClientSize.Width - MDI.PanLeft.Width - DGV.Columns("Fecha").Width - DGV.Columns("Motivo_Consulta").Width - DGV.Columns("Exploracion").Width - DGV.Columns("Diagnostico").Width - 16
+            DGV.Columns("Tratamiento").Width = Math.Max(DGV.Columns("Tratamiento").MinimumWidth, MDI.ClientSize.Width - MDI.PanLeft.Width - DGV.Columns("Fecha").Width - DGV.Columns("Motivo_Consulta").Width - DGV.Columns("Exploracion").Width - DGV.Columns("Diagnostico").Width - 16)
             DGV.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single
             DGV.ColumnHeadersDefaultCellStyle.Font = New System.Drawing.Font("arial", 12, FontStyle.Bold)
             DGV.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -257,6 +261,7 @@ Public Class FrmEspecialidad_ListaConsulta
 
 
     Private Sub Click_DGV_Procesos(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+        If e.RowIndex < 0 Then Exit Sub
         Dim DGV As DataGridView = sender
         BtnVer.Tag = DGV.Rows(e.RowIndex).Cells("Id_" & NombreTabla).Value
     End Sub
@@ -269,7 +274,8 @@ Public Class FrmEspecialidad_ListaConsulta
 
     Private Sub DobleClick_DGV_Procesos(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim DGV As DataGridView = sender
-        BtnVer.Tag = DGV.Rows(e.RowIndex).Cells("Id_" & NombreTabla).Value
+        ' A double-click on the header (row -1) opens the grid's only consultation.
+        BtnVer.Tag = DGV.Rows(Math.Max(e.RowIndex, 0)).Cells("Id_" & NombreTabla).Value
         ' Lets pending window messages be processed before the consultation form opens.
         Application.DoEvents()
         BtnVer.PerformClick()
