@@ -35,7 +35,8 @@ Public Class FrmFestivos
         cn1.Open()
         Dim ssql As String = "SELECT id_festivo, Fecha, Motivo, Nombre FROM Agenda_Festivos ORDER BY fecha"
         da = New System.Data.OleDb.OleDbDataAdapter(ssql, cn1)
-        da.Fill(ds, "festivos") 'La conn queda abierta
+        da.Fill(ds, "festivos") 'La conn se cierra a continuación
+        cn1.Dispose()
         DGV.DataSource = ds.Tables("festivos")
         DGV.RowHeadersWidth = 24
         ' Hidden but kept, because the delete reads id_festivo from each selected row.
@@ -117,9 +118,10 @@ Public Class FrmFestivos
         BasMyConsulta.MVcursor(Me, Cursors.WaitCursor)
         LabUnMomento.Visible = True
         'Conectar
-        Dim CMD As System.Data.OleDb.OleDbCommand        'La conn queda abierta
+        Dim CMD As System.Data.OleDb.OleDbCommand        'La conn se cierra al terminar
         Dim cn1 As New System.Data.OleDb.OleDbConnection(BasMyConsulta.pCadenaConexion)
         cn1.Open()
+        Try
         Dim dia As Date = CDate(DateTimePicker1.Value.ToShortDateString)
         ' Both ends go through ToShortDateString so the loop compares whole days. From the 3rd at
         ' 10:00 to the 5th at 09:00 still inserts the 3rd, 4th and 5th (3 rows); with times kept,
@@ -142,6 +144,9 @@ Public Class FrmFestivos
             CMD.ExecuteNonQuery()
             dia = DateAdd(DateInterval.Day, 1, dia)
         End While
+        Finally
+            cn1.Close()
+        End Try
         ' The panel, the wait message and the wait cursor stay up until Timer1 ticks 2000 ms
         ' later; the tick reloads the grid and restores them.
         Me.Timer1.Enabled = True
