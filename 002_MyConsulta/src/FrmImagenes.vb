@@ -214,6 +214,7 @@ Public Class FrmImagenes
             LeftMiniFoto += (Pcmini.Width + 4)
             Me.PanFotosHor.Width += (Pcmini.Width + 4)
             GrafPeq.Dispose()
+            original.Dispose()
 
         Next
         My.Computer.FileSystem.CurrentDirectory = carpeta
@@ -264,6 +265,7 @@ Public Class FrmImagenes
             RSimagen = CMD.ExecuteReader
         Catch ex As Exception
             SalvarError(ex, "CargarDatosFotoTablaImagenes")
+            CON.Close()
             Exit Sub
         End Try
         If RSimagen.HasRows Then
@@ -377,6 +379,7 @@ Public Class FrmImagenes
                     Cmd.ExecuteNonQuery()
                 Catch ex As Exception
                     SalvarError(ex, "BtnEliminarImagen_Click")
+                    CON.Close()
                     Exit Sub
                 End Try
                 CON.Close()
@@ -474,13 +477,13 @@ Public Class FrmImagenes
         Me.LabObservaciones.Text = campos(4)
         TexObservacionesEdit.Text = campos(4)
 
-        ' A False result leads straight to deleting the row. The function returns False on any
-        ' exception while loading, not only when the file is missing.
+        ' A False result deletes the row only when the folder is reachable and the file is missing.
+        ' The function returns False on any exception while loading.
         If CargarImagenFotoYdatosIncrustados(Me.RutaImagenesMyConsulta & campos(3)) Then
             ' The row is read again because the Tag's notes stop at the first ";" and may predate
             ' a SalvarDatosFoto.
             CargarDatosFotoTablaImagenes(Me.ID_Imagen)
-        Else ' Hay una foto sin fichero en disco, se borra el campo
+        ElseIf System.IO.Directory.Exists(Me.RutaImagenesMyConsulta) AndAlso Not System.IO.File.Exists(Me.RutaImagenesMyConsulta & campos(3)) Then ' Hay una foto sin fichero en disco, se borra el campo
             Dim CON As System.Data.Common.DbConnection = pFabrica.CreateConnection
             Dim Cmd As System.Data.Common.DbCommand = pFabrica.CreateCommand
             Cmd.Connection = CON
@@ -528,6 +531,16 @@ Public Class FrmImagenes
         da.Fill(TablaImg)
 
         CON.Close()
+        For k As Integer = Me.PanFotosVer.Controls.Count - 1 To 0 Step -1
+            Dim Viejo As Control = Me.PanFotosVer.Controls(k)
+            If Viejo.Name.StartsWith("fotoMini") Then
+                Dim PicVieja As PictureBox = CType(Viejo, PictureBox)
+                If PicVieja.Image IsNot Nothing AndAlso PicVieja.Image IsNot Me.PicEnBlanco.Image Then
+                    PicVieja.Image.Dispose()
+                End If
+                PicVieja.Dispose()
+            End If
+        Next
         Me.PanFotosVer.Controls.Clear()
         ' The arrow is added before any thumbnail so it always sits at index 0. The deletion and
         ' insertion handlers count on this.
@@ -703,7 +716,7 @@ Public Class FrmImagenes
         Me.PicImagen.Visible = False
         Me.PicImagen.Top = Me.PanUp.Height
         Me.PicImagen.Left = Me.PanLeft.Width
-        Me.PicImagen.Height = Me.PanDn.Top - Me.PanUp.Top - 2
+        Me.PicImagen.Height = Me.PanDn.Top - Me.PanUp.Top - Me.PanUp.Height
         Me.PicImagen.Width = Me.PicImagen.Height * ratio
 
         If Me.PicImagen.Width > Me.ClientRectangle.Width - Me.PanLeft.Width Then
@@ -730,7 +743,7 @@ Public Class FrmImagenes
             BasMyConsulta.MVcursor(Me, Cursors.Default)
             MsgBox("No se encuentra <RUTAS IMAGENES " & SystemInformation.ComputerName & ">" & vbCrLf & Me.RutaImagenesCamara, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
             MsgBox("Verificar la configuración o el estado de la red.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
-            Me.RutaImagenesMyConsulta = Application.ExecutablePath
+            Me.RutaImagenesCamara = Application.StartupPath
         End If
         Me.PanMensaje.Visible = False
         Application.DoEvents()
@@ -752,6 +765,7 @@ Public Class FrmImagenes
 
         Me.RutaYfichero = ""
         Me.NombreFichero = ""
+        Me.OpenFileDialog1.FileName = ""
         Me.TexObservacionesInsert.Text = ""
 
         Me.PanNuevo.Visible = True
@@ -771,7 +785,6 @@ Public Class FrmImagenes
         Dim i As Integer
         Dim GrafPeq As Graphics
         Dim CampoNombre As String
-        Dim Partes() As String
         Dim Texto As String
         Dim Worker As Control
         Dim PicMini As PictureBox
@@ -799,14 +812,12 @@ Public Class FrmImagenes
                 Me.LabWait.Text = Me.NombreFichero
                 Application.DoEvents()
 
-                Partes = Split(Me.NombreFichero, ".")
                 ' The stored name is "DGI_" + patient name without spaces + "_" + CP + "_" + the
                 ' picked name. For name "A B", CP 15 and file "x.jpg" it gives "DGI_AB_15_x.jpg".
-                ' Only the first two dot-separated parts are kept, so "a.b.jpg" becomes "a.b", and
-                ' a name with no dot makes Partes(1) throw. Picking the same file again for the
+                ' The picked name is kept whole, dots included. Picking the same file again for the
                 ' same patient adds a second row with the same name, and the files are
                 ' overwritten.
-                CampoNombre = "DGI_" & Me.NombrPaciente.Replace(" ", "") & "_" & Me.CP & "_" & Partes(0) & "." & Partes(1)
+                CampoNombre = "DGI_" & Me.NombrPaciente.Replace(" ", "") & "_" & Me.CP & "_" & Me.NombreFichero
 
                 Dim CON As System.Data.Common.DbConnection = pFabrica.CreateConnection
                 Dim Cmd As System.Data.Common.DbCommand = pFabrica.CreateCommand
@@ -824,8 +835,13 @@ Public Class FrmImagenes
                 ' INSERTAR FOTOS EN PICTUREBOX, para incluir texto.
                 Dim original As System.Drawing.Bitmap
                 ' The caption is drawn on this in-memory copy, and the picked file is left as it
-                ' is. Graphics.FromImage throws for images with an indexed pixel format.
+                ' is. Indexed images are copied to a bitmap that Graphics.FromImage accepts.
                 original = Bitmap.FromFile(Me.RutaYfichero)
+                If (original.PixelFormat And System.Drawing.Imaging.PixelFormat.Indexed) <> 0 Then
+                    Dim Indexada As System.Drawing.Bitmap = original
+                    original = New System.Drawing.Bitmap(Indexada)
+                    Indexada.Dispose()
+                End If
                 'Aquí se incrusta la frase en la imagen principal.
                 GrafPeq = Graphics.FromImage(original)
 
@@ -885,6 +901,7 @@ Public Class FrmImagenes
                 Next
                 ' Saved as JPEG whatever the source format, under the stored extension.
                 original.Save(Me.RutaImagenesMyConsulta & CampoNombre, System.Drawing.Imaging.ImageFormat.Jpeg)
+                original.Dispose()
 
             Next
             Me.PanFotosHor.Controls.Clear()
