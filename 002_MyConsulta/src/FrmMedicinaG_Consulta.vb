@@ -117,6 +117,7 @@ Public Class FrmMedicinaG_Consulta
                 FrmOpaca.BringToFront()
                 fRecetas.BringToFront()
                 e.Cancel = True
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
         End If
@@ -247,7 +248,7 @@ Public Class FrmMedicinaG_Consulta
             PanDiagnostico.Anchor = AnchorStyles.Top + AnchorStyles.Left + AnchorStyles.Right
             PanTratamiento.Anchor = AnchorStyles.Top + AnchorStyles.Left + AnchorStyles.Right
             ' Habilitar botones
-            If verSiHayFotos(CP, "visitasG") Then
+            If verSiHayFotos(CP, "medicinaG") Then
                 BtnFotosDoble.Enabled = True
             Else
                 BtnFotosDoble.Enabled = False
@@ -343,7 +344,9 @@ Public Class FrmMedicinaG_Consulta
         sql = "SELECT * FROM medicinaG_evolucion WHERE Id_MedicinaG=" & Id_MedicinaG
         comand = New OleDbCommand(sql, pConexion)
         da = New OleDbDataAdapter(comand)
-        dtEvo = New DataTable
+        ' A reload refills the table the grid is bound to, so the grid shows the new rows and keeps
+        ' its columns.
+        If dtEvo Is Nothing Then dtEvo = New DataTable Else dtEvo.Clear()
         da.Fill(dtEvo)
     End Sub
 
@@ -379,6 +382,7 @@ Public Class FrmMedicinaG_Consulta
             dr = comand.ExecuteReader
         Catch ex As Exception
             SalvarError(ex, "Cargar Consulta medicinaG")
+            conexion.Close()
             Exit Sub
         End Try
         ' When no row is found, the boxes are cleared and the date is set to now. LabPaciente
@@ -463,9 +467,16 @@ Public Class FrmMedicinaG_Consulta
                    & "Tratamiento=? " _
                    & " WHERE Id_MedicinaG=" & Id_MedicinaG
             AgregarTextosConsulta(comand)
-            conexion.Open()
-            registrosafectados = comand.ExecuteNonQuery
-            conexion.Close()
+            Try
+                conexion.Open()
+                registrosafectados = comand.ExecuteNonQuery
+            Catch ex As Exception
+                SalvarError(ex, "Salvar Consulta medicinaG")
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                Exit Sub
+            Finally
+                conexion.Close()
+            End Try
         Else
             conexion.Close()
             Sqlt = "INSERT INTO medicinaG(cp,fecha,Motivo_Consulta,Exploracion,Pruebas_Complementarias,Diagnostico, Tratamiento) VALUES(" _
@@ -481,23 +492,22 @@ Public Class FrmMedicinaG_Consulta
             AgregarTextosConsulta(comand)
             conexion.Open()
             registrosafectados = comand.ExecuteNonQuery()
-            conexion.Close()
             If registrosafectados = 1 Then
                 ' Id insertado
-                Sqlt = "SELECT MAX(Id_MedicinaG) AS maximo FROM medicinaG"
+                Sqlt = "SELECT @@IDENTITY AS maximo"
                 ' The same command object is reused, so the five text parameters from the INSERT
-                ' must be removed before it runs the SELECT.
+                ' must be removed before it runs the SELECT. The key is read on the same open
+                ' connection that ran the INSERT.
                 comand.Parameters.Clear()
                 comand.CommandText = Sqlt
-                conexion.Open()
                 dr = comand.ExecuteReader
                 dr.Read()
                 Id_MedicinaG = dr("maximo")
                 dr.Close()
-                conexion.Close()
 
 
             End If
+            conexion.Close()
         End If
         SalvarSQL(Sqlt)
     End Sub
@@ -798,7 +808,7 @@ Public Class FrmMedicinaG_Consulta
     Private Sub DGVevo_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVevo.CellClick
 
         ' Only clicks on the colReceta image column open a prescription form.
-        If e.ColumnIndex > -1 Then
+        If e.ColumnIndex > -1 AndAlso e.RowIndex > -1 Then
             If DGVevo.Columns(e.ColumnIndex).Name = "colReceta" Then
                 Dim celda As DataGridViewCell = DGVevo.Rows(e.RowIndex).Cells.Item("tratamiento")
                 fRecetas = New FrmReceta
@@ -895,7 +905,7 @@ Public Class FrmMedicinaG_Consulta
     End Sub
 
     Private Sub DGVevo_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DGVevo.CellMouseDown
-        If e.Button = Windows.Forms.MouseButtons.Right Then
+        If e.Button = Windows.Forms.MouseButtons.Right AndAlso e.RowIndex > -1 Then
             ' A right-click on a row deletes that single evolution note after confirmation, then
             ' reloads dtEvo.
             If MsgBox(My.Resources.Idioma.BorrarEvolucionDia & " " & DGVevo.Rows(e.RowIndex).Cells("fecha").Value & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
