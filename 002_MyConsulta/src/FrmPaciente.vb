@@ -109,6 +109,7 @@ Public Class FrmPaciente
         Catch ex As Exception
             SalvarError(ex, "FrmPaciente CargarDatosEconomicos")
             ' The flag stays False here, so the next click tries the query again.
+            cnn.Close()
             Exit Sub
         End Try
         ' ********************** CARGAR DATAGRID
@@ -128,6 +129,8 @@ Public Class FrmPaciente
 
             fila = fila + 1
         End While
+        dr.Close()
+        cnn.Close()
 
         'TOTALES
         LabTotal2.Text = Format(suma, "C2")
@@ -548,6 +551,7 @@ Public Class FrmPaciente
             dr_Paciente = cmdM.ExecuteReader
         Catch ex As Exception
             SalvarError(ex, "BtnNumero.click")
+            MyCon.Close()
             Exit Sub
         End Try
 
@@ -646,6 +650,8 @@ Public Class FrmPaciente
                 End If
             Next
         End While
+        dr_Imagenes.Close()
+        CnnI.Close()
 
         PanFotos.Visible = True
         MVcursor(Me, Cursors.Default)
