@@ -65,14 +65,19 @@ Public Class FrmPacienteAntecedentes
         comando = New OleDb.OleDbCommand(sqlConsulta, BasMyConsulta.pConexion)
         registro = comando.ExecuteReader
 
-        ' If no row matches CP, the field reads below throw.
-        registro.Read()
+        Try
+            ' If no row matches CP, the field reads below throw.
+            registro.Read()
 
-        ' Concatenating with "" turns a DBNull column into an empty string.
-        TexAntecedentes_Familiares.Text = "" & registro("Antecedentes_Familiares")
-        TexAntecedentes_Personales.Text = "" & registro("Antecedentes_Personales")
-        TexMedicacion_Actual.Text = "" & registro("Medicacion_Actual")
-        TexDatos_biologicos.Text = "" & registro("datos_biologicos")
+            ' Concatenating with "" turns a DBNull column into an empty string.
+            TexAntecedentes_Familiares.Text = "" & registro("Antecedentes_Familiares")
+            TexAntecedentes_Personales.Text = "" & registro("Antecedentes_Personales")
+            TexMedicacion_Actual.Text = "" & registro("Medicacion_Actual")
+            TexDatos_biologicos.Text = "" & registro("datos_biologicos")
+        Finally
+            registro.Close()
+            comando.Dispose()
+        End Try
 
 
         ' Filling the text boxes above raises TextChanged, which sets HayCambios. It is cleared
