@@ -120,6 +120,7 @@ Partial Public Class FrmPsiquiatria_Consulta
         MsgBox(My.Resources.Idioma.HayRecetasPendientesconfirmar, vbExclamation, My.Resources.Idioma.Atencion)
         FrmOpaca.BringToFront()
         fRecetas.BringToFront()
+        Cursor = Cursors.Default
         e.Cancel = True
         Exit Sub
       End If
@@ -234,8 +235,8 @@ Partial Public Class FrmPsiquiatria_Consulta
 
     End Try
 
-    ' The stored setting is used as a packed ARGB integer, and "255" is the fallback.
-    BackColor = Color.FromArgb(pConfiguracion.VerticalClave("COLOR FONDO PSIQUIATRIA", "255"))
+    ' The stored setting is used as a packed ARGB integer made opaque, and "255" is the fallback.
+    BackColor = Color.FromArgb(255, Color.FromArgb(CInt(pConfiguracion.VerticalClave("COLOR FONDO PSIQUIATRIA", "255"))))
     PanMovil.BackColor = BackColor
     Location = New Point(0, 0)
 
@@ -286,7 +287,7 @@ Partial Public Class FrmPsiquiatria_Consulta
     PanPlan_Terapeutico.Anchor = AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Top
 
     ' The side-by-side button is enabled only when verSiHayFotos reports photos for this patient.
-    If verSiHayFotos(CP, "visitasG") = True Then
+    If verSiHayFotos(CP, "psiquiatria") = True Then
       BtnFotosDoble.Enabled = True
     Else
       BtnFotosDoble.Enabled = False
