@@ -137,6 +137,7 @@ Partial Public Class FrmPsiquiatria_Consulta
             dr = cm.ExecuteReader
         Catch ex As Exception
             SalvarError(ex, "Cargar Consulta psiquiatria")
+            cn.Close()
             Exit Sub
         End Try
         If dr.HasRows Then
@@ -186,7 +187,7 @@ Partial Public Class FrmPsiquiatria_Consulta
         Dim cn As New OleDbConnection(pCadenaConexion)
         Dim cm As New OleDbCommand
         cm.Connection = cn
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim sql As String
         Dim i As UShort = 0
         ' Only the date part is stored, and the time of day is dropped.
@@ -203,6 +204,7 @@ Partial Public Class FrmPsiquiatria_Consulta
         QuitaSimbolosProhibidos(TexPlan_Terapeutico)
         QuitaSimbolosProhibidos(TexTratamiento_Farmacologico)
 
+        Try
         If ID_Psiquiatria > 0 Then
             ' actualizar 
             sql = "UPDATE psiquiatria SET " & _
@@ -249,24 +251,24 @@ Partial Public Class FrmPsiquiatria_Consulta
             cm.Parameters.AddWithValue("?", TexTratamiento_Farmacologico.Text)
             cn.Open()
             i = cm.ExecuteNonQuery
-            cn.Close()
             ' The new key is read only when exactly one row was inserted. If not, ID_Psiquiatria
             ' stays 0 and the next save inserts again.
             If i = 1 Then
-                sql = "SELECT MAX(ID_Psiquiatria) AS maximo FROM psiquiatria"
                 cm.Parameters.Clear()
-                cm.CommandText = sql
-                cn.Open()
+                cm.CommandText = "SELECT @@IDENTITY"
                 dr = cm.ExecuteReader
                 dr.Read()
-                ID_Psiquiatria = dr("maximo")
+                ID_Psiquiatria = dr(0)
                 dr.Close()
-                cn.Close()
             End If
+            cn.Close()
         End If
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            cn.Close()
+        End Try
 
-        ' This receives the statement text with "?" placeholders, not the values. After a
-        ' successful insert it is the SELECT MAX query.
+        ' This receives the statement text with "?" placeholders, not the values.
         SalvarSQL(sql)
 
     End Sub
