@@ -163,7 +163,7 @@ Partial Public Class FrmPsiquiatria_Consulta
 
     Private Sub DGVevo_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVevo.CellClick
         Dim Celda As DataGridViewCell
-        If e.ColumnIndex <= -1 Then Exit Sub
+        If e.ColumnIndex <= -1 OrElse e.RowIndex <= -1 Then Exit Sub
         If DGVevo.Columns(e.ColumnIndex).Name = "colReceta" Then
         Else
             Exit Sub
@@ -285,7 +285,7 @@ Partial Public Class FrmPsiquiatria_Consulta
 
     Private Sub DGVevo_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles DGVevo.CellMouseDown
 
-        If e.Button = MouseButtons.Right Then
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 Then
             If MsgBox("¿" & My.Resources.Idioma.BorrarEvolucionDia & " " & DGVevo.Rows(e.RowIndex).Cells.Item("fecha").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> vbYes Then Exit Sub
             Cursor = Cursors.WaitCursor
             Dim cnn As New OleDb.OleDbConnection(pCadenaConexion)
