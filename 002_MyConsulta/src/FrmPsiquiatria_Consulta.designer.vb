@@ -208,7 +208,7 @@ Partial Class FrmPsiquiatria_Consulta
         Me.BtnAmpliaDiagnostico.FlatAppearance.BorderSize = 0
         Me.BtnAmpliaDiagnostico.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.BtnAmpliaDiagnostico.Image = CType(resources.GetObject("BtnAmpliaDiagnostico.Image"), System.Drawing.Image)
-        Me.BtnAmpliaDiagnostico.Location = New System.Drawing.Point(90, 53)
+        Me.BtnAmpliaDiagnostico.Location = New System.Drawing.Point(142, 53)
         Me.BtnAmpliaDiagnostico.Margin = New System.Windows.Forms.Padding(2)
         Me.BtnAmpliaDiagnostico.Name = "BtnAmpliaDiagnostico"
         Me.BtnAmpliaDiagnostico.Size = New System.Drawing.Size(26, 26)
@@ -675,6 +675,7 @@ Partial Class FrmPsiquiatria_Consulta
         Me.PanDiagnostico.Controls.Add(Me.LabDiagnostico)
         Me.PanDiagnostico.Controls.Add(Me.BtnListaDiagnostico)
         Me.PanDiagnostico.Controls.Add(Me.BtnHoyDiagnostico)
+        Me.PanDiagnostico.Controls.Add(Me.BtnAmpliaDiagnostico)
         Me.PanDiagnostico.Location = New System.Drawing.Point(215, 6)
         Me.PanDiagnostico.Name = "PanDiagnostico"
         Me.PanDiagnostico.Size = New System.Drawing.Size(170, 93)
@@ -826,7 +827,6 @@ Partial Class FrmPsiquiatria_Consulta
         Me.PanPlan_Terapeutico.Controls.Add(Me.TexPlan_Terapeutico)
         Me.PanPlan_Terapeutico.Controls.Add(Me.BtnListaPlan_Terapeutico)
         Me.PanPlan_Terapeutico.Controls.Add(Me.BtnAmpliarPlan_Terapeutico)
-        Me.PanPlan_Terapeutico.Controls.Add(Me.BtnAmpliaDiagnostico)
         Me.PanPlan_Terapeutico.Controls.Add(Me.LabPlan_Terapeutico)
         Me.PanPlan_Terapeutico.Location = New System.Drawing.Point(423, 6)
         Me.PanPlan_Terapeutico.Name = "PanPlan_Terapeutico"
