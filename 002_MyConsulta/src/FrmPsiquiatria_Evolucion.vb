@@ -13,7 +13,7 @@ Public Class FrmPsiquiatria_Evolucion
         Presente = True
         SeleccionOK = False
 
-        Me.BackColor = Color.FromArgb(CInt(pConfiguracion.VerticalClave("COLOR FONDO PSIQUIATRIA", "255")))
+        Me.BackColor = Color.FromArgb(255, Color.FromArgb(CInt(pConfiguracion.VerticalClave("COLOR FONDO PSIQUIATRIA", "255"))))
 
         Me.Text = My.Resources.Idioma.Evolucion
         LabFecha.Text = My.Resources.Idioma.Fecha
