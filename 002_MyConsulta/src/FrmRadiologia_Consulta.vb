@@ -67,7 +67,7 @@ Public Class FrmRadiologia_Consulta
 
             '**========================================================**
             '** Permite agregar fotos 
-            If verSiHayFotos(CP, "visitasG") Then
+            If verSiHayFotos(CP, "radiologia") Then
                 BtnFotosDoble.Enabled = True
             Else
                 BtnFotosDoble.Enabled = False
@@ -150,7 +150,7 @@ Public Class FrmRadiologia_Consulta
         cnn.Open()
         Dim dr As OleDbDataReader
         Try : dr = comm.ExecuteReader
-        Catch ex As Exception : SalvarError(ex, "Cargar Consulta Radiologia") : Exit Sub
+        Catch ex As Exception : SalvarError(ex, "Cargar Consulta Radiologia") : cnn.Close() : Exit Sub
         End Try
 
         If dr.HasRows Then
@@ -203,6 +203,7 @@ Public Class FrmRadiologia_Consulta
         Call QuitaSimbolosProhibidos(TexExploracion)
         Call QuitaSimbolosProhibidos(TexConclusion)
         ' An ID of 0 means the visit is new and is inserted with this form's CP.
+        Try
         If ID_Radiologia > 0 Then
             '** Actualiza ***
             Sqlstr = "UPDATE Radiologia SET fecha= ?,Motivo_Consulta=?,Exploracion=?,Conclusion=?  WHERE ID_Radiologia=" & ID_Radiologia
@@ -227,23 +228,23 @@ Public Class FrmRadiologia_Consulta
             comm.Parameters.AddWithValue("@Conclusion", TexConclusion.Text)
             cnn.Open()
             registros = comm.ExecuteNonQuery
-            cnn.Close()
             ' Cleared so the SELECT that follows does not carry the four insert parameters.
             comm.Parameters.Clear()
             If registros = 1 Then
-                ' The new row's key is read back as the highest ID in the table, so later saves
+                ' The new row's key is read back with @@IDENTITY on the same connection, so later saves
                 ' update this row instead of inserting another.
-                Sqlstr = "SELECT MAX(ID_Radiologia) AS maximo FROM Radiologia"
                 Dim dr As OleDbDataReader
-                comm.CommandText = Sqlstr
-                cnn.Open()
+                comm.CommandText = "SELECT @@IDENTITY AS maximo"
                 dr = comm.ExecuteReader
                 dr.Read()
                 ID_Radiologia = dr!maximo
                 dr.Close()
-                cnn.Close()
             End If
+            cnn.Close()
         End If
+        Finally
+            cnn.Close()
+        End Try
         SalvarSQL(Sqlstr)
     End Sub
     Private Sub BtnAmpliarMotivo_Consulta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAmpliarConclusion.Click, BtnApliarExploracion.Click, BtnAmpliarMotivo_Consulta.Click
@@ -274,6 +275,7 @@ Public Class FrmRadiologia_Consulta
             .PermitirAñadir = False : .CamposBloqueados = "" : .CamposOcultos = ""
             .ValoresPredefinidos = Nothing : .TitulosColumnas = Nothing : .SqlString = sql : .ShowDialog()
         End With
+        frV.Dispose()
     End Sub
 
     Private Sub BtnFotos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFotos.Click
