@@ -85,19 +85,20 @@ Public Class FrmSMSmensarioEnvioMasivo
 
     Private Sub BtnEnviar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnEnviar.Click
         Dim n As Integer
+        Dim nOK As Integer
 
         Dim dFechaHoraSMS As Date
         Dim dFechaHora As Date
         Dim sFechaHora As String = "00000000000000"
         Dim Cuestion As String
-        Dim diamin As Short
+        Dim diamin As Long
         Dim horamin As Short
         Dim minmin As Short
-        Dim canmin As Short
+        Dim canmin As Long
 
-        ' Only a picker value later than now schedules the send. Otherwise the all-zero string
-        ' stays and is passed as the send time.
-        If DateTimePicker1.Value > Now Then
+        ' Only a picker value later than now, with immediate send unticked, schedules the send.
+        ' Otherwise the all-zero string stays and is passed as the send time.
+        If Not CheEnvioInmediato.Checked AndAlso DateTimePicker1.Value > Now Then
             dFechaHoraSMS = DateTimePicker1.Value
             ' The gateway is sent the picked time plus one hour, with seconds forced to 00. The
             ' confirmation question still counts from the unshifted picker time. For example,
@@ -113,8 +114,7 @@ Public Class FrmSMSmensarioEnvioMasivo
         Else
             diamin = 0
             horamin = 0
-            ' DateDiff returns a Long that is narrowed into a Short, so a delay above 32767
-            ' minutes (about 22.7 days) raises an overflow here. For example, 1500 minutes gives "
+            ' DateDiff returns a Long, which canmin holds whole. For example, 1500 minutes gives "
             ' 1 dia(s) 1 hora(s)".
             canmin = DateDiff(DateInterval.Minute, Now, dFechaHoraSMS)
             diamin = canmin \ 1440
@@ -150,6 +150,7 @@ Public Class FrmSMSmensarioEnvioMasivo
             If r.Cells("CheEnviar").Value = True AndAlso
                 "" & r.Cells("mensajeSMS").Value <> "" AndAlso
                 Not IsDBNull(r.Cells("movilSMS").Value) AndAlso
+                r.Cells("movilSMS").Value IsNot Nothing AndAlso
                 r.Cells("movilSMS").Value.ToString().Length = 9 Then
 
                 If Ususario = "" Or Clave = "" Or Licencia = "" Then
@@ -168,6 +169,7 @@ Public Class FrmSMSmensarioEnvioMasivo
                 If pMensario.EnviarSMS(CodigoPais, r.Cells("movilSMS").Value, r.Cells("mensajeSMS").Value, sFechaHora) Then
                     TexRespuesta.Tag = pMensario.RespuestaHTTP
                     TexRespuesta.Text = "ENVIO OK"
+                    nOK += 1
                     r.DefaultCellStyle.BackColor = Color.LightGreen
                 Else
                     TexRespuesta.Tag = pMensario.RespuestaHTTP
@@ -191,7 +193,7 @@ Public Class FrmSMSmensarioEnvioMasivo
         Enviando = False
         ' n counts every row attempted, whether the gateway accepted it or not.
         If n > 0 Then
-            MsgBox(My.Resources.Idioma.MensajesEnviados & " :" & n, MsgBoxStyle.Information)
+            MsgBox(My.Resources.Idioma.MensajesEnviados & " :" & nOK, MsgBoxStyle.Information)
         Else
             MsgBox(My.Resources.Idioma.NoSeleccionDestinatario, MsgBoxStyle.Critical)
         End If
