@@ -136,7 +136,7 @@ Public Class FrmUDP
         If chk.Checked = True Then
             chk.BackColor = Color.Yellow
             If Me.LabCaption.Text = "TODOS" Then Me.LabCaption.Text = ""
-            If InStr(Me.LabCaption.Text, chk.Text) = 0 Then
+            If Array.IndexOf(Split(Me.LabCaption.Text, ";"), chk.Text) < 0 Then
                 If Me.LabCaption.Text = "" Then
                     Me.LabCaption.Text = chk.Text
                 Else
@@ -168,8 +168,8 @@ Public Class FrmUDP
             ReDim DataGram(255)
             DatosRecibidos = "" 'Asegurar que esté limpio en cada llamada
             Try
-                ElSocket.ReceiveFrom(DataGram, DataGram.Length, SocketFlags.None, ClienteRemoto)
-                DatosRecibidos = System.Text.Encoding.Default.GetString(DataGram)
+                Dim BytesRecibidos As Integer = ElSocket.ReceiveFrom(DataGram, DataGram.Length, SocketFlags.None, ClienteRemoto)
+                DatosRecibidos = System.Text.Encoding.Default.GetString(DataGram, 0, BytesRecibidos)
             Catch myexception As SocketException
                 If myexception.ErrorCode = 10040 Then
                     DatosRecibidos &= "[truncado]"
