@@ -61,6 +61,7 @@ Public Class ClaseMensario
             ' therefore come back as the exception message, not as "-1".
             SrespMW = SreqPicturaWebMsg.GetResponse()
         Catch eHTTP As Exception
+            CerrarRespuesta(eHTTP)
             Return eHTTP.Message
         End Try
         Dim RespuestaHTTP2 As System.Net.WebResponse
@@ -76,9 +77,14 @@ Public Class ClaseMensario
         SHTTP_Status = CType(SrespMW.StatusCode, String)
 
         Dim SHTTP_Description As String = SrespMW.StatusDescription
-        Dim SreadStreamImg As New System.IO.StreamReader(SreqPicturaWebMsg.GetResponse().GetResponseStream())
-        Dim SStr As String = SreadStreamImg.ReadToEnd()
-        SrespMW.Close()
+        Dim SStr As String = Nothing
+        Try
+            Using SreadStreamImg As New System.IO.StreamReader(SreqPicturaWebMsg.GetResponse().GetResponseStream())
+                SStr = SreadStreamImg.ReadToEnd()
+            End Using
+        Finally
+            SrespMW.Close()
+        End Try
         Me.RespuestaHTTP = SStr
 
         '== 1a = OK --> <result>OK</result><timestamp>20130909172133</timestamp> == 
@@ -127,7 +133,7 @@ Public Class ClaseMensario
         Try
             SStreamRequest = SreqPicturaWebMsg.GetRequestStream()
         Catch ex As Exception
-            Return True
+            Return False
         End Try
         ' set up the stream data
         Dim encoding As New ASCIIEncoding() ' Use ASCIIEncoding para obtener los bytes.
@@ -155,6 +161,7 @@ Public Class ClaseMensario
         Try
             SrespMW = SreqPicturaWebMsg.GetResponse()
         Catch eHTTP As Exception
+            CerrarRespuesta(eHTTP)
             Return False
         End Try
         Dim RespuestaHTTP2 As System.Net.WebResponse
@@ -169,9 +176,14 @@ Public Class ClaseMensario
         SHTTP_Status = CType(SrespMW.StatusCode, String)
 
         Dim SHTTP_Description As String = SrespMW.StatusDescription
-        Dim SreadStreamImg As New System.IO.StreamReader(SreqPicturaWebMsg.GetResponse().GetResponseStream())
-        Dim SStr As String = SreadStreamImg.ReadToEnd()
-        SrespMW.Close()
+        Dim SStr As String = Nothing
+        Try
+            Using SreadStreamImg As New System.IO.StreamReader(SreqPicturaWebMsg.GetResponse().GetResponseStream())
+                SStr = SreadStreamImg.ReadToEnd()
+            End Using
+        Finally
+            SrespMW.Close()
+        End Try
         Me.RespuestaHTTP = SStr
 
         '== 1a = OK --> <result>OK</result> == 
@@ -220,6 +232,7 @@ Public Class ClaseMensario
         Try
             SrespMW = SreqPicturaWebMsg.GetResponse()
         Catch eHTTP As Exception
+            CerrarRespuesta(eHTTP)
             Return eHTTP.Message
         End Try
         Dim RespuestaHTTP2 As System.Net.WebResponse
@@ -234,9 +247,14 @@ Public Class ClaseMensario
         SHTTP_Status = CType(SrespMW.StatusCode, String)
 
         Dim SHTTP_Description As String = SrespMW.StatusDescription
-        Dim SreadStreamImg As New System.IO.StreamReader(SreqPicturaWebMsg.GetResponse().GetResponseStream())
-        Dim SStr As String = SreadStreamImg.ReadToEnd()
-        SrespMW.Close()
+        Dim SStr As String = Nothing
+        Try
+            Using SreadStreamImg As New System.IO.StreamReader(SreqPicturaWebMsg.GetResponse().GetResponseStream())
+                SStr = SreadStreamImg.ReadToEnd()
+            End Using
+        Finally
+            SrespMW.Close()
+        End Try
         Me.RespuestaHTTP = SStr
 
         '== 1a = OK --> <result>OK</result><quantity>20</quantity></api> == 
@@ -288,6 +306,7 @@ Public Class ClaseMensario
         Try
             SrespMW = SreqPicturaWebMsg.GetResponse()
         Catch eHTTP As Exception
+            CerrarRespuesta(eHTTP)
             Return eHTTP.Message
         End Try
         Dim RespuestaHTTP2 As System.Net.WebResponse
@@ -302,9 +321,14 @@ Public Class ClaseMensario
         SHTTP_Status = CType(SrespMW.StatusCode, String)
 
         Dim SHTTP_Description As String = SrespMW.StatusDescription
-        Dim SreadStreamImg As New System.IO.StreamReader(SreqPicturaWebMsg.GetResponse().GetResponseStream())
-        Dim SRET As String = SreadStreamImg.ReadToEnd()
-        SrespMW.Close()
+        Dim SRET As String = Nothing
+        Try
+            Using SreadStreamImg As New System.IO.StreamReader(SreqPicturaWebMsg.GetResponse().GetResponseStream())
+                SRET = SreadStreamImg.ReadToEnd()
+            End Using
+        Finally
+            SrespMW.Close()
+        End Try
         Me.RespuestaHTTP = SRET
 
         Dim Campos() As String = Split(RespuestaHTTP, vbCr)
@@ -337,6 +361,11 @@ Public Class ClaseMensario
         If Valor Is Nothing Then Return ""
         Return System.Security.SecurityElement.Escape(Valor)
     End Function
+
+    Private Shared Sub CerrarRespuesta(ByVal ex As Exception)
+        Dim wex As WebException = TryCast(ex, WebException)
+        If wex IsNot Nothing AndAlso wex.Response IsNot Nothing Then wex.Response.Close()
+    End Sub
 
     ''' <summary>
     ''' Maps a KO code in the reply to a Spanish message, checked in the order listed. The first
