@@ -114,6 +114,7 @@ Partial Public Class MDI
                 ToolStripButtonPsiquiatria.Enabled = False
                 ToolStripButtonEcografia.Enabled = False
                 ToolStripButtonRadiografia.Enabled = False
+                ToolStripBtnMedicamentos.Enabled = False
                 MenMedicamentos.Enabled = False
                 ToolStripButtonAsociados.Enabled = False
             Else
@@ -174,6 +175,7 @@ Partial Public Class MDI
 
         Catch ex As Exception
             MsgBox("Error inicial: " & ex.Message)
+            End
         End Try
         'cargar parametros de la configuracion vertical del listado de consultas
         CargarSetUpMyConsultaXml()
@@ -312,6 +314,7 @@ Partial Public Class MDI
         Catch ex As Exception
             x = 99999
         End Try
+        cn.Dispose()
         Return x
     End Function
 
@@ -470,10 +473,15 @@ Partial Public Class MDI
         Dim cp_ As OleDb.OleDbDataReader = oCmd.ExecuteReader()
         ' Only the first row is read. With no rows the user is warned and an empty string is
         ' returned.
-        If cp_.HasRows Then
-            cp_.Read()
-            Return cp_("cp")
-        End If
+        Try
+            If cp_.HasRows Then
+                cp_.Read()
+                Return cp_("cp")
+            End If
+        Finally
+            cp_.Close()
+            oConn.Close()
+        End Try
         MsgBox("No hay Proximo Paciente seleccionado", MsgBoxStyle.Critical, "Atención")
         Return ""
     End Function
