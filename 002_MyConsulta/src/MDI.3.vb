@@ -140,6 +140,7 @@ Partial Public Class MDI
 
         Dim dt As New DataTable
 
+        Try
         da.Fill(dt)
 
         'Cuando se actualiza mediante SQL
@@ -167,6 +168,9 @@ Partial Public Class MDI
         Me.Cursor = Cursors.Default
 
         MsgBox(contador.ToString & " Registros numerados correctamente.", MsgBoxStyle.Information)
+        Finally
+            cnx.Close()
+        End Try
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenAcercaDe.Click
@@ -290,6 +294,7 @@ Partial Public Class MDI
 
         Dim dt As New DataTable
 
+        Try
         da.Fill(dt)
 
         'Cuando se actualiza mediante SQL
@@ -311,7 +316,7 @@ Partial Public Class MDI
         ' accents, from diagnostico, tratamiento and reconocimiento in that order. E.g.
         ' diagnostico "Úlcera gástrica leve" adds "ULCERA GASTRICA", and "leve" is left out.
         For Each Fila In dt.Rows
-            If HayAcento(Fila("diagnostico")) Then
+            If HayAcento(Fila("diagnostico").ToString) Then
                 Dim trozo As String() = Split(Fila("diagnostico"), " ")
                 For t = 0 To UBound(trozo)
                     If HayAcento(trozo(t)) Then
@@ -319,7 +324,7 @@ Partial Public Class MDI
                     End If
                 Next
             End If
-            If HayAcento(Fila("tratamiento")) Then
+            If HayAcento(Fila("tratamiento").ToString) Then
                 Dim trozo As String() = Split(Fila("tratamiento"), " ")
                 For t = 0 To UBound(trozo)
                     If HayAcento(trozo(t)) Then
@@ -327,7 +332,7 @@ Partial Public Class MDI
                     End If
                 Next
             End If
-            If HayAcento(Fila("reconocimiento")) Then
+            If HayAcento(Fila("reconocimiento").ToString) Then
                 Dim trozo As String() = Split(Fila("reconocimiento"), " ")
                 For t = 0 To UBound(trozo)
                     If HayAcento(trozo(t)) Then
@@ -344,6 +349,9 @@ Partial Public Class MDI
             Frase = ""
         Next
         da.Update(dt)
+        Finally
+            cnx.Close()
+        End Try
 
         Me.Cursor = Cursors.Default
     End Sub
@@ -366,6 +374,7 @@ Partial Public Class MDI
         ' Only patients with non-empty Antecedentes are considered.
         sql = "SELECT paciente.cp, paciente.Nombre, paciente.Antecedentes FROM(paciente) WHERE (((paciente.Antecedentes)<>''));"
         cnx.Open()
+        Try
 
         Dim da As New OleDb.OleDbDataAdapter(sql, cnx)
         da.Fill(dt)
@@ -405,6 +414,10 @@ Partial Public Class MDI
         Next
         Application.DoEvents() : Application.DoEvents()
         MsgBox("Finalizado " & nUSUNuevos & " vistas creadas de  " & nTotalUsus & " pacientes sin visita en el nuevo programa")
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            cnx.Close()
+        End Try
     End Sub
 
     Private Sub EliminarPacientesSinMombreToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -424,6 +437,7 @@ Partial Public Class MDI
 
         sql = "SELECT paciente.cp FROM(paciente) WHERE (((paciente.nombre)=''));"
         cnx.Open()
+        Try
 
         Dim da As New OleDb.OleDbDataAdapter(sql, cnx)
         da.Fill(dt)
@@ -469,23 +483,29 @@ Partial Public Class MDI
         ' Reports the number of rows selected earlier, not the number actually deleted by the
         ' statement above.
         MsgBox(nTotalUsus & " pacientes sin nombre borrados")
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            cnx.Close()
+        End Try
 
     End Sub
 
     Private Sub ToolStrip_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ToolStrip.Paint
         'Vamos a poner la fecha y hora a la derecha
         Dim Hoy As String = Now.ToShortDateString
-        Dim tipoFuente As New Font(Me.Font.Name, 12, FontStyle.Bold)
+        Using tipoFuente As New Font(Me.Font.Name, 12, FontStyle.Bold)
         ' The date is right-aligned: form width minus the text width minus a 22-pixel margin.
         e.Graphics.DrawString(Hoy, tipoFuente, Brushes.DarkBlue, Me.Width - e.Graphics.MeasureString(Hoy, tipoFuente).Width - 22, 4)
+        End Using
     End Sub
 
     Private Sub StatusStrip_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles StatusStrip.Paint
-        Dim tipoFuente As New Font("tahoma", 8, FontStyle.Regular)
+        Using tipoFuente As New Font("tahoma", 8, FontStyle.Regular)
         Dim Msg As String = "Ver. " & Application.ProductVersion
         ' The version is right-aligned to the MenuStrip width with a 4-pixel margin.
         Dim Medida As Integer = e.Graphics.MeasureString(Msg, tipoFuente).Width + 4
         e.Graphics.DrawString(Msg, tipoFuente, Brushes.DarkBlue, Me.MenuStrip.Width - Medida, 5)
+        End Using
     End Sub
 
     Private Sub PacientesDuplicadosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PacientesDuplicadosToolStripMenuItem.Click
