@@ -27,8 +27,10 @@ Partial Public Class MDI
         COMANDO1.CommandText = "SELECT * FROM paciente WHERE  CP = ?;"
         COMANDO1.Parameters.AddWithValue("@CP", CDbl(Indice))
 
+        Dim DataReader1 As OleDbDataReader = Nothing
+        Try
         CONEXION1.Open()
-        Dim DataReader1 As OleDbDataReader = COMANDO1.ExecuteReader
+        DataReader1 = COMANDO1.ExecuteReader
         If Not DataReader1.HasRows Then
             DataReader1.Close()
             CONEXION1.Close()
@@ -54,7 +56,7 @@ Partial Public Class MDI
                     NoPretendida = NoPretendida & Mid(VietnamVeterano, i, 1)
                 ElseIf Codigo < 48 Then 'signos
                     Beep()
-                ElseIf Codigo > 122 Then
+                ElseIf Codigo > 122 And Not Char.IsLetter(VietnamVeterano, i - 1) Then
                     Beep()
                 ElseIf Codigo = 91 Then
                     Beep()
@@ -125,6 +127,10 @@ Partial Public Class MDI
             Me.Cursor = Cursors.Default
             MsgBox("Corregido OK")
         End If
+        Finally
+            If DataReader1 IsNot Nothing AndAlso Not DataReader1.IsClosed Then DataReader1.Close()
+            CONEXION1.Close()
+        End Try
     End Sub
     Private Sub RepararRegistroToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         RepararRegistro()
