@@ -25,9 +25,9 @@ Module msWord
             Try
                 FileCopy(pcDirPlantilla & plantillaNombre, pcDirTrabajo & DestinoNombre)
             Catch ex2 As Exception
-                ' A failed retry only shows the message; the code still opens whatever file is at
-                ' the target path.
-                MsgBox(ex2.Message)
+                ' A failed retry goes up to the caller, which shows it: no document is opened and
+                ' the caller links none to the patient.
+                Throw
             End Try
 
         End Try
