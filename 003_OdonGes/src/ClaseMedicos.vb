@@ -46,12 +46,12 @@ Public Class ClaseMedicos
     End Sub
 
     ''' <summary>
-    ''' Stores the code even if no row matches. In that case the shared hashtable keeps the previous
-    ''' user's values, or stays Nothing if none was selected yet.
+    ''' Stores the code even if no row matches. In that case the shared hashtable is left as Nothing.
     ''' </summary>
     WriteOnly Property EstablecerMedicoSeleccionado() As Long
         Set(ByVal Value As Long)
             _C_medico = Value
+            _HTusuarioPordefectoPrograma = Nothing
 
             Dim inicio As Integer = 0
             Dim inicio2 As Integer
@@ -191,13 +191,15 @@ Public Class ClaseMedicos
 
     Public ReadOnly Property Seleccionado_Recetas() As Boolean
         Get
-            ' Has no Try, so unlike the neighbouring flags this one throws when no user is
-            ' selected or the value is DBNull.
-            If CBool(_HTusuarioPordefectoPrograma("recetas")) = True Then
-                Return True
-            Else
+            Try
+                If CBool(_HTusuarioPordefectoPrograma("recetas")) = True Then
+                    Return True
+                Else
+                    Return False
+                End If
+            Catch ex As Exception
                 Return False
-            End If
+            End Try
 
         End Get
     End Property
