@@ -156,8 +156,8 @@ Public Class ClaseMensario
     End Function
 
     ''' <summary>
-    ''' HoraEnvio is placed into &lt;date&gt; exactly as received, and CodigoPais/NumMovil go into
-    ''' the rcp attributes unchanged.
+    ''' Mensaje, HoraEnvio, CodigoPais and NumMovil are escaped for XML, and the body is sent as
+    ''' UTF-8, as its declaration says.
     ''' </summary>
     Public Function EnviarSMS(ByVal CodigoPais As String, ByVal NumMovil As String, ByVal Mensaje As String,
                               ByVal HoraEnvio As String) As Boolean
@@ -202,10 +202,10 @@ Public Class ClaseMensario
             dataStream = request.GetRequestStream()
 
         Catch ex As Exception
-            Return True 'no hay conexión a Internet con el proveedor de servicios
+            Return False 'no hay conexión a Internet con el proveedor de servicios
         End Try
 
-        Dim encoding As New ASCIIEncoding
+        Dim encoding As New UTF8Encoding(False)
 
         '    POSTDATA siendo suprimidos espacios de comentarios y renglones de xml
         PeticionPOST = "<?xml version=""1.0"" encoding=""UTF-8""?>" & ControlChars.CrLf &
@@ -217,10 +217,10 @@ Public Class ClaseMensario
          "<timezone>Europe/Madrid</timezone>" & ControlChars.CrLf &
          "<msg>" & ControlChars.CrLf &
          "<sender>" & _remitente & "</sender>" & ControlChars.CrLf &
-         "<text>" & Mensaje & "</text>" & ControlChars.CrLf &
-         "<date>" & HoraEnvio & "</date>" & ControlChars.CrLf &
-         "<rcp cod=""" & CodigoPais & """ " &
-         "phn=""" & NumMovil & """/>" & ControlChars.CrLf &
+         "<text>" & System.Security.SecurityElement.Escape(Mensaje) & "</text>" & ControlChars.CrLf &
+         "<date>" & System.Security.SecurityElement.Escape(HoraEnvio) & "</date>" & ControlChars.CrLf &
+         "<rcp cod=""" & System.Security.SecurityElement.Escape(CodigoPais) & """ " &
+         "phn=""" & System.Security.SecurityElement.Escape(NumMovil) & """/>" & ControlChars.CrLf &
          "</msg>" & ControlChars.CrLf &
          "</api>" & ControlChars.CrLf
 
