@@ -53,6 +53,8 @@ Public Class ClaseSetup
             cn.Open()
             If dtt.Rows.Count <> 0 Then
                 _rowOperario = dtt.Rows(0)
+            Else
+                _rowOperario = Nothing
             End If
             cn.Close()
             _codOper = CInt(value)
@@ -87,7 +89,8 @@ Public Class ClaseSetup
             Dim cm As New OleDb.OleDbCommand()
             cm.Connection = cn
             If IsNumeric(value) Then
-                cm.CommandText = "UPDATE Confi_horizontal SET " & NombreCampo & "=" & value & " WHERE estacion=" & _rowConfi_horizontal("estacion")
+                cm.CommandText = "UPDATE Confi_horizontal SET " & NombreCampo & "=?" & " WHERE estacion=" & _rowConfi_horizontal("estacion")
+                cm.Parameters.AddWithValue("@valor", CDbl(value))
             Else
                 cm.CommandText = "UPDATE Confi_horizontal SET " & NombreCampo & "=?" & " WHERE estacion=" & _rowConfi_horizontal("estacion")
                 cm.Parameters.AddWithValue("@valor", "" & value)
@@ -126,6 +129,9 @@ Public Class ClaseSetup
                 cm.CommandText = "UPDATE Confi_vertical SET valor1=? " & " WHERE clave=?"
                 cm.Parameters.AddWithValue("@valor1", "" & value)
                 cm.Parameters.AddWithValue("@clave", If(clave, ""))
+                For Each r As DataRow In rw
+                    r("valor1") = "" & value
+                Next
             End If
 
             cn.Open()
@@ -272,7 +278,7 @@ Public Class ClaseSetup
 
             Dim sel As String = "CLAVE='" & clave & "'"
             Dim rw As DataRow() = _tablaConfi_vertical.Select(sel)
-            If rw.Length = 1 Then
+            If rw.Length >= 1 Then
                 Return "" & rw(0)("valor1")
 
             End If
