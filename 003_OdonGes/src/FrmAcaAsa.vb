@@ -98,7 +98,9 @@ Public Class FrmAcaAsa
         DGV.Columns("sms").Width = 50
     End Sub
     Private Sub FrmAcaAsa_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawString("Listado 6-ASA (Ausente Sin Avisar)", New Font(Me.Font.Name, 14, FontStyle.Bold), Brushes.Black, 10, 10)
+        Using fuente As New Font(Me.Font.Name, 14, FontStyle.Bold)
+            e.Graphics.DrawString("Listado 6-ASA (Ausente Sin Avisar)", fuente, Brushes.Black, 10, 10)
+        End Using
     End Sub
     Private Sub BtnCerrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCerrar.Click
         Me.Close()
