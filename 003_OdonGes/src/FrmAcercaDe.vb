@@ -38,8 +38,9 @@ Public Class FrmAcercaDe
 
     Private Sub FrmAcercaDe_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim formRectangle As New Rectangle(0, 0, Me.ClientRectangle.Width, Me.ClientRectangle.Height)
-        Dim pen1 As New Pen(Color.DarkMagenta, 2.0F)
-        e.Graphics.DrawRectangle(pen1, formRectangle)
+        Using pen1 As New Pen(Color.DarkMagenta, 2.0F)
+            e.Graphics.DrawRectangle(pen1, formRectangle)
+        End Using
     End Sub
 
     Private Sub LabRegistro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabRegistro.Click
