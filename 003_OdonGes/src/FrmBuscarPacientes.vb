@@ -44,8 +44,9 @@ Public Class FrmBuscarPacientes
         ' A whole number of fewer than six digits is read as a patient code and matched exactly
         ' (e.g. "123" gives cp=123). Other numbers are matched as a prefix of phone, mobile or NIF.
         If IsNumeric(t) Then
-            If t.Length < 6 Then
-                sql += " WHERE cp=" & t
+            Dim codigo As Integer
+            If t.Length < 6 AndAlso Integer.TryParse(t, codigo) Then
+                sql += " WHERE cp=" & codigo
             Else
                 sql += " WHERE (telefono LIKE ? OR movil LIKE ? OR NIF LIKE ?)"
                 parametros.Add(buscar & t & "%")
