@@ -5,6 +5,8 @@ Imports System.Drawing.Drawing2D.Matrix
 Partial Public Class FrmCalendar
     Inherits System.Windows.Forms.Form
 
+    Private fechaNotaCargada As Date
+
     Private Function CargarCitasYfestivos() As Boolean
         Dim sqlString As String = ""
         Dim sqlFestivos As String = ""
@@ -17,16 +19,17 @@ Partial Public Class FrmCalendar
         ' after 2000 are returned, newest first.
         If TexBuscarCitas.Tag = "buscando" Then
             'buscar por cp o telefono, no importa la fecha
+            Dim codigo As Integer
             If IsNumeric(TexBuscarCitas.Text) Then
                 'si tiene mas de 5 numeros buscar por telefono, sino por cp
-                If TexBuscarCitas.Text.Length > 5 Then
-                    sqlString = "SELECT * FROM Agenda_citacion WHERE telefono LIKE ? OR movil LIKE ?"
+                If TexBuscarCitas.Text.Length > 5 OrElse Not Integer.TryParse(TexBuscarCitas.Text, codigo) Then
+                    sqlString = "SELECT * FROM Agenda_citacion WHERE (telefono LIKE ? OR movil LIKE ?)"
                     ' The provider binds "?" placeholders by position, not by name, so the same
                     ' pattern is added once for telefono and once for movil, in that order.
                     parametros.Add("%" & TexBuscarCitas.Text & "%")
                     parametros.Add("%" & TexBuscarCitas.Text & "%")
                 Else
-                    sqlString = "SELECT * FROM Agenda_citacion WHERE cp =" & TexBuscarCitas.Text
+                    sqlString = "SELECT * FROM Agenda_citacion WHERE cp =" & codigo
                 End If
             Else
                 'búsqueda por nombre que llegue dando los primeros caracteres
@@ -95,9 +98,9 @@ Partial Public Class FrmCalendar
             ' order.
             colCount = 0
             For Each dRow As DataRow In dtCitas.Rows
-                ' Prefixing "" turns a DBNull movil into an empty string; the other fields are
-                ' passed as they come.
-                DibujarRectangulosConsecutivos(0, colCount, 50, pG, dRow("idCita"), dRow("nombre"), dRow("fecha"), dRow("horaI"), dRow("horaF"), dRow("motivoC"), "" & dRow("movil"), dRow("telefono"), dRow("notas"))
+                ' Prefixing "" turns a DBNull movil, telefono or notas into an empty string; the
+                ' other fields are passed as they come.
+                DibujarRectangulosConsecutivos(0, colCount, 50, pG, dRow("idCita"), dRow("nombre"), dRow("fecha"), dRow("horaI"), dRow("horaF"), dRow("motivoC"), "" & dRow("movil"), "" & dRow("telefono"), "" & dRow("notas"))
                 colCount = colCount + 50
             Next
         Else
@@ -106,7 +109,7 @@ Partial Public Class FrmCalendar
                 For Each dRow As DataRow In dtCitas.Rows
                     ' The 0 is written into the row itself, so llego is never passed as DBNull.
                     If IsDBNull(dRow("llego")) Then dRow("llego") = 0
-                    DibujarCitaRectangulo(pG, dRow("fecha"), dRow("idCita"), dRow("cp"), dRow("nombre"), dRow("horaI"), dRow("horaF"), dRow("motivoC"), "" & dRow("movil"), dRow("telefono"), dRow("notas"), dRow("llego"))
+                    DibujarCitaRectangulo(pG, dRow("fecha"), dRow("idCita"), dRow("cp"), dRow("nombre"), dRow("horaI"), dRow("horaF"), dRow("motivoC"), "" & dRow("movil"), "" & dRow("telefono"), "" & dRow("notas"), dRow("llego"))
                 Next
             End If
         End If
@@ -148,6 +151,7 @@ Partial Public Class FrmCalendar
         Dim sSQL As String = "SELECT * FROM agenda_notas WHERE fecha=#" & fechaUSA(MonthCalendar1.SelectionStart) & "#  AND c_medico=" & C_Medico
         Dim commandSQL70 As New OleDb.OleDbCommand(sSQL, pConexion)
         Dim reader As OleDb.OleDbDataReader = commandSQL70.ExecuteReader
+        fechaNotaCargada = MonthCalendar1.SelectionStart
 
         ' Only the first note for the day is read. A Tag of 0 means there is no stored note yet,
         ' so SalvarNota will insert one.
@@ -168,15 +172,15 @@ Partial Public Class FrmCalendar
 
         If TexNotasDia.Tag = 0 Then
             sSQL = "INSERT INTO agenda_notas (fecha,c_medico, mensaje) " &
-                    "VALUES ('" & MonthCalendar1.SelectionStart.ToShortDateString & "', " & Me.C_Medico.ToString & ",?)"
+                    "VALUES ('" & fechaNotaCargada.ToShortDateString & "', " & Me.C_Medico.ToString & ",?)"
 
             commandSQL72 = New OleDb.OleDbCommand(sSQL, pConexion)
             commandSQL72.Parameters.AddWithValue("?", TexNotasDia.Text)
             commandSQL72.ExecuteNonQuery()
 
-            commandSQL72 = New OleDb.OleDbCommand("SELECT MAX(id_nota) AS ultima FROM agenda_notas", pConexion)
-            ' The new note takes the highest id_nota in the whole table, so the next save on this
-            ' day goes to the UPDATE branch.
+            commandSQL72 = New OleDb.OleDbCommand("SELECT @@IDENTITY", pConexion)
+            ' The new note keeps its own id_nota, so the next save on this day goes to the UPDATE
+            ' branch.
             TexNotasDia.Tag = commandSQL72.ExecuteScalar
         Else
             sSQL = "UPDATE agenda_notas SET mensaje=?" &
@@ -312,13 +316,14 @@ Partial Public Class FrmCalendar
         End If
     End Sub
     Private Sub PanCitar_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanCitar.Paint
-        Dim p As New Pen(Drawing.Color.Black, 2)
+        Using p As New Pen(Drawing.Color.Black, 2)
         Dim r As Rectangle
 
         ' A 2 px pen is drawn centred on the path, so insetting by half its width keeps the whole
         ' border inside the panel.
         r = New Rectangle(p.Width / 2, p.Width / 2, PanCitar.Width - p.Width, PanCitar.Height - p.Width)
         e.Graphics.DrawRectangle(p, r)
+        End Using
     End Sub
 
     Private Sub DibujarRectangulosConsecutivos(ByVal X As Integer, ByVal Y As Integer, ByVal alto As Integer, ByVal pG As Graphics, ByVal IdCita As Long, ByVal Nombre As String, ByVal Fecha As String, ByVal HoraI As String, ByVal HoraF As String, ByVal MotivoC As String, ByVal movil As String, ByVal Telefono As String, ByVal Notas As String)
@@ -341,7 +346,7 @@ Partial Public Class FrmCalendar
                 encontrado = True
                 Try
                     colorFondo = Color.FromArgb(dRow("colorGrupo"))
-                    colorFondo = RebajarColor(BtnColorFondo.BackColor, 33)
+                    colorFondo = RebajarColor(colorFondo, 33)
                     BtnColorFondo.BackColor = colorFondo
                 Catch ex As Exception
                     ' Any failure while building the group colour leaves the card grey.
@@ -359,10 +364,14 @@ Partial Public Class FrmCalendar
         End If
         texto = texto & vbCrLf & Notas.Trim()
 
-        g.FillRectangle(New SolidBrush(colorFondo), 0, 0, bmp.Width, bmp.Height)
+        Using brocha As New SolidBrush(colorFondo)
+            g.FillRectangle(brocha, 0, 0, bmp.Width, bmp.Height)
+        End Using
         rect = New Rectangle(2, 2, bmp.Width - 2, bmp.Height - 2)
         fuente = New Font("courier", 8, FontStyle.Bold)
         g.DrawString(texto, fuente, Brushes.Black, rect)
+        fuente.Dispose()
+        g.Dispose()
 
         pic = New PictureBox
         AddHandler pic.MouseDown, AddressOf Evento_MouseDown_PicCita
