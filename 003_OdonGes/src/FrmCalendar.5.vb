@@ -115,7 +115,9 @@ Partial Public Class FrmCalendar
                 End Select
             End If
         End If
-        manita.FillRectangle(New SolidBrush(MiColorCita), 0, 0, miBit.Width, miBit.Height)
+        Dim brushFondoCita As New SolidBrush(MiColorCita)
+        manita.FillRectangle(brushFondoCita, 0, 0, miBit.Width, miBit.Height)
+        brushFondoCita.Dispose()
         Dim r2 As New Rectangle(2, 2, miBit.Width - 2, miBit.Height - 2)
         Dim lf As New Font("courier", 8, FontStyle.Bold)
         manita.DrawString(textoEnCita, lf, Brushes.Black, r2)
@@ -142,6 +144,9 @@ Partial Public Class FrmCalendar
 
         Dim r3 As New Rectangle(miBit.Width - 16, miBit.Height - 16 + desplazamiento, 14, 14)
         manita.DrawString(ObjetoEstadoCita.YaLlegoValor, lf, Brushes.Black, r3)
+        brushColorYaLlegoPaci.Dispose()
+        lf.Dispose()
+        manita.Dispose()
         '----------------------------------------------------------------------------------------------------------------------------------------------------------------
 
         Dim miPic As New PictureBox
@@ -184,6 +189,10 @@ Partial Public Class FrmCalendar
             Exit Sub
         End If
 
+        ' False when the times or the name are invalid; nothing is cut, inserted or updated then.
+        Dim esNuevaCita As Boolean = VerificarCita()
+        If esNuevaCita = False Then Exit Sub
+
         'Cortar
         If pIdCitaCortar > 0 Then
             Dim drCitaCortada() As DataRow = dtCitas.Select("idCita=" & pIdCitaCortar)
@@ -197,7 +206,9 @@ Partial Public Class FrmCalendar
             ' the panel would throw.
             For Each pp As PictureBox In PanContenedor.Controls
                 If Mid(pp.Name, Len("pic_citaid_") + 1) = pIdCitaCortar.ToString Then
+                    Dim imgCitaCortada As Image = pp.Image
                     pp.Dispose()
+                    If imgCitaCortada IsNot Nothing Then imgCitaCortada.Dispose()
                 End If
             Next
 
@@ -223,10 +234,6 @@ Partial Public Class FrmCalendar
         ' Sets BtnColorFondo from the reason's group before its color is saved as colorLed.
         PonerColorGrupo()
 
-        ' False when the times or the name are invalid; nothing is inserted or updated then.
-        Dim esNuevaCita As Boolean = VerificarCita()
-        If esNuevaCita = False Then Exit Sub
-
 
         ' PanCitar.Tag is 0 for a new appointment, otherwise the idCita being edited.
         If Me.PanCitar.Tag = 0 Then
@@ -237,7 +244,9 @@ Partial Public Class FrmCalendar
             ' The old block is disposed before redrawing so the appointment is not shown twice.
             For Each pp As PictureBox In PanContenedor.Controls
                 If Mid(pp.Name, Len("pic_citaid_") + 1) = Me.PanCitar.Tag.ToString Then
+                    Dim imgCitaAnterior As Image = pp.Image
                     pp.Dispose()
+                    If imgCitaAnterior IsNot Nothing Then imgCitaAnterior.Dispose()
                 End If
             Next
             DibujarCitaRectangulo(pG, CDate(Me.LabFechaCita.Tag), CLng(Me.PanCitar.Tag), CLng(Me.LabCP.Text), Me.TexNombre.Text, Me.LabHoraI.Text, Me.LabHoraF.Text, Me.TexMotivoC.Text, Me.TexMovil.Text, Me.TexTelefono.Text, Me.TexNotas.Text, CInt(Me.LabLLego.Tag))
