@@ -31,7 +31,7 @@ Partial Public Class FrmCalendar
         Dim CMD As New OleDbCommand(Consulta, pConexion)
         CMD.ExecuteNonQuery()
 
-        CMD = New OleDbCommand("SELECT MAX(idcita) AS ultimo FROM agenda_citacion", pConexion)
+        CMD = New OleDbCommand("SELECT @@IDENTITY", pConexion)
         idcita = CLng(CMD.ExecuteScalar)
         dtCitas.Rows.Add()
         RowsAfected = dtCitas.Rows.Count - 1
@@ -111,11 +111,12 @@ Partial Public Class FrmCalendar
                 aux = ""
                 aux2 = texto
             End If
+            Dim codigo As Integer
             If IsNumeric(aux2) Then
-                If aux2.Length < 9 Then
-                    Consulta = Consulta + " WHERE cp=" & aux2
+                If aux2.Length < 9 AndAlso Integer.TryParse(aux2, codigo) Then
+                    Consulta = Consulta + " WHERE cp=" & codigo
                 Else
-                    Consulta = Consulta + " WHERE telefono LIKE '" & aux & aux2 & "%' OR movil LIKE '" & aux2 & "%'"
+                    Consulta = Consulta + " WHERE telefono LIKE '" & aux & aux2 & "%' OR movil LIKE '" & aux & aux2 & "%'"
                 End If
             Else
                 Consulta = Consulta + " WHERE nombre LIKE ?"
@@ -222,10 +223,10 @@ Partial Public Class FrmCalendar
     ''' de copiado de pantalla en bitmap</remarks>
     Public Function PICKCOLOR() As Color
         Dim region As Rectangle = New Rectangle(0, 0, 100, 100)
-        Dim captura As Bitmap = New Bitmap(region.Width, _
+        Using captura As Bitmap = New Bitmap(region.Width, _
                                             region.Height, _
                                             System.Drawing.Imaging.PixelFormat.Format64bppPArgb)
-        Dim superficie As System.Drawing.Graphics = _
+        Using superficie As System.Drawing.Graphics = _
                             System.Drawing.Graphics.FromImage(captura)
 
         superficie.CopyFromScreen(Cursor.Position, _
@@ -234,6 +235,8 @@ Partial Public Class FrmCalendar
         'Retorno el color del pixel 0, 0 de la 
         'captura realizada
         Return captura.GetPixel(0, 0)
+        End Using
+        End Using
     End Function
 
     ''' <summary>
@@ -244,10 +247,10 @@ Partial Public Class FrmCalendar
     ''' <returns>Color del punto</returns>
     Public Function PICKCOLOR(ByVal x As Integer, ByVal y As Integer) As Color
         Dim region As Rectangle = New Rectangle(0, 0, 200, 200)
-        Dim captura As Bitmap = New Bitmap(region.Width,
+        Using captura As Bitmap = New Bitmap(region.Width,
                                             region.Height,
                                             System.Drawing.Imaging.PixelFormat.Format64bppPArgb)
-        Dim superficie As System.Drawing.Graphics =
+        Using superficie As System.Drawing.Graphics =
                             System.Drawing.Graphics.FromImage(captura)
         Dim pu As Point = New Point(x, y)
 
@@ -257,6 +260,8 @@ Partial Public Class FrmCalendar
         'Retorno el color del pixel 0, 0 de la 
         'captura realizada
         Return captura.GetPixel(0, 0)
+        End Using
+        End Using
     End Function
 
     ''' <summary>
@@ -293,6 +298,7 @@ Partial Public Class FrmCalendar
                 g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
                 g.DrawImage(img2, 0, 0)
             End Using
+            img2.SetResolution(resolucion, resolucion)
             Return img2
         End Using
     End Function
