@@ -67,8 +67,8 @@ Partial Public Class FrmCalendar
                 ' A number typed here selects that item of the group list by index. An
                 ' out-of-range index is ignored, and the number stays in the text.
                 If IsNumeric(TexMotivoC.Text) Then
-                    Dim nn As Int16 = CInt(TexMotivoC.Text)
                     Try
+                        Dim nn As Int16 = CInt(TexMotivoC.Text)
                         TexMotivoC.Text = LisGrupos.Items(nn).ToString
                         PonerColorGrupo()
                     Catch ex As Exception
@@ -111,8 +111,9 @@ Partial Public Class FrmCalendar
     Private Sub BtnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrarCita.Click
         If MsgBox("¿Borrar cita de " & TexNombre.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Dim CadenaSql As String = "DELETE FROM agenda_citacion WHERE idCita=" & PanCitar.Tag
-            Dim cmd As New OleDbCommand(CadenaSql, pConexion)
-            cmd.ExecuteNonQuery()
+            Using cmd As New OleDbCommand(CadenaSql, pConexion)
+                cmd.ExecuteNonQuery()
+            End Using
             For Each pc As PictureBox In PanContenedor.Controls
                 ' Appointment pictures are named "pic_citaid_" followed by the appointment id.
                 ' They are matched by the text after that prefix.
