@@ -550,7 +550,7 @@ Partial Public Class FrmPaciente
     ''' <summary>
     ''' Picks the search mode from the text. Empty text adds no WHERE and lists every patient by
     ''' name. A leading "%" is removed and used as a leading wildcard. Whole numbers under 6
-    ''' characters match the CP exactly. Longer numbers match telephone, mobile or NIF by prefix.
+    ''' characters match the CP exactly. Other numbers match telephone, mobile or NIF by prefix.
     ''' Anything else matches the name by prefix.
     ''' </summary>
     Private Function BuscarPaciente(ByVal texto As String) As Boolean
@@ -585,13 +585,14 @@ Partial Public Class FrmPaciente
 
             If IsNumeric(W_CP) Then 'Se busca por telefono
                 ' "%612" still searches cp=612 because the wildcard is ignored here. "%612345"
-                ' gives telefono LIKE "%612345%", but movil and NIF only get "612345%".
-                If W_CP.Length < 6 Then 'Se busca por CP
-                    SQLstring = SQLstring & " WHERE cp=" & W_CP
+                ' gives telefono and movil LIKE "%612345%", but NIF only gets "612345%".
+                Dim codigo As Integer
+                If W_CP.Length < 6 AndAlso Integer.TryParse(W_CP, codigo) Then 'Se busca por CP
+                    SQLstring = SQLstring & " WHERE cp=" & codigo
                 Else
                     SQLstring = SQLstring & " WHERE telefono LIKE ? OR movil LIKE ? OR NIF LIKE ?"
                     Valores.Add(comodin & W_CP & "%")
-                    Valores.Add(W_CP & "%")
+                    Valores.Add(comodin & W_CP & "%")
                     Valores.Add(W_CP & "%")
                 End If
             Else
