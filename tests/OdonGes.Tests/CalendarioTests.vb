@@ -160,4 +160,42 @@ Public Class CalendarioTests
         End Using
         Assert.Equal("1 Congreso", CStr(Consulta("SELECT c_medico & ' ' & motivo FROM agenda_festivos")))
     End Sub
+
+    ' La nota del día escrita y luego otro día elegido en el calendario: la nota queda en el día en que se escribió.
+    <Fact>
+    Sub NotaDelDiaQuedaEnSuDia()
+        Preparar()
+        Using f = Calendario(Dia)
+            Ctl(Of TextBox)(f, "TexNotasDia").Text = "llamar al laboratorio"
+            Ctl(Of MonthCalendar)(f, "MonthCalendar1").SetDate(Dia.AddDays(1))
+        End Using
+        Assert.Equal(Dia, CDate(Consulta("SELECT fecha FROM agenda_notas WHERE mensaje='llamar al laboratorio'")))
+    End Sub
+
+    ' Una cita sin teléfono ni notas (NULL) se dibuja en su día y se encuentra buscándola por el nombre.
+    <Fact>
+    Sub CitaSinTelefonoNiNotasEnElDiaYEnLaBusqueda()
+        Preparar()
+        Dim id = Cita("10:00", "10:30", "PEREZ ANA")
+        Consulta("UPDATE Agenda_citacion SET telefono=NULL, notas=NULL WHERE IdCita=" & id)
+        Using f = Calendario(Dia)
+            Assert.NotNull(Tarjeta(f, id))
+            Ctl(Of TextBox)(f, "TexBuscarCitas").Text = "PEREZ"
+            Ctl(Of Button)(f, "BtnBuscarCitas").PerformClick()
+            Assert.NotNull(Tarjeta(f, id))
+        End Using
+    End Sub
+
+    ' Un número mayor que 32767 en el motivo, con Intro: no es ningún grupo de la lista y se queda escrito.
+    <Fact>
+    Sub MotivoConNumeroGrandeSeQuedaEscrito()
+        Preparar()
+        Using f = Calendario(Dia)
+            Hueco(f, 60)
+            Dim motivo = Ctl(Of TextBox)(f, "TexMotivoC")
+            motivo.Text = "40000"
+            GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(motivo, {New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("40000", motivo.Text)
+        End Using
+    End Sub
 End Class

@@ -289,6 +289,24 @@ Public Class PacienteTests
         End Using
     End Sub
 
+    ' Un número con coma no es un código de paciente: se busca como teléfono. "%" delante busca el móvil por su interior.
+    <Fact>
+    Sub PacienteBuscadoPorNumeroConComaYPorParteDelMovil()
+        Preparar()
+        Dim cp = NuevoPaciente("GARCIA RUIZ LUIS")
+        Consulta("UPDATE paciente SET movil='655443322' WHERE cp=" & cp)
+        Using f As New FrmBuscarPacientes
+            f.Show()
+            Esperar()
+            Ctl(Of TextBox)(f, "TexBuscar").Text = "12,5"
+            Ctl(Of Button)(f, "BtnBuscar").PerformClick()
+            Assert.Equal(0, Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Ctl(Of TextBox)(f, "TexBuscar").Text = "%443322"
+            Ctl(Of Button)(f, "BtnBuscar").PerformClick()
+            Assert.Equal(cp, CLng(f.filaRetornada("cp")))
+        End Using
+    End Sub
+
     ' La cuenta contable del paciente (FrmCuentaContable, desde su ficha): una cuenta de BrinoLix buscada y asociada.
     <Fact>
     Sub CuentaContableBuscadaYAsociada()

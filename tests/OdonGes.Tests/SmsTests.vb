@@ -44,4 +44,44 @@ Public Class SmsTests
             servidor.Kill()
         End Try
     End Sub
+
+    ' Sin la plataforma (nada escucha en su dirección) el recordatorio no se cuenta como enviado.
+    <Fact>
+    Sub RecordatorioSinPlataformaNoSeCuenta()
+        Preparar()
+        For Each ajuste In {"SERVIDOR|http://127.0.0.1:" & (18000 + Process.GetCurrentProcess.Id Mod 1000) & "/sem/api/api.do", "USUARIO|usu", "CLAVE|cla", "LICENCIA|LIC1"}
+            Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('SMS', 'SMS " & ajuste.Split("|"c)(0) & " PLATAFORMA MENSARIO', '" & ajuste.Split("|"c)(1) & "')")
+        Next
+        pConfiguracion = New ClaseSetup
+        Dim id = NuevaCita(New Date(2030, 1, 16), "10:00", "10:30", "PEREZ ANA")
+        Using cal = Calendario(New Date(2030, 1, 16))
+            Raton(Ctl(Of Control)(cal, "pic_citaid_" & id), "MouseDown", 10, 10)
+            Raton(Ctl(Of Control)(cal, "pic_citaid_" & id), "MouseUp", 10, 10)
+            Dialogos.Contestar(Recordar(Sub(f) f.BeginInvoke(Sub()
+                                                                 Ctl(Of Button)(f, "BtnEnviar").PerformClick()
+                                                                 f.Close()
+                                                             End Sub)), Resultado(DialogResult.Yes))
+            Ctl(Of Button)(cal, "BtnSMS").PerformClick()
+            LiberarModales()
+            Assert.Equal("(0)", Ctl(Of Button)(cal, "BtnSMS").Text)
+        End Using
+        Assert.Equal(0, CInt(Consulta("SELECT sms FROM Agenda_citacion WHERE IdCita=" & id)))
+    End Sub
+
+    ' Un texto con eñe y "&" llega entero a la plataforma.
+    <Fact>
+    Sub TextoConEnyeYAmpersandLlegaEntero()
+        Dim carpeta = Preparar()
+        Dim puerto = 18000 + Process.GetCurrentProcess.Id Mod 1000
+        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('SMS', 'SMS SERVIDOR PLATAFORMA MENSARIO', 'http://127.0.0.1:" & puerto & "/sem/api/api.do')")
+        pConfiguracion = New ClaseSetup
+        Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe")) & """ puerto=" & puerto & " licencia=LIC1 usuario=usu clave=cla saldo=100") With {.WorkingDirectory = carpeta, .UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            servidor.StandardOutput.ReadLine()                 ' escuchando
+            Assert.True(New ClaseMensario("usu", "cla", "LIC1", "CLINICA").EnviarSMS("34", "600111222", "Cita mañana & pasado", "00000000000000"))
+            Assert.EndsWith(vbTab & "Cita mañana & pasado", File.ReadAllLines(carpeta & "mensajes.txt").Single)
+        Finally
+            servidor.Kill()
+        End Try
+    End Sub
 End Class
