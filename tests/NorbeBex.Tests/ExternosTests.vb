@@ -42,6 +42,16 @@ Public Class ExternosTests
         extracto.Close()
     End Sub
 
+    ' La cuenta nueva de un paciente (por su código) es la que se crea, aunque ya haya otra con su nombre y su NIF.
+    <Fact>
+    Sub CuentaNuevaDeUnPacienteConHomonimo()
+        Puesto()
+        Dim antigua = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "")
+        Dim nueva = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "321")
+        Assert.NotEqual(antigua, nueva)
+        Assert.Equal(321, CInt(Consulta("SELECT cp FROM cuentas WHERE id_cuenta=" & nueva)))
+    End Sub
+
     <Fact>
     Sub CuentaListaSusPacientesDeOdonGes()
         Dim ana = PacienteDeOdonGes(Puesto())

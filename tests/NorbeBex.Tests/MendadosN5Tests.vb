@@ -22,6 +22,40 @@ Public Class MendadosN5Tests
         editor.Close()
     End Sub
 
+    ' Una tecla en la cantidad mínima deja el precio de venta como está (no le quita la coma).
+    <Fact>
+    Sub TeclaEnLaCantidadMinimaNoCambiaElPrecio()
+        Puesto()
+        Dim editor As New FrmArticulosEdicion
+        Dialogos.Contestar()
+        editor.Show() : Application.DoEvents()
+        Ctl(Of TextBox)(editor, "TexCodArt").Text = "G1"
+        Ctl(Of TextBox)(editor, "TexDescripcion").Text = "GASA ESTERIL"
+        Ctl(Of TextBox)(editor, "TexPVP").Text = "3,5"
+        Dim minima = Ctl(Of TextBox)(editor, "TexCantMinima")
+        minima.Text = "2"
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(minima, {New KeyEventArgs(Keys.D2)})
+        Ctl(Of Button)(editor, "BtnAceptar").PerformClick()
+        Assert.Equal(3.5, CDbl(Consulta("SELECT pvp FROM articulos WHERE codArt='G1'")))
+        editor.Close()
+    End Sub
+
+    ' Con control de stock y la cantidad vacía, Aceptar guarda el artículo, con existencias 0.
+    <Fact>
+    Sub ArticuloConStockYcantidadVaciaSeGuarda()
+        Puesto()
+        Dim editor As New FrmArticulosEdicion
+        Dialogos.Contestar()
+        editor.Show() : Application.DoEvents()
+        Ctl(Of TextBox)(editor, "TexCodArt").Text = "G1"
+        Ctl(Of TextBox)(editor, "TexDescripcion").Text = "GASA ESTERIL"
+        Ctl(Of CheckBox)(editor, "CheControlStock").Checked = True
+        Ctl(Of TextBox)(editor, "TexCantidad").Text = ""
+        Ctl(Of Button)(editor, "BtnAceptar").PerformClick()
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM articulos WHERE codArt='G1' AND cantidad=0")))
+        editor.Close()
+    End Sub
+
     <Fact>
     Sub BotonCopiaDeSeguridadCopiaLaBaseDeDatos()
         Dim carpeta = Puesto()

@@ -146,6 +146,34 @@ Public Class N7Tests
         Assert.Equal({"CONSULTA", "CONSULTA", "RADIOGRAFIA"}, {dato("nombre", a), dato("nombre", b), dato("nombre", c)})
     End Sub
 
+    ' La factura número 10000 del año guarda su número entero.
+    <Fact>
+    Sub FacturaDeCincoCifrasGuardaSuNumero()
+        Puesto()
+        Consulta("UPDATE contadores SET numfaco=9999")
+        Dim doc = Factura("10")
+        Dim numero = "10000/" & Format(Now.Year Mod 100, "00")
+        Assert.Equal(numero, doc.GenerarNumeroDeFactura())
+        Assert.Equal(numero, CStr(Consulta("SELECT factura FROM documentos WHERE numdoc='" & doc.NumDoc & "'")))
+    End Sub
+
+    ' Anular un documento con una venta abierta después de la ventana de anular: la venta se cierra y el documento se anula.
+    <Fact>
+    Sub AnularConUnaVentaAbiertaLaCierraYanula()
+        Puesto()
+        Dim doc = Factura("10")
+        Dim anular As New FrmAnularDocumento
+        anular.Show() : Application.DoEvents()
+        Dim tpv As New FrmTPV With {.NumeroDocumento = doc.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Application.DoEvents()
+        Ctl(Of TextBox)(anular, "TexDocDesde").Text = doc.NumDoc
+        Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.OK))
+        Ctl(Of Button)(anular, "BtnAceptar").PerformClick()
+        Assert.True(tpv.IsDisposed)
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM documentos")))
+    End Sub
+
     ''' <summary>
     ''' Las palabras, con su sitio en puntos (xMin, yMin, xMax, yMax), del PDF que la impresora PDF deja desde ese momento con
     ''' ese texto (pdftotext -bbox, de poppler-utils).
@@ -311,6 +339,21 @@ Public Class N7Tests
         Dim fila = Ctl(Of DataGridView)(tpv, "DGV").Rows(0)
         Assert.Equal({"GUANTES", "4,00", "7"}, {"descripcion", "precio", "igic"}.Select(Function(c) CStr(fila.Cells(c).Value)))
         tpv.Close()
+    End Sub
+
+    ' Una compra de un artículo sin existencias (precio de coste medio) le da el precio de la compra como precio de coste.
+    <Fact>
+    Sub CompraSinExistenciasTomaSuPrecioComoCoste()
+        Puesto()
+        Consulta("INSERT INTO articulos (codArt, descripcion, cantidad, pc, ControlStock) VALUES ('G1', 'GUANTES', 0, 0, -1)")
+        Dim compra As New ClaseDocumento("C") With {.CodigoDeLaCuenta = 2, .Id_Operario = 1}
+        Dim lineas As New DataTable
+        For Each c In {"id_linea", "id_articulo", "cantidad", "precio", "preciotag", "descuento", "igic", "importetag"} : lineas.Columns.Add(c, GetType(Double)) : Next
+        For Each c In {"codArt", "descripcion", "detalles", "borrada"} : lineas.Columns.Add(c) : Next
+        lineas.Rows.Add(-1, CDbl(Consulta("SELECT id_articulo FROM articulos")), 10, 2, 2, 0, 0, 20, "G1", "GUANTES", "", "")
+        compra.lineas = lineas
+        Assert.True(compra.SalvarDocumento())
+        Assert.Equal({10.0, 2.0}, {CDbl(Consulta("SELECT cantidad FROM articulos")), CDbl(Consulta("SELECT pc FROM articulos"))})
     End Sub
 
     ''' <summary>Escribe en la celda de esa fila de la rejilla como el usuario: la edita y pasa a otra.</summary>
