@@ -384,4 +384,44 @@ Public Class AgendaTests
         Assert.Contains("RECEPCION> Paciente en sala", Ctl(Of RichTextBox)(Predeterminado(Of FrmUDP), "RichTextBox1").Text)
         ventana.MdiChildren.OfType(Of FrmListaEspera).Last.Close()
     End Sub
+
+    ' Una hora excluida que es la última de su sesión queda gris y sin escribir, como las demás.
+    <Fact>
+    Sub LaUltimaHoraDeCadaSesionSePuedeExcluir()
+        Preparar()
+        Consulta("UPDATE agenda_setup SET HoraExcluida11='13:45', HoraExcluida21='19:45' WHERE C_Medico=1 AND C_Agenda=1")
+        Using f = AbrirAgenda()
+            Assert.True(Fila(f, "13:45").ReadOnly)
+            Assert.True(Fila(f, "19:45").ReadOnly)
+        End Using
+    End Sub
+
+    ' El paciente elegido en el buscador (FrmBuscarPacientes) deja su teléfono en el de la cita, no en el motivo.
+    <Fact>
+    Sub ElPacienteBuscadoDejaSuTelefonoEnLaCita()
+        Preparar()
+        Consulta("UPDATE paciente SET telefono='912345678'")
+        Using f = AbrirAgenda()
+            Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "10:00").Cells("paciente")
+            Dialogos.Contestar(Sub(b)
+                                   Ctl(Of TextBox)(b, "TexBuscar").Text = "AAAAAAA"
+                                   Ctl(Of Button)(b, "BtnBuscar").PerformClick()
+                               End Sub)
+            Ctl(Of Button)(f, "BtnBuscarPaciente").PerformClick()
+            Assert.Equal(1, Citas("hora='10:00' AND Nombre='AAAAAAA PACIENTE DE PRUEBAS' AND telefono='912345678' AND (MotivoC IS NULL OR MotivoC='')"))
+        End Using
+    End Sub
+
+    ' El almanaque (FrmAlmanaque): tras pasar al año siguiente, el mes siguiente es febrero de ese año.
+    <Fact>
+    Sub AlmanaqueTrasCambiarDeAñoSigueDesdeEnero()
+        Preparar()
+        Using a As New FrmAlmanaque With {.C_Medico = 1, .C_Agenda = 1, .FechaSel = New Date(Today.Year, 6, 15)}
+            a.Show()
+            Esperar()
+            Ctl(Of Button)(a, "BtnAñoMas").PerformClick()
+            Ctl(Of Button)(a, "BtnMesMas").PerformClick()
+            Assert.EndsWith(" de febrero de " & (Today.Year + 1), Ctl(Of Label)(a, "LabFechaLarga").Text)
+        End Using
+    End Sub
 End Class
