@@ -32,6 +32,30 @@ Public Class FormulariosTests
         Assert.True(fallos.Count = 0, String.Join(vbLf, fallos))
     End Sub
 
+    ''' <summary>
+    ''' Opciones predefinidas en modo edición: la opción cambiada se guarda en su fila, sin duplicarse, y la escrita en la
+    ''' fila vacía se añade.
+    ''' </summary>
+    <Fact>
+    Sub OpcionesEditadaYnuevaSeGuardan()
+        Puesto()
+        Consulta("INSERT INTO Opciones_Predefinidas (ventana, campo, descripcion, grupo) VALUES ('FrmCuentas', 'provincia', 'MADRID', '')")
+        Dim opciones As New FrmOpciones With {.Ventana = "FrmCuentas", .Campo = "provincia"}
+        opciones.Show() : Application.DoEvents()
+        Ctl(Of CheckBox)(opciones, "CheEditar").Checked = True
+        Dim dgv = Ctl(Of DataGridView)(opciones, "DGV")
+        Dim fin = GetType(FrmOpciones).GetMethod("DGV_CellEndEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each fila In {0, 1}   ' la opción guardada y la fila vacía
+            dgv.CurrentCell = dgv.Rows(fila).Cells("descripcion")
+            dgv.CurrentCell.Value = If(fila = 0, "MADRID CAPITAL", "TOLEDO")
+            fin.Invoke(opciones, {dgv, New DataGridViewCellEventArgs(dgv.CurrentCell.ColumnIndex, fila)})
+        Next
+        opciones.Close()
+        Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM Opciones_Predefinidas")))
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Opciones_Predefinidas WHERE descripcion='MADRID CAPITAL'")))
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Opciones_Predefinidas WHERE descripcion='TOLEDO'")))
+    End Sub
+
     ''' <summary>MDI_Load habilita los botones del panel según los derechos del operario que entra.</summary>
     <Fact>
     Sub MenusSegunLosDerechosDelOperario()

@@ -266,6 +266,17 @@ Public Class N7Tests
         Assert.InRange(palabras.First(Function(w) w.Item1 = tpv.NumeroDocumento).Item3, 11.1F * Mm, 12.5F * Mm)  ' el número del código de barras, en (0, 9,1 + 2)
     End Sub
 
+    ''' <summary>F11 sin datos de empresa: a la pregunta de configurarlos, No, y la factura A4 se imprime.</summary>
+    <Fact>
+    Sub DocumentoSinDatosDeEmpresaSeImprime()
+        Dim linea As String = ""
+        Dim tpv = FacturaEnTPV(linea)
+        Consulta("DELETE FROM confi_vertical WHERE grupo='DATOS EMPRESA FACTURA DINA4'")
+        pConfiguracion = New ClaseSetup : pConfiguracion.CodigoOperario = 1
+        Dialogos.Contestar(Resultado(DialogResult.No))
+        Assert.Contains(linea, DocumentoA4Impreso(tpv, linea).Select(Function(w) w.Item1))
+    End Sub
+
     ''' <summary>F12 › por el total: el recibo se imprime donde FrmVisor lo dibuja, en milímetros desde (3, 4).</summary>
     <Fact>
     Sub ReciboSeImprimeDondeSeDibuja()
@@ -285,6 +296,34 @@ Public Class N7Tests
         Assert.InRange(sitio(linea).Item2, 9 * Mm, 13 * Mm)           ' la línea: x0 + 7, y0 + 70
         Assert.InRange(sitio(linea).Item3, 73 * Mm, 77 * Mm)
         Assert.InRange(palabras.First(Function(w) w.Item1 = "30,00" AndAlso Math.Abs(w.Item3 - sitio(linea).Item3) < 2).Item4, 96 * Mm, 100 * Mm)  ' su importe, hasta x0 + 96
+    End Sub
+
+    ''' <summary>
+    ''' F12 › por el total sin datos de empresa, en cada visor (USAR LIBRERIA PDFCREATOR 0 y 1): el recibo se imprime con
+    ''' cada frase de su grupo de frases al pie.
+    ''' </summary>
+    <Fact>
+    Sub ReciboSinDatosDeEmpresaLlevaSusFrases()
+        Puesto()
+        pConfiguracion.VerticalSet("FRASE1", "FRASE FACTURA DINA5 BAJO IZQUIERDA") = "GRACIASUNO"
+        pConfiguracion.VerticalSet("FRASE2", "FRASE FACTURA DINA5 BAJO IZQUIERDA") = "GRACIASDOS"
+        Dim numdoc = Factura("30", "30").NumDoc
+        For Each libreria In {"0", "1"}
+            pConfiguracion.VerticalSet("USAR LIBRERIA PDFCREATOR") = libreria
+            Dim tpv As New FrmTPV With {.NumeroDocumento = numdoc}
+            Dialogos.Contestar()
+            tpv.Show() : Application.DoEvents()
+            Ctl(Of Button)(tpv, "BtnImprimirRecibo").PerformClick()
+            Ctl(Of Button)(tpv, "BtnImprimirReciboPorTotal").PerformClick()
+            Application.DoEvents()
+            Dim visor = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Name.StartsWith("FrmVisor"))
+            Dim desde = Now
+            Ctl(Of Button)(visor, "BtnImprimir").PerformClick()
+            visor.Close() : tpv.Close()
+            Dim texto = TextoImpreso(desde, "GRACIAS")
+            Assert.Contains("GRACIASUNO", texto)
+            Assert.Contains("GRACIASDOS", texto)
+        Next
     End Sub
 
     ''' <summary>
@@ -388,6 +427,20 @@ Public Class N7Tests
         Assert.Equal(42.5, CDbl(Consulta("SELECT SUM(importe) FROM movimientos WHERE id_documento=" & gasto)))
         Assert.Equal("GASOLINA+ PEAJE+ ", CStr(Consulta("SELECT concepto FROM documentos WHERE id_documento=" & gasto)))
         tpv.Close()
+    End Sub
+
+    ''' <summary>El extracto desde hoy: la factura de ayer va al saldo anterior, la de hoy a sus movimientos.</summary>
+    <Fact>
+    Sub ExtractoDesdeHoyLlevaLoDeAyerAlSaldoAnterior()
+        Puesto()
+        Dim ana = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "")
+        Consulta("UPDATE documentos SET fecha=#" & Today.AddDays(-1).ToString("MM/dd/yyyy") & " 10:00:00# WHERE id_documento=" & Factura("30", , , ana).Id_Documento)
+        Factura("100", , , ana)
+        Dim extracto As New FrmSaldoCuenta With {.Id_cuenta = ana, .FechaI = Today.ToShortDateString & " 00:00:00"}   ' como MDIevent
+        extracto.Show() : Application.DoEvents()
+        Assert.Equal("Saldo anterior: 30", Ctl(Of Label)(extracto, "LabSaldoAnterior").Text)
+        Assert.Equal("100,00", Ctl(Of Label)(extracto, "LabImporte").Text)
+        extracto.Close()
     End Sub
 
     ''' <summary>El saldo de la cuenta que abre la etiqueta Saldo del TPV cuenta lo de hoy.</summary>
