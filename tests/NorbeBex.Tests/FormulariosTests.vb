@@ -67,4 +67,44 @@ Public Class FormulariosTests
         mdi.CargarOperarioYbloquearMenus(1)   ' ADMINISTRADOR
         Assert.All(botones, Sub(b) Assert.True(Ctl(Of Button)(mdi, b).Enabled, b))
     End Sub
+
+    ''' <summary>Una clave con un punto (y sin número delante) entra con el usuario elegido.</summary>
+    <Fact>
+    Sub ClaveConPuntoEntraConElUsuarioElegido()
+        Puesto()
+        Consulta("UPDATE operarios SET clave='ana.2020' WHERE Id_Operario=1")
+        Dim clave As New FrmClaveEntrada
+        Dialogos.Contestar()
+        clave.Show() : Application.DoEvents()
+        Ctl(Of TextBox)(clave, "Texclave").Text = "ana.2020"
+        Ctl(Of Button)(clave, "BtnAceptar").PerformClick()
+        Assert.True(clave.ClaveOK)
+        Assert.Equal(1, clave.Id_OperarioRetornado)
+    End Sub
+
+    ''' <summary>Al cerrar una cuenta nueva con cambios, Sí a salvar y sin nombre: la ventana sigue a la vista para corregirla.</summary>
+    <Fact>
+    Sub CuentaQueNoSeGuardaAlCerrarSigueALaVista()
+        Puesto()
+        Dim cuenta As New FrmCuentas With {.tipo = "C"}
+        cuenta.Show() : Application.DoEvents()
+        Ctl(Of Button)(cuenta, "BtnNuevo").PerformClick()
+        Ctl(Of TextBox)(cuenta, "TexTelefono").Text = "555"
+        Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.OK))   ' ¿Salvar cambios?, falta el nombre
+        cuenta.Close()
+        Assert.Equal(2, Dialogos.Vistos.Count)
+        Assert.True(cuenta.Visible)
+        cuenta.Dispose()
+    End Sub
+
+    ''' <summary>Borrar todo (FrmBorradoBD) vacía también documentos_asociados, como el botón Documentos.</summary>
+    <Fact>
+    Sub BorrarTodoVaciaLosDocumentosAsociados()
+        Puesto()
+        Consulta("INSERT INTO documentos_asociados (numdoc, numdocasociado) VALUES ('F00000001', 'A00000001')")
+        Dim borrado As New FrmBorradoBD   ' sin mostrarla: al cerrarse tras borrar, el programa acaba (End)
+        borrado.BorrrarToda()
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM documentos_asociados")))
+        borrado.Dispose()
+    End Sub
 End Class

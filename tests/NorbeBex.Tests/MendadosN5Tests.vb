@@ -86,4 +86,30 @@ Public Class MendadosN5Tests
         Assert.Contains("VALE DEVOLUCION", texto)
         Assert.Contains("CANJEABLE EN 60 DIAS", texto)
     End Sub
+
+    ''' <summary>Pagar con un vale y no elegir TPV (puesto que no es TPV): el vale no queda gastado.</summary>
+    <Fact>
+    Sub ValeSinTPVelegidoNoSeGasta()
+        Puesto()
+        Consulta("UPDATE confi_horizontal SET id_tpv=0 WHERE id_maquina=1")
+        pConfiguracion = New ClaseSetup : pConfiguracion.CodigoOperario = 1
+        Consulta("INSERT INTO vales_devoluciones (id_cuenta, nombre, importe, fecha, consumido) VALUES (1, 'ANA GARCIA', 10, #" & Format(Now, "MM/dd/yyyy") & "#, 0)")
+        Dim cobro As New FrmCobrosPagos(Factura("5"))
+        Dialogos.Contestar()
+        cobro.Show() : Application.DoEvents()
+        Ctl(Of Button)(cobro, "BtnValeDevolucion").PerformClick()
+        Ctl(Of TextBox)(cobro, "TexVale").Text = CStr(Consulta("SELECT MAX(id_vale) FROM vales_devoluciones"))
+        Dim reloj As New Timer With {.Interval = 200}, sinTPV = False
+        AddHandler reloj.Tick, Sub()
+                                   If Not Ctl(Of Panel)(cobro, "PanTPVs").Visible Then Return
+                                   reloj.Stop() : sinTPV = True
+                                   Ctl(Of Button)(cobro, "BtnCancelarTPV").PerformClick()   ' ningún TPV
+                               End Sub
+        reloj.Start()
+        Dialogos.Contestar(Resultado(DialogResult.OK))   ' No ha seleccionado ningún TPV
+        Ctl(Of Button)(cobro, "ComAceptarOperacion").PerformClick()
+        Assert.True(sinTPV)
+        Assert.Equal(0.0, CDbl(Consulta("SELECT consumido FROM vales_devoluciones")))
+        cobro.Close()
+    End Sub
 End Class

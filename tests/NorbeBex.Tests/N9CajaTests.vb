@@ -107,4 +107,58 @@ Public Class N9CajaTests
         Assert.Equal(100.0, CDbl(Consulta("SELECT SUM(entrada) - SUM(salida) FROM entregas_a_cuenta")))
         tpv.Close()
     End Sub
+
+    ''' <summary>Con la tabla de contadores vacía, el cierre de caja se guarda (número 1).</summary>
+    <Fact>
+    Sub CierreConContadoresVaciosSeGuarda()
+        Puesto()
+        Factura("100", "100")
+        Consulta("DROP TABLE contadores")   ' como la dejaba una base nueva: vacía
+        Consulta("CREATE TABLE CONTADORES (id_contador COUNTER PRIMARY KEY, numfac LONG DEFAULT 0, numfaco LONG DEFAULT 0, numalbaran LONG DEFAULT 0, numpresupuesto LONG DEFAULT 0, numparte LONG DEFAULT 0, numcompra LONG DEFAULT 0, numpedido LONG DEFAULT 0, numgasto LONG DEFAULT 0, numcaja LONG DEFAULT 0, numcliente LONG DEFAULT 0, numproveedor LONG DEFAULT 0, numarticulo LONG DEFAULT 0)")
+        Dim cierre As New FrmCerrarCaja With {.Operario = "ADMIN"}
+        cierre.Show() : Application.DoEvents()
+        Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.No))   ' ¿Cerrar Caja?, ¿Imprimir?
+        Ctl(Of Button)(cierre, "BtnCerrarCaja").PerformClick()
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM cierres")))
+        cierre.Close()
+    End Sub
+
+    ''' <summary>Tras Ver salidas (Button4), el ticket del cierre lista por clientes los cobros, no los pagos.</summary>
+    <Fact>
+    Sub TicketDelCierreTrasVerSalidasListaLosCobros()
+        Puesto()
+        Factura("100", "100")
+        Factura("20", "20", "EFEC", 2, "G")
+        Dim cierre As New FrmCerrarCaja With {.Operario = "ADMIN"}
+        cierre.Show() : Application.DoEvents()
+        Ctl(Of Button)(cierre, "Button4").PerformClick()
+        Dim desde = Now
+        Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.Yes))   ' ¿Cerrar Caja?, ¿Imprimir?
+        Ctl(Of Button)(cierre, "BtnCerrarCaja").PerformClick()
+        Dim texto = TextoImpreso(desde, "POR CLIENTES")
+        Dim clientes = texto.Substring(texto.IndexOf("POR CLIENTES"))
+        Assert.Contains("100,00 EFEC", clientes)
+        Assert.DoesNotContain("20,00 EFEC", clientes)
+        cierre.Close()
+    End Sub
+
+    ''' <summary>Un traspaso de entregas a cuenta no saca de una forma de pago más que su saldo, aunque el total quepa.</summary>
+    <Fact>
+    Sub TraspasoNoSacaDeUnaFormaMasDeSuSaldo()
+        Puesto()
+        Dim ana = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "")
+        Dim luis = New ClaseCuenta().CrearNuevaCuenta("C", "LUIS PEREZ", "2", "2", "", "", "", "", "")
+        Dim traspaso As New FrmFrmEntregasAcuentaTraspasos
+        traspaso.Show() : Application.DoEvents()
+        ' Lo que dejan los botones de origen (ANA: 50,00 en efectivo y 50,00 con tarjeta) y destino.
+        Ctl(Of Label)(traspaso, "LabNombreOrigen").Text = "ANA GARCIA" : Ctl(Of Label)(traspaso, "LabNombreOrigen").Tag = ana
+        Ctl(Of Label)(traspaso, "LabNombreDestino").Text = "LUIS PEREZ" : Ctl(Of Label)(traspaso, "LabNombreDestino").Tag = luis
+        Ctl(Of Label)(traspaso, "LabDisponible").Tag = 100.0F
+        Ctl(Of Button)(traspaso, "BtnEFEC").Text = "50,00" : Ctl(Of Button)(traspaso, "BtnTARJ").Text = "50,00"
+        Ctl(Of TextBox)(traspaso, "TexEFEC").Text = "80"
+        Dialogos.Contestar(Resultado(DialogResult.OK))
+        Ctl(Of Button)(traspaso, "BtnAceptar").PerformClick()
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM entregas_a_cuenta WHERE notas LIKE 'TRASP%'")))
+        traspaso.Close()
+    End Sub
 End Class
