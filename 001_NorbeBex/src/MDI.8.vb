@@ -13,10 +13,10 @@ Partial Public Class MDI
         PanFecha.Left = PanSelPaciente.Left + BtnCalendarioFechaFinalPaciente.Left
         PanFecha.Top = PanSelPaciente.Top + BtnCalendarioFechaFinalPaciente.Top
 
-        ' IsDate guards the implicit conversion of the text to a date, which would throw on text
+        ' IsDate guards the conversion of the text to a date, which would throw on text
         ' that is not a date.
         If IsDate(TexFechaIpaciente.Text) = True Then
-            MonthCalendar1.TodayDate = TexFechaIpaciente.Text
+            MonthCalendar1.SetDate(CDate(TexFechaIpaciente.Text))
         Else
             MonthCalendar1.TodayDate = Now()
         End If
@@ -30,7 +30,7 @@ Partial Public Class MDI
         PanFecha.Left = PanSelPaciente.Left + BtnCalendarioFechaFinalPaciente.Left
         PanFecha.Top = PanSelPaciente.Top + BtnCalendarioFechaFinalPaciente.Top
         If IsDate(TexFechaFpaciente.Text) = True Then
-            MonthCalendar1.TodayDate = TexFechaFpaciente.Text
+            MonthCalendar1.SetDate(CDate(TexFechaFpaciente.Text))
         Else
             MonthCalendar1.TodayDate = Now()
         End If
