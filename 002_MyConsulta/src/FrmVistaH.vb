@@ -1174,6 +1174,7 @@ Public Class FrmVistaH
         Dim valor As String
 
         If DGV.IsCurrentCellInEditMode = False And e.Button = MouseButtons.Right Then
+            If IsNothing(DGV.CurrentCell) Then Exit Sub
             LabColumna.Text = DGV.CurrentCell.ColumnIndex 'para por ejemplo hacer el total de la columna
             ContextMenuStrip1.Items("MenEliminar").Enabled = True
             ContextMenuStrip1.Items("MenCortar").Enabled = True
@@ -1229,7 +1230,6 @@ Public Class FrmVistaH
     Private Sub MenCopiar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenCopiar.Click
         Clipboard.Clear()
         Clipboard.SetText(DGV.CurrentCell.Value)
-        DGV.CurrentRow.Tag = "MODIFICADO"
     End Sub
 
     Private Sub MenPegar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenPegar.Click
@@ -1316,7 +1316,7 @@ Public Class FrmVistaH
     Private Sub MenTotalizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenTotalizar.Click
         Dim i As Integer = LabColumna.Text
         Dim suma As Long
-        Dim sumadec As Single
+        Dim sumadec As Decimal
         Dim j As Long
         Dim k As Long
         If i > -1 Then
