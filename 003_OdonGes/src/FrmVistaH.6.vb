@@ -21,6 +21,7 @@ Partial Public Class FrmVistaH
             Exit Sub
         End If
         If e.Button = Windows.Forms.MouseButtons.Right Then
+            If IsNothing(DGV.CurrentCell) Then Exit Sub
             ' The column index is kept as text in the label; MenTotalizar_Click converts it back,
             ' and -1 or less means no column.
             LabColumna.Text = DGV.CurrentCell.ColumnIndex
@@ -86,7 +87,6 @@ Partial Public Class FrmVistaH
     Private Sub MenCopiar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenCopiar.Click
         Clipboard.Clear()
         Clipboard.SetText(DGV.CurrentCell.Value)
-        DGV.CurrentRow.Tag = "MODIFICADO"
     End Sub
 
     Private Sub MenPegar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenPegar.Click
@@ -100,9 +100,9 @@ Partial Public Class FrmVistaH
     End Sub
 
     Private Sub Totalizar()
-        ' With no rows the panel keeps its previous labels, since it is cleared only after this
-        ' check.
+        ' With no rows the previous labels are removed and nothing is totalled.
         If DGV.Rows.Count = 0 Then
+            PanTotales.Controls.Clear()
             Exit Sub
         End If
         Dim Campos() As String
@@ -162,7 +162,7 @@ Partial Public Class FrmVistaH
                         ElseIf TipoDeValor = "system.single" _
                         OrElse TipoDeValor = "system.double" _
                         OrElse TipoDeValor = "system.decimal" Then
-                            Dim V As Single = 0
+                            Dim V As Decimal = 0
                             Dim xx As Integer
                             For xx = 0 To DGV.Rows.Count - 1
                                 Try
@@ -214,7 +214,7 @@ Partial Public Class FrmVistaH
         ElseIf TipoDeValor = "system.single" _
         OrElse TipoDeValor = "system.double" _
         OrElse TipoDeValor = "system.decimal" Then
-            Dim Total As Single = 0
+            Dim Total As Decimal = 0
             For I = 0 To DGV.Rows.Count - 1
                 If IsNumeric(DGV.Rows(I).Cells(CC).Value) Then
                     Total = Total + DGV.Rows(I).Cells(CC).Value
