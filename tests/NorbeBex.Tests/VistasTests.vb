@@ -240,4 +240,82 @@ Public Class VistasTests
         Assert.True(ficha.IsDisposed)
         lista.Close()
     End Sub
+
+    ' Issue 97: el total de una columna con decimales (FrmVistaH.Totalizar) se sumaba en Single y perdía los céntimos.
+    <Fact>
+    Sub TotalDeUnaColumnaConDecimalesGuardaLosCentimos()
+        Puesto()
+        For i = 1 To 3 : Factura("45678,91") : Next
+        Dim lista As New FrmVistaH With {.SqlString = "SELECT * FROM V_facturas", .Titulo = "Facturas", .NombreTabla = "V_facturas", .CampoClave = "Id_documento",
+            .CamposOcultos = "id_documento;tipod;id_cuenta;id_maquina", .CamposBloqueados = "", .TotalizarColumnas = "importe"}
+        lista.Show() : Esperar(1000)
+        Assert.Equal(137036.73, CDbl(Ctl(Of DataGridView)(lista, "DGV").Columns("importe").Tag))
+        Assert.Equal("137036,73", Ctl(Of Panel)(lista, "PanTotales").Controls(0).Text)
+        lista.Close()
+    End Sub
+
+    ' Issue 97: una búsqueda sin filas tras otra con filas dejaba a la vista (y para imprimir) los totales de la anterior.
+    <Fact>
+    Sub BuscarSinResultadosQuitaLosTotales()
+        Puesto()
+        Factura("100")
+        Dim lista As New FrmVistaH With {.SqlString = "SELECT * FROM V_facturas", .Titulo = "Facturas", .NombreTabla = "V_facturas", .CampoClave = "Id_documento",
+            .CamposOcultos = "id_documento;tipod;id_cuenta;id_maquina", .CamposBloqueados = "", .TotalizarColumnas = "importe"}
+        lista.Show() : Esperar(1000)
+        Assert.Equal("100", Ctl(Of Panel)(lista, "PanTotales").Controls(0).Text)
+        Ctl(Of TextBox)(lista, "TexBuscar").Text = "NADIE"
+        Ctl(Of Button)(lista, "BtnBuscar").PerformClick() : Esperar(1000)
+        Assert.Equal(0, Ctl(Of DataGridView)(lista, "DGV").Rows.Count)
+        Assert.Empty(Ctl(Of Panel)(lista, "PanTotales").Controls)
+        Assert.Null(Ctl(Of DataGridView)(lista, "DGV").Columns("importe").Tag)
+        lista.Close()
+    End Sub
+
+    ' Issue 97: Copiar (FrmVistaH.BtnCopiarPP) en una lista sin filas fallaba (el límite -1 en un UShort).
+    <Fact>
+    Sub CopiarUnaListaSinFilasNoFalla()
+        Puesto()
+        Dim lista As New FrmVistaH With {.SqlString = "SELECT * FROM V_facturas", .Titulo = "Facturas", .NombreTabla = "V_facturas", .CampoClave = "Id_documento",
+            .CamposOcultos = "id_documento;tipod;id_cuenta;id_maquina", .CamposBloqueados = ""}
+        lista.Show() : Application.DoEvents()
+        Ctl(Of Button)(lista, "BtnCopiarPP").PerformClick()
+        Assert.Contains("importe", Clipboard.GetText.ToLower)
+        lista.Close()
+    End Sub
+
+    ' Issue 97: Desglose de facturas (MDI.5) sacaba también los documentos cuyo número de factura se devolvió (factura '').
+    <Fact>
+    Sub DesgloseDeFacturasDejaFueraLasDevueltas()
+        Puesto()
+        Factura("100").GenerarNumeroDeFactura()
+        Dim devuelta = Factura("50")
+        devuelta.GenerarNumeroDeFactura()
+        devuelta.DevolverNumeroDeFactura()
+        Assert.Equal("", CStr(Consulta("SELECT factura FROM documentos WHERE numdoc='" & devuelta.NumDoc & "'")))
+        Dim principal = Predeterminado(Of MDI)()
+        CType(GetType(MDI).GetProperty("MenDesgloceDeFacturas", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(principal), ToolStripMenuItem).PerformClick()
+        Using contenedor As New Form With {.IsMdiContainer = True, .Size = New Size(1000, 700)}
+            Dim lista = principal.MdiChildren.OfType(Of FrmVistaH).Single
+            contenedor.Show()                          ' la ventana principal no se muestra en las pruebas
+            lista.MdiParent = contenedor
+            lista.Show()
+            Esperar()
+            Dim filas = Ctl(Of DataGridView)(lista, "DGV").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
+            Assert.Equal({100.0}, filas.Select(Function(r) CDbl(r.Cells("importe").Value)))
+            lista.Close()
+        End Using
+    End Sub
+
+    ' Issue 97: el calendario del listado por cliente (MDI.7) se abre en la fecha ya escrita en su caja, y Aceptar la deja.
+    <Fact>
+    Sub CalendarioDelListadoPorClienteTomaLaFechaEscrita()
+        Puesto()
+        Dim principal = Predeterminado(Of MDI)()
+        Dim desde = Ctl(Of TextBox)(principal, "TexFechaIcliente")
+        desde.Text = "15/03/2025"
+        For Each manejador In {"BtnCalendarioFechaIniCliente_Click", "BtnAceptarFecha_Click"}
+            GetType(MDI).GetMethod(manejador, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(principal, {Nothing, EventArgs.Empty})
+        Next
+        Assert.Equal("15/03/2025", desde.Text)
+    End Sub
 End Class
