@@ -193,8 +193,8 @@ Public Class FrmListaEspera
 
     End Sub
     ''' <summary>
-    ''' After inserting, reads the highest Id and writes it into the row, so later edits on that row
-    ''' update it instead of inserting again.
+    ''' After inserting, reads the new row's Id on the same connection and writes it into the row, so
+    ''' later edits on that row update it instead of inserting again.
     ''' </summary>
     Private Sub _InsertarFila(ByVal fila As DataGridViewRow)
         Dim nombre As String = "" & fila.Cells("nombre").Value
@@ -226,14 +226,11 @@ Public Class FrmListaEspera
         Catch ex As Exception
             SalvarError("InsertarFila Listaespera 2")
         End Try
-        cn.Close()
 
         Dim dr As OleDb.OleDbDataReader
 
         cm.Parameters.Clear()
-        ' Takes the newest row to be the one with the highest Id.
-        cm.CommandText = "SELECT MAX(Id_ListaEspera) AS ultimo FROM Agenda_ListaEspera"
-        cn.Open()
+        cm.CommandText = "SELECT @@IDENTITY AS ultimo"
         Try
             dr = cm.ExecuteReader
         Catch ex As Exception
