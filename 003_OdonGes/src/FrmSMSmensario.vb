@@ -27,10 +27,10 @@ Public Class FrmSMSmensario
         Dim Pregunta As String
         Dim Continuar As Boolean
 
-        ' This all-zero string means "send now"; it is kept whenever the picked time is not later
-        ' than Now, and the check below relies on that exact value.
+        ' This all-zero string means "send now"; it is kept when immediate send is ticked or the
+        ' picked time is not later than Now, and the check below relies on that exact value.
         CadenaFechita = "00000000000000"
-        If DateTimePicker1.Value > Now Then
+        If Not CheEnvioInmediato.Checked AndAlso DateTimePicker1.Value > Now Then
             Fechita = DateTimePicker1.Value
             'el tiempo que pide de desfase es un GMT-1
             FechitaMensario = DateAdd(DateInterval.Hour, 1, Fechita)
@@ -42,9 +42,9 @@ Public Class FrmSMSmensario
         If CadenaFechita = "00000000000000" Then
             Pregunta = "¿Enviar el SMS ahora?"
         Else
-            Dim flDias As Short = 0
+            Dim flDias As Long = 0
             Dim flHoras As Short = 0
-            Dim FlDifmin As Short
+            Dim FlDifmin As Long
 
             'Calculamos el tiempo que falta hasta el envío
             FlDifmin = DateDiff(DateInterval.Minute, Now, Fechita)
