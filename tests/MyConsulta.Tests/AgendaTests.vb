@@ -153,6 +153,39 @@ Public Class AgendaTests
         End Try
     End Sub
 
+    ' Envío masivo: aplazado un mes pregunta sin error, y con "Envío inmediato" marcado sale ya aunque la fecha siga aplazada.
+    <Fact>
+    Sub EnvioMasivoAplazadoUnMesOInmediato()
+        Preparar()
+        Dim puerto As Integer = PuertoLibre()
+        Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe") & """ puerto=" & puerto & " licencia=L1 usuario=U1 clave=C1 saldo=100") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            servidor.StandardOutput.ReadLine()          ' ya escucha
+            pConfiguracion.VerticalSet("SMS SERVIDOR PLATAFORMA MENSARIO", "") = "http://127.0.0.1:" & puerto & "/sem/api/api.do"
+            pConfiguracion.VerticalSet("SMS USUARIO PLATAFORMA MENSARIO", "") = "U1"
+            pConfiguracion.VerticalSet("SMS CLAVE PLATAFORMA MENSARIO", "") = "C1"
+            pConfiguracion.VerticalSet("SMS LICENCIA PLATAFORMA MENSARIO", "") = "L1"
+            pConfiguracion = New ClaseSetup
+            Dim origen As New DataGridView
+            For Each c In {"nombreSMS", "movilSMS", "mensajeSMS"} : origen.Columns.Add(c, c) : Next
+            origen.Rows.Add("ANA GIL SOSA", "600111222", "Su cita es el lunes")
+            Using masivo As New FrmSMSmensarioEnvioMasivo With {.DGVin = origen}
+                masivo.Show()
+                Esperar()
+                Ctl(Of Button)(masivo, "BtnMarcarDesmarcar").PerformClick()
+                Ctl(Of DateTimePicker)(masivo, "DateTimePicker1").Value = Now.AddDays(30)
+                Dialogos.Contestar(Resultado(DialogResult.No))                              ' ¿enviar en 30 días?
+                Ctl(Of Button)(masivo, "BtnEnviar").PerformClick()
+                Ctl(Of CheckBox)(masivo, "CheEnvioInmediato").Checked = True
+                Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.OK))  ' ¿enviar ahora?, enviados
+                Ctl(Of Button)(masivo, "BtnEnviar").PerformClick()
+            End Using
+            Assert.Equal("00000000000000", File.ReadAllLines("mensajes.txt").Single.Split(vbTab)(6))     ' la fecha de envío: ya
+        Finally
+            servidor.Kill()
+        End Try
+    End Sub
+
     ' M2: las consultas guardadas V_OCUPACION (huecos libres de los próximos días) y V_QUE_DIA_TENGO_CITA (buscar).
     <Fact>
     Sub LaCitaCuentaEnLaOcupacionYSeEncuentraAlBuscar()

@@ -184,6 +184,22 @@ Public Class ConsultasTests
                              End Sub)
     End Sub
 
+    ' Sin el color de fondo de psiquiatría en la configuración, su consulta y su evolución abren con el de por defecto.
+    <Fact>
+    Sub PsiquiatriaSinColorDeFondoConfigurado()
+        Preparar()
+        Consulta("DELETE FROM confi_vertical WHERE clave='COLOR FONDO PSIQUIATRIA'")
+        pConfiguracion = New ClaseSetup
+        Consulta("INSERT INTO psiquiatria (cp, Fecha, Motivo_Consulta) VALUES (1, #3/2/2026#, 'insomnio')")
+        Using consulta As New FrmPsiquiatria_Consulta With {.CP = 1, .ID_Psiquiatria = 1}, evolucion As New FrmPsiquiatria_Evolucion
+            consulta.Show()
+            evolucion.Show()
+            Esperar()
+            Assert.Equal(Color.Blue.ToArgb, consulta.BackColor.ToArgb)
+            Assert.Equal(Color.Blue.ToArgb, evolucion.BackColor.ToArgb)
+        End Using
+    End Sub
+
     ' Herramientas > Acciones > Renumera Nº HC: los números de historia siguen el orden de alta.
     <Fact>
     Sub RenumerarHistoriasPorOrdenDeAlta()
