@@ -70,6 +70,7 @@ Public Class FrmMedicinaG_ListaConsulta
         ' delete from showing duplicates.
         DT.Clear()
         Ad.Fill(DT)
+        Cnn.Dispose()
 
         Me.DGV.DataSource = DT
         Me.DGV.ReadOnly = True
@@ -90,7 +91,7 @@ Public Class FrmMedicinaG_ListaConsulta
         Me.DGV.Columns("Diagnostico").Width = 300
         ' Tratamiento takes the remaining width. For example, with an MDI client width of 1400, a
         ' left panel of 200 and Fecha at 100, it gets 1400 - 200 - 100 - 300 - 300 - 60 = 440.
-        Me.DGV.Columns("Tratamiento").Width = MDI.ClientSize.Width - MDI.PanLeft.Width - Me.DGV.Columns("Fecha").Width - Me.DGV.Columns("Motivo_Consulta").Width - Me.DGV.Columns("Diagnostico").Width - 60
+        Me.DGV.Columns("Tratamiento").Width = Math.Max(Me.DGV.Columns("Tratamiento").MinimumWidth, MDI.ClientSize.Width - MDI.PanLeft.Width - Me.DGV.Columns("Fecha").Width - Me.DGV.Columns("Motivo_Consulta").Width - Me.DGV.Columns("Diagnostico").Width - 60)
 
         Me.DGV.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single
         Me.DGV.ColumnHeadersDefaultCellStyle.Font = New Font("arial", 12, FontStyle.Bold)

@@ -74,6 +74,7 @@ Public Class FrmPsiquiatria_ListaConsultas
         ' appending duplicate rows.
         DT.Clear()
         daConsultas.Fill(DT)
+        CN.Close()
 
         ' Go backwards because disposing a control also removes it from Controls. A forward loop
         ' would skip every other grid.
@@ -134,9 +135,8 @@ Public Class FrmPsiquiatria_ListaConsultas
 
             ' The last column takes whatever MDI width is left. For example, with a 1200 wide MDI
             ' client, a 200 wide PanLeft, the default Fecha width of 100 and four columns of 200:
-            ' 1200 - 200 - 100 - 800 - 16 = 84. On a narrow window this drops below the column's
-            ' minimum width, and the setter throws.
-            DGV.Columns("Tratamiento_Farmacologico").Width = MDI.ClientSize.Width - MDI.PanLeft.Width - DGV.Columns("Fecha").Width - DGV.Columns("Motivo_Consulta").Width - DGV.Columns("Exploracion_PsicoPatologica").Width - DGV.Columns("Diagnostico").Width - DGV.Columns("Plan_Terapeutico").Width - 16
+            ' 1200 - 200 - 100 - 800 - 16 = 84. On a narrow window it keeps the column's minimum width.
+            DGV.Columns("Tratamiento_Farmacologico").Width = Math.Max(DGV.Columns("Tratamiento_Farmacologico").MinimumWidth, MDI.ClientSize.Width - MDI.PanLeft.Width - DGV.Columns("Fecha").Width - DGV.Columns("Motivo_Consulta").Width - DGV.Columns("Exploracion_PsicoPatologica").Width - DGV.Columns("Diagnostico").Width - DGV.Columns("Plan_Terapeutico").Width - 16)
 
             DGV.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single
             DGV.ColumnHeadersDefaultCellStyle.Font = New System.Drawing.Font("arial", 12, FontStyle.Bold)
@@ -309,6 +309,7 @@ Public Class FrmPsiquiatria_ListaConsultas
     End Sub
 
     Private Sub Click_DGV_Procesos(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+        If e.RowIndex < 0 Then Exit Sub
         Dim DGV As DataGridView
         DGV = CType(sender, DataGridView)
         Me.BtnVer.Text = "Ver Proceso " & DGV.Rows(e.RowIndex).Cells("fecha").Value
@@ -324,7 +325,8 @@ Public Class FrmPsiquiatria_ListaConsultas
     Private Sub DobleClick_DGV_Procesos(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim DGV As DataGridView
         DGV = CType(sender, DataGridView)
-        Me.BtnVer.Tag = DGV.Rows(e.RowIndex).Cells("id_psiquiatria").Value
+        ' A double-click on the header (row -1) opens the grid's only consultation.
+        Me.BtnVer.Tag = DGV.Rows(Math.Max(e.RowIndex, 0)).Cells("id_psiquiatria").Value
         Application.DoEvents()
         Me.BtnVer.PerformClick()
     End Sub
