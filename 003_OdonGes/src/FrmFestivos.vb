@@ -77,6 +77,7 @@ Public Class FrmFestivos
         Sql = "SELECT id_festivo, Fecha,c_medico, Nombre, Motivo FROM Agenda_Festivos ORDER BY fecha"
         da = New OleDbDataAdapter(Sql, cn)
         da.Fill(ds, "festivos")
+        cn.Dispose()
         DGV.DataSource = ds.Tables("festivos")
         DGV.RowHeadersWidth = 24
         DGV.Columns("id_festivo").Visible = False
@@ -164,6 +165,7 @@ Public Class FrmFestivos
         Dim cmd As OleDbCommand
         Dim DR As DataRow
         cn.Open()
+        Try
         ' Going through ToShortDateString drops the time of day, so f starts at midnight of the
         ' first day.
         Dim f As Date = DateTimePicker1.Value.ToShortDateString
@@ -200,6 +202,9 @@ Public Class FrmFestivos
             End If
             f = DateAdd(DateInterval.Day, 1, f)
         Loop
+        Finally
+            cn.Close()
+        End Try
         ' The reload, hiding the panel and restoring the cursor happen on the next tick, after 500
         ' ms, while the wait label stays visible.
         Timer1.Enabled = True

@@ -513,8 +513,8 @@ Public Class FrmImagenes
         Dim imgok As Boolean = CargarImagenFotoYdatosIncrustados(RutaImagenesDermaGes & tag(3))
         If imgok Then
             CargarDatosFotoTablaImagenes(ID_Imagen)
-        Else
-            'borrar la imagen de la tabla y del disco
+        ElseIf IO.Directory.Exists(RutaImagenesDermaGes) AndAlso Not IO.File.Exists(RutaImagenesDermaGes & tag(3)) Then
+            'borrar la imagen de la tabla y del disco (sólo si la carpeta está y el fichero no)
             Dim Fabrica As Common.DbProviderFactory = pFabrica
             Dim conexion As Common.DbConnection = Fabrica.CreateConnection
 
@@ -790,7 +790,7 @@ Public Class FrmImagenes
 
             MsgBox("No se encuentra <RUTAS IMAGENES " & pConfiguracion.Horizontal("NOMBREPC") & ">" & vbCrLf & RutaImagenesCamara, MsgBoxStyle.Critical)
             MsgBox("Verificar la configuración o el estado de la red.", MsgBoxStyle.Critical)
-            RutaImagenesDermaGes = Application.ExecutablePath
+            RutaImagenesCamara = Application.StartupPath
         End If
 
 
@@ -814,6 +814,7 @@ Public Class FrmImagenes
 
         RutaYfichero = ""
         NombreFichero = ""
+        OpenFileDialog1.FileName = ""
 
         TexObservacionesInsert.Text = ""
 
@@ -858,11 +859,9 @@ Public Class FrmImagenes
             LabWait.Text = NombreFichero
             Application.DoEvents()
             'grabo el registro con los nombres deseados
-            Dim frase() As String
-            ' Only the first two dot-separated parts are kept. With NombrPaciente "AB CD", CP 15
+            ' The picked name is kept whole, dots included. With NombrPaciente "AB CD", CP 15
             ' and file "img.jpg" the name is "DGI_ABCD_15_img.jpg".
-            frase = Split(NombreFichero, ".")
-            Dim NuevoNombre As String = "DGI_" & NombrPaciente.Replace(" ", "") & "_" & CP & "_" & frase(0) & "." & frase(1)
+            Dim NuevoNombre As String = "DGI_" & NombrPaciente.Replace(" ", "") & "_" & CP & "_" & NombreFichero
             '**************************
             Dim Fabrica As Common.DbProviderFactory = pFabrica
             Dim ConexionImagenes As Common.DbConnection = Fabrica.CreateConnection
@@ -880,6 +879,11 @@ Public Class FrmImagenes
 
             'grabo la imagen original y su miniatura con los nombres
             bm = New Bitmap(RutaYfichero)
+            If (bm.PixelFormat And Imaging.PixelFormat.Indexed) <> 0 Then
+                Dim Indexada As Bitmap = bm
+                bm = New Bitmap(Indexada)
+                Indexada.Dispose()
+            End If
 
             'escritura de fecha en la parte superior izquierda de icha larga
             Dim graficosL As Graphics = Graphics.FromImage(bm)
@@ -930,6 +934,7 @@ Public Class FrmImagenes
 
 
             bm.Save(RutaImagenesDermaGes & NuevoNombre, Imaging.ImageFormat.Jpeg)
+            bm.Dispose()
         Next
         PanFotosHor.Controls.Clear()
         PanNuevo.Visible = False
