@@ -53,4 +53,36 @@ Public Class BasMyConsultaTests
         Dim linea = File.ReadAllLines(log).Last
         Assert.Matches("^\d\d-\d\d-\d{4} \d\d:\d\d:\d\d\tFrmPrueba: fallo de prueba$", linea)
     End Sub
+
+    ' Configuración: la lista de médicos muestra sus nombres, en el médico por defecto guardado.
+    <Fact>
+    Sub ConfiguracionMuestraLosMedicos()
+        Preparar()
+        pC_UsuarioPorDefectoPrograma = 2
+        Using f As New FrmConfig
+            f.Show()
+            Esperar()
+            Assert.Equal("Dr. Pablo Ortiz Ejemplo", Ctl(Of ComboBox)(f, "CmbMedicos_Agenda").Text)
+            Assert.Equal("2", Ctl(Of Label)(f, "LabC_Usuario").Text)
+        End Using
+    End Sub
+
+    ' Una foto cuyo fichero está pero no se abre (dañado) sigue anotada al pulsar en ella: sólo se quita la foto sin fichero.
+    <Fact>
+    Sub FotoQueNoSeAbreSigueAnotada()
+        Dim carpeta = Preparar()
+        Principal()
+        pConfiguracion.VerticalSet("RUTA IMAGENES SERVIDOR") = carpeta
+        File.WriteAllText(carpeta & "foto.jpg", "no es una imagen")
+        Consulta("INSERT INTO imagenes (cp, c_vg, nombre, tabla, observaciones) VALUES (1, 0, 'foto.jpg', 'medicinaG', '')")
+        Using f As New FrmImagenes With {.CP = 1, .TABLA = "medicinaG", .NombrPaciente = "PRUEBA"}
+            f.Show()
+            Esperar()
+            Dim mini = Ctl(Of Panel)(f, "PanFotosVer").Controls.OfType(Of PictureBox).First(Function(p) p.Name.StartsWith("fotoMini"))
+            Dialogos.Contestar(Resultado(DialogResult.OK))      ' el aviso de que no se abre
+            Evento(mini, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Assert.Single(Dialogos.Vistos)
+        End Using
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM imagenes WHERE cp=1")))
+    End Sub
 End Class

@@ -237,4 +237,48 @@ Public Class ConsultasTests
             Assert.Equal("mejor", CStr(Assert.Single(filas).Cells("evolucion").Value))
         End Using
     End Sub
+
+    ' Las listas de consultas en una ventana principal estrecha (un portátil) se cargan: la última columna toma su ancho mínimo.
+    <Fact>
+    Sub ListasDeConsultasEnUnaVentanaEstrecha()
+        Preparar()
+        For Each t In {"ecografia", "radiologia", "medicinaG"}
+            Consulta("INSERT INTO " & t & " (cp, Fecha, Motivo_Consulta) VALUES (1, #3/2/2026#, 'dolor')")
+        Next
+        Dim ventana = Principal(), tamaño = ventana.Size
+        ventana.Size = New Size(800, 700)
+        Try
+            For Each lista As Form In {New FrmEcografia_ListaConsultas With {.CP = 1}, New FrmRadilogia_ListaConsultas With {.CP = 1}, New FrmMedicinaG_ListaConsulta With {.CP = 1}}
+                lista.MdiParent = ventana
+                Dialogos.Contestar(Resultado(DialogResult.OK))      ' un error, si sale
+                lista.Show()
+                Esperar()
+                Assert.Empty(Dialogos.Vistos)
+                Assert.True(Ctl(Of Button)(lista, "BtnVer").Enabled, lista.Name)
+                lista.Dispose()
+            Next
+        Finally
+            ventana.Size = tamaño
+        End Try
+    End Sub
+
+    ' Una evolución borrada con el botón derecho deja de verse en la rejilla de la consulta.
+    <Fact>
+    Sub EvolucionBorradaDejaDeVerse()
+        Preparar()
+        Principal()
+        Consulta("INSERT INTO medicinaG (cp, Fecha, Motivo_Consulta) VALUES (1, #3/2/2026#, 'tos seca')")
+        Consulta("INSERT INTO medicinaG_evolucion (Id_MedicinaG, fecha, evolucion) VALUES (1, #3/9/2026#, 'mejor')")
+        Consulta("INSERT INTO medicinaG_evolucion (Id_MedicinaG, fecha, evolucion) VALUES (1, #3/16/2026#, 'curado')")
+        Using consulta As New FrmMedicinaG_Consulta With {.CP = 1, .Id_MedicinaG = 1}
+            consulta.Show()
+            Esperar()
+            Dim rejilla = Ctl(Of DataGridView)(consulta, "DGVevo")
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            Evento(rejilla, "CellMouseDown", New DataGridViewCellMouseEventArgs(1, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
+            Dim filas = rejilla.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList
+            Assert.Equal("curado", CStr(Assert.Single(filas).Cells("evolucion").Value))
+            Assert.False(rejilla.Columns("id_evolucion").Visible)
+        End Using
+    End Sub
 End Class
