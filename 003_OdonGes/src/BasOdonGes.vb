@@ -264,8 +264,7 @@ Public Module BasOdonGes
                 cm.Parameters.AddWithValue("@fechaC", Today)
                 cm.ExecuteNonQuery()
             End Using
-            Using cm As New OleDbCommand("SELECT MAX(C_Vg) FROM VisitasG WHERE cp=?", pConexion)
-                cm.Parameters.AddWithValue("@cp", paciente.CP)
+            Using cm As New OleDbCommand("SELECT @@IDENTITY", pConexion)
                 Return CLng(cm.ExecuteScalar)
             End Using
         Catch ex As Exception

@@ -270,7 +270,7 @@ Public Class FrmMedicamentos
                     ' Rows are sent one by one. If ExecuteNonQuery throws, later rows are not
                     ' sent, and the button and timer below stay on.
                     ' The row takes the id it was stored with, so a later change updates it.
-                    cmdLocal = pFabrica.CreateCommand() : cmdLocal.Connection = pConexion : cmdLocal.CommandText = "SELECT MAX(id) FROM recetas"
+                    cmdLocal = pFabrica.CreateCommand() : cmdLocal.Connection = pConexion : cmdLocal.CommandText = "SELECT @@IDENTITY"
                     unaFila("id") = cmdLocal.ExecuteScalar()
                     unaFila.AcceptChanges()
 

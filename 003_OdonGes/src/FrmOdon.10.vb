@@ -58,7 +58,7 @@ Partial Public Class FrmOdon
                 Dcm.ExecuteNonQuery()
 
                 '' Devolverme el id que se ha creado con el tratamiento
-                Dcm = New OleDbCommand("SELECT MAX(id_tratamiento) AS ultimo FROM O_tratamientos", pConexion)
+                Dcm = New OleDbCommand("SELECT @@IDENTITY", pConexion)
                 Dim IdUltimo As Long = Dcm.ExecuteScalar()
 
                 '' Actualizo la Tabla DataTable con el id del tratamiento
@@ -93,7 +93,7 @@ Partial Public Class FrmOdon
                 Dcm.ExecuteNonQuery()
 
                 '' Devolverme el id que se ha creado con el tratamiento
-                Dcm = New OleDbCommand("SELECT MAX(id_tratamiento) AS ultimo FROM O_tratamientos", pConexion)
+                Dcm = New OleDbCommand("SELECT @@IDENTITY", pConexion)
                 Dim IdUltimo As Long = Dcm.ExecuteScalar()
 
                 '' Actualizo la Tabla DataTable con el id del tratamiento
@@ -126,7 +126,7 @@ Partial Public Class FrmOdon
                 Dcm.ExecuteNonQuery()
 
                 '' Devolverme el id que se ha creado con el tratamiento
-                Dcm = New OleDbCommand("SELECT MAX(id_tratamiento) AS ultimo FROM O_tratamientos", pConexion)
+                Dcm = New OleDbCommand("SELECT @@IDENTITY", pConexion)
                 Dim IdUltimo As Long = Dcm.ExecuteScalar()
 
                 '' Actualizo la Tabla DataTable con el id del tratamiento
@@ -159,7 +159,7 @@ Partial Public Class FrmOdon
                 Dcm.ExecuteNonQuery()
 
                 '' Devolverme el id que se ha creado con el tratamiento
-                Dcm = New OleDbCommand("SELECT MAX(id_tratamiento) AS ultimo FROM O_tratamientos", pConexion)
+                Dcm = New OleDbCommand("SELECT @@IDENTITY", pConexion)
                 Dim IdUltimo As Long = Dcm.ExecuteScalar()
 
                 '' Actualizo la Tabla DataTable con el id del tratamiento

@@ -47,12 +47,11 @@ Partial Public Class FrmOdon
                         Dim cm As New OleDbCommand(cadena, pConexion)
                         cm.Parameters.AddWithValue("@codigo", "" & DrT("C_SubGrupo"))
                         cm.ExecuteNonQuery()
-                        cm = New OleDbCommand("SELECT MAX(id_tratamiento) AS ultimo FROM O_tratamientos", pConexion)
+                        cm = New OleDbCommand("SELECT @@IDENTITY", pConexion)
 
                         Dim ultimo As Long = cm.ExecuteScalar
                         ' This relies on the row just added by AñadirTratamiento_a_la_DataTable
-                        ' being the last row of pDtTratamientos. Its id is taken as the highest
-                        ' id_tratamiento in the table after the insert.
+                        ' being the last row of pDtTratamientos.
                         pDtTratamientos.Rows(pDtTratamientos.Rows.Count - 1).Item("Id_tratamiento") = ultimo
                         ' Accepting changes keeps the row from counting as a pending insert now
                         ' that it is already stored.

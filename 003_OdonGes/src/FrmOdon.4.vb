@@ -157,9 +157,7 @@ Partial Public Class FrmOdon
             oOrdenSQL.Parameters.AddWithValue("@codigo", pDrTrataSel!C_SubGrupo.ToString)
             oOrdenSQL.ExecuteNonQuery()
 
-            ' The new key is read back as the largest id in the table. It only belongs to this
-            ' insert if no other row reached O_tratamientos in between.
-            Dim ocmd As New OleDbCommand("SELECT MAX(id_tratamiento) AS ultimo FROM o_tratamientos", pConexion)
+            Dim ocmd As New OleDbCommand("SELECT @@IDENTITY", pConexion)
             Dim contador As Long = ocmd.ExecuteScalar
             ' The id is written to the last row, so the row added by
             ' AñadirTratamiento_a_la_DataTable must be the last one in pDtTratamientos.
@@ -265,7 +263,7 @@ Partial Public Class FrmOdon
             oOrdenSQL.Parameters.AddWithValue("@codigo", pDrTrataSel!C_SubGrupo.ToString)
             oOrdenSQL.ExecuteNonQuery()
 
-            Dim ocmd As New OleDbCommand("SELECT MAX(id_tratamiento) AS ultimo FROM O_tratamientos", pConexion)
+            Dim ocmd As New OleDbCommand("SELECT @@IDENTITY", pConexion)
             Dim contador As Long = ocmd.ExecuteScalar
             pDtTratamientos.Rows(pDtTratamientos.Rows.Count - 1).Item("Id_tratamiento") = contador
             pDtTratamientos.AcceptChanges()

@@ -452,8 +452,7 @@ Partial Public Class FrmPaciente
         myCommand.Parameters.AddWithValue("@antecedentes", TexAntecedentes.Text)
         myCommand.Parameters.AddWithValue("@notas", TexNotas.Text)
         myCommand.ExecuteNonQuery()
-        ' The new patient's key is read as the highest cp in the table.
-        myCommand = New OleDbCommand("SELECT MAX(cp) AS ultimo FROM paciente", pConexion)
+        myCommand = New OleDbCommand("SELECT @@IDENTITY", pConexion)
         pPaciente.CP = myCommand.ExecuteScalar
         TexCP.Text = pPaciente.CP
 

@@ -339,15 +339,13 @@ Public Class FrmVisita
                 Exit Sub
             End Try
 
-            cn.Close()
             '=======================================================================
             '=======================================================================
             If QtosRegistros = 1 Then 'se ha insertado el registro nuevo
                 ' APUNTO EL CP OBTENIDO
                 '=======================================================================
-                Sql = "SELECT MAX(C_Vg) AS maximo FROM VisitasG"
+                Sql = "SELECT @@IDENTITY AS maximo"
                 cm.CommandText = Sql
-                cn.Open()
                 Try
                     dr = cm.ExecuteReader
                 Catch ex As Exception
@@ -359,9 +357,9 @@ Public Class FrmVisita
                 C_Vg = dr.Item("maximo")
 
                 dr.Close()
-                cn.Close()
 
             End If
+            cn.Close()
         End If
     End Sub
 

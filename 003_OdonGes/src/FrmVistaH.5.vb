@@ -137,14 +137,9 @@ Partial Public Class FrmVistaH
             Exit Sub
         End Try
 
-        oconexion.Close()
-
         'Aunque estamos en insert vamos a recoger el autonumérico a ver si esto funciona
         ocoman.Parameters.Clear()
-        ' The new key is taken as the highest value of CampoClave. This matches the inserted row
-        ' only while keys grow with each insert and no other insert lands in between.
-        ocoman.CommandText = "SELECT Max([" & CampoClave & "]) AS ultimo FROM [" & NombreTabla & "]"
-        oconexion.Open()
+        ocoman.CommandText = "SELECT @@IDENTITY"
         Try
             Dim RegistroEsteAñadido As Long
             RegistroEsteAñadido = ocoman.ExecuteScalar

@@ -534,10 +534,10 @@ Partial Public Class FrmOdon
                 pCmd.Parameters.AddWithValue("@superficies", "" & pRowTrat("superficies"))
                 pCmd.Parameters.AddWithValue("@codigo", "" & pRowTrat("codigo"))
                 pCmd.ExecuteNonQuery()
-                ' The new key is read back as the highest id_tratamiento. It is stored in the last
+                ' The new key is read back on the same connection. It is stored in the last
                 ' row of pDtTratamientos so that a later save sees a non-null id and issues an
                 ' UPDATE rather than inserting again.
-                pCmd = New OleDb.OleDbCommand("SELECT MAX(id_tratamiento) AS ultimo FROM O_tratamientos", pConexion)
+                pCmd = New OleDb.OleDbCommand("SELECT @@IDENTITY", pConexion)
                 i = pCmd.ExecuteScalar()
                 pDtTratamientos.Rows(pDtTratamientos.Rows.Count - 1).Item("Id_tratamiento") = i
             Else
