@@ -134,14 +134,10 @@ Partial Public Class FrmArticulosEdicion
                 Conex.Close()
                 Return 0
             End Try
-            Conex.Close()
 
             'Seleccionar el ID del artículo que acabamos de insertar
             Cmd.Parameters.Clear()
-            ' The highest Id_articulo is taken as the id of the row just inserted. The connection
-            ' is closed and reopened before this query.
-            Cmd.CommandText = "SELECT MAX(Id_articulo) AS ultimo FROM articulos"
-            Conex.Open()
+            Cmd.CommandText = "SELECT @@IDENTITY AS ultimo"
             Rs = Cmd.ExecuteReader
             If Rs.HasRows Then
                 Rs.Read()

@@ -461,19 +461,16 @@ Public Class FrmCerrarCaja
         Cmd.Connection = Con
         Con.Open()
         Dim n As Integer = Cmd.ExecuteNonQuery
-        Con.Close()
         If n = 0 Then
+            Con.Close()
             MsgBox("No se inserto el cierre de caja")
             Return 0
         End If
 
         ' INICIA Y ABRE LA CONEXION CON LA BASE DE DATOS
         Cmd.Parameters.Clear()
-        ' Id_cierre is taken as the highest id in cierres. It is the row just inserted only while
-        ' no other closure is inserted in between.
-        Cmd.CommandText = "SELECT max(Id_cierre) AS ultimo FROM cierres"
+        Cmd.CommandText = "SELECT @@IDENTITY AS ultimo"
 
-        Con.Open()
         Dim DR As OleDbDataReader
         DR = Cmd.ExecuteReader() ' devuelve un conjunto de valores
         DR.Read()

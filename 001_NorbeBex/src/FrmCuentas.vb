@@ -454,15 +454,8 @@ Public Class FrmCuentas
                 Return 0
             End Try
 
-            Cnn.Close()
             Cmd.Parameters.Clear()
-            ' The new row's id is read as the largest Id_Cuenta with this name and NIF.
-            Cmd.CommandText = "SELECT MAX(Id_Cuenta) AS ultimo FROM cuentas WHERE nombre1=? AND nif=?"
-            AgregarParametro(Cmd, TexNombre1.Text)
-            AgregarParametro(Cmd, TexNIF.Text)
-
-
-            Cnn.Open()
+            Cmd.CommandText = "SELECT @@IDENTITY AS ultimo"
 
             Dim rs As DbDataReader = Cmd.ExecuteReader
 

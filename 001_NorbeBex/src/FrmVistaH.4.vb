@@ -199,13 +199,9 @@ Partial Public Class FrmVistaH
             ' On failure the row gets no key value.
             Exit Sub
         End Try
-        conn.Close()
         'El IDAUTONUMERICO lo ponemos al final
         cmd.Parameters.Clear()
-        ' The new row's key is taken as the highest CampoClave in the table, so keys must grow
-        ' with each insert. For example, with keys 1 to 41 the row gets 42.
-        cmd.CommandText = "SELECT Max([" & CampoClave & "]) AS ultimo FROM [" & NombreTabla & "]"
-        conn.Open()
+        cmd.CommandText = "SELECT @@IDENTITY AS ultimo"
         Try
             Dim idultimo As Long = cmd.ExecuteScalar
             fila.Cells(CampoClave).Value = idultimo

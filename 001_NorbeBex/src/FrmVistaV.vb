@@ -840,13 +840,9 @@ Public Class FrmVistaV
             End If
 
             If Añadiendo Then
-                dbcon.Close()
-                dbcon.Open()
                 ' The earlier INSERT parameters are cleared because this SELECT has no "?" marks.
                 comm.Parameters.Clear()
-                ' The new record's key is taken to be the largest key in the table. This matches
-                ' the inserted row only when each insert produces the highest key so far.
-                comm.CommandText = "SELECT max([" & CampoClave & "]) AS maximo FROM [" & NombreTabla & "]"
+                comm.CommandText = "SELECT @@IDENTITY AS maximo"
                 Try
                     'Selecia al último registro introducido para visualizar para éste los datos que contenga actualmente
                     Dim Maximo As Long = comm.ExecuteScalar

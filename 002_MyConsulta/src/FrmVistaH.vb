@@ -901,13 +901,11 @@ Public Class FrmVistaH
             MsgBox(Err.Description & vbCrLf & SqlString)
             Exit Sub
         End Try
-        CN.Close()
 
         'Ahora cogemos el ultimo valor de la clave
         CO.Parameters.Clear()
-        CO.CommandText = "SELECT Max([" & CampoClave & "]) AS ultimo FROM [" & NombreTabla & "]"
+        CO.CommandText = "SELECT @@IDENTITY AS ultimo"
 
-        CN.Open()
         Dim Ultimo As Long
         Try
             Ultimo = CO.ExecuteScalar
