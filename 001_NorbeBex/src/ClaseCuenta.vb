@@ -540,25 +540,12 @@ Public Class ClaseCuenta
         Connection.Open()
 
         Resultado = Command.ExecuteNonQuery()
-        Connection.Close()
-        ' The new id is looked up by cp when cp was the key, otherwise by tipo, nombre1 and nif.
-        ' The first such row is returned, or 0 if none is found.
-        If Val(cp) > 0 Then
-            qSel = "SELECT * FROM CUENTAS WHERE cp=?"
-        Else
-            qSel = "SELECT * FROM CUENTAS WHERE tipo=? AND nombre1=? AND nif=?"
-        End If
+        ' The new id is read on the same connection, so an older account with the same tipo,
+        ' nombre1 and nif is not taken for it.
+        qSel = "SELECT @@IDENTITY AS id_cuenta"
 
         Command.CommandText = qSel
         Command.Parameters.Clear()
-        If Val(cp) > 0 Then
-            Command.Parameters.AddWithValue("cp", Val(cp))
-        Else
-            Command.Parameters.AddWithValue("tipo", If(tipoCP, ""))
-            Command.Parameters.AddWithValue("nombre1", If(Nombre, ""))
-            Command.Parameters.AddWithValue("nif", If(NiF, ""))
-        End If
-        Connection.Open()
         Rs = Command.ExecuteReader
         If Rs.HasRows Then
             Rs.Read()

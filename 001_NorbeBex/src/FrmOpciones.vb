@@ -149,9 +149,7 @@ Public Class FrmOpciones
         Cmd.Connection = CN
         Cmd.CommandText = "UPDATE Opciones_Predefinidas SET descripcion=? WHERE Id_OpcionesPre=?;"
         AgregarParametro(Cmd, Trim(descripcion))
-        Dim Par As DbParameter = Cmd.CreateParameter
-        Par.Value = Id_OpcionesPre
-        Cmd.Parameters.Add(Par)
+        AgregarParametro(Cmd, Id_OpcionesPre)
         CN.Open()
         Cmd.ExecuteNonQuery()
         CN.Close()

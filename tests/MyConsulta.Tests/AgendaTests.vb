@@ -111,19 +111,25 @@ Public Class AgendaTests
         End Using
     End Sub
 
+    ''' <summary>El stand-in de la plataforma de SMS en un puerto libre, ya escuchando, y la configuración que lo usa.</summary>
+    Private Function PlataformaSMS() As Process
+        Dim puerto As Integer = PuertoLibre()
+        Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe") & """ puerto=" & puerto & " licencia=L1 usuario=U1 clave=C1 saldo=100") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        servidor.StandardOutput.ReadLine()          ' ya escucha
+        pConfiguracion.VerticalSet("SMS SERVIDOR PLATAFORMA MENSARIO", "") = "http://127.0.0.1:" & puerto & "/sem/api/api.do"
+        pConfiguracion.VerticalSet("SMS USUARIO PLATAFORMA MENSARIO", "") = "U1"
+        pConfiguracion.VerticalSet("SMS CLAVE PLATAFORMA MENSARIO", "") = "C1"
+        pConfiguracion.VerticalSet("SMS LICENCIA PLATAFORMA MENSARIO", "") = "L1"
+        pConfiguracion.VerticalSet("SMS REMITENTE PLATAFORMA MENSARIO", "") = "DRFERRER"
+        pConfiguracion = New ClaseSetup
+        Return servidor
+    End Function
+
     <Fact>
     Sub RecordatorioPorSMSSubeElContador()
         Preparar()
-        Dim puerto As Integer = PuertoLibre()
-        Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe") & """ puerto=" & puerto & " licencia=L1 usuario=U1 clave=C1 saldo=100") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim servidor = PlataformaSMS()
         Try
-            servidor.StandardOutput.ReadLine()          ' ya escucha
-            pConfiguracion.VerticalSet("SMS SERVIDOR PLATAFORMA MENSARIO", "") = "http://127.0.0.1:" & puerto & "/sem/api/api.do"
-            pConfiguracion.VerticalSet("SMS USUARIO PLATAFORMA MENSARIO", "") = "U1"
-            pConfiguracion.VerticalSet("SMS CLAVE PLATAFORMA MENSARIO", "") = "C1"
-            pConfiguracion.VerticalSet("SMS LICENCIA PLATAFORMA MENSARIO", "") = "L1"
-            pConfiguracion.VerticalSet("SMS REMITENTE PLATAFORMA MENSARIO", "") = "DRFERRER"
-            pConfiguracion = New ClaseSetup
             Using f = AbrirAgenda()
                 Escribir(f, "11:00", "ANA GIL SOSA 600111222")
                 Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "11:00").Cells("paciente")
@@ -157,15 +163,8 @@ Public Class AgendaTests
     <Fact>
     Sub EnvioMasivoAplazadoUnMesOInmediato()
         Preparar()
-        Dim puerto As Integer = PuertoLibre()
-        Dim servidor = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mensario/bin/Debug/Mensario.exe") & """ puerto=" & puerto & " licencia=L1 usuario=U1 clave=C1 saldo=100") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim servidor = PlataformaSMS()
         Try
-            servidor.StandardOutput.ReadLine()          ' ya escucha
-            pConfiguracion.VerticalSet("SMS SERVIDOR PLATAFORMA MENSARIO", "") = "http://127.0.0.1:" & puerto & "/sem/api/api.do"
-            pConfiguracion.VerticalSet("SMS USUARIO PLATAFORMA MENSARIO", "") = "U1"
-            pConfiguracion.VerticalSet("SMS CLAVE PLATAFORMA MENSARIO", "") = "C1"
-            pConfiguracion.VerticalSet("SMS LICENCIA PLATAFORMA MENSARIO", "") = "L1"
-            pConfiguracion = New ClaseSetup
             Dim origen As New DataGridView
             For Each c In {"nombreSMS", "movilSMS", "mensajeSMS"} : origen.Columns.Add(c, c) : Next
             origen.Rows.Add("ANA GIL SOSA", "600111222", "Su cita es el lunes")

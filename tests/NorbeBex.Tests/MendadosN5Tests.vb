@@ -22,15 +22,21 @@ Public Class MendadosN5Tests
         editor.Close()
     End Sub
 
-    ' Una tecla en la cantidad mínima deja el precio de venta como está (no le quita la coma).
-    <Fact>
-    Sub TeclaEnLaCantidadMinimaNoCambiaElPrecio()
+    ''' <summary>El editor de artículos abierto en un puesto nuevo, con el artículo G1 GASA ESTERIL escrito.</summary>
+    Private Function EditorConGasa() As FrmArticulosEdicion
         Puesto()
         Dim editor As New FrmArticulosEdicion
         Dialogos.Contestar()
         editor.Show() : Application.DoEvents()
         Ctl(Of TextBox)(editor, "TexCodArt").Text = "G1"
         Ctl(Of TextBox)(editor, "TexDescripcion").Text = "GASA ESTERIL"
+        Return editor
+    End Function
+
+    ' Una tecla en la cantidad mínima deja el precio de venta como está (no le quita la coma).
+    <Fact>
+    Sub TeclaEnLaCantidadMinimaNoCambiaElPrecio()
+        Dim editor = EditorConGasa()
         Ctl(Of TextBox)(editor, "TexPVP").Text = "3,5"
         Dim minima = Ctl(Of TextBox)(editor, "TexCantMinima")
         minima.Text = "2"
@@ -43,12 +49,7 @@ Public Class MendadosN5Tests
     ' Con control de stock y la cantidad vacía, Aceptar guarda el artículo, con existencias 0.
     <Fact>
     Sub ArticuloConStockYcantidadVaciaSeGuarda()
-        Puesto()
-        Dim editor As New FrmArticulosEdicion
-        Dialogos.Contestar()
-        editor.Show() : Application.DoEvents()
-        Ctl(Of TextBox)(editor, "TexCodArt").Text = "G1"
-        Ctl(Of TextBox)(editor, "TexDescripcion").Text = "GASA ESTERIL"
+        Dim editor = EditorConGasa()
         Ctl(Of CheckBox)(editor, "CheControlStock").Checked = True
         Ctl(Of TextBox)(editor, "TexCantidad").Text = ""
         Ctl(Of Button)(editor, "BtnAceptar").PerformClick()

@@ -17,14 +17,7 @@ Public Class SmsTests
         Try
             servidor.StandardOutput.ReadLine()                 ' escuchando
             Using cal = Calendario(New Date(2030, 1, 16))
-                Raton(Ctl(Of Control)(cal, "pic_citaid_1"), "MouseDown", 10, 10)
-                Raton(Ctl(Of Control)(cal, "pic_citaid_1"), "MouseUp", 10, 10)
-                Dialogos.Contestar(Recordar(Sub(f) f.BeginInvoke(Sub()
-                                                                     Ctl(Of Button)(f, "BtnEnviar").PerformClick()
-                                                                     f.Close()
-                                                                 End Sub)), Resultado(DialogResult.Yes))
-                Ctl(Of Button)(cal, "BtnSMS").PerformClick()
-                LiberarModales()
+                EnviarRecordatorio(cal, 1)
                 Assert.Equal(1, CInt(Consulta("SELECT sms FROM Agenda_citacion WHERE IdCita=1")))
                 Assert.Equal("(1)", Ctl(Of Button)(cal, "BtnSMS").Text)
 
@@ -45,6 +38,18 @@ Public Class SmsTests
         End Try
     End Sub
 
+    ''' <summary>El recordatorio por SMS de la cita id del calendario: la cita elegida, BtnSMS, y Enviar en su diálogo.</summary>
+    Private Sub EnviarRecordatorio(cal As Form, id As Integer)
+        Raton(Ctl(Of Control)(cal, "pic_citaid_" & id), "MouseDown", 10, 10)
+        Raton(Ctl(Of Control)(cal, "pic_citaid_" & id), "MouseUp", 10, 10)
+        Dialogos.Contestar(Recordar(Sub(f) f.BeginInvoke(Sub()
+                                                             Ctl(Of Button)(f, "BtnEnviar").PerformClick()
+                                                             f.Close()
+                                                         End Sub)), Resultado(DialogResult.Yes))
+        Ctl(Of Button)(cal, "BtnSMS").PerformClick()
+        LiberarModales()
+    End Sub
+
     ' Sin la plataforma (nada escucha en su dirección) el recordatorio no se cuenta como enviado.
     <Fact>
     Sub RecordatorioSinPlataformaNoSeCuenta()
@@ -55,14 +60,7 @@ Public Class SmsTests
         pConfiguracion = New ClaseSetup
         Dim id = NuevaCita(New Date(2030, 1, 16), "10:00", "10:30", "PEREZ ANA")
         Using cal = Calendario(New Date(2030, 1, 16))
-            Raton(Ctl(Of Control)(cal, "pic_citaid_" & id), "MouseDown", 10, 10)
-            Raton(Ctl(Of Control)(cal, "pic_citaid_" & id), "MouseUp", 10, 10)
-            Dialogos.Contestar(Recordar(Sub(f) f.BeginInvoke(Sub()
-                                                                 Ctl(Of Button)(f, "BtnEnviar").PerformClick()
-                                                                 f.Close()
-                                                             End Sub)), Resultado(DialogResult.Yes))
-            Ctl(Of Button)(cal, "BtnSMS").PerformClick()
-            LiberarModales()
+            EnviarRecordatorio(cal, id)
             Assert.Equal("(0)", Ctl(Of Button)(cal, "BtnSMS").Text)
         End Using
         Assert.Equal(0, CInt(Consulta("SELECT sms FROM Agenda_citacion WHERE IdCita=" & id)))
