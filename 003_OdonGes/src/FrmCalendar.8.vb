@@ -99,6 +99,8 @@ Partial Public Class FrmCalendar
         g.DrawString(NombreMedico, _
                      Fo, _
                      Brushes.Black, 10, posY)
+        Fo.Dispose()
+        MyPen.Dispose()
     End Sub
 
     Private Sub rbPersonas_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbPersonas.CheckedChanged
@@ -182,6 +184,8 @@ Partial Public Class FrmCalendar
             End If
             u = u + 1
         Next
+        g.Dispose()
+        CaptureMe.Dispose()
         ' The row count becomes minutes at three pixels per minute, rounded to the nearest integer
         ' on assignment, then floored to a multiple of five. For example, 47 rows give 15.67,
         ' stored as 16, so the result is 15 minutes before HoraI. Fewer than 14 rows give 0, and
@@ -522,6 +526,8 @@ Partial Public Class FrmCalendar
                 f = f + 1
             End If
         Loop
+        dr.Close()
+        Cn.Close()
         If f = 0 Then
             MsgBox("No hay pacientes en la fecha seleccionada", MsgBoxStyle.Critical)
             Exit Sub
@@ -560,6 +566,7 @@ Partial Public Class FrmCalendar
                 ' The button shows the count read back from the table, not a local tally.
                 BtnSMS.Text = "(" & ObtenerNumeroSMSenviados(CLng(PanCitar.Tag)) & ")"
             End If
+            sms.Dispose()
         Else
             sms.Dispose()
         End If
