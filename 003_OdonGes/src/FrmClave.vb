@@ -31,7 +31,7 @@ Public Class FrmClave
         TexUsuario.Text = ""
         For Each DR As DataRow In pMedicos.Todos.Rows
             If IsDBNull(DR("ControlUsuario")) = False Then
-                If DR("ControlUsuario") Then
+                If DR("ControlUsuario") AndAlso Not HTmedicos.ContainsKey(DR.Item("nombre")) Then
                     LisUsuarios.Items.Add(DR("nombre"))
                     HTmedicos.Add(DR.Item("nombre"), DR("C_Medico"))
                 End If
