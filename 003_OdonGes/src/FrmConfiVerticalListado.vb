@@ -34,9 +34,12 @@ Public Class FrmConfiVerticalListado
     End If
     Dim ds As New DataSet
     Dim dt As New DataTable
-    da.Fill(dt)
-    DGV.DataSource = dt
-    cn.Close()
+    Try
+      da.Fill(dt)
+      DGV.DataSource = dt
+    Finally
+      cn.Close()
+    End Try
     DGV.AllowUserToAddRows = False
     DGV.Columns("id").Visible = False
     DGV.Columns("tipo").Visible = False
@@ -92,9 +95,9 @@ Public Class FrmConfiVerticalListado
   End Sub
 
   Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
-    If MsgBox("¿Borrar la clave " & DGV.CurrentRow.Cells("clave").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+    If MsgBox("¿Borrar la clave " & e.Row.Cells("clave").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
       Dim cm As New OleDbCommand("DELETE FROM confi_vertical WHERE ID=?", pConexion)
-      cm.Parameters.AddWithValue("@id", DGV.CurrentRow.Cells("ID").Value)
+      cm.Parameters.AddWithValue("@id", e.Row.Cells("ID").Value)
       cm.ExecuteNonQuery()
       Application.DoEvents()
     Else
