@@ -91,7 +91,7 @@ Public Class FrmCuentaContable
         LabNombre.Text = pPaciente.Nombre
         LabNIF.Text = pPaciente.DNI
         LabMovil.Text = pPaciente.Movil
-        LabID_Cuenta.Text = pPaciente.Direccion
+        LabID_Cuenta.Text = ""
         LabNombre.Tag = 0
 
         If MsgBox("Crear nueva cuenta contable con los datos del paciente?" & vbNewLine & "NOMBRE: " & pPaciente.Nombre & vbNewLine & _
