@@ -56,22 +56,29 @@ Public Class FrmDatosIniciales
             Dim encoding As New System.Text.ASCIIEncoding
             Try
                 ' The phone goes out twice: as telefono and again at the end of extras.
-                Error1$ &= "aplicacion=odongeslite&nombre=" & TexEmpresa.Text & "&telefono=" & TexTelefono.Text & "&nif=" & TexCIF.Text & "&correoe=" & TexCorreoE.Text & "&extras=" & TexDireccion.Text & ";" & TexLocalidad.Text & ";" & TexCP.Text & ";" & TexTelefono.Text
+                Error1$ &= DatosRegistro()
                 byteArray = encoding.GetBytes(Error1$)
             Catch ex As Exception
             End Try
-            'Write the bytes to the stream.
-            datos.Write(byteArray, 0, byteArray.Length)
-            'close the stream.
-            datos.Close()
-            Dim webResponse As System.Net.HttpWebResponse = req.GetResponse
-            Dim codigo As String = webResponse.StatusCode
-            Dim descripcion As String = webResponse.StatusDescription
-            Dim reader As New System.IO.StreamReader(req.GetResponse.GetResponseStream())
-            Dim x As String = reader.ReadToEnd()
-            webResponse.Close()
+            Try
+                'Write the bytes to the stream.
+                datos.Write(byteArray, 0, byteArray.Length)
+            Finally
+                'close the stream.
+                datos.Close()
+            End Try
+            Try
+                Dim webResponse As System.Net.HttpWebResponse = req.GetResponse
+                Dim codigo As String = webResponse.StatusCode
+                Dim descripcion As String = webResponse.StatusDescription
+                Dim reader As New System.IO.StreamReader(req.GetResponse.GetResponseStream())
+                Dim x As String = reader.ReadToEnd()
+                webResponse.Close()
+            Catch ex As System.Net.WebException
+            End Try
         Else
             Try
+                Error1$ &= DatosRegistro()
                 Process.Start("http://www.registro.example/RegistroAplicacion.aspx?" & Error1$)
             Catch ex As Exception
             End Try
@@ -80,4 +87,8 @@ Public Class FrmDatosIniciales
         MsgBox("Ha configurado correctamente el programa.", MsgBoxStyle.Information)
         Me.Close()
     End Sub
+
+    Private Function DatosRegistro() As String
+        Return "aplicacion=odongeslite&nombre=" & Uri.EscapeDataString(TexEmpresa.Text) & "&telefono=" & Uri.EscapeDataString(TexTelefono.Text) & "&nif=" & Uri.EscapeDataString(TexCIF.Text) & "&correoe=" & Uri.EscapeDataString(TexCorreoE.Text) & "&extras=" & Uri.EscapeDataString(TexDireccion.Text) & ";" & Uri.EscapeDataString(TexLocalidad.Text) & ";" & Uri.EscapeDataString(TexCP.Text) & ";" & Uri.EscapeDataString(TexTelefono.Text)
+    End Function
 End Class
