@@ -84,6 +84,10 @@ Public Class FrmImpRecetaOficial
             MsgBox("Falta el DNI del paciente")
             Return
         End If
+        If rutaRecetatorUSB = "CANCELAR" Then
+            MsgBox("No se ha encontrado RecetatorUSB. No se puede imprimir las recetas.", MsgBoxStyle.Critical)
+            Return
+        End If
 
         LabImprimiendo.Top = (Me.ClientRectangle.Height / 2)
         LabImprimiendo.Left = (Me.ClientRectangle.Width - LabImprimiendo.Width) / 2
@@ -109,11 +113,11 @@ Public Class FrmImpRecetaOficial
 
         '---- Datos personales ----
         archivo.WriteLine("<paciente>")
-        archivo.WriteLine("<nombrepaciente>" & TexNombre.Text & "</nombrepaciente>")
-        archivo.WriteLine("<nacimiento>" & TexNacimiento.Text & "</nacimiento>")
-        archivo.WriteLine("<nifpaciente>" & TexNIF.Text & "</nifpaciente>")
+        archivo.WriteLine("<nombrepaciente>" & EscaparXml(TexNombre.Text) & "</nombrepaciente>")
+        archivo.WriteLine("<nacimiento>" & EscaparXml(TexNacimiento.Text) & "</nacimiento>")
+        archivo.WriteLine("<nifpaciente>" & EscaparXml(TexNIF.Text) & "</nifpaciente>")
         archivo.WriteLine("</paciente>")
-        archivo.WriteLine("<nombreimpresorarecetas>" & ImpresoraRO & "</nombreimpresorarecetas>")
+        archivo.WriteLine("<nombreimpresorarecetas>" & EscaparXml(ImpresoraRO) & "</nombreimpresorarecetas>")
 
 
         '---- Medicamentos ----
@@ -127,18 +131,18 @@ Public Class FrmImpRecetaOficial
             If "" & fila.Cells("medicamento").Value <> "" Then
 
                 archivo.WriteLine("<medicamento>")
-                archivo.WriteLine("<nombremedicamento>" & fila.Cells("medicamento").Value & "</nombremedicamento>")
-                archivo.WriteLine("<numeroenvases>" & fila.Cells("numEnvases").Value & "</numeroenvases>")
-                archivo.WriteLine("<duraciontratamiento>" & fila.Cells("duraciontratamiento").Value & "</duraciontratamiento>")
-                archivo.WriteLine("<psologia>" & fila.Cells("psologia").Value & "</psologia>")
-                archivo.WriteLine("<unidades>" & fila.Cells("unidades").Value & "</unidades>")
-                archivo.WriteLine("<pauta>" & fila.Cells("pauta").Value & "</pauta>")
-                archivo.WriteLine("<fechaprescripcion>" & fila.Cells("fechaprescripcion").Value & "</fechaprescripcion>")
-                archivo.WriteLine("<numerodeordendedispensacion>" & fila.Cells("numerodeordendedispensacion").Value & "</numerodeordendedispensacion>")
-                archivo.WriteLine("<fechaprevistadispensacion>" & fila.Cells("fechaprevistadispensacion").Value & "</fechaprevistadispensacion>")
-                archivo.WriteLine("<informacionalfarmaceutico>" & fila.Cells("informacionalfarmaceutico").Value & "</informacionalfarmaceutico>")
-                archivo.WriteLine("<instruccionesalpaciente>" & fila.Cells("instruccionesPaciente").Value & "</instruccionesalpaciente>")
-                archivo.WriteLine("<diagnostico>" & fila.Cells("diagnostico").Value & "</diagnostico>")
+                archivo.WriteLine("<nombremedicamento>" & EscaparXml(fila.Cells("medicamento").Value) & "</nombremedicamento>")
+                archivo.WriteLine("<numeroenvases>" & EscaparXml(fila.Cells("numEnvases").Value) & "</numeroenvases>")
+                archivo.WriteLine("<duraciontratamiento>" & EscaparXml(fila.Cells("duraciontratamiento").Value) & "</duraciontratamiento>")
+                archivo.WriteLine("<psologia>" & EscaparXml(fila.Cells("psologia").Value) & "</psologia>")
+                archivo.WriteLine("<unidades>" & EscaparXml(fila.Cells("unidades").Value) & "</unidades>")
+                archivo.WriteLine("<pauta>" & EscaparXml(fila.Cells("pauta").Value) & "</pauta>")
+                archivo.WriteLine("<fechaprescripcion>" & EscaparXml(fila.Cells("fechaprescripcion").Value) & "</fechaprescripcion>")
+                archivo.WriteLine("<numerodeordendedispensacion>" & EscaparXml(fila.Cells("numerodeordendedispensacion").Value) & "</numerodeordendedispensacion>")
+                archivo.WriteLine("<fechaprevistadispensacion>" & EscaparXml(fila.Cells("fechaprevistadispensacion").Value) & "</fechaprevistadispensacion>")
+                archivo.WriteLine("<informacionalfarmaceutico>" & EscaparXml(fila.Cells("informacionalfarmaceutico").Value) & "</informacionalfarmaceutico>")
+                archivo.WriteLine("<instruccionesalpaciente>" & EscaparXml(fila.Cells("instruccionesPaciente").Value) & "</instruccionesalpaciente>")
+                archivo.WriteLine("<diagnostico>" & EscaparXml(fila.Cells("diagnostico").Value) & "</diagnostico>")
                 archivo.WriteLine("</medicamento>")
             End If
 
@@ -177,6 +181,10 @@ Public Class FrmImpRecetaOficial
         Me.Close()
 
     End Sub
+
+    Private Function EscaparXml(ByVal valor As Object) As String
+        Return System.Security.SecurityElement.Escape("" & valor)
+    End Function
 
     Private Sub BtnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Close()
