@@ -383,7 +383,9 @@ Public Class FrmMedicamentos
 
     Private Sub FrmMedicamentos_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Draws the title in the strip above the grid, which starts at y = 57.
-        e.Graphics.DrawString("Medicamentos", New Font(Me.Font.Name, 18, FontStyle.Bold), Brushes.White, New Point(8, 12))
+        Using fuente As New Font(Me.Font.Name, 18, FontStyle.Bold)
+            e.Graphics.DrawString("Medicamentos", fuente, Brushes.White, New Point(8, 12))
+        End Using
     End Sub
 
 
@@ -412,7 +414,8 @@ Public Class FrmMedicamentos
 
         ' Each tick draws on a copy of the current image, so the dot alternates every 400 ms at
         ' the top-left 14×14 pixels.
-        Dim bmp As New Bitmap(BtnSalvar.Image)
+        Dim anterior As Image = BtnSalvar.Image
+        Dim bmp As New Bitmap(anterior)
         Dim gr As Graphics = Graphics.FromImage(bmp)
 
         Dim w As Integer = 14
@@ -423,7 +426,9 @@ Public Class FrmMedicamentos
             gr.FillEllipse(Brushes.Black, New Rectangle(0, 0, w, w))
             parpadeo = False
         End If
+        gr.Dispose()
         BtnSalvar.Image = bmp
+        anterior.Dispose()
     End Sub
 
 
@@ -444,14 +449,14 @@ Public Class FrmMedicamentos
     Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
         ' The DELETE runs at once, before the grid removes the row and without waiting for
         ' BtnSalvar. Answering No cancels the removal from the grid as well.
-        If MsgBox("¿Borrar medicamento " & DGV.CurrentRow.Cells("medicamento").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmar") = MsgBoxResult.Yes Then
+        If MsgBox("¿Borrar medicamento " & e.Row.Cells("medicamento").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmar") = MsgBoxResult.Yes Then
             Dim cadenaDeleteRecetas As String
             cadenaDeleteRecetas = "DELETE FROM recetas "
             cadenaDeleteRecetas += " WHERE id=@id"
 
             cmdLocal = pFabrica.CreateCommand() : cmdLocal.Connection = pConexion
             cmdLocal.CommandText = cadenaDeleteRecetas
-            AgregarParametro(cmdLocal, "@id", DGV.CurrentRow.Cells("id").Value)
+            AgregarParametro(cmdLocal, "@id", e.Row.Cells("id").Value)
             cmdLocal.ExecuteNonQuery()
         Else
             e.Cancel = True
