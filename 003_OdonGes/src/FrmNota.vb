@@ -11,8 +11,8 @@ Public Class FrmNota
             vComando.CommandText = "UPDATE confi_horizontal Set supernotas='' WHERE nombrePC=?"
             vComando.Parameters.AddWithValue("nombrePC", Convert.ToString(pConfiguracion.Horizontal("nombrePc")))
             vComando.Connection = vCnn
-            vCnn.Open()
             Try
+                vCnn.Open()
                 Dim lReg As Long = vComando.ExecuteNonQuery
 
             Catch er As Exception
