@@ -43,7 +43,8 @@ Partial Public Class FrmOdon
 
             Dim pRowSelectTrata() As DataRow
             ' Rows are matched by tooth and treatment code only, not by phase, and the branches
-            ' below look only at the first match.
+            ' below look only at the first match, except the zone branch, which uses the match
+            ' in the current phase.
             pRowSelectTrata = pDtTratamientos.Select("pieza=" & NumPieza & " AND codigo='" & pDrTrataSel("c_subgrupo") & "'")
             If pRowSelectTrata.Length = 0 Then
                 pDtTratamientos.Rows.Add()
@@ -83,20 +84,24 @@ Partial Public Class FrmOdon
                 pDtTratamientos.Rows(pRegActual)("observaciones") = ""
 
             ElseIf "" & pDrTrataSel("ambito") = "ZONA" Then
-                ' A zone treatment is toggled inside its existing row, and only when that row has
-                ' the current phase. Otherwise nothing changes and False is returned.
-                If pRowSelectTrata(0)("fase") = fase Then
+                ' A zone treatment is toggled inside its existing row, and only when one of its
+                ' rows has the current phase. Otherwise nothing changes and False is returned.
+                Dim pRowFase As DataRow = pRowSelectTrata(0)
+                For Each pRowTmp As DataRow In pRowSelectTrata
+                    If pRowTmp("fase") = fase Then pRowFase = pRowTmp
+                Next
+                If pRowFase("fase") = fase Then
                     ' Codes are padded to two digits and end in ";", so each one is a separate
                     ' token and InStr and Replace only ever hit a whole code. Example: "01;03;"
                     ' clicked on area 3 becomes "01;" and sets pBorrado.
-                    If InStr(pRowSelectTrata(0)("superficies"), pZona) > 0 Then
+                    If InStr(pRowFase("superficies"), pZona) > 0 Then
                         ' la oclusal ya existía. Probablemente se quiera borrar
-                        pRowSelectTrata(0)("superficies") = pRowSelectTrata(0)("superficies").ToString.Replace(pZona, "")
+                        pRowFase("superficies") = pRowFase("superficies").ToString.Replace(pZona, "")
                         pBorrado = True
                     Else
-                        pRowSelectTrata(0)("superficies") = pRowSelectTrata(0)("superficies") & pZona
+                        pRowFase("superficies") = pRowFase("superficies") & pZona
                     End If
-                    pZona = pRowSelectTrata(0)("superficies")
+                    pZona = pRowFase("superficies")
                 Else
                     MsgBox("A nivel de area solo puede trabajar con la misma fase", MsgBoxStyle.Critical)
                     Return False
@@ -320,7 +325,7 @@ Partial Public Class FrmOdon
 
         Dim pBMimagen As Bitmap
         Try
-            pBMimagen = New Bitmap(Image.FromFile(pFich))
+            pBMimagen = CargarBitmap(pFich)
         Catch ex As Exception
             ' A missing or unreadable image is logged with the patient label text and the tooth is
             ' left as it was.
@@ -337,6 +342,7 @@ Partial Public Class FrmOdon
         ' The image is stretched to the full box size and drawn into pBM through pG, and pBM is
         ' then shown in the box.
         pG.DrawImage(pBMimagen, 0, 0, PicD3X.Width, PicD3X.Height)
+        pBMimagen.Dispose()
         PicD3X.Image = pBM
 
     End Sub
@@ -359,7 +365,7 @@ Partial Public Class FrmOdon
 
         Dim pBMimagen As Bitmap
         Try
-            pBMimagen = New Bitmap(Image.FromFile(pFich))
+            pBMimagen = CargarBitmap(pFich)
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Exit Sub
@@ -369,6 +375,7 @@ Partial Public Class FrmOdon
 
 
         pG.DrawImage(pBMimagen, 0, 0, PicD3X.Width, PicD3X.Height)
+        pBMimagen.Dispose()
 
         PicD3X.Image = pBM
 
@@ -392,7 +399,7 @@ Partial Public Class FrmOdon
 
         Dim pBMimagen As Bitmap
         Try
-            pBMimagen = New Bitmap(Image.FromFile(pFich))
+            pBMimagen = CargarBitmap(pFich)
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Exit Sub
@@ -401,6 +408,7 @@ Partial Public Class FrmOdon
         If EsPiezaSuperior(numPieza) Then pBMimagen.RotateFlip(RotateFlipType.Rotate180FlipNone)
 
         pG.DrawImage(pBMimagen, 0, 0, PicD3X.Width, PicD3X.Height)
+        pBMimagen.Dispose()
         PicD3X.Image = pBM
 
     End Sub
@@ -423,7 +431,7 @@ Partial Public Class FrmOdon
 
         Dim pBMimagen As Bitmap
         Try
-            pBMimagen = New Bitmap(Image.FromFile(pFich))
+            pBMimagen = CargarBitmap(pFich)
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Exit Sub
@@ -432,6 +440,7 @@ Partial Public Class FrmOdon
         If EsPiezaSuperior(numPieza) Then pBMimagen.RotateFlip(RotateFlipType.Rotate180FlipNone)
 
         pG.DrawImage(pBMimagen, 0, 0, PicD3X.Width, PicD3X.Height)
+        pBMimagen.Dispose()
         PicD3X.Image = pBM
 
     End Sub
@@ -455,7 +464,7 @@ Partial Public Class FrmOdon
 
         Dim pBMimagen As Bitmap
         Try
-            pBMimagen = New Bitmap(Image.FromFile(pFich))
+            pBMimagen = CargarBitmap(pFich)
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Exit Sub
@@ -464,6 +473,7 @@ Partial Public Class FrmOdon
         If EsPiezaSuperior(numPieza) Then pBMimagen.RotateFlip(RotateFlipType.Rotate180FlipNone)
 
         pG.DrawImage(pBMimagen, 0, 0, PicD3X.Width, PicD3X.Height)
+        pBMimagen.Dispose()
         PicD3X.Image = pBM
 
     End Sub
@@ -477,7 +487,7 @@ Partial Public Class FrmOdon
 
         Dim pBMimagen As Bitmap
         Try
-            pBMimagen = New Bitmap(Image.FromFile(pFich))
+            pBMimagen = CargarBitmap(pFich)
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Exit Sub
@@ -488,9 +498,16 @@ Partial Public Class FrmOdon
         If EsPiezaSuperior(numPieza) Then pBMimagen.RotateFlip(RotateFlipType.Rotate180FlipX)
 
         pG.DrawImage(pBMimagen, 0, 0, PicD3X.Width, PicD3X.Height)
+        pBMimagen.Dispose()
         PicD3X.Image = pBM
 
     End Sub
+
+    Private Function CargarBitmap(ByVal pFich As String) As Bitmap
+        Using pImg As Image = Image.FromFile(pFich)
+            Return New Bitmap(pImg)
+        End Using
+    End Function
 
 
 End Class
