@@ -27,7 +27,7 @@ Partial Public Class FrmOdon
                 LabMsg.Text = "No se ha encontrado : " & TexBuscar.Text & "..."
                 LabMsg.TextAlign = ContentAlignment.MiddleCenter
                 LabMsg.Top = Me.TexBuscar.Top
-                LabMsg.Left = (Me.TexBuscar.Text.Length) - (Me.LabMsg.Width)
+                LabMsg.Left = Me.TexBuscar.Left + Me.TexBuscar.Width - Me.LabMsg.Width
                 LabMsg.BringToFront()
                 Timer2Sgs.Enabled = True
                 Exit Sub
@@ -134,7 +134,9 @@ Partial Public Class FrmOdon
         Dim im As Bitmap
         Try
             ' The file is copied into a new Bitmap so that the rotations work on their own image.
-            im = New Bitmap(Bitmap.FromFile(pathImage))
+            Using src As Image = Bitmap.FromFile(pathImage)
+                im = New Bitmap(src)
+            End Using
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Return False
@@ -207,8 +209,10 @@ Partial Public Class FrmOdon
         End Select
 
 
+        im.Dispose()
         DibujarContornoArea(NumeroPieza, 0, NumArea)
         PicD3X.Image = pBM
+        Return True
 
     End Function
 
@@ -436,6 +440,7 @@ Inicio:
         ' that has no image.
         Dim r As New Rectangle(0, 0, 16, 16)
         pG.DrawEllipse(p, r)
+        p.Dispose()
         PicD3X.Image = pBM
         Return True
     End Function
