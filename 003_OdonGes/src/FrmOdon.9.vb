@@ -61,6 +61,7 @@ Partial Public Class FrmOdon
         End Select
 
         pG.FillEllipse(mSb1, pR)
+        mSb1.Dispose()
         ' Reassigning the image makes the PictureBox show the new drawing.
         PicD3X.Image = pBM
         Return True
@@ -265,6 +266,7 @@ Partial Public Class FrmOdon
     Private Sub Timer500_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer400.Tick
         ' Static keeps f between ticks so the dot alternates red and black on each tick.
         Static f As Boolean = False
+        Static ultimoBM As Bitmap = Nothing
         Dim BM As Bitmap
         Dim G As Graphics
         Dim D As Integer
@@ -281,7 +283,11 @@ Partial Public Class FrmOdon
             G.FillEllipse(Brushes.Black, New Rectangle(0, 0, D, D))
             f = False
         End If
+        G.Dispose()
+        Dim anterior As Image = Btnsalvar.Image
         Btnsalvar.Image = BM
+        If anterior IsNot Nothing AndAlso anterior Is ultimoBM Then anterior.Dispose()
+        ultimoBM = BM
     End Sub
 
     Private Sub BtnCerrar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCerrar.Click
@@ -386,6 +392,7 @@ Partial Public Class FrmOdon
                 ' After a confirmed invoice the grid is reloaded without a tooth filter.
                 CargarTratamientosPaciente(0)
             End If
+            FF.Dispose()
         End If
     End Sub
 
