@@ -8,13 +8,13 @@ Public Class FrmOpaca
     Public Sub Mostrar(ByVal VentanaLLamante As Form, Optional ByVal Modal As Boolean = False)
         _frmLLamante = VentanaLLamante
 
+        _frmLLamante.MinimizeBox = False
         Me.Show()
         If Modal Then
             _frmLLamante.ShowDialog()
         Else
             _frmLLamante.Show()
         End If
-        _frmLLamante.MinimizeBox = False
         _frmLLamante.BringToFront()
 
     End Sub
