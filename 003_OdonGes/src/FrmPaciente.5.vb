@@ -200,7 +200,7 @@ Partial Public Class FrmPaciente
             Try
                 DtrdL = comm.ExecuteReader()
             Catch Ex
-                SalvarError(Ex, "BtnNumero.click") : Exit Sub
+                SalvarError(Ex, "BtnNumero.click") : cnn.Close() : Exit Sub
 
 
             End Try
@@ -286,6 +286,9 @@ Partial Public Class FrmPaciente
         Dim comm As New OleDbCommand
         comm.Connection = cnn
         cnn.Open()
+        Dim trans As OleDbTransaction = cnn.BeginTransaction()
+        comm.Transaction = trans
+        Try
 
         ' Related rows in every dependent table go first. The paciente row is deleted last, so no
         ' step runs after the patient itself is gone.
@@ -307,9 +310,18 @@ Partial Public Class FrmPaciente
         comm.CommandText = "DELETE FROM [T_LASER NEODIMIO] WHERE cp=" & pPaciente.CP
         comm.ExecuteNonQuery()
 
+        comm.CommandText = "DELETE FROM imagenes WHERE cp=" & pPaciente.CP
+        comm.ExecuteNonQuery()
+
         comm.CommandText = "DELETE FROM paciente WHERE cp=" & pPaciente.CP
         comm.ExecuteNonQuery()
-        cnn.Close()
+            trans.Commit()
+        Catch
+            trans.Rollback()
+            Throw
+        Finally
+            cnn.Close()
+        End Try
         Me.Cursor = Cursors.Default
 
         ' The window closes because every field still shows the deleted patient.
@@ -339,6 +351,8 @@ Partial Public Class FrmPaciente
 
 
         Loop
+        DtrdListado.Close()
+        cnn.Close()
 
         PanFotos.Visible = True
         MVcursor(Me, Cursors.Default)
@@ -420,7 +434,10 @@ Partial Public Class FrmPaciente
             G.FillEllipse(Brushes.Black, New Rectangle(0, 0, 10, 10))
             Parpadeo = False
         End If
+        G.Dispose()
+        Dim Anterior As Image = BtnSalvarDatos.Image
         BtnSalvarDatos.Image = B
+        Anterior.Dispose()
     End Sub
 
     ''' <summary>
@@ -475,14 +492,17 @@ Partial Public Class FrmPaciente
                                  Me.ClientRectangle.Height)
         Dim P As New Pen(Color.Maroon, 2)
         e.Graphics.DrawRectangle(P, Rct)
+        P.Dispose()
+        Dim F As New Font(Me.Font.Name, 12, FontStyle.Bold)
         'EN VEZ USAR LABEL, SE PINTA EL TEXTO DIRECTAMENTE EN EL FORM.
         If pPaciente.CP = 0 Then
-            e.Graphics.DrawString("Nuevo paciente", New Font(Me.Font.Name, 12, FontStyle.Bold), Brushes.White, 10, 16)
+            e.Graphics.DrawString("Nuevo paciente", F, Brushes.White, 10, 16)
 
         Else
-            e.Graphics.DrawString("Filiación del paciente", New Font(Me.Font.Name, 12, FontStyle.Bold), Brushes.White, 10, 16)
+            e.Graphics.DrawString("Filiación del paciente", F, Brushes.White, 10, 16)
 
         End If
+        F.Dispose()
     End Sub
 
     Private Sub TexFechaN_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TexFechaN.KeyPress
