@@ -93,7 +93,7 @@ Partial Public Class FrmPaciente
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-        MsgBox(Asc(TextBox1.Text))
+        If TextBox1.Text <> "" Then MsgBox(Asc(TextBox1.Text))
 
     End Sub
 
@@ -127,7 +127,7 @@ Partial Public Class FrmPaciente
         ' Anything non-numeric empties the box, and values above 100 are capped, e.g. "150"
         ' becomes "100".
         If IsNumeric(TexDto.Text) Then
-            If CInt(TexDto.Text) > 100 Then TexDto.Text = CStr(100)
+            If CDbl(TexDto.Text) > 100 Then TexDto.Text = CStr(100)
         Else
             TexDto.Text = ""
         End If
@@ -150,6 +150,7 @@ Partial Public Class FrmPaciente
             LabID_cuenta.Text = CStr(pPaciente.ID_cuenta)
 
         End If
+        frm.Dispose()
 
     End Sub
 
