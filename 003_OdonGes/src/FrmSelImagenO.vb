@@ -15,8 +15,9 @@ Public Class FrmSelImagenO
 
     Private Sub FrmSelImagenO_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim Borde As New Rectangle(0, 0, Me.ClientRectangle.Width, Me.ClientRectangle.Height)
-        Dim Pincel As New Pen(Color.Gray, 2)
-        e.Graphics.DrawRectangle(Pincel, Borde)
+        Using Pincel As New Pen(Color.Gray, 2)
+            e.Graphics.DrawRectangle(Pincel, Borde)
+        End Using
     End Sub
 
     Private Sub FrmSelImagenO_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -57,8 +58,10 @@ Public Class FrmSelImagenO
                     pic.Width = 83
                     pic.Height = 165
                     pic.SizeMode = PictureBoxSizeMode.StretchImage
-                    ' The file stays locked while this image is in use.
-                    pic.Image = Image.FromFile(FILEPATH)
+                    ' The file is released once its image has been copied.
+                    Using imgArchivo As Image = Image.FromFile(FILEPATH)
+                        pic.Image = New Bitmap(imgArchivo)
+                    End Using
 
                     'agrega la imagen al tag
                     pic.Tag = nombre.ToUpper
@@ -71,6 +74,9 @@ Public Class FrmSelImagenO
                         Dim rect As New Rectangle(0, 0, bmp.Width - 4, bmp.Height - 4)
                         Dim MyBrush As New Pen(System.Drawing.Brushes.Blue, 8)
                         g.DrawRectangle(MyBrush, rect)
+                        MyBrush.Dispose()
+                        g.Dispose()
+                        pic.Image.Dispose()
                         pic.Image = bmp
                     End If
 
@@ -78,7 +84,7 @@ Public Class FrmSelImagenO
                     ToolTipAyuda.SetToolTip(pic, pic.Tag.ToString)
 
 
-                    pic.BackColor = Color.White
+                    If pic.BackColor <> Color.Blue Then pic.BackColor = Color.White
                     pic.Cursor = Cursors.Hand
 
                     pic.Left = PuntoXDibujo
