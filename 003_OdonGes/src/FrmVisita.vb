@@ -105,6 +105,7 @@ Public Class FrmVisita
             MsgBox("Hay recetas pendientes de confirmar.", MsgBoxStyle.Exclamation, "Atención")
             FrmOpaca.BringToFront()
             fRecetas.BringToFront()
+            Me.Cursor = Cursors.Default
             e.Cancel = True
             Return
         End If
@@ -237,6 +238,7 @@ Public Class FrmVisita
                 dr = cm.ExecuteReader
             Catch ex As Exception
                 BasOdonGes.SalvarError(ex, "CalrgarConsulta Frmvisita")
+                cn.Close()
                 Exit Sub
             End Try
 
@@ -261,6 +263,8 @@ Public Class FrmVisita
                 End If
                 Exit Do
             Else
+                dr.Close()
+                cn.Close()
                 If C_Vg = 0 Then
                     Dim pPaciente As New ClasePaciente
                     pPaciente.CP = CP
