@@ -73,11 +73,13 @@ Partial Public Class FrmVistaH
         ' white copy must be drawn last.
         e.Graphics.DrawString(Titulo, Stf, Brushes.Black, 5, 4)
         e.Graphics.DrawString(Titulo, Stf, Brushes.White, 4, 3)
+        Stf.Dispose()
 
 
         Dim rc As New Rectangle(0, 0, Me.ClientRectangle.Width, Me.ClientRectangle.Height)
         Dim bordeFormulario As New Pen(Color.SteelBlue, 2)
         e.Graphics.DrawRectangle(bordeFormulario, rc)
+        bordeFormulario.Dispose()
 
     End Sub
 
@@ -333,6 +335,8 @@ Partial Public Class FrmVistaH
         Catch ex As Exception
             SalvarError(ex, "FrmVistsaH _UpdateFila")
             MsgBox(Err.Description & vbNewLine & CadenaUpdate)
+        Finally
+            cnUpdate.Dispose()
         End Try
     End Sub
 
@@ -364,7 +368,7 @@ Partial Public Class FrmVistaH
             Else
                 ' A null or 0 key means the row is not yet in the table, so it is inserted; any
                 ' other key updates the existing record.
-                If IsDBNull(DGV.Rows(e.RowIndex).Cells(CampoClave).Value) Or DGV.Rows(e.RowIndex).Cells(CampoClave).Value = 0 Then
+                If IsDBNull(DGV.Rows(e.RowIndex).Cells(CampoClave).Value) OrElse DGV.Rows(e.RowIndex).Cells(CampoClave).Value = 0 Then
                     If Not PermitirAñadir Then
                         MsgBox("Esta ventana esta configurada para no permitir añadir registros", MsgBoxStyle.Critical)
                     Else
