@@ -66,7 +66,7 @@ Partial Public Class FrmVistaH
                             ' Concatenating with "" turns DBNull and Nothing into "", so an empty
                             ' cell and a null cell take the same branch.
                             If "" & fila.Cells(i).Value = "" Then
-                                If DT.Columns.Item(i).DefaultValue.Equals("{System.DBNull}") Then
+                                If IsDBNull(DT.Columns.Item(i).DefaultValue) Then
                                     Insert = Insert & "Null, "
                                 Else
                                     Insert = Insert & "'', "
@@ -134,6 +134,7 @@ Partial Public Class FrmVistaH
             SalvarError(ex, "FrmVistaH _insertarFila")
             MsgBox(Err.Description & ControlChars.CrLf & Insert)
             ' After a failed insert the method returns, and the key is not read back into the row.
+            oconexion.Close()
             Exit Sub
         End Try
 
@@ -149,6 +150,7 @@ Partial Public Class FrmVistaH
             SalvarError(ex, "FrmVistaH _InsertaFila2")
             MsgBox(ex.Message & ControlChars.CrLf & ocoman.CommandText)
         End Try
+        oconexion.Close()
 
     End Sub
     ''' <summary>
@@ -160,15 +162,15 @@ Partial Public Class FrmVistaH
         Try
             ' Each Try tolerates grids with fewer than three columns. The prompt shows whichever
             ' of the first three columns are visible.
-            If DGV.Columns.Item(0).Visible Then contenido = contenido & " " & DGV.CurrentRow.Cells.Item(0).Value
+            If DGV.Columns.Item(0).Visible Then contenido = contenido & " " & e.Row.Cells.Item(0).Value
         Catch
         End Try
         Try
-            If DGV.Columns.Item(1).Visible Then contenido = contenido & " " & DGV.CurrentRow.Cells.Item(1).Value
+            If DGV.Columns.Item(1).Visible Then contenido = contenido & " " & e.Row.Cells.Item(1).Value
         Catch
         End Try
         Try
-            If DGV.Columns.Item(2).Visible Then contenido = contenido & " " & DGV.CurrentRow.Cells.Item(2).Value
+            If DGV.Columns.Item(2).Visible Then contenido = contenido & " " & e.Row.Cells.Item(2).Value
         Catch
         End Try
 
@@ -177,11 +179,14 @@ Partial Public Class FrmVistaH
             Exit Sub
         Else
             _DeleteFila(e.Row.Cells.Item(CampoClave).Value)
+            If _BorradoFallido Then e.Cancel = True
         End If
 
 
     End Sub
+    Private _BorradoFallido As Boolean
     Private Sub _DeleteFila(ByVal Id As Object)
+        _BorradoFallido = False
         Dim oconexion As New OleDbConnection(BasOdonGes.pCadenaConexion)
         Dim ocoman As New OleDbCommand
 
@@ -200,6 +205,7 @@ Partial Public Class FrmVistaH
             registrosafectados = ocoman.ExecuteNonQuery
         Catch ex As Exception
             SalvarError("FrmVistaH _deleteFila")
+            _BorradoFallido = True
             MsgBox(ex.Message & ControlChars.CrLf & ocoman.CommandText)
         End Try
         oconexion.Close()
