@@ -177,6 +177,7 @@ PreguntarOtroUsuario:
                s = "0"
             End While
          End If
+         conexion.Close()
 
          FrmClave.ShowDialog()
 
@@ -485,8 +486,8 @@ PreguntarOtroUsuario:
       Adaptador.Fill(dt)
 
       Dim comm2 As New OleDb.OleDbCommand("UPDATE paciente SET hc = ? WHERE cp = ?", Conexion)
-      comm2.Parameters.Add("P1", OleDb.OleDbType.Empty, 6, "hc")
-      comm2.Parameters.Add("P2", OleDb.OleDbType.Empty, 6, "cp")
+      comm2.Parameters.Add("P1", OleDb.OleDbType.Integer, 6, "hc")
+      comm2.Parameters.Add("P2", OleDb.OleDbType.Integer, 6, "cp")
       Adaptador.UpdateCommand = comm2
       Dim n As Long = 0
       For Each renglon As DataRow In dt.Rows
@@ -868,9 +869,10 @@ PreguntarOtroUsuario:
    End Sub
 
    Private Sub PanLeft_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanLeft.Paint
-      Dim rectanguloExterno As Rectangle = New Rectangle(0, 0, Me.ClientRectangle.Width, Me.ClientRectangle.Height)
-      Dim pluma As New Pen(Color.Gray, 2)
-      e.Graphics.DrawRectangle(pluma, rectanguloExterno)
+      Dim rectanguloExterno As Rectangle = New Rectangle(0, 0, PanLeft.ClientRectangle.Width - 1, PanLeft.ClientRectangle.Height - 1)
+      Using pluma As New Pen(Color.Gray, 2)
+         e.Graphics.DrawRectangle(pluma, rectanguloExterno)
+      End Using
 
    End Sub
 
