@@ -102,17 +102,20 @@ Partial Public Class FrmVistaH
         End If
 
         CN.Open()
-
-        DT = New DataTable
-
-        DA.Fill(DT)
-        DGV.DataSource = DT
-        Dim s As System.Data.SchemaType
-        s = System.Data.SchemaType.Mapped
         Dim dtx As DataTable
-        ' FillSchema runs on the table that is already filled. The returned table dtx supplies the
-        ' column names and data types used below.
-        dtx = DA.FillSchema(DT, s)
+        Try
+            DT = New DataTable
+
+            DA.Fill(DT)
+            DGV.DataSource = DT
+            Dim s As System.Data.SchemaType
+            s = System.Data.SchemaType.Mapped
+            ' FillSchema runs on the table that is already filled. The returned table dtx supplies the
+            ' column names and data types used below.
+            dtx = DA.FillSchema(DT, s)
+        Finally
+            CN.Close()
+        End Try
 
         ' The view button is only usable when the query returned rows.
         If DT.Rows.Count = 0 Then BtnVista.Enabled = False Else BtnVista.Enabled = True
@@ -134,6 +137,9 @@ Partial Public Class FrmVistaH
         ' 66-pixel rows. AltoCeldasMinimo is read before this line, so it keeps the unscaled
         ' height.
         DGV.RowTemplate.Height = DGV.RowTemplate.Height * AltoFilaInicial
+        For Each fila As DataGridViewRow In DGV.Rows
+            fila.Height = DGV.RowTemplate.Height
+        Next
 
         'busca si el último carácter es un espacio en blanco; en caso
         'de no serlo, le pone un espacio en blanco al final, para poder
@@ -385,7 +391,7 @@ Partial Public Class FrmVistaH
         End If
 
         If IsNothing(BotonRetornaDGV) = False Then
-            BotonRetornaDGV.Visible = True
+            BtnRetornaDGV.Visible = True
             If BotonRetornaDGV.Text <> "" Then BtnRetornaDGV.Text = BotonRetornaDGV.Text
             If IsNothing(BotonRetornaDGV.Image) = False Then BtnRetornaDGV.Image = BotonRetornaDGV.Image
             ' DGVdevuelta gets the same column names and header texts as the grid, but no rows and
