@@ -151,7 +151,7 @@ Partial Public Class FrmOdon
                 If EsPiezaSuperior(NumeroPieza) Then
                     pG.DrawImage(im, New Point(59, PosIniY))
                 Else
-                    im = RotateImage(im, 180)
+                    RotarYLiberar(im, 180)
                     ' Lower teeth use the image turned 180 degrees and measured from the bottom
                     ' edge. Example: bitmap height 200, image height 50, PosIniY 25 gives Y = 200
                     ' - 1 - 25 - 50 = 124.
@@ -161,13 +161,13 @@ Partial Public Class FrmOdon
                 Dim PosIniX, PosIniY As Integer
                 PosIniY = 38
                 If EsPiezaSuperior(NumeroPieza) Then
-                    im = RotateImage(im, -8)
+                    RotarYLiberar(im, -8)
                     pG.DrawImage(im, New Point(23, PosIniY))
                 Else
                     ' The angle is mirrored for lower teeth before the 180 degree turn, so the
                     ' slant matches the upper tooth.
-                    im = RotateImage(im, 8)
-                    im = RotateImage(im, 180)
+                    RotarYLiberar(im, 8)
+                    RotarYLiberar(im, 180)
                     pG.DrawImage(im, New Point(23, pBM.Height - 1 - PosIniY - im.Height))
                 End If
             Case 8
@@ -175,11 +175,11 @@ Partial Public Class FrmOdon
                 Dim PosIniX, PosIniY As Integer
                 PosIniY = 38
                 If EsPiezaSuperior(NumeroPieza) Then
-                    im = RotateImage(im, 8)
+                    RotarYLiberar(im, 8)
                     pG.DrawImage(im, New Point(94, PosIniY))
                 Else
-                    im = RotateImage(im, -8)
-                    im = RotateImage(im, 180)
+                    RotarYLiberar(im, -8)
+                    RotarYLiberar(im, 180)
                     pG.DrawImage(im, New Point(94, pBM.Height - 1 - PosIniY - im.Height))
                 End If
 
@@ -189,7 +189,7 @@ Partial Public Class FrmOdon
                 PosIniY = 40
                 ' vale para todos
 
-                im = RotateImage(im, -7.3)
+                RotarYLiberar(im, -7.3)
                 pG.DrawImage(im, New Point(14, PosIniY))
 
             Case 10 ' PALATINO/LINGUAL
@@ -204,7 +204,7 @@ Partial Public Class FrmOdon
                 PosIniY = 40
                 ' vale para todos
 
-                im = RotateImage(im, 7.3)
+                RotarYLiberar(im, 7.3)
                 pG.DrawImage(im, New Point(103, PosIniY))
         End Select
 

@@ -24,7 +24,7 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Exit Sub
@@ -36,6 +36,7 @@ Partial Public Class FrmOdon
         End If
         ' pBM is reassigned to PicD3X.Image after drawing so the box shows the updated image.
         pG.DrawImage(bmp, 0, 0, PicD3X.Width, PicD3X.Height)
+        bmp.Dispose()
         PicD3X.Image = pBM
     End Sub
     ''' <summary>
@@ -50,8 +51,14 @@ Partial Public Class FrmOdon
         g.RotateTransform(angle)
         g.TranslateTransform(-b.Width / 2, -b.Height / 2)
         g.DrawImage(b, New Point(0, 0))
+        g.Dispose()
         Return returnBitmap
     End Function
+    Private Sub RotarYLiberar(ByRef bmp As Bitmap, ByVal angle As Single)
+        Dim anterior As Bitmap = bmp
+        bmp = RotateImage(anterior, angle)
+        anterior.Dispose()
+    End Sub
     Private Sub T_Ausente(ByVal numPieza As Integer)
         DibujarContornoArea(numPieza, 1, 0)
     End Sub
@@ -73,7 +80,7 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             ' Both branches draw at the same point; only the orientation differs.
             If EsPiezaSuperior(NumPieza) Then
                 bmp.RotateFlip(RotateFlipType.Rotate180FlipNone)
@@ -81,6 +88,7 @@ Partial Public Class FrmOdon
             Else
                 pG.DrawImage(bmp, 3, 1)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
@@ -108,12 +116,13 @@ Partial Public Class FrmOdon
         ' For upper teeth the symbol sits 43 px above the bottom edge. For example, with a 300 px
         ' box and a 60 px image, y = 300 - 43 - 60 = 197.
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             If EsPiezaSuperior(NumPieza) Then
                 pG.DrawImage(bmp, 49, PicD3X.Height - 43 - bmp.Height)
             Else
                 pG.DrawImage(bmp, 49, 43)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
@@ -127,12 +136,13 @@ Partial Public Class FrmOdon
         Dim pRuta As String = "", bmp As Bitmap
         pRuta = pRutaImagenesOdontograma & "_decoloracion.png"
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             If EsPiezaSuperior(NumPieza) Then
                 pG.DrawImage(bmp, 146, 120)
             Else
                 pG.DrawImage(bmp, 146, PicD3X.Height - 120 - bmp.Height)
             End If
+            bmp.Dispose()
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
         End Try
@@ -156,7 +166,7 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             If EsPiezaSuperior(NumPieza) Then
                 ' Horizontal centring. With a 200 px box and a 75 px image, (200 - 75) / 2 = 62.5,
                 ' and CInt rounds it to 62 (to even).
@@ -166,6 +176,7 @@ Partial Public Class FrmOdon
                 bmp.RotateFlip(RotateFlipType.Rotate180FlipNone)
                 pG.DrawImage(bmp, CInt((PicD3X.Width - bmp.Width) / 2), PicD3X.Height - 120 - bmp.Height)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
@@ -191,13 +202,14 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             ' A 25 px margin from the top for upper teeth, or from the bottom for lower teeth.
             If EsPiezaSuperior(NumPieza) Then
                 pG.DrawImage(bmp, CInt((PicD3X.Width - bmp.Width) / 2), 25)
             Else
                 pG.DrawImage(bmp, CInt((PicD3X.Width - bmp.Width) / 2), PicD3X.Height - 25 - bmp.Height)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             MsgBox("Imagen 'no encotrada: _contrapuesta4.png ", MsgBoxStyle.Critical)
@@ -221,7 +233,7 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             If EsPiezaSuperior(NumPieza) Then
                 ' Lower teeth are placed by subtracting the image height, so the symbol's far edge
                 ' ends 2 px from the bottom.
@@ -229,6 +241,7 @@ Partial Public Class FrmOdon
             Else
                 pG.DrawImage(bmp, 112, PicD3X.Height - 2 - bmp.Height)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
@@ -254,12 +267,13 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             If EsPiezaSuperior(NumPieza) Then
                 pG.DrawImage(bmp, 54, 2)
             Else
                 pG.DrawImage(bmp, 54, PicD3X.Height - 2 - bmp.Height)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
@@ -286,12 +300,13 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             If EsPiezaSuperior(NumPieza) Then
                 pG.DrawImage(bmp, 0, 150)
             Else
                 pG.DrawImage(bmp, 0, PicD3X.Height - 150 - bmp.Height)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
@@ -318,12 +333,13 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             If EsPiezaSuperior(NumPieza) Then
                 pG.DrawImage(bmp, 2, 2)
             Else
                 pG.DrawImage(bmp, 2, PicD3X.Height - 2 - bmp.Height)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
@@ -350,7 +366,7 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
             ' The same placement as T_Pulpotomia: 43 px from the bottom for upper teeth, 43 px
             ' from the top for lower ones.
             If EsPiezaSuperior(NumPieza) Then
@@ -358,6 +374,7 @@ Partial Public Class FrmOdon
             Else
                 pG.DrawImage(bmp, 49, 43)
             End If
+            bmp.Dispose()
             PicD3X.Image = pBM
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
@@ -394,7 +411,7 @@ Partial Public Class FrmOdon
 
         End Select
         Try
-            bmp = New Bitmap(Image.FromFile(pRuta))
+            bmp = CargarBitmap(pRuta)
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Exit Sub
@@ -409,32 +426,32 @@ Partial Public Class FrmOdon
                 Else
                     ' Lower teeth mirror the position. With a 300 px bitmap, a 100 px post and top
                     ' 25, y = 300 - 1 - 25 - 100 = 174.
-                    bmp = RotateImage(bmp, 180)
+                    RotarYLiberar(bmp, 180)
                     pG.DrawImage(bmp, New Point(59, pBM.Height - 1 - top - bmp.Height))
                 End If
             Case 7 'Coronal Izquierdo
                 top = 38
 
                 If EsPiezaSuperior(NumeroPieza) Then
-                    bmp = RotateImage(bmp, -8)
+                    RotarYLiberar(bmp, -8)
                     pG.DrawImage(bmp, New Point(23, top))
                 Else
                     ' The tilt sign is the opposite of the upper branch before the 180 degree
                     ' turn.
-                    bmp = RotateImage(bmp, 8)
-                    bmp = RotateImage(bmp, 180)
+                    RotarYLiberar(bmp, 8)
+                    RotarYLiberar(bmp, 180)
                     pG.DrawImage(bmp, New Point(23, pBM.Height - 1 - top - bmp.Height))
                 End If
             Case 8 ' Coronal Derecho
                 top = 38
 
                 If EsPiezaSuperior(NumeroPieza) Then
-                    bmp = RotateImage(bmp, 8)
+                    RotarYLiberar(bmp, 8)
                     pG.DrawImage(bmp, New Point(94, top))
 
                 Else
-                    bmp = RotateImage(bmp, -8)
-                    bmp = RotateImage(bmp, 180)
+                    RotarYLiberar(bmp, -8)
+                    RotarYLiberar(bmp, 180)
                     pG.DrawImage(bmp, New Point(94, pBM.Height - 1 - top - bmp.Height))
 
                 End If
@@ -442,16 +459,17 @@ Partial Public Class FrmOdon
             ' place for every tooth.
             Case 9 'Radicular Izquierdo
                 top = 40
-                bmp = RotateImage(bmp, -7.3)
+                RotarYLiberar(bmp, -7.3)
                 pG.DrawImage(bmp, New Point(14, top))
             Case 10 'Radicular Centro
                 top = 25
                 pG.DrawImage(bmp, New Point(57, top))
             Case 11 'Radicular Derecho
                 top = 40
-                bmp = RotateImage(bmp, 7.3)
+                RotarYLiberar(bmp, 7.3)
                 pG.DrawImage(bmp, New Point(103, top))
         End Select
+        bmp.Dispose()
         ' The outline is drawn after the post, so it stays on top of it.
         DibujarContornoArea(NumeroPieza, 0, NumArea)
         PicD3X.Image = pBM
@@ -496,8 +514,25 @@ Partial Public Class FrmOdon
         Dim pCmd As OleDb.OleDbCommand
         Dim i As Long
         Dim ii As Integer
-        ' GetChanges returns copies of the changed rows, so anything written back to the live
-        ' table has to go through pDtTratamientos.
+        ' This check uses the form-level pAmbito, not the row's own ambito. It runs before any
+        ' row is written, so RejectChanges leaves the table matching the database.
+        For Each pRowTrat In pTratamientosNuevoOModificado.Rows
+            If Not IsDBNull(pRowTrat.Item("id_tratamiento")) Then
+                If pAmbito = "ZONA" And pRowTrat("superficies") = "" Then
+                    MsgBox("Un tratatamiento de ZONA debe tener al menos una zona seleccionada", MsgBoxStyle.Critical)
+                    pDtTratamientos.RejectChanges()
+                    LLenarDGV()
+                    Exit Sub
+                End If
+            End If
+        Next
+        ' GetChanges returns copies of the changed rows, in the table's order, so anything
+        ' written back to the live table has to go through pFilasCambiadas, the live rows at
+        ' the same index.
+        Dim pFilasCambiadas As New System.Collections.Generic.List(Of DataRow)
+        For Each pRowTrat In pDtTratamientos.Rows
+            If pRowTrat.RowState <> DataRowState.Unchanged Then pFilasCambiadas.Add(pRowTrat)
+        Next
         For Each pRowTrat In pTratamientosNuevoOModificado.Rows
             If IsDBNull(pRowTrat.Item("id_tratamiento")) Then 'NUEVO
 
@@ -534,23 +569,14 @@ Partial Public Class FrmOdon
                 pCmd.Parameters.AddWithValue("@superficies", "" & pRowTrat("superficies"))
                 pCmd.Parameters.AddWithValue("@codigo", "" & pRowTrat("codigo"))
                 pCmd.ExecuteNonQuery()
-                ' The new key is read back on the same connection. It is stored in the last
-                ' row of pDtTratamientos so that a later save sees a non-null id and issues an
-                ' UPDATE rather than inserting again.
+                ' The new key is read back on the same connection. It is stored in the live row
+                ' of this copy so that a later save sees a non-null id and issues an UPDATE
+                ' rather than inserting again.
                 pCmd = New OleDb.OleDbCommand("SELECT @@IDENTITY", pConexion)
                 i = pCmd.ExecuteScalar()
-                pDtTratamientos.Rows(pDtTratamientos.Rows.Count - 1).Item("Id_tratamiento") = i
+                pFilasCambiadas(pTratamientosNuevoOModificado.Rows.IndexOf(pRowTrat)).Item("Id_tratamiento") = i
             Else
 
-                ' This check uses the form-level pAmbito, not the row's own ambito. Rows processed
-                ' earlier in this loop are already in the database; RejectChanges only reverts the
-                ' in-memory table.
-                If pAmbito = "ZONA" And pRowTrat("superficies") = "" Then
-                    MsgBox("Un tratatamiento de ZONA debe tener al menos una zona seleccionada", MsgBoxStyle.Critical)
-                    pDtTratamientos.RejectChanges()
-                    LLenarDGV()
-                    Exit Sub
-                End If
                 pSQL = "UPDATE O_tratamientos  SET "
                 pSQL &= " c_medico=?,"
                 pSQL &= " fase=?,"
