@@ -174,6 +174,12 @@ Partial Public Class FrmOdon
 
     Private Sub LLenarDGV()
         DGV.Rows.Clear()
+        Do While panBoca.Controls.Count > 0
+            Dim pic As PictureBox = panBoca.Controls(0)
+            Dim img As Image = pic.Image
+            pic.Dispose()
+            If img IsNot Nothing Then img.Dispose()
+        Loop
         panBoca.Controls.Clear()
         Dim dv As DataView
         Dim TamañoIcono As Integer = 32
@@ -292,6 +298,7 @@ ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         ' edge.
         Dim myRectangle As New Rectangle(9, 24, 14, 14)
         e.Graphics.FillEllipse(myBrush, myRectangle)
+        myBrush.Dispose()
 
 
     End Sub
