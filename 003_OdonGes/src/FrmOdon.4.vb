@@ -213,7 +213,7 @@ Partial Public Class FrmOdon
                         oOrdenSQL.Parameters.AddWithValue("@codigo", pDrTrataSel!C_SubGrupo.ToString)
                         oOrdenSQL.ExecuteNonQuery()
 
-                        Dim ocmd As New OleDbCommand("SELECT MAX (id_tratamiento) AS ultimo FROM O_tratamientos", pConexion)
+                        Dim ocmd As New OleDbCommand("SELECT @@IDENTITY", pConexion)
                         Dim contador As Long = ocmd.ExecuteScalar
                         pDtTratamientos.Rows(pDtTratamientos.Rows.Count - 1).Item("Id_tratamiento") = contador
                         pDtTratamientos.AcceptChanges()
@@ -327,7 +327,7 @@ Partial Public Class FrmOdon
         Else
             EliminarTodosLosTratamientosToolStripMenuItem.Text = "Eliminar todos los tratamientos de la pieza " & pDiente1X.Tag
             pDiente1X.ContextMenuStrip = ContextMenuStripX1
-            ContextMenuStripX1.Show()
+            ContextMenuStripX1.Show(pDiente1X, e.Location)
         End If
     End Sub
 #End Region
