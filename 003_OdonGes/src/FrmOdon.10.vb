@@ -177,7 +177,7 @@ Partial Public Class FrmOdon
 
     ''' <summary>
     ''' DateTimePicker1.Tag holds the index of the grid row being edited. Any exception is caught
-    ''' and ignored.
+    ''' and shown.
     ''' </summary>
     Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
         Try
@@ -191,7 +191,8 @@ Partial Public Class FrmOdon
 
             DGV.Focus()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            SalvarError(ex, "DateTimePicker1_ValueChanged")
         End Try
 
 
@@ -338,7 +339,7 @@ Partial Public Class FrmOdon
 
     ''' <summary>
     ''' CmbPieza.Tag holds the index of the grid row being edited. Any exception is caught and
-    ''' ignored.
+    ''' shown.
     ''' </summary>
     Private Sub CmbPieza_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbPieza.SelectedIndexChanged
         Try
@@ -351,7 +352,8 @@ Partial Public Class FrmOdon
             CargarTratamientosPaciente(0)
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            SalvarError(ex, "CmbPieza_SelectedIndexChanged")
         End Try
     End Sub
 
