@@ -244,6 +244,7 @@ Partial Public Class FrmOdon
                 SalvarCambioDGV(DGV.CurrentRow)
             End If
             FrmOpaca.Ocultar()
+            F.Dispose()
             DGV.Focus()
         ElseIf DGV.Columns(e.ColumnIndex).Name = "fecha" Then
             DateTimePicker1.Tag = e.RowIndex
@@ -410,6 +411,7 @@ Partial Public Class FrmOdon
             LabTitulo.Text = pPaciente.CP.ToString & " - " & pPaciente.Nombre & "     /     " & c_medico.ToString & " - " & Medico
         End If
         FrmOpaca.Ocultar()
+        F.Dispose()
     End Sub
 
     Private Sub TexBuscar_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TexBuscar.TextChanged
