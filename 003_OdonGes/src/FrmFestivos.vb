@@ -190,14 +190,14 @@ Public Class FrmFestivos
 
                 Next
             Else
-                ' The doctor code and name are cut by position from the item text built in Load as
-                ' "code - name", so that format and these positions must change together.
-                cmd = New OleDbCommand("INSERT INTO agenda_festivos (c_medico,fecha,motivo,nombre) VALUES (" & Mid(CmbNombre.Text, 1, 2) & "," & _
+                ' The doctor code and name are cut at the " - " separator from the item text built in Load as
+                ' "code - name", so that format and this cut must change together.
+                cmd = New OleDbCommand("INSERT INTO agenda_festivos (c_medico,fecha,motivo,nombre) VALUES (" & Mid(CmbNombre.Text, 1, InStr(CmbNombre.Text, " - ") - 1) & "," & _
                                        "'" & f & "'," & _
                                        "?," & _
                                        "?)", cn)
                 cmd.Parameters.AddWithValue("?", TexMotivo.Text)
-                cmd.Parameters.AddWithValue("?", Mid(CmbNombre.Text, 5))
+                cmd.Parameters.AddWithValue("?", Mid(CmbNombre.Text, InStr(CmbNombre.Text, " - ") + 3))
                 cmd.ExecuteNonQuery()
             End If
             f = DateAdd(DateInterval.Day, 1, f)
