@@ -53,11 +53,10 @@ Public Class FrmDatosIniciales
             ' Set the ContentType property of the WebRequest.
             request.Method = "POST"
             request.ContentType = "application/x-www-form-urlencoded"
-            dataStream = request.GetRequestStream()
-
             encoding = New ASCIIEncoding()
 
             postData = "aplicacion=myconsulta&nombre=" & WebUtility.UrlEncode(TexEmpresa.Text) & "&telefono=" & WebUtility.UrlEncode(TexTelefono.Text) & "&nif=" & WebUtility.UrlEncode(TexCIF.Text) & "&correoe=" & WebUtility.UrlEncode(TexCorreoE.Text) & "&extras=" & WebUtility.UrlEncode(TexDireccion.Text & ";" & TexLocalidad.Text & ";" & TexCP.Text & ";" & TexTelefono.Text)
+            dataStream = request.GetRequestStream()
             data = encoding.GetBytes(postData)
 
             ' Write the data to the request stream.
