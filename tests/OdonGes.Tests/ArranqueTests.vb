@@ -49,4 +49,47 @@ Public Class ArranqueTests
             Assert.True(p.Terminado(), "fin al cerrar la ventana principal")
         End Using
     End Sub
+
+    ' Dos usuarios con el mismo nombre: la ventana de entrada se abre, con ese nombre una vez.
+    <Fact>
+    Sub EntradaConDosUsuariosDelMismoNombre()
+        Preparar()
+        Consulta("INSERT INTO Agenda_Usuarios (Nombre,ControlUsuario) VALUES ('Doctor Uno',1)")
+        pMedicos = New ClaseMedicos
+        Using f As New FrmClave With {.CerrarPrograma = False}
+            f.Show()
+            Assert.Equal({"Doctor Uno"}, Ctl(Of ListBox)(f, "LisUsuarios").Items.Cast(Of String).ToArray)
+        End Using
+    End Sub
+
+    ' Los datos iniciales con una web de registro que contesta con error: la ventana termina, y los datos llegan enteros.
+    <Fact>
+    Sub DatosInicialesConRegistroQueFalla()
+        Preparar()
+        Dim web As New Net.HttpListener, cuerpo As String = Nothing, proxy = Net.WebRequest.DefaultWebProxy
+        web.Prefixes.Add("http://*:" & (19000 + Process.GetCurrentProcess.Id Mod 1000) & "/")
+        web.Start()
+        web.BeginGetContext(Sub(r)
+                                Dim c = web.EndGetContext(r)
+                                cuerpo = New IO.StreamReader(c.Request.InputStream).ReadToEnd
+                                c.Response.StatusCode = 500
+                                c.Response.Close()
+                            End Sub, Nothing)
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & (19000 + Process.GetCurrentProcess.Id Mod 1000))
+        Try
+            Using f As New FrmDatosIniciales
+                f.Show()
+                Ctl(Of TextBox)(f, "TexEmpresa").Text = "Clínica Pérez & Hijos"
+                Ctl(Of TextBox)(f, "TexCIF").Text = "B12345678"
+                Ctl(Of TextBox)(f, "TexCorreoE").Text = "consulta@prueba.es"
+                Dialogos.Contestar(Resultado(DialogResult.OK))
+                Ctl(Of Button)(f, "BtnSiguiente").PerformClick()
+                Assert.False(f.Visible)
+            End Using
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+            web.Close()
+        End Try
+        Assert.StartsWith("aplicacion=odongeslite&nombre=Cl%C3%ADnica%20P%C3%A9rez%20%26%20Hijos&telefono=&nif=B12345678&", cuerpo)
+    End Sub
 End Class

@@ -198,4 +198,22 @@ Public Class CalendarioTests
             Assert.Equal("40000", motivo.Text)
         End Using
     End Sub
+
+    ' Un festivo de un médico de código con tres cifras queda con su código y su nombre.
+    <Fact>
+    Sub FestivoDeUnMedicoDeCodigoConTresCifras()
+        Preparar()
+        Consulta("INSERT INTO Agenda_Usuarios (C_Medico,Nombre,ControlUsuario,AgendaCitas) VALUES (105,'Doctor Ciento Cinco',1,1)")
+        pMedicos = New ClaseMedicos
+        Using f As New FrmFestivos
+            f.Show()
+            Esperar()
+            Ctl(Of Button)(f, "BtnNuevo").PerformClick()
+            Ctl(Of ComboBox)(f, "CmbNombre").Text = "105 - Doctor Ciento Cinco"
+            Ctl(Of TextBox)(f, "TexMotivo").Text = "Congreso"
+            Ctl(Of Button)(f, "BtnAceptar").PerformClick()
+            Esperar(900)
+        End Using
+        Assert.Equal("105|Doctor Ciento Cinco", CStr(Consulta("SELECT c_medico & '|' & nombre FROM agenda_festivos")))
+    End Sub
 End Class

@@ -46,6 +46,66 @@ Public Class OdontogramaTests
         Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE cp=" & cp & " AND codigo='CO01' AND fase=1 AND superficies<>''")))
     End Sub
 
+    ' Una caries de la fase 1 en el 36 y, en la fase 2, dos zonas de esa pieza: las dos quedan en la fila de la fase 2.
+    <Fact>
+    Sub DosZonasEnLaFase2DeUnaCariesDeLaFase1()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 1, 36, #1/10/2030#, '01;', 'CO01')")
+        Using f = Odontograma(cp)
+            Pulsar(Ctl(Of Button)(f, "BtnFase2"))
+            Elegir(f, "CO", "CO01")
+            Raton(Ctl(Of PictureBox)(f, "picDiente36"), "MouseDown", 20, 20)
+            Dialogos.Contestar()
+            Raton(Ctl(Of PictureBox)(f, "PicD3X"), "MouseDown", 83, 20)     ' área 1
+            Raton(Ctl(Of PictureBox)(f, "PicD3X"), "MouseDown", 145, 77)    ' área 2
+            Ctl(Of Button)(f, "BtnAceptarPic3X").PerformClick()
+            Assert.Empty(Dialogos.Vistos)
+        End Using
+        Assert.Equal("01;02;", CStr(Consulta("SELECT superficies FROM O_Tratamientos WHERE cp=" & cp & " AND fase=2")))
+    End Sub
+
+    ' Caries y empaste nuevos en el 36 aceptados juntos; otra zona de la caries después se guarda en su misma fila.
+    <Fact>
+    Sub DosTratamientosNuevosAceptadosJuntos()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Using f = Odontograma(cp)
+            Elegir(f, "CO", "CO01")
+            Raton(Ctl(Of PictureBox)(f, "picDiente36"), "MouseDown", 20, 20)
+            Raton(Ctl(Of PictureBox)(f, "PicD3X"), "MouseDown", 83, 20)     ' área 1
+            Elegir(f, "CO", "CO02")
+            Raton(Ctl(Of PictureBox)(f, "PicD3X"), "MouseDown", 145, 77)    ' área 2
+            Ctl(Of Button)(f, "BtnAceptarPic3X").PerformClick()
+            Elegir(f, "CO", "CO01")
+            Raton(Ctl(Of PictureBox)(f, "picDiente36"), "MouseDown", 20, 20)
+            Raton(Ctl(Of PictureBox)(f, "PicD3X"), "MouseDown", 83, 130)    ' área 3
+            Ctl(Of Button)(f, "BtnAceptarPic3X").PerformClick()
+        End Using
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE cp=" & cp & " AND codigo='CO01'")))
+        Assert.Equal("01;03;", CStr(Consulta("SELECT superficies FROM O_Tratamientos WHERE cp=" & cp & " AND codigo='CO01'")))
+    End Sub
+
+    ' Una zona más en la caries y el empaste sin zonas, aceptados juntos: el aviso, y nada guardado.
+    <Fact>
+    Sub ZonaSinSuperficiesNoDejaNadaGuardado()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 1, 36, #1/10/2030#, '01;', 'CO01')")
+        Consulta("INSERT INTO O_Tratamientos (cp, c_medico, id_documento, fase, pieza, fecha, superficies, codigo) VALUES (" & cp & ", 1, 0, 1, 36, #1/10/2030#, '02;', 'CO02')")
+        Using f = Odontograma(cp)
+            Elegir(f, "CO", "CO01")
+            Raton(Ctl(Of PictureBox)(f, "picDiente36"), "MouseDown", 20, 20)
+            Raton(Ctl(Of PictureBox)(f, "PicD3X"), "MouseDown", 83, 130)    ' área 3 de la caries
+            Elegir(f, "CO", "CO02")
+            Raton(Ctl(Of PictureBox)(f, "PicD3X"), "MouseDown", 145, 77)    ' área 2 del empaste, quitada
+            Dialogos.Contestar(Resultado(DialogResult.OK))
+            Ctl(Of Button)(f, "BtnAceptarPic3X").PerformClick()
+            Assert.Single(Dialogos.Vistos)
+        End Using
+        Assert.Equal("01;", CStr(Consulta("SELECT superficies FROM O_Tratamientos WHERE cp=" & cp & " AND codigo='CO01'")))
+    End Sub
+
     ' Los demás ámbitos: una corona en una pieza, una endodoncia de una raíz, una prótesis de boca y un raspado por cuadrante.
     <Fact>
     Sub PiezaRaizBocaYCuadrante()

@@ -97,4 +97,43 @@ Public Class VisitasTests
         End Using
         Assert.Equal(55.0, CDbl(Consulta("SELECT importe FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CI01'")))
     End Sub
+
+    ' Una receta oficial con "&" y "<" en sus textos: el archivo para RecetatorUSB es un XML que los guarda tal cual.
+    <Fact>
+    Sub RecetaOficialConSignosEnSusTextos()
+        Dim carpeta = Preparar()
+        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('RECETAS', 'RUTA EJECUTABLE RECETATOR " & pConfiguracion.Horizontal("NOMBREPC").ToString.ToUpper & "', '" & carpeta & "')")
+        pConfiguracion = New ClaseSetup
+        Dialogos.Contestar(Resultado(DialogResult.OK))   ' recetatorUSB.exe no arranca aquí
+        ImprimirRecetaOficial("Amoxicilina & clavulánico 875/125", "Si fiebre > 38 o < 36, avisar")
+        Dim xml As New Xml.XmlDocument
+        xml.Load(carpeta & "traspaso_recetator.xml")
+        Assert.Equal("Amoxicilina & clavulánico 875/125", xml.SelectSingleNode("//nombremedicamento").InnerText)
+        Assert.Equal("Si fiebre > 38 o < 36, avisar", xml.SelectSingleNode("//instruccionesalpaciente").InnerText)
+    End Sub
+
+    ' Sin RecetatorUSB (ni su ruta ni una memoria USB con él) la receta oficial no se imprime ni se anota como recetada.
+    <Fact>
+    Sub RecetaOficialSinRecetatorNoSeAnota()
+        Preparar()
+        Dialogos.Contestar(Resultado(DialogResult.OK), Resultado(DialogResult.OK), Resultado(DialogResult.OK))
+        ImprimirRecetaOficial("Ibuprofeno 600", "")
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM medicamentos_recetados")))
+    End Sub
+
+    ''' <summary>La receta oficial de un paciente con DNI y un medicamento, abierta como la abre la receta, y su botón Imprimir.</summary>
+    Private Sub ImprimirRecetaOficial(ByVal medicamento As String, ByVal instrucciones As String)
+        pPaciente.CP = NuevoPaciente("PEREZ ANA")
+        pPaciente.DNI = "12345678Z"
+        Dim medicamentos As New DataGridView
+        For Each c In {"medicamento", "numEnvases", "duraciontratamiento", "psologia", "unidades", "pauta", "fechaprescripcion", "numerodeordendedispensacion", "fechaprevistadispensacion", "informacionalfarmaceutico", "instruccionesPaciente", "diagnostico"}
+            medicamentos.Columns.Add(c, c)
+        Next
+        medicamentos.Rows.Add(medicamento, "1", "7 días", "", "", "1/8h", "", "1", "", "", instrucciones, "")
+        Using ro As New FrmImpRecetaOficial With {.DGVmedicamentos = medicamentos, .cp = CStr(pPaciente.CP)}
+            ro.Show()
+            Esperar()
+            Ctl(Of Button)(ro, "BtnImprimir").PerformClick()
+        End Using
+    End Sub
 End Class
