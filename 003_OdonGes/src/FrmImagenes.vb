@@ -87,6 +87,7 @@ Public Class FrmImagenes
 
         If IsNothing(RutaImagenesDermaGes) Then
             Me.Close()
+            Exit Sub
         End If
         ' File names are appended straight onto this path, so it must end in a backslash.
         If Mid(RutaImagenesDermaGes, RutaImagenesDermaGes.Length) <> "\" Then RutaImagenesDermaGes &= "\"
@@ -219,6 +220,7 @@ Public Class FrmImagenes
             End With
 
             graficosH.Dispose()
+            Pic.Dispose()
 
 
         Next
@@ -272,6 +274,7 @@ Public Class FrmImagenes
             tabla = Orden.ExecuteReader()
         Catch ex As Exception
             SalvarError(ex, "CargarDatosFotoTablaImagenes")
+            conexion.Close()
             Exit Sub
         End Try
         If tabla.HasRows Then
@@ -403,6 +406,7 @@ Public Class FrmImagenes
                 Orden.ExecuteNonQuery()
             Catch ex As Exception
                 SalvarError(ex, "BtnEliminarImagen_Click")
+                conexion.Close()
                 Exit Sub
             End Try
 
@@ -570,6 +574,10 @@ Public Class FrmImagenes
         ConexionImagenes.Close()
 
 
+        For Each Vieja As PictureBox In PanFotosVer.Controls.OfType(Of PictureBox).Where(Function(c) c.Name.StartsWith("fotoMini")).ToList
+            If Vieja.Image IsNot Nothing AndAlso Vieja.Image IsNot PicEnBlanco.Image Then Vieja.Image.Dispose()
+            Vieja.Dispose()
+        Next
         PanFotosVer.Controls.Clear()
         PanFotosVer.Controls.Add(PicFlechaRojaRespaldo)
         'despaliza=105 como prueb foto140*105   inicilaaimgnen=0
@@ -860,8 +868,14 @@ Public Class FrmImagenes
             Application.DoEvents()
             'grabo el registro con los nombres deseados
             ' The picked name is kept whole, dots included. With NombrPaciente "AB CD", CP 15
-            ' and file "img.jpg" the name is "DGI_ABCD_15_img.jpg".
+            ' and file "img.jpg" the name is "DGI_ABCD_15_img.jpg"; if that file exists, "_2", "_3"...
+            ' is added before the extension.
             Dim NuevoNombre As String = "DGI_" & NombrPaciente.Replace(" ", "") & "_" & CP & "_" & NombreFichero
+            Dim nCopia As Integer = 1
+            While IO.File.Exists(RutaImagenesDermaGes & NuevoNombre) OrElse IO.File.Exists(RutaImagenesDermaGes & "_" & NuevoNombre)
+                nCopia += 1
+                NuevoNombre = "DGI_" & NombrPaciente.Replace(" ", "") & "_" & CP & "_" & IO.Path.GetFileNameWithoutExtension(NombreFichero) & "_" & nCopia & IO.Path.GetExtension(NombreFichero)
+            End While
             '**************************
             Dim Fabrica As Common.DbProviderFactory = pFabrica
             Dim ConexionImagenes As Common.DbConnection = Fabrica.CreateConnection
@@ -992,8 +1006,8 @@ Public Class FrmImagenes
     End Sub
 
     Private Sub MenPropiedadesExtendidas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenPropiedadesExtendidas.Click
-        PanExtendidas.Left = (Me.ClientRectangle.Width - PanNuevo.Width) / 2
-        PanExtendidas.Top = (Me.ClientRectangle.Height - PanNuevo.Height) / 2
+        PanExtendidas.Left = (Me.ClientRectangle.Width - PanExtendidas.Width) / 2
+        PanExtendidas.Top = (Me.ClientRectangle.Height - PanExtendidas.Height) / 2
         PanExtendidas.Visible = True
         PanExtendidas.BringToFront()
         ' Cleared after opening, so text set by CargarMiniFoto does not count as a user change.
