@@ -814,10 +814,14 @@ Public Class FrmImagenes
 
                 ' The stored name is "DGI_" + patient name without spaces + "_" + CP + "_" + the
                 ' picked name. For name "A B", CP 15 and file "x.jpg" it gives "DGI_AB_15_x.jpg".
-                ' The picked name is kept whole, dots included. Picking the same file again for the
-                ' same patient adds a second row with the same name, and the files are
-                ' overwritten.
+                ' The picked name is kept whole, dots included. If that file already exists, "_2",
+                ' "_3"... is added before the extension, so no earlier photo is overwritten.
                 CampoNombre = "DGI_" & Me.NombrPaciente.Replace(" ", "") & "_" & Me.CP & "_" & Me.NombreFichero
+                Dim nCopia As Integer = 1
+                While File.Exists(Me.RutaImagenesMyConsulta & CampoNombre) OrElse File.Exists(Me.RutaImagenesMyConsulta & "_" & CampoNombre)
+                    nCopia += 1
+                    CampoNombre = "DGI_" & Me.NombrPaciente.Replace(" ", "") & "_" & Me.CP & "_" & Path.GetFileNameWithoutExtension(Me.NombreFichero) & "_" & nCopia & Path.GetExtension(Me.NombreFichero)
+                End While
 
                 Dim CON As System.Data.Common.DbConnection = pFabrica.CreateConnection
                 Dim Cmd As System.Data.Common.DbCommand = pFabrica.CreateCommand
@@ -963,8 +967,8 @@ Public Class FrmImagenes
     End Sub
     Private Sub MenPropiedadesExtendidas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenPropiedadesExtendidas.Click
         ' COLOCAR EL PANEL EXTENDIDAS Y HACERLO VISIBLE
-        Me.PanExtendidas.Left = (Me.ClientRectangle.Width - Me.PanNuevo.Width) / 2
-        Me.PanExtendidas.Top = (Me.ClientRectangle.Height - Me.PanNuevo.Height) / 2
+        Me.PanExtendidas.Left = (Me.ClientRectangle.Width - Me.PanExtendidas.Width) / 2
+        Me.PanExtendidas.Top = (Me.ClientRectangle.Height - Me.PanExtendidas.Height) / 2
         Me.PanExtendidas.Visible = True
         Me.PanExtendidas.BringToFront()
         ' The tag is reset after showing because CargarMiniFoto's set of TexObservacionesEdit.Text
