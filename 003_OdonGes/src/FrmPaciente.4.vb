@@ -302,6 +302,7 @@ Partial Public Class FrmPaciente
         Try
             dr = myCommand.ExecuteReader
         Catch ex As Exception
+            Conexion.Close()
             SalvarError(ex, "FrmPaciente CargarDatos")
             Return False
         End Try
@@ -375,10 +376,12 @@ Partial Public Class FrmPaciente
             Dim archivoTMP As String = "odonges_tmp_" & Now.Ticks & "_" & pPaciente.CP & ".png"
 
             FileSystem.FileCopy(rutaimagenes & pPaciente.CP & ".png", rutatemporal & archivoTMP)
-            ' Image.FromFile keeps its file open while the image is alive, so the temporary copy
-            ' holds that lock and the stored photo stays free; the ticks in the name give each
-            ' load a different file.
-            Me.picCapture.Image = Image.FromFile(rutatemporal & archivoTMP)
+            ' The temporary copy is read into memory and then deleted, so neither it nor the
+            ' stored photo stays locked; the ticks in the name give each load a different file.
+            Using img As Image = Image.FromFile(rutatemporal & archivoTMP)
+                Me.picCapture.Image = New Bitmap(img)
+            End Using
+            System.IO.File.Delete(rutatemporal & archivoTMP)
         End If
     End Sub
 
@@ -517,7 +520,8 @@ Partial Public Class FrmPaciente
             myCommand2.ExecuteNonQuery()
 
             ' Polls every 200 ms until the new account row can be read back with a non-zero ID;
-            ' each empty read is logged and the loop has no retry limit.
+            ' each empty read is logged and after 25 attempts the function returns 0.
+            Dim intentos As Integer = 0
             Do
                 Thread.Sleep(200)
                 textSQL = "SELECT TOP 1 ID_Cuenta FROM cuentas WHERE nombre1=? AND nif =?  ORDER BY ID_Cuenta DESC"
@@ -530,6 +534,10 @@ Partial Public Class FrmPaciente
                     Exit Do
                 End If
                 SalvarError("Repitiendo...:")
+                intentos += 1
+                If intentos >= 25 Then
+                    Return 0
+                End If
             Loop
         Else
             pPaciente.ID_cuenta = resultado
@@ -569,7 +577,7 @@ Partial Public Class FrmPaciente
         Dim texto As String
         ' Dto and ID_cuenta are concatenated into the SQL; VerificarDatos has already forced Dto
         ' to a number.
-        texto = "UPDATE paciente SET hc=?,nif=?,nombre=?,direccion=?,cpostal=?,localidad=?,provincia=?,profesion=?,correoe=?,telefono=?,movil=?,aseguradora=?, fechaN=?, Dto=" & TexDto.Text & ", ID_cuenta=" & LabID_cuenta.Text
+        texto = "UPDATE paciente SET hc=?,nif=?,nombre=?,direccion=?,cpostal=?,localidad=?,provincia=?,profesion=?,correoe=?,telefono=?,movil=?,aseguradora=?, fechaN=?, Dto=" & TexDto.Text & ", ID_cuenta=" & If(LabID_cuenta.Text = "", "Null", LabID_cuenta.Text)
         texto &= "  WHERE CP = " & pPaciente.CP & ";"
         Dim Conexion As New OleDbConnection(pCadenaConexion)
         Dim myCommand As New OleDbCommand
