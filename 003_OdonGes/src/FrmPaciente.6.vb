@@ -7,9 +7,9 @@ Partial Public Class FrmPaciente
 
 
     ''' <summary>
-    ''' Asks twice, then deletes the patient, their treatments and their appointments by cp, and
-    ''' finally clears the account link. Each statement runs on its own, so a failure partway leaves
-    ''' the earlier deletes in place.
+    ''' Asks twice, then deletes the patient, their treatments, their appointments and their image
+    ''' rows by cp, and finally clears the account link. Each statement runs on its own, so a
+    ''' failure partway leaves the earlier deletes in place.
     ''' </summary>
     Private Sub BtnBorrarPaciente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBorrarPaciente.Click
 
@@ -46,6 +46,9 @@ Partial Public Class FrmPaciente
                 LabBorrando.Text = "Borando agenda..."
                 Application.DoEvents()
                 cBorrarPaciente = New OleDb.OleDbCommand("DELETE FROM agenda_citacion WHERE cp=?", pConexion)
+                cBorrarPaciente.Parameters.AddWithValue("cp", TexCP.Text)
+                cBorrarPaciente.ExecuteNonQuery()
+                cBorrarPaciente = New OleDb.OleDbCommand("DELETE FROM imagenes WHERE cp=?", pConexion)
                 cBorrarPaciente.Parameters.AddWithValue("cp", TexCP.Text)
                 cBorrarPaciente.ExecuteNonQuery()
                 Threading.Thread.Sleep(500)
