@@ -329,4 +329,57 @@ Public Class PacienteTests
         End Using
         Assert.Equal(cuenta, CLng(Consulta("SELECT ID_cuenta FROM paciente WHERE cp=" & cp)))
     End Sub
+
+    Private Shared Function Boton(ByVal f As Form, ByVal nombre As String) As ToolStripItem
+        Return Controles(f).OfType(Of ToolStrip).SelectMany(Function(t) t.Items.Cast(Of ToolStripItem)).Single(Function(i) i.Name = nombre)
+    End Function
+
+    ' Un paciente sin cuenta contable (ID_cuenta nulo): tras Deshacer (que lo vuelve a leer), su cambio se guarda al cerrar.
+    <Fact>
+    Sub PacienteSinCuentaSeGuardaTrasDeshacer()
+        Dim cp = PacienteConDni()
+        Consulta("UPDATE paciente SET ID_cuenta=NULL WHERE cp=" & cp)
+        Dialogos.Contestar()
+        Using f As New FrmPaciente
+            f.Show()
+            Esperar()
+            Boton(f, "BtnDeshacer").PerformClick()
+            Ctl(Of TextBox)(f, "TexLocalidad").Text = "La Laguna"
+            f.Close()
+        End Using
+        Assert.Equal("La Laguna", CStr(Consulta("SELECT localidad FROM paciente WHERE cp=" & cp)))
+    End Sub
+
+    ' Un Dto de once cifras queda en 100 (no desborda).
+    <Fact>
+    Sub DtoDeOnceCifrasQuedaEn100()
+        PacienteConDni()
+        Using f As New FrmPaciente
+            f.Show()
+            Esperar()
+            Dim dto = Ctl(Of TextBox)(f, "TexDto")
+            dto.Text = "99999999999"
+            GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dto, {New KeyEventArgs(Keys.D9)})
+            Assert.Equal("100", dto.Text)
+        End Using
+    End Sub
+
+    ' Borrar el paciente con el botón de la ficha y con el de su barra: con él se van sus filas de imagenes.
+    <Fact>
+    Sub PacienteBorradoConSusImagenes()
+        Preparar()
+        For Each borrar In {"BtnBorrarPaciente", "ToolStripButtonBorrarPaciente"}
+            Dim cp = NuevoPaciente("PEREZ ANA")
+            pPaciente.CP = cp
+            Consulta("INSERT INTO imagenes (cp, c_vg, nombre, tabla, observaciones) VALUES (" & cp & ", 0, 'foto.jpg', 'VISITASG', '')")
+            Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.Yes), Resultado(DialogResult.OK))
+            Using f As New FrmPaciente
+                f.Show()
+                Esperar()
+                If borrar = "BtnBorrarPaciente" Then Pulsar(Ctl(Of Button)(f, borrar)) Else Boton(f, borrar).PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM paciente WHERE cp=" & cp)))
+            Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM imagenes WHERE cp=" & cp)))
+        Next
+    End Sub
 End Class
