@@ -5,6 +5,7 @@ Partial Public Class FrmVistaH
     Inherits System.Windows.Forms.Form
 
     Private t As Integer
+    Private FuenteTotales As Font
 
 
     Structure EXTBotonProgramable
@@ -112,7 +113,11 @@ Partial Public Class FrmVistaH
         Campos = Split(TotalizarColumnas, " ")
         Dim NEGRITA As Font
         NEGRITA = New Font(DGV.DefaultCellStyle.Font, FontStyle.Bold)
-        PanTotales.Controls.Clear()
+        Do While PanTotales.Controls.Count > 0
+            PanTotales.Controls(0).Dispose()
+        Loop
+        If FuenteTotales IsNot Nothing Then FuenteTotales.Dispose()
+        FuenteTotales = NEGRITA
         Dim TipoDeValor As String
 
         Dim i, ii As Integer
