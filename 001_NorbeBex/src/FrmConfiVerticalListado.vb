@@ -70,10 +70,13 @@ Public Class FrmConfiVerticalListado
 
         Dim mids As New DataSet
         Dim midt As New DataTable
-        midata.Fill(midt)
+        Try
+            midata.Fill(midt)
 
-        Me.DGV.DataSource = midt
-        micn.Close()
+            Me.DGV.DataSource = midt
+        Finally
+            micn.Close()
+        End Try
 
         ' Only updates and deletes reach the database, so new grid rows are not allowed.
         Me.DGV.AllowUserToAddRows = False
@@ -147,7 +150,7 @@ Public Class FrmConfiVerticalListado
     End Sub
 
     Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
-        If MsgBox("¿Borrar la clave " & Me.DGV.CurrentRow.Cells("clave").Value & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
+        If MsgBox("¿Borrar la clave " & e.Row.Cells("clave").Value & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             Dim micn As OleDbConnection = New OleDbConnection
             micn.ConnectionString = pCadenaConexion
             Dim micommand As OleDbCommand
@@ -157,7 +160,7 @@ Public Class FrmConfiVerticalListado
 
             strsql = "DELETE FROM confi_vertical WHERE ID=?"
             micommand = New OleDbCommand(strsql, micn)
-            micommand.Parameters.AddWithValue("?", Me.DGV.CurrentRow.Cells("ID").Value)
+            micommand.Parameters.AddWithValue("?", e.Row.Cells("ID").Value)
             micommand.ExecuteNonQuery()
             micn.Close()
             Application.DoEvents()

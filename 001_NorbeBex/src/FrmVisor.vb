@@ -885,11 +885,14 @@ Public Class FrmVisor
         LLenarComboImpresoras()
         Me.ToolTip1.SetToolTip(Me.CmbImpresoras, "Seleccion de impresoras")
 
-        ' Selects the requested printer in the list. The catch reports that it does not exist.
+        ' Selects the requested printer in the list, or reports that it does not exist.
         If Not Impresora = "" Then
             Try
-
-                Me.CmbImpresoras.Text = Me.Impresora
+                If Me.CmbImpresoras.FindStringExact(Me.Impresora) < 0 Then
+                    LabMsg.Text = "La impresora : " & Me.Impresora & " no existe."
+                Else
+                    Me.CmbImpresoras.Text = Me.Impresora
+                End If
             Catch ex As Exception
                 LabMsg.Text = "La impresora : " & Me.Impresora & " no existe."
             End Try

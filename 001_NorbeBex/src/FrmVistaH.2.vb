@@ -144,6 +144,9 @@ Partial Public Class FrmVistaH
         AltoCeldasMinimo = DGV.Rows(0).Height
         ' For example, a template height of 22 with AltoFilaInicial 2 gives 44.
         DGV.RowTemplate.Height = DGV.RowTemplate.Height * AltoFilaInicial
+        For Each fila As DataGridViewRow In DGV.Rows
+            fila.Height = DGV.RowTemplate.Height
+        Next
 
         ' Hidden fields are separated by ";", but blocked fields are separated by spaces.
         mCamposOcultos = Split(CamposOcultos, ";")

@@ -94,6 +94,8 @@ Partial Public Class FrmVistaH
         Dim _fuente As New Font("Microsoft Sans Serif", 16, FontStyle.Bold)
         _objetoBrush = New SolidBrush(ColorPrimerPlano)
         e.Graphics.DrawString(TituloCorto, _fuente, _objetoBrush, 4, 3)
+        _fuente.Dispose()
+        _objetoBrush.Dispose()
 
     End Sub
 
@@ -417,6 +419,7 @@ Partial Public Class FrmVistaH
             ' The message includes the generated SQL so the failing statement can be seen.
             MsgBox(Err.Description & vbCrLf & SQL)
         End Try
+        CN.Close()
 
 
     End Sub

@@ -141,7 +141,7 @@ Partial Public Class FrmVistaH
                         Case "system.datetime"
                             ' "" & value gives "" for Nothing, DBNull and an empty string alike.
                             If "" & fila.Cells(i).Value = "" Then
-                                If DT.Columns(i).DefaultValue.Equals("{System.DBNull}") Then
+                                If IsDBNull(DT.Columns(i).DefaultValue) Then
                                     sql &= "Null, "
                                 Else
                                     sql &= "'', "
@@ -197,6 +197,7 @@ Partial Public Class FrmVistaH
         Catch ex As Exception
             MsgBox(Err.Description & vbCrLf & sql)
             ' On failure the row gets no key value.
+            conn.Close()
             Exit Sub
         End Try
         'El IDAUTONUMERICO lo ponemos al final
@@ -208,18 +209,19 @@ Partial Public Class FrmVistaH
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & cmd.CommandText)
         End Try
+        conn.Close()
     End Sub
 
     Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) _
     Handles DGV.UserDeletingRow
-        ' The confirmation text joins the current row's visible cells with spaces. Hidden columns
+        ' The confirmation text joins the deleted row's visible cells with spaces. Hidden columns
         ' are left out.
         Dim linea As String = ""
         Dim columna As Integer
         For columna = 0 To DGV.Columns.Count - 1
             Try
                 If DGV.Columns(columna).Visible Then
-                    linea &= " " & DGV.CurrentRow.Cells(columna).Value
+                    linea &= " " & e.Row.Cells(columna).Value
                     linea = linea.Trim
                 End If
             Catch ex As Exception
@@ -231,10 +233,12 @@ Partial Public Class FrmVistaH
         Else
             ' On Yes the database row is deleted before the grid removes its own row.
             _DeleteFila(e.Row.Cells(CampoClave).Value)
+            If _BorradoFallido Then e.Cancel = True
         End If
     End Sub
-
+    Private _BorradoFallido As Boolean
     Private Sub _DeleteFila(ByVal Id As Object)
+        _BorradoFallido = False
         Dim conn As New OleDbConnection(pCadenaConexion)
         Dim cmd As New OleDbCommand
         ' Numeric keys go straight into the SQL text. Other keys are passed as a text parameter,
@@ -251,8 +255,8 @@ Partial Public Class FrmVistaH
         Try
             numeroregistros = cmd.ExecuteNonQuery()
         Catch ex As Exception
-            ' The error is only shown. The grid row is still removed, because the deletion is not
-            ' cancelled.
+            ' The error is shown and the deletion is cancelled, so the grid keeps the row.
+            _BorradoFallido = True
             MsgBox(ex.Message & vbCrLf & cmd.CommandText)
         End Try
         conn.Close()
