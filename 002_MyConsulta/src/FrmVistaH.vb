@@ -143,11 +143,16 @@ Public Class FrmVistaH
             DA = New Data.OleDb.OleDbDataAdapter(SqlStringInicial, CN)
         End If
         CN.Open()
-        DT = New DataTable
-        DA.Fill(DT)
-        DGV.DataSource = DT
+        Dim DT2 As DataTable
+        Try
+            DT = New DataTable
+            DA.Fill(DT)
+            DGV.DataSource = DT
 
-        Dim DT2 As DataTable = DA.FillSchema(DT, SchemaType.Mapped)
+            DT2 = DA.FillSchema(DT, SchemaType.Mapped)
+        Finally
+            CN.Close()
+        End Try
 
         If (DT.Rows.Count) = 0 Then
             BtnVista.Enabled = False
@@ -163,6 +168,9 @@ Public Class FrmVistaH
 
         AltoCeldasMinimo = DGV.Rows(0).Height
         DGV.RowTemplate.Height = DGV.RowTemplate.Height * AltoFilaInicial
+        For Each filaCargada As DataGridViewRow In DGV.Rows
+            filaCargada.Height = DGV.RowTemplate.Height
+        Next
         'por si acaso la cadena de campos ocultos no acaba en espacio
         If CamposOcultos.Length > 0 Then
             If Mid(CamposOcultos, CamposOcultos.Length - 1, 1) <> " " Then
@@ -335,7 +343,7 @@ Public Class FrmVistaH
         End If
 
         If IsNothing(BotonRetornaDGV) = False Then
-            BotonRetornaDGV.Visible = True
+            BtnRetornaDGV.Visible = True
             If BotonRetornaDGV.Text <> "" Then BtnRetornaDGV.Text = BotonRetornaDGV.Text
             If IsNothing(BotonRetornaDGV.Image) = False Then BtnRetornaDGV.Image = BotonRetornaDGV.Image
             DGVdevuelta = New DataGridView
@@ -507,8 +515,10 @@ Public Class FrmVistaH
         End If
         e.Graphics.DrawString(Titulo, fuente, Brushes.Black, 5, 4)
         e.Graphics.DrawString(Titulo, fuente, Brushes.White, 4, 3)
-
-        e.Graphics.DrawString("F1", New Font("tahoma", 8, FontStyle.Regular), Brushes.DarkRed, 300, 20)
+        fuente.Dispose()
+        Using letra As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("F1", letra, Brushes.DarkRed, 300, 20)
+        End Using
     End Sub
 
     Private Sub FrmVistaH_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
@@ -701,6 +711,7 @@ Public Class FrmVistaH
             SalvarError(ex, "FrmVistsaH _UpdateFila")
             MsgBox(Err.Description & vbCrLf & SqlString)
         End Try
+        CN.Close()
 
     End Sub
 
@@ -726,7 +737,7 @@ Public Class FrmVistaH
                     DGV.Tag = ""
                 End If
             Else
-                If IsDBNull(DGV.Rows(e.RowIndex).Cells(CampoClave).Value) Or DGV.Rows(e.RowIndex).Cells(CampoClave).Value = 0 Then
+                If IsDBNull(DGV.Rows(e.RowIndex).Cells(CampoClave).Value) OrElse DGV.Rows(e.RowIndex).Cells(CampoClave).Value = 0 Then
                     If PermitirAñadir = False Then
                         Beep()
                     Else
@@ -845,7 +856,7 @@ Public Class FrmVistaH
                     Case "system.datetime"
                         'Necesitaremos poner algun valor por defecto o que pueda tener valor nulo
                         If ("" & fila.Cells(i).Value) = "" Then
-                            If DT.Columns(i).DefaultValue.Equals("{System.DBNull}") Then
+                            If IsDBNull(DT.Columns(i).DefaultValue) Then
                                 SqlString = SqlString & "Null" & ", "
                             Else
                                 SqlString = SqlString & "''" & ", "
@@ -899,6 +910,7 @@ Public Class FrmVistaH
         Catch ex As Exception
             SalvarError(ex, "FrmVistaH _insertarFila")
             MsgBox(Err.Description & vbCrLf & SqlString)
+            CN.Close()
             Exit Sub
         End Try
 
@@ -914,21 +926,22 @@ Public Class FrmVistaH
             SalvarError(ex, "FrmVistaH _InsertaFila2")
             MsgBox(ex.Message & vbCrLf & CO.CommandText)
         End Try
+        CN.Close()
     End Sub
     Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
         Dim quevalor As String = ""
         Try
-            If DGV.Columns(0).Visible Then quevalor = quevalor & " " & DGV.CurrentRow.Cells(0).Value
+            If DGV.Columns(0).Visible Then quevalor = quevalor & " " & e.Row.Cells(0).Value
         Catch ex As Exception
 
         End Try
         Try
-            If DGV.Columns(1).Visible Then quevalor = quevalor & " " & DGV.CurrentRow.Cells(1).Value
+            If DGV.Columns(1).Visible Then quevalor = quevalor & " " & e.Row.Cells(1).Value
         Catch ex As Exception
 
         End Try
         Try
-            If DGV.Columns(2).Visible Then quevalor = quevalor & " " & DGV.CurrentRow.Cells(2).Value
+            If DGV.Columns(2).Visible Then quevalor = quevalor & " " & e.Row.Cells(2).Value
         Catch ex As Exception
 
         End Try
@@ -936,10 +949,13 @@ Public Class FrmVistaH
             e.Cancel = True
         Else
             _DeleteFila(e.Row.Cells(CampoClave).Value)
+            If _BorradoFallido Then e.Cancel = True
         End If
 
     End Sub
+    Private _BorradoFallido As Boolean
     Private Sub _DeleteFila(ByVal Id)
+        _BorradoFallido = False
         Dim CN As New Data.OleDb.OleDbConnection(pCadenaConexion)
         Dim CO As New Data.OleDb.OleDbCommand
         If IsNumeric(Id) Then
@@ -955,6 +971,7 @@ Public Class FrmVistaH
             Respuesta = CO.ExecuteNonQuery()
         Catch ex As Exception
             SalvarError("FrmVistaH _deleteFila")
+            _BorradoFallido = True
             MsgBox(ex.Message & vbCrLf & CO.CommandText)
         End Try
 
@@ -1037,15 +1054,21 @@ Public Class FrmVistaH
     End Sub
 
     Private Sub BtnVista_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnVista.Paint
-        e.Graphics.DrawString("F3", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using letra As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("F3", letra, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub BtnCoger_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnRetornarFila.Paint
-        e.Graphics.DrawString("F4", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using letra As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("F4", letra, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub BtnBuscar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BtnBuscar.Paint
-        e.Graphics.DrawString("F5", New Font("tahoma", 8, FontStyle.Regular), Brushes.Black, 2, 2)
+        Using letra As New Font("tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString("F5", letra, Brushes.Black, 2, 2)
+        End Using
     End Sub
 
     Private Sub DGV_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles DGV.RowPostPaint
@@ -1239,11 +1262,12 @@ Public Class FrmVistaH
         DGV.CurrentCell.Value = ""
         DGV.CurrentRow.Tag = "MODIFICADO"
     End Sub
+    Private FuenteTotales As Font
     Private Sub Totalizar()
         Dim mColumnas() As String
         Dim Columna As String
         Dim totalLng As Long
-        Dim totalSng As Single
+        Dim totalSng As Decimal
         Dim Fila As Integer
         Dim Col As Integer
         Dim rect As Rectangle
@@ -1254,7 +1278,11 @@ Public Class FrmVistaH
         mColumnas = Split(TotalizarColumnas, " ")
         fontB = New Font(DGV.DefaultCellStyle.Font, FontStyle.Bold)
 
-        PanTotales.Controls.Clear()
+        Do While PanTotales.Controls.Count > 0
+            PanTotales.Controls(0).Dispose()
+        Loop
+        If FuenteTotales IsNot Nothing Then FuenteTotales.Dispose()
+        FuenteTotales = fontB
         For Col = 0 To DGV.Columns.Count - 1
             If DGV.Columns(Col).Visible = True Then
                 For Each Columna In mColumnas
