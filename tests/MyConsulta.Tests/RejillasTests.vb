@@ -69,4 +69,30 @@ Public Class RejillasTests
             Assert.Equal("NOLOTIL", dgv.CurrentCell.EditedFormattedValue)
         End Using
     End Sub
+
+    ' Una medida escrita en su lista con la fecha vacía (la columna no tiene valor por defecto) se guarda con la fecha nula; el
+    ' total de la columna de importes guarda los céntimos.
+    <Fact>
+    Sub MedidaConFechaVaciaYTotalConCentimos()
+        Preparar()
+        Consulta("INSERT INTO medidas (cp, fecha, medida) VALUES (1, #1/10/2030#, 123456.78)")
+        Dim lista = Function() New FrmVistaH With {.Titulo = "Medidas", .SqlString = "SELECT * FROM medidas", .NombreTabla = "medidas", .CampoClave = "id_Medida",
+                                                   .PermitirAñadir = True, .PermitirModificar = True, .PermitirBorrar = True, .TotalizarColumnas = "medida"}
+        Using f = lista()
+            f.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            For Each celda In {"cp|1", "medida|0,01"}
+                dgv.CurrentCell = dgv.Rows(1).Cells(celda.Split("|"c)(0))
+                dgv.BeginEdit(True)
+                dgv.EditingControl.Text = celda.Split("|"c)(1)
+                GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {Keys.Tab})
+            Next
+            dgv.CurrentCell = dgv.Rows(0).Cells("medida") : Esperar()
+        End Using
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM medidas WHERE medida=0.01 AND fecha IS NULL")))
+        Using f = lista()
+            f.Show() : Esperar()
+            Assert.Equal("123456,79", Ctl(Of Panel)(f, "PanTotales").Controls(0).Text)
+        End Using
+    End Sub
 End Class

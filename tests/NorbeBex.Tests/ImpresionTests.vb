@@ -44,6 +44,21 @@ Public Class ImpresionTests
         visor.Close() : tpv.Close()
     End Sub
 
+    ' La impresora de documentos del puesto no está en este equipo: el visor lo avisa.
+    <Fact>
+    Sub VisorAvisaDeUnaImpresoraQueNoExiste()
+        Puesto()
+        pConfiguracion.HorizontalSet("ImpresoraDocumentos") = "IMPRESORA DE OTRO PUESTO"
+        Dim tpv As New FrmTPV With {.NumeroDocumento = Factura("30", "30").NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Application.DoEvents()
+        Ctl(Of Button)(tpv, "BtnImprimirDocumento").PerformClick()
+        Application.DoEvents()
+        Dim visor = Application.OpenForms.OfType(Of FrmVisor).Last
+        Assert.Equal("La impresora : IMPRESORA DE OTRO PUESTO no existe.", Ctl(Of Label)(visor, "LabMsg").Text)
+        visor.Close() : tpv.Close()
+    End Sub
+
     <Fact>
     Sub EtiquetasDeArticulosSeImprimen()
         Puesto()

@@ -127,4 +127,21 @@ Public Class ListadosTests
         End Using
         Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM Confi_vertical WHERE clave='SMS FRASE INICIAL RECORDATORIO CITA'")))
     End Sub
+
+    ' Una clave borrada que no es la fila actual (la rejilla de .NET avisa así por cada fila elegida): se borra esa.
+    <Fact>
+    Sub ClaveBorradaQueNoEsLaFilaActual()
+        Preparar()
+        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('PRUEBA', 'CLAVE A', 'a'), ('PRUEBA', 'CLAVE B', 'b')")
+        Using f As New FrmConfiVerticalListado
+            f.Show() : Esperar()
+            Dim ajustes = Ctl(Of DataGridView)(f, "DGV")
+            Dim filas = ajustes.Rows.Cast(Of DataGridViewRow).Where(Function(r) "" & r.Cells("grupo").Value = "PRUEBA").ToList
+            ajustes.CurrentCell = filas(0).Cells("valor1")
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ajustes, {New DataGridViewRowCancelEventArgs(filas(1))})
+            Esperar()
+        End Using
+        Assert.Equal("CLAVE A", CStr(Consulta("SELECT group_concat(clave) FROM Confi_vertical WHERE grupo='PRUEBA'")))
+    End Sub
 End Class

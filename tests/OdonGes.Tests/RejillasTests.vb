@@ -97,4 +97,55 @@ Public Class RejillasTests
         End Using
         Assert.Equal(45.0, CDbl(Consulta("SELECT importe FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo='CO05'")))
     End Sub
+
+    ' Una lista de FrmVistaH que deja añadir: una fila escrita con la fecha vacía (la columna no tiene valor por defecto) se
+    ' guarda con la fecha nula al dejarla.
+    <Fact>
+    Sub FilaConFechaVaciaEscritaEnLaLista()
+        Preparar()
+        Consulta("INSERT INTO medicamentos_recetados (cp, fecha, medicamento) VALUES (1, #1/10/2030#, 'NOLOTIL')")
+        Using lista As New FrmVistaH With {.Titulo = "Recetado", .SqlString = "SELECT * FROM medicamentos_recetados", .NombreTabla = "medicamentos_recetados", .CampoClave = "id",
+                                            .PermitirAñadir = True, .PermitirModificar = True, .PermitirBorrar = True}
+            lista.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+            Teclear(dgv, 1, "cp", "1")
+            Teclear(dgv, 1, "medicamento", "IBUPROFENO 600 MG")
+            dgv.CurrentCell = dgv.Rows(0).Cells("medicamento") : Esperar()
+        End Using
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM medicamentos_recetados WHERE medicamento='IBUPROFENO 600 MG' AND fecha IS NULL")))
+    End Sub
+
+    ' Un borrado que la base rechaza (el nombre de la tabla lleva un espacio y el DELETE no lo pone entre corchetes): tras el
+    ' aviso del error, la fila sigue en la lista como sigue en la tabla.
+    <Fact>
+    Sub BorradoFallidoDejaLaFilaEnLaLista()
+        Preparar()
+        Consulta("INSERT INTO [T_LASER ALEJANDRITA] (cp) VALUES (7)")
+        Using lista As New FrmVistaH With {.Titulo = "Láser", .SqlString = "SELECT * FROM [T_LASER ALEJANDRITA]", .NombreTabla = "T_LASER ALEJANDRITA", .CampoClave = "id", .PermitirBorrar = True}
+            lista.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+            dgv.CurrentCell = dgv.Rows(0).Cells("cp")
+            dgv.Rows(0).Selected = True
+            Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.OK))
+            Invocar(dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+            Assert.Equal(2, Dialogos.Vistos.Count)
+            Assert.Equal("7", "" & dgv.Rows(0).Cells("cp").Value)
+        End Using
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM [T_LASER ALEJANDRITA]")))
+    End Sub
+
+    ' Un medicamento borrado que no es la fila actual (la rejilla de .NET avisa así por cada fila elegida): se borra ese.
+    <Fact>
+    Sub MedicamentoBorradoQueNoEsLaFilaActual()
+        Preparar()
+        Consulta("INSERT INTO recetas (medicamento, pauta) VALUES ('AMOXICILINA 500 MG', '8 h'), ('IBUPROFENO 600 MG', '12 h')")
+        Using f As New FrmMedicamentos
+            f.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            dgv.CurrentCell = dgv.Rows(0).Cells("medicamento")
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            Invocar(dgv, "OnUserDeletingRow", New DataGridViewRowCancelEventArgs(dgv.Rows(1)))
+        End Using
+        Assert.Equal("AMOXICILINA 500 MG", CStr(Consulta("SELECT group_concat(medicamento) FROM recetas")))
+    End Sub
 End Class
