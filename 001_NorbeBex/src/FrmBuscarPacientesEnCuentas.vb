@@ -170,7 +170,7 @@ Public Class FrmBuscarPacientesEnCuentas
                 Me.Height = MDI.ClientRectangle.Height - 4
             Else
 
-                If .Left + .Width > MDI.ClientRectangle.Width Then
+                If .Left + .Width > MDI.ClientRectangle.Width - MDI.PanelLeft.Width Then
                     .Left = MDI.ClientRectangle.Width - MDI.PanelLeft.Width - .Width - 4
                     .Top = 0
                     Me.Height = MDI.ClientRectangle.Height - 4

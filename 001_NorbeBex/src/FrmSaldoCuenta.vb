@@ -202,7 +202,7 @@ Public Class FrmSaldoCuenta
             frm.Left = MDI.PanelLeft.Left
             frm.Top = 0
             Me.Height = MDI.ClientRectangle.Height - 4
-        ElseIf (frm.Left + frm.Width) > MDI.ClientRectangle.Width Then
+        ElseIf (frm.Left + frm.Width) > MDI.ClientRectangle.Width - MDI.PanelLeft.Width Then
             ' Example: client width 1600, panel width 200 and form width 1015 put the left edge at
             ' 381.
             frm.Left = MDI.ClientRectangle.Width - MDI.PanelLeft.Width - frm.Width - 4

@@ -69,7 +69,7 @@ Partial Public Class FrmCalendar
             If Formulario.Left < MDI.PanLeft.Width Then
                 Formulario.Left = MDI.PanLeft.Left
                 Formulario.Top = 0
-            ElseIf Formulario.Left + Formulario.Width > MDI.ClientRectangle.Width Then
+            ElseIf Formulario.Left + Formulario.Width > MDI.ClientRectangle.Width - MDI.PanLeft.Width Then
                 ' Keeps the left panel's width plus 4 pixels clear. For example, client width
                 ' 1200, panel 200 and form 600 give Left = 1200 - 200 - 600 - 4 = 396.
                 Formulario.Left = MDI.ClientRectangle.Width - MDI.PanLeft.Width - Formulario.Width - 4

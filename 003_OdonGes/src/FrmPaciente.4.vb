@@ -13,7 +13,7 @@ Partial Public Class FrmPaciente
             Me.Top = 0
             Me.Height = MDI.ClientRectangle.Height - 4
         Else
-            If Me.Left + Me.Width > MDI.ClientRectangle.Width Then
+            If Me.Left + Me.Width > MDI.ClientRectangle.Width - MDI.PanLeft.Width Then
                 Me.Left = MDI.ClientRectangle.Width - MDI.PanLeft.Width - Me.Width - 4
                 Me.Top = 0
                 Me.Height = MDI.ClientRectangle.Height - 4

@@ -63,7 +63,7 @@ Public Class FrmPlantillasTratamientos
             Me.Height = MDI.ClientRectangle.Height - 4
         Else
             ' Si me muevo más a la derecha del ancho de la pantalla
-            If (Me.Left + Me.Width > MDI.ClientRectangle.Width) Then
+            If (Me.Left + Me.Width > MDI.ClientRectangle.Width - MDI.PanLeft.Width) Then
                 ' A form past the right edge is placed clear of PanLeft's width and 4 pixels in
                 ' from the edge.
                 Me.Left = MDI.ClientRectangle.Width() - MDI.PanLeft.Width - Me.Width - 4
