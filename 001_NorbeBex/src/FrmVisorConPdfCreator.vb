@@ -850,7 +850,11 @@ Public Class FrmVisorConPdfCreator
         ToolTip1.SetToolTip(CmbImpresoras, "Seleccion de impresoras")
         If Impresora <> "" Then
             Try
-                CmbImpresoras.Text = Impresora
+                If CmbImpresoras.FindStringExact(Impresora) < 0 Then
+                    LabMsg.Text = "La impresora : " & Impresora & " no existe."
+                Else
+                    CmbImpresoras.Text = Impresora
+                End If
             Catch ex As Exception
                 LabMsg.Text = "La impresora : " & Impresora & " no existe."
             End Try

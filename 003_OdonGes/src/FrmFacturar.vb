@@ -759,7 +759,7 @@ Public Class FrmFacturar
 
         SoloNumero(e.KeyCode, TexDto, "", False, False)
         If IsNumeric(TexDto.Text) Then
-            If CInt(TexDto.Text) > 100 Then
+            If CDbl(TexDto.Text) > 100 Then
                 TexDto.Text = 100
             End If
         Else

@@ -54,7 +54,9 @@ Partial Public Class FrmOdon
     ''' <summary>Rellena con el color el polígono de un área de la pieza.</summary>
     Private Sub RellenarAreaColor(ByVal NumPieza As Integer, ByVal Coordenadas As String, ByVal ColorRelleno As Color)
         If "" & Coordenadas = "" Then Exit Sub
-        pG.FillPolygon(New SolidBrush(ColorRelleno), PuntosArea(Coordenadas, EsPiezaSuperior(NumPieza)))
+        Using relleno As New SolidBrush(ColorRelleno)
+            pG.FillPolygon(relleno, PuntosArea(Coordenadas, EsPiezaSuperior(NumPieza)))
+        End Using
         PicD3X.Image = pBM
     End Sub
 
@@ -78,7 +80,7 @@ Partial Public Class FrmOdon
         End If
         Dim im As Bitmap
         Try
-            im = New Bitmap(Image.FromFile(pRutaImagenesOdontograma & Nombre & fase & ".png"))
+            im = CargarBitmap(pRutaImagenesOdontograma & Nombre & fase & ".png")
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Exit Sub
@@ -89,25 +91,30 @@ Partial Public Class FrmOdon
                 If superior Then
                     pG.DrawImage(im, New Point(59, 25))
                 Else
-                    im = RotateImage(im, 180)
+                    RotarYLiberar(im, 180)
                     pG.DrawImage(im, New Point(59, pBM.Height - 1 - 25 - im.Height))
                 End If
             Case 7, 8
                 Dim x As Integer = If(NumArea = 7, 23, 94)
                 Dim giro As Single = If(NumArea = 7, -8, 8)
                 If superior Then
-                    pG.DrawImage(RotateImage(im, giro), New Point(x, 38))
+                    RotarYLiberar(im, giro)
+                    pG.DrawImage(im, New Point(x, 38))
                 Else
-                    im = RotateImage(RotateImage(im, -giro), 180)
+                    RotarYLiberar(im, -giro)
+                    RotarYLiberar(im, 180)
                     pG.DrawImage(im, New Point(x, pBM.Height - 1 - 38 - im.Height))
                 End If
             Case 9
-                pG.DrawImage(RotateImage(im, -7.3), New Point(14, 40))
+                RotarYLiberar(im, -7.3)
+                pG.DrawImage(im, New Point(14, 40))
             Case 10
                 pG.DrawImage(im, New Point(57, 25))
             Case 11
-                pG.DrawImage(RotateImage(im, 7.3), New Point(103, 40))
+                RotarYLiberar(im, 7.3)
+                pG.DrawImage(im, New Point(103, 40))
         End Select
+        im.Dispose()
         DibujarContornoArea(NumeroPieza, 0, NumArea)
         PicD3X.Image = pBM
     End Sub
