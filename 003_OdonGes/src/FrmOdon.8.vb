@@ -134,9 +134,7 @@ Partial Public Class FrmOdon
         Dim im As Bitmap
         Try
             ' The file is copied into a new Bitmap so that the rotations work on their own image.
-            Using src As Image = Bitmap.FromFile(pathImage)
-                im = New Bitmap(src)
-            End Using
+            im = CargarBitmap(pathImage)
         Catch ex As Exception
             SalvarError(LabCP.Text & ": " & ex.Message)
             Return False

@@ -81,12 +81,8 @@ Public Class RejillasTests
         Using f = lista()
             f.Show() : Esperar()
             Dim dgv = Ctl(Of DataGridView)(f, "DGV")
-            For Each celda In {"cp|1", "medida|0,01"}
-                dgv.CurrentCell = dgv.Rows(1).Cells(celda.Split("|"c)(0))
-                dgv.BeginEdit(True)
-                dgv.EditingControl.Text = celda.Split("|"c)(1)
-                GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {Keys.Tab})
-            Next
+            Teclear(dgv, 1, "cp", "1")
+            Teclear(dgv, 1, "medida", "0,01")
             dgv.CurrentCell = dgv.Rows(0).Cells("medida") : Esperar()
         End Using
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM medidas WHERE medida=0.01 AND fecha IS NULL")))

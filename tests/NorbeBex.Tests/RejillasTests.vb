@@ -75,12 +75,8 @@ Public Class RejillasTests
         Using f As New FrmVistaH With {.Titulo = "Vales", .SqlString = "SELECT * FROM VALES_DEVOLUCIONES", .NombreTabla = "VALES_DEVOLUCIONES", .CampoClave = "id_vale",
                                         .PermitirAñadir = True, .PermitirModificar = True, .PermitirBorrar = True}
             Dim dgv = Lista(f)
-            For Each celda In {"nombre|LUIS PEREZ", "importe|5"}
-                dgv.CurrentCell = dgv.Rows(1).Cells(celda.Split("|"c)(0))
-                dgv.BeginEdit(True)
-                dgv.EditingControl.Text = celda.Split("|"c)(1)
-                GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {Keys.Tab})
-            Next
+            Teclear(dgv, 1, "nombre", "LUIS PEREZ")
+            Teclear(dgv, 1, "importe", "5")
             dgv.CurrentCell = dgv.Rows(0).Cells("nombre") : Esperar()
         End Using
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM VALES_DEVOLUCIONES WHERE nombre='LUIS PEREZ' AND fecha IS NULL")))
@@ -91,16 +87,6 @@ Public Class RejillasTests
     <Fact>
     Sub ClaveBorradaQueNoEsLaFilaActual()
         Puesto()
-        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('PRUEBA', 'CLAVE A', 'a'), ('PRUEBA', 'CLAVE B', 'b')")
-        Using f As New FrmConfiVerticalListado
-            f.Show() : Esperar()
-            Dim ajustes = Ctl(Of DataGridView)(f, "DGV")
-            Dim filas = ajustes.Rows.Cast(Of DataGridViewRow).Where(Function(r) "" & r.Cells("grupo").Value = "PRUEBA").ToList
-            ajustes.CurrentCell = filas(0).Cells("valor1")
-            Dialogos.Contestar(Resultado(DialogResult.Yes))
-            GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ajustes, {New DataGridViewRowCancelEventArgs(filas(1))})
-            Esperar()
-        End Using
-        Assert.Equal("CLAVE A", CStr(Consulta("SELECT group_concat(clave) FROM Confi_vertical WHERE grupo='PRUEBA'")))
+        Assert.Equal("CLAVE A", ClavesTrasBorrarLaQueNoEsLaActual())
     End Sub
 End Class

@@ -132,16 +132,6 @@ Public Class ListadosTests
     <Fact>
     Sub ClaveBorradaQueNoEsLaFilaActual()
         Preparar()
-        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('PRUEBA', 'CLAVE A', 'a'), ('PRUEBA', 'CLAVE B', 'b')")
-        Using f As New FrmConfiVerticalListado
-            f.Show() : Esperar()
-            Dim ajustes = Ctl(Of DataGridView)(f, "DGV")
-            Dim filas = ajustes.Rows.Cast(Of DataGridViewRow).Where(Function(r) "" & r.Cells("grupo").Value = "PRUEBA").ToList
-            ajustes.CurrentCell = filas(0).Cells("valor1")
-            Dialogos.Contestar(Resultado(DialogResult.Yes))
-            GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ajustes, {New DataGridViewRowCancelEventArgs(filas(1))})
-            Esperar()
-        End Using
-        Assert.Equal("CLAVE A", CStr(Consulta("SELECT group_concat(clave) FROM Confi_vertical WHERE grupo='PRUEBA'")))
+        Assert.Equal("CLAVE A", ClavesTrasBorrarLaQueNoEsLaActual())
     End Sub
 End Class

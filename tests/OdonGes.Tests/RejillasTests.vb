@@ -5,19 +5,6 @@ Imports Xunit
 ''' rejilla, la tecla Supr y los usuarios por su ficha (F3); el orden de los tratamientos de una pieza, en O9Tests.
 ''' </summary>
 Public Class RejillasTests
-    Private Shared Sub Invocar(ByVal control As Control, ByVal metodo As String, ByVal args As Object)
-        GetType(DataGridView).GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {args})
-        Esperar()
-    End Sub
-
-    ''' <summary>Escribe en una celda de la rejilla como el usuario y sale de ella con Tab.</summary>
-    Private Shared Sub Teclear(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String, ByVal texto As String)
-        dgv.CurrentCell = dgv.Rows(fila).Cells(columna)
-        dgv.BeginEdit(True)
-        dgv.EditingControl.Text = texto
-        GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {Keys.Tab})
-    End Sub
-
     <Fact>
     Sub ElegirConDobleClicNoDaError()
         Preparar()
