@@ -182,7 +182,7 @@ Public Module ModuleBas
 #End Region
 
 #Region "Registro de errores"
-    ' Se añade al registro de errores en la carpeta del programa, como FrmTPV.5.vb.
+    ' Se añade al registro de errores en la carpeta del programa, como FrmTPV.Documento.vb.
     Public Sub SalvarError(ByVal Mensaje As String)
         Try
             Using W As StreamWriter = File.AppendText(Application.StartupPath & "\Errores_BrinoLix.txt")

@@ -1,5 +1,5 @@
 ' Stand-in for Compactador2010.exe, the tool that compacts NorbeBex's Access database, which cannot be had
-' here. NorbeBex starts it from its own folder with no arguments and ends at once (MDI.5.vb
+' here. NorbeBex starts it from its own folder with no arguments and ends at once (MDI.Paneles.vb
 ' MenCompactarLaBaseDeDatos and BtnPanic, FrmBorradoBD closing). It finds the database as NorbeBex does
 ' (ModuleBas.CargarSetUpPuestoXml): the folder <configuracion><ruta> of Setup_NorbeBex.xml in the current
 ' folder, else its own folder; the file NorbeBex.accdb. The Access engine's stand-in (stubs/OleDb, compiled in

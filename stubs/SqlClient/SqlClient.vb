@@ -1,5 +1,5 @@
 ' Stand-in for SQL Server and its client (System.Data.SqlClient), which cannot be had here: NorbeBex
-' reaches OdonGes's data through it (FrmTPV.7.vb, MDIevent.vb, FrmPacientesAsociados.vb). Whatever server
+' reaches OdonGes's data through it (FrmTPV.CobroPago.vb, MDIevent.vb, FrmPacientesAsociados.vb). Whatever server
 ' and catalogue the connection string names, the statements go to OdonGes's database file on this machine,
 ' through the Access engine's stand-in (stubs/OleDb): the file that OdonGes's own setting names
 ' (Setup_Odonges.xml, <configuracion><cadenaConexion>, in the current folder), or without it

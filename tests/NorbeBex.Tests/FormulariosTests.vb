@@ -6,7 +6,7 @@ Public Class FormulariosTests
     Sub CadaFormularioSeCreaYseMuestra()
         Puesto()
         Dim fallos As New List(Of String)
-        ' Lo que sus llamadores ponen antes de Show (FrmVistaH.3, FrmVistaV, MDI.7).
+        ' Lo que sus llamadores ponen antes de Show (FrmVistaH.BuscarActualizar, FrmVistaV, MDI.ExplotacionCliente).
         Dim antes As New Dictionary(Of String, Object()) From {
             {"FrmVistaH", {"SqlString", "SELECT * FROM cuentas", "NombreTabla", "cuentas", "CampoClave", "id_cuenta", "CamposOcultos", "", "CamposBloqueados", ""}},
             {"FrmVistaV", {"SqlString", "SELECT * FROM cuentas WHERE id_cuenta=1", "NombreTabla", "cuentas", "CampoClave", "id_cuenta", "valorCampoClave", 1, "CamposOcultos", "", "CamposBloqueados", ""}},

@@ -84,7 +84,7 @@ Public Class N7Tests
         End Using
     End Sub
 
-    ''' <summary>Listados › Cierres de Caja (MDI.6): cada columna que totaliza tiene su total, también [total anulado].</summary>
+    ''' <summary>Listados › Cierres de Caja (MDI.Listados): cada columna que totaliza tiene su total, también [total anulado].</summary>
     <Fact>
     Sub ListaDeCierresTotalizaElTotalAnulado()
         Puesto()
@@ -350,7 +350,7 @@ Public Class N7Tests
         IO.File.Delete(pdf)
     End Sub
 
-    ''' <summary>Un documento nuevo como lo abren los botones de MDI.4 (BtnTipoCom, BtnTipoGas…), mostrado.</summary>
+    ''' <summary>Un documento nuevo como lo abren los botones de MDI.Consultas (BtnTipoCom, BtnTipoGas…), mostrado.</summary>
     Friend Shared Function NuevoDocumento(ByVal tipo As String, ByVal cuenta As String) As FrmTPV
         Dim tpv As New FrmTPV With {.Id_Operario = "1", .C_Cuenta = cuenta, .ModoTPV = False, .NumeroDocumento = tipo}
         Dialogos.Contestar()

@@ -11,7 +11,7 @@ Public Class RejillasTests
     <Fact>
     Sub FichaDeUnaListaAñadeYCambiaYLaListaLoMuestra()
         Puesto()
-        ' Mantenimiento › Bancos y cajas (MDI.4)
+        ' Mantenimiento › Bancos y cajas (MDI.Consultas)
         Dim f As New FrmVistaH With {.Titulo = "Bancos y Cajas", .SqlString = "SELECT * FROM bancos", .NombreTabla = "bancos", .CampoClave = "id_banco",
             .CamposBloqueados = "id_banco", .PermitirAñadir = True, .PermitirModificar = True, .TextoAbuscar = ""}
         Dim dgv = Lista(f)

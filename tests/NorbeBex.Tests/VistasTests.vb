@@ -23,7 +23,7 @@ Public Class VistasTests
         Ctl(Of Button)(lista, "BtnBuscar").PerformClick() : Application.DoEvents()
         Assert.Equal({doc.NumDoc}, dgv.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("numdoc").Value)))
         lista.Close()
-        ' Pendientes de cobro (MDI.5: WHERE pendiente) y el movimiento de caja sin cerrar
+        ' Pendientes de cobro (MDI.Paneles: WHERE pendiente) y el movimiento de caja sin cerrar
         Assert.Equal(60.0, CDbl(Consulta("SELECT pendiente FROM v_pendientes_cobro WHERE pendiente AND numdoc='" & doc.NumDoc & "'")))
         Assert.Equal("EFEC", CStr(Consulta("SELECT forma FROM V_MOVIMIENTOS WHERE id_cierre=0 AND tipo='C' AND numdoc='" & doc.NumDoc & "'")))
         Factura("60", "60").NuevoMovimiento("-60", "EFEC", "", Now.ToString, 1, 1, 0)
@@ -59,7 +59,7 @@ Public Class VistasTests
         central.Close()
     End Sub
 
-    ''' <summary>Explotación › Médicos (MDI.6): la ficha del médico DR LOPEZ (tanto 10), como la abre FrmVistaH.BtnVista.</summary>
+    ''' <summary>Explotación › Médicos (MDI.Listados): la ficha del médico DR LOPEZ (tanto 10), como la abre FrmVistaH.BtnVista.</summary>
     Private Function FichaDeMedico() As FrmVistaV
         Consulta("INSERT INTO medicos_externos (c_medico, nombre, tanto) VALUES (1, 'DR LOPEZ', 10)")
         Dim id = CInt(Consulta("SELECT id FROM medicos_externos WHERE c_medico=1"))
@@ -203,7 +203,7 @@ Public Class VistasTests
         Factura("100", "40")
         Factura("50", , , 2, "C")   ' compra al proveedor genérico, sin pagar
         Consulta("INSERT INTO articulos (codArt, descripcion, cantidad, CantMinima, ControlStock) VALUES ('B1', 'GUANTES', 2, 5, -1)")
-        ' Consulta, columna que lee la lista del menú y su valor (MDI.3, MDI.4, MDIevent)
+        ' Consulta, columna que lee la lista del menú y su valor (MDI.LineaComandos, MDI.Consultas, MDIevent)
         Dim listas = {({"SELECT * FROM V_FACTURADO_AÑO", "total", "100"}), ({"SELECT * FROM V_FACTURADO_MES_Y_OPERARIO", "nombre", "ADMINISTRADOR"}),
                       ({"SELECT * FROM V_FACTURADO_DIA", "total", "100"}), ({"SELECT * FROM V_diario ORDER BY fecha", "debe", "100"}),
                       ({"SELECT * FROM v_pendientes_pago", "pendiente", "50"}), ({"SELECT * FROM V_movimientos_de_cobro ORDER BY fecha", "importe", "40"}),
@@ -217,7 +217,7 @@ Public Class VistasTests
         Next
     End Sub
 
-    ' A13 (issue 67): F3 en un cobro de Movimientos › de Cobros realizados (MDI.4) abre su ficha entera, con la fecha del
+    ' A13 (issue 67): F3 en un cobro de Movimientos › de Cobros realizados (MDI.Consultas) abre su ficha entera, con la fecha del
     ' cobro (el selector de fecha de Mono no toma en su texto la hora que le daba el enlace, y la ficha quedaba a medias), y
     ' su Aceptar la cierra.
     <Fact>
@@ -283,7 +283,7 @@ Public Class VistasTests
         lista.Close()
     End Sub
 
-    ' Issue 97: Desglose de facturas (MDI.5) sacaba también los documentos cuyo número de factura se devolvió (factura '').
+    ' Issue 97: Desglose de facturas (MDI.Paneles) sacaba también los documentos cuyo número de factura se devolvió (factura '').
     <Fact>
     Sub DesgloseDeFacturasDejaFueraLasDevueltas()
         Puesto()
@@ -306,7 +306,7 @@ Public Class VistasTests
         End Using
     End Sub
 
-    ' Issue 97: el calendario del listado por cliente (MDI.7) se abre en la fecha ya escrita en su caja, y Aceptar la deja.
+    ' Issue 97: el calendario del listado por cliente (MDI.ExplotacionCliente) se abre en la fecha ya escrita en su caja, y Aceptar la deja.
     <Fact>
     Sub CalendarioDelListadoPorClienteTomaLaFechaEscrita()
         Puesto()

@@ -1,4 +1,0 @@
-Partial Class FrmCobrosPagos
-    Inherits System.Windows.Forms.Form
-
-End Class
