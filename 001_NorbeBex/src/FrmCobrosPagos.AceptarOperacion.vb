@@ -9,7 +9,7 @@ Partial Public Class FrmCobrosPagos
         Dim ImporteDelAsiento As Single
         Dim ImporteADistribuir As Single
         Dim ContabilizarBanco As Boolean
-        Dim ValeAConsumir As String = ""
+        Dim ValeConsumido As String = ""
         Dim ImporteConsumidoVale As Single
 
 
@@ -157,7 +157,7 @@ Partial Public Class FrmCobrosPagos
                         ' numeric, e.g. 12,5 becomes 12.5.
                         comando.CommandText = "UPDATE VALES_DEVOLUCIONES SET consumido=consumido+" & Consumido.ToString.Replace(",", ".") & " WHERE Id_vale=" & IdValeDevolucion
                         comando.ExecuteNonQuery()
-                        ValeAConsumir = IdValeDevolucion
+                        ValeConsumido = IdValeDevolucion
                         ImporteConsumidoVale = Consumido
                         cn.Close()
                         'para imprimir
@@ -208,11 +208,11 @@ Partial Public Class FrmCobrosPagos
 
                 'el TPV puede venir generado de la clase DOCUMENTO
                 If Id_TPV = -1 Then
-                    If ValeAConsumir <> "" Then
+                    If ValeConsumido <> "" Then
                         Dim cnVale As New OleDbConnection(pCadenaConexion)
                         Dim cmVale As New OleDbCommand("UPDATE VALES_DEVOLUCIONES SET consumido=consumido-? WHERE Id_vale=?", cnVale)
                         cmVale.Parameters.AddWithValue("@consumido", ImporteConsumidoVale)
-                        cmVale.Parameters.AddWithValue("@Id_vale", CInt(Val(ValeAConsumir)))
+                        cmVale.Parameters.AddWithValue("@Id_vale", CInt(Val(ValeConsumido)))
                         cnVale.Open()
                         cmVale.ExecuteNonQuery()
                         cnVale.Close()

@@ -44,9 +44,9 @@ Public Class FrmTecladoNumerico
         Select Case e.KeyChar
             Case "0"c To "9"c, ","c
                 If e.KeyChar <> ","c Or MostrarComa Then Tecla_Click(New Button With {.Text = e.KeyChar}, e)
-            Case ChrW(8) : BtnBack.PerformClick()
-            Case ChrW(13) : BtnAceptar.PerformClick()
-            Case ChrW(27) : BtnCancelar.PerformClick()
+            Case ChrW(Keys.Back) : BtnBack.PerformClick()
+            Case ChrW(Keys.Return) : BtnAceptar.PerformClick()
+            Case ChrW(Keys.Escape) : BtnCancelar.PerformClick()
         End Select
         e.Handled = True
     End Sub
