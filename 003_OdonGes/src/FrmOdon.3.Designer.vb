@@ -1,4 +1,0 @@
-Partial Class FrmOdon
-    Inherits System.Windows.Forms.Form
-
-End Class
