@@ -240,7 +240,7 @@ Public Module BasOdonGes
             Using dr As OleDbDataReader = cm.ExecuteReader
                 If Not dr.Read Then Return False
                 For n As Integer = 0 To 3
-                    If ("" & dr.Item(n).ToString).Trim <> "" Then Return True
+                    If dr.Item(n).ToString.Trim <> "" Then Return True
                 Next
             End Using
         End Using
