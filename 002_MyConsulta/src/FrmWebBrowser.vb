@@ -1,5 +1,5 @@
 ''' <summary>
-''' Small browser window of the toolbar's hidden "Web" button (MDI.4.vb:302): an address box
+''' Small browser window of the toolbar's hidden "Web" button (MDI.Especialidades.vb): an address box
 ''' and the page.
 ''' </summary>
 Public Class FrmWebBrowser

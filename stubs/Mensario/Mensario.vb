@@ -1,5 +1,5 @@
 ' Stand-in for the Mensario SMS platform (its XML API over HTTPS, .../sem/api/api.do), which
-' cannot be had here. Written only from what ClaseMensario (002 MANEJOBBDD.Mensario.vb, 003
+' cannot be had here. Written only from what ClaseMensario (002 ClaseMensario.vb, 003
 ' ClaseMensario.vb) sends and parses: a POST of <api><task>…</task><license number user pass/>…
 ' answered with <result>OK</result>… or <result>KO</result><error>CODIGO</error>.
 ' Plain HTTP on 127.0.0.1; the programs reach it through the confi_vertical key

@@ -5,7 +5,7 @@ Public Class RejillasTests
     <Fact>
     Sub UsuarioAñadidoYCambiadoPorSuFicha()
         Preparar()
-        ' Herramientas › Configuración › Usuarios (MDI.2)
+        ' Herramientas › Configuración › Usuarios (MDI.Arranque)
         Dim f As New FrmVistaH With {.Titulo = "Usuarios y médicos", .SqlString = "SELECT * FROM Agenda_medicos", .NombreTabla = "Agenda_medicos", .CampoClave = "Id_Medico",
             .AnchosColumnas = New Hashtable From {{"nombre", 300}}, .CamposOcultos = "nif direccion cp localidad telefono fax", .CamposBloqueados = "id_medico",
             .ValoresPredefinidos = New Hashtable From {{"primeratabla", "VISITASG"}, {"tablasacceso", "TODAS"}}, .PermitirAñadir = True, .PermitirModificar = True, .TextoAbuscar = ""}
