@@ -26,9 +26,9 @@ Partial Public Class FrmAgenda
             If Hora(r("HoraExcluida2" & i)) <> "" Then HorasExcluidas2.Add(Hora(r("HoraExcluida2" & i)))
         Next
         Franja1 = Hora(r("Franja1")) : FRanja2 = Hora(r("Franja2")) : FRanja3 = Hora(r("Franja3"))
-        SaltarLunes = Si(r("SaltarLunes")) : SaltarMartes = Si(r("SaltarMartes")) : SaltarMiercoles = Si(r("SaltarMiercoles"))
-        SaltarJueves = Si(r("SaltarJueves")) : SaltarViernes = Si(r("SaltarViernes"))
-        SaltarSabados = Si(r("SaltarSabados")) : SaltarDomingos = Si(r("SaltarDomingos"))
+        SaltarLunes = Marcado(r("SaltarLunes")) : SaltarMartes = Marcado(r("SaltarMartes")) : SaltarMiercoles = Marcado(r("SaltarMiercoles"))
+        SaltarJueves = Marcado(r("SaltarJueves")) : SaltarViernes = Marcado(r("SaltarViernes"))
+        SaltarSabados = Marcado(r("SaltarSabados")) : SaltarDomingos = Marcado(r("SaltarDomingos"))
         Return True
     End Function
 
@@ -38,7 +38,7 @@ Partial Public Class FrmAgenda
         Return Format(CDate(Valor), "HH:mm")
     End Function
 
-    Private Function Si(ByVal Valor As Object) As Boolean
+    Private Function Marcado(ByVal Valor As Object) As Boolean
         Return Not IsDBNull(Valor) AndAlso CBool(Valor)
     End Function
 
