@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Xunit
 
-''' <summary>M5: la agenda de citas de un médico (FrmAgenda) con su rejilla del día, sus botones y sus menús.</summary>
+''' <summary>La agenda de citas de un médico (FrmAgenda) con su rejilla del día, sus botones y sus menús.</summary>
 Public Class AgendaTests
     ' El viernes que viene: la agenda sembrada salta sábados y domingos.
     Private ReadOnly Viernes As Date = Today.AddDays(((DayOfWeek.Friday - Today.DayOfWeek) + 7) Mod 7 + 7)
@@ -185,7 +185,7 @@ Public Class AgendaTests
         End Try
     End Sub
 
-    ' M2: las consultas guardadas V_OCUPACION (huecos libres de los próximos días) y V_QUE_DIA_TENGO_CITA (buscar).
+    ' Las consultas guardadas V_OCUPACION (huecos libres de los próximos días) y V_QUE_DIA_TENGO_CITA (buscar).
     <Fact>
     Sub LaCitaCuentaEnLaOcupacionYSeEncuentraAlBuscar()
         Preparar()
@@ -207,7 +207,7 @@ Public Class AgendaTests
         End Using
     End Sub
 
-    ' S1: las horas cambiadas en FrmAgendaSetup cambian la rejilla del día.
+    ' Las horas cambiadas en FrmAgendaSetup cambian la rejilla del día.
     <Fact>
     Sub LasHorasDeLaConfiguracionCambianLaRejilla()
         Preparar()
@@ -228,7 +228,7 @@ Public Class AgendaTests
         End Using
     End Sub
 
-    ' A5: el día impreso (ClasePrintDGV) sale en la impresora PDF con sus citas.
+    ' El día impreso (ClasePrintDGV) sale en la impresora PDF con sus citas.
     <Fact>
     Sub ElDiaImpresoSaleEnPDF()
         Preparar()
@@ -259,7 +259,7 @@ Public Class AgendaTests
         agenda.Close()
     End Sub
 
-    ' S1: "Borrar citas agenda antiguas" (FrmAgendaBorrar) borra las anteriores a la fecha dada y deja las demás.
+    ' "Borrar citas agenda antiguas" (FrmAgendaBorrar) borra las anteriores a la fecha dada y deja las demás.
     <Fact>
     Sub BorrarCitasAntiguasDejaLasPosteriores()
         Preparar()
@@ -377,7 +377,7 @@ Public Class AgendaTests
         End Using
     End Sub
 
-    ' Listados > Citas: las del último mes (filtro de fechas) y su impresión en PDF (A5).
+    ' Listados > Citas: las del último mes (filtro de fechas) y su impresión en PDF.
     <Fact>
     Sub ListadoDeCitasDelUltimoMesImpreso()
         Preparar()

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Xunit
 
-''' <summary>M4 y A3: las consultas de un paciente, sus listas, la receta y el informe de Word.</summary>
+''' <summary>Las consultas de un paciente, sus listas, la receta y el informe de Word.</summary>
 Public Class ConsultasTests
     Private Shared Function Abierto(Of T As Form)() As T
         Return Principal().MdiChildren.OfType(Of T).Last
@@ -69,7 +69,7 @@ Public Class ConsultasTests
         End Using
     End Sub
 
-    ' Issue 73: en la receta de una evolución (que deshabilita la ventana principal y la muestra sobre FrmOpaca), Seleccionar
+    ' En la receta de una evolución (que deshabilita la ventana principal y la muestra sobre FrmOpaca), Seleccionar
     ' Medicamentos abre la lista cargada y encima, sin aviso; en ella, tras Salvar un medicamento nuevo (su aviso y Salvar
     ' deshabilitado con el foco dejan la ventana sin foco), un clic en una celda y lo tecleado llegan a ella; el doble clic en
     ' uno lo lleva a la receta, que vuelve a estar encima, y al tratamiento (la lista, hija de la principal deshabilitada,
@@ -111,7 +111,7 @@ Public Class ConsultasTests
         End Using
     End Sub
 
-    ' M2: "Generador de Especialidades" (Herramientas) añade las dos tablas de la especialidad, y su consulta muestra la evolución.
+    ' "Generador de Especialidades" (Herramientas) añade las dos tablas de la especialidad, y su consulta muestra la evolución.
     <Fact>
     Sub GeneradorDeEspecialidadesAñadeSusDosTablas()
         Preparar()

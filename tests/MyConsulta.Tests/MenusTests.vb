@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>A15 (issue 73): el menú de la ventana principal con el teclado.</summary>
+''' <summary>El menú de la ventana principal con el teclado.</summary>
 Public Class MenusTests
     ' Mientras se espera con DoEvents (la espera de la prueba, como el bucle de una lista del programa), Alt+H despliega
     ' Herramientas y Esc lo recoge: el DoEvents de Mono no pasaba Alt con una letra por PreProcessMessage, ni daba las teclas
@@ -17,7 +17,7 @@ Public Class MenusTests
         Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()     ' y otro Esc deja la barra, que aún tenía las teclas
     End Sub
 
-    ' Issue 76 (3): en la espera, tras Alt+H y un Esc (la barra sigue con las teclas, como en Windows), un clic en una celda
+    ' En la espera, tras Alt+H y un Esc (la barra sigue con las teclas, como en Windows), un clic en una celda
     ' de Medicamentos acaba el modo menú, como en el bucle de mensajes, y lo tecleado llega a ella; el DoEvents de Mono
     ' dejaba las teclas en la barra hasta otro Esc.
     <Fact>

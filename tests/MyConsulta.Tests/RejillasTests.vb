@@ -40,7 +40,7 @@ Public Class RejillasTests
         f.Close()
     End Sub
 
-    ' A19 (issue 85, 3): Menú › Medicamentos, F3 y Nuevo: la ficha nueva muestra el RMO 1 que se guarda (Mono no daba a sus
+    ' Menú › Medicamentos, F3 y Nuevo: la ficha nueva muestra el RMO 1 que se guarda (Mono no daba a sus
     ' cajas lo que Nuevo escribe en la fila nueva tras ir a ella).
     <Fact>
     Sub NuevoEnLaFichaDeMedicamentosMuestraSuRMO()
@@ -57,7 +57,7 @@ Public Class RejillasTests
         lista.Close()
     End Sub
 
-    ' Issue 76: lo tecleado nada más abrir Medicamentos, sin un clic, empieza el medicamento de la línea vacía; Mono dejaba la
+    ' Lo tecleado nada más abrir Medicamentos, sin un clic, empieza el medicamento de la línea vacía; Mono dejaba la
     ' celda actual en la columna id, que se oculta, y lo escrito iba a ella y la rejilla ya no dejaba salir.
     <Fact>
     Sub LoTecleadoAlAbrirMedicamentosEmpiezaElMedicamento()

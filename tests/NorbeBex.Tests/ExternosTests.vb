@@ -96,7 +96,7 @@ Public Class ExternosTests
         End Try
     End Sub
 
-    ''' <summary>Tras la copia de seguridad (botón Defragmentar; la copia: MendadosN5Tests), con Sí NorbeBex arranca Compactador2010.exe y se cierra: la base queda compactada con sus datos.</summary>
+    ''' <summary>Tras la copia de seguridad (botón Defragmentar; la copia: ArticulosCopiaYValesTests), con Sí NorbeBex arranca Compactador2010.exe y se cierra: la base queda compactada con sus datos.</summary>
     <Fact>
     Sub NorbeBexCompactaLaBaseTrasLaCopiaDeSeguridad()
         Dim carpeta = NuevaInstalacion()
@@ -106,8 +106,8 @@ Public Class ExternosTests
         Consulta("DELETE FROM cuentas WHERE nombre1='BORRAR'")
         Consulta("UPDATE confi_vertical SET valor1='0' WHERE clave='OCULTAR BOTON COPIA SEGURIDAD'")
         Dim antes = New FileInfo(carpeta & pNombreBD).Length
-        Using web As New Net.HttpListener, p = N7Tests.PrimeraSesion(carpeta, web)
-            N7Tests.Clic("^Defragmentar$")
+        Using web As New Net.HttpListener, p = DocumentosTests.PrimeraSesion(carpeta, web)
+            DocumentosTests.Clic("^Defragmentar$")
             Assert.True(p.EsperarVentana("^OK$"), "aviso de la copia hecha")
             p.Teclas("Return")
             Assert.True(p.EsperarVentana("^Yes$"), "pregunta de compactar")

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Xunit
 
-''' <summary>A7.5: el logo que NorbeBex carga por su ruta para imprimir los documentos.</summary>
+''' <summary>El logo que NorbeBex carga por su ruta para imprimir los documentos.</summary>
 Public Class ImagenesTests
     ' logo.png junto al programa es el logo con el que se imprimen los documentos (FrmImagenes, que abre la ventana principal).
     <Fact>

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Lo que otro programa escribe en la base mientras NorbeBex está abierto (issue 34).</summary>
+''' <summary>Lo que otro programa escribe en la base mientras NorbeBex está abierto.</summary>
 Public Class LectoresTests
     ''' <summary>
     ''' Con un lector sin cerrar (como el de NumeroDocumentosPendites al abrir un documento en el TPV), una factura que

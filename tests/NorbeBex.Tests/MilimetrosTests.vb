@@ -2,10 +2,10 @@ Imports Xunit
 
 ''' <summary>
 ''' Las páginas que NorbeBex dibuja en milímetros salen en la impresora PDF donde se dibujan (pdftotext -bbox, en puntos:
-''' N7Tests.Mm por milímetro), también su texto, que el GDI+ de Mono pone en puntos.
+''' DocumentosTests.Mm por milímetro), también su texto, que el GDI+ de Mono pone en puntos.
 ''' </summary>
 Public Class MilimetrosTests
-    Private Const Mm As Single = N7Tests.Mm
+    Private Const Mm As Single = DocumentosTests.Mm
 
     ''' <summary>
     ''' F9 › Vale devolución: seis líneas en blanco de 9 mm (el tamaño de letra por omisión), el código de barras de
@@ -23,7 +23,7 @@ Public Class MilimetrosTests
         Ctl(Of Button)(cobro, "BtnValeDevolucion").PerformClick()
         Dim desde = Now
         Ctl(Of Button)(cobro, "ComAceptarOperacion").PerformClick()
-        Dim palabras = N7Tests.PalabrasImpresas(desde, empresa)
+        Dim palabras = DocumentosTests.PalabrasImpresas(desde, empresa)
         Dim logo = Ctl(Of PictureBox)(Predeterminado(Of FrmImagenes)(), "PicLogo")
         Dim texto As Single = 6 * 9 + 10.2F + 210 * logo.Height / logo.Width
         Assert.InRange(palabras.First(Function(w) w.Item1 = ".").Item3, 9 * Mm, 10 * Mm)
@@ -45,7 +45,7 @@ Public Class MilimetrosTests
         Dim desde = Now
         Ctl(Of Button)(etiquetas, "BtnImprimir").PerformClick()
         etiquetas.Close()
-        Dim palabras = N7Tests.PalabrasImpresas(desde, articulo)
+        Dim palabras = DocumentosTests.PalabrasImpresas(desde, articulo)
         Dim sitio = Function(texto As String) palabras.First(Function(w) w.Item1 = texto)
         Assert.InRange(sitio(articulo).Item2, 0.8 * Mm, 1.3 * Mm)
         Assert.InRange(sitio(articulo).Item3, 0.8 * Mm, 1.8 * Mm)

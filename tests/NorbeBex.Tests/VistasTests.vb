@@ -82,7 +82,7 @@ Public Class VistasTests
         Assert.Equal(25.0, CDbl(Consulta("SELECT [importe medico] FROM V_COMISIONES_OPERARIOS WHERE id_operario=1")))
     End Sub
 
-    ' Issue 73: en la ficha de un médico (F3 en Herramientas › Configuración › Médicos) el nombre es una caja de una línea
+    ' En la ficha de un médico (F3 en Herramientas › Configuración › Médicos) el nombre es una caja de una línea
     ' (TEXT(50) en NorbeBex.sql); Enter tras lo tecleado al final pasa al campo siguiente y lo guardado no lleva salto de línea.
     <Fact>
     Sub EnterEnElNombreDeUnMedicoNoGuardaSaltoDeLinea()
@@ -119,10 +119,10 @@ Public Class VistasTests
         Return Application.OpenForms.OfType(Of FrmVistaV).Single
     End Function
 
-    ' A15 (issue 73): el tanto escrito en la ficha que F3 abre desde Herramientas › Configuración › Médicos y, con el foco aún en
+    ' El tanto escrito en la ficha que F3 abre desde Herramientas › Configuración › Médicos y, con el foco aún en
     ' su caja, Ctrl+S (pintado en Aceptar) lo guardan y la cierran como el botón (Mono no registraba el atajo que el diseñador
-    ' da tras poner el elemento en su barra). A16 (issue 76): la S, que se suelta con la lista ya a la vista, no empieza a
-    ' editar su celda (ni sale el aviso de error de la columna); A17 (issue 79): ni sus repeticiones, pulsada 1 s más.
+    ' da tras poner el elemento en su barra). La S, que se suelta con la lista ya a la vista, no empieza a
+    ' editar su celda (ni sale el aviso de error de la columna); ni sus repeticiones, pulsada 1 s más.
     <Fact>
     Sub CtrlSEnLaFichaNoEditaLaListaDeMedicos()
         Puesto()
@@ -147,7 +147,7 @@ Public Class VistasTests
         End Using
     End Sub
 
-    ' A18 (issue 82): Nuevo en la ficha de CAJA CENTRAL (id 0) de Herramientas › Configuración › Bancos y Cajas da una ficha en
+    ' Nuevo en la ficha de CAJA CENTRAL (id 0) de Herramientas › Configuración › Bancos y Cajas da una ficha en
     ' blanco; su clave, que hace la base, no era la 0 de la fila cargada; con un nombre y Ctrl+S, un banco nuevo con id nuevo.
     <Fact>
     Sub NuevoEnLaFichaDeCajaCentralAñadeUnBanco()
@@ -172,7 +172,7 @@ Public Class VistasTests
         End Using
     End Sub
 
-    ' A18 (issue 82): un error en lo que hace un atajo (Ctrl+N en esa ficha, en una base hecha antes de que la clave de bancos
+    ' Un error en lo que hace un atajo (Ctrl+N en esa ficha, en una base hecha antes de que la clave de bancos
     ' fuera de la base) sale en el aviso del programa, como tras un clic, y el programa sigue (Mono lo acababa).
     <Fact>
     Sub UnErrorEnElAtajoDeLaFichaSaleEnSuAvisoYElProgramaSigue()
@@ -217,7 +217,7 @@ Public Class VistasTests
         Next
     End Sub
 
-    ' A13 (issue 67): F3 en un cobro de Movimientos › de Cobros realizados (MDI.Consultas) abre su ficha entera, con la fecha del
+    ' F3 en un cobro de Movimientos › de Cobros realizados (MDI.Consultas) abre su ficha entera, con la fecha del
     ' cobro (el selector de fecha de Mono no toma en su texto la hora que le daba el enlace, y la ficha quedaba a medias), y
     ' su Aceptar la cierra.
     <Fact>
@@ -241,7 +241,7 @@ Public Class VistasTests
         lista.Close()
     End Sub
 
-    ' Issue 97: el total de una columna con decimales (FrmVistaH.Totalizar) se sumaba en Single y perdía los céntimos.
+    ' El total de una columna con decimales (FrmVistaH.Totalizar) se sumaba en Single y perdía los céntimos.
     <Fact>
     Sub TotalDeUnaColumnaConDecimalesGuardaLosCentimos()
         Puesto()
@@ -254,7 +254,7 @@ Public Class VistasTests
         lista.Close()
     End Sub
 
-    ' Issue 97: una búsqueda sin filas tras otra con filas dejaba a la vista (y para imprimir) los totales de la anterior.
+    ' Una búsqueda sin filas tras otra con filas dejaba a la vista (y para imprimir) los totales de la anterior.
     <Fact>
     Sub BuscarSinResultadosQuitaLosTotales()
         Puesto()
@@ -271,7 +271,7 @@ Public Class VistasTests
         lista.Close()
     End Sub
 
-    ' Issue 97: Copiar (FrmVistaH.BtnCopiarPP) en una lista sin filas fallaba (el límite -1 en un UShort).
+    ' Copiar (FrmVistaH.BtnCopiarPP) en una lista sin filas fallaba (el límite -1 en un UShort).
     <Fact>
     Sub CopiarUnaListaSinFilasNoFalla()
         Puesto()
@@ -283,7 +283,7 @@ Public Class VistasTests
         lista.Close()
     End Sub
 
-    ' Issue 97: Desglose de facturas (MDI.Paneles) sacaba también los documentos cuyo número de factura se devolvió (factura '').
+    ' Desglose de facturas (MDI.Paneles) sacaba también los documentos cuyo número de factura se devolvió (factura '').
     <Fact>
     Sub DesgloseDeFacturasDejaFueraLasDevueltas()
         Puesto()
@@ -306,7 +306,7 @@ Public Class VistasTests
         End Using
     End Sub
 
-    ' Issue 97: el calendario del listado por cliente (MDI.ExplotacionCliente) se abre en la fecha ya escrita en su caja, y Aceptar la deja.
+    ' El calendario del listado por cliente (MDI.ExplotacionCliente) se abre en la fecha ya escrita en su caja, y Aceptar la deja.
     <Fact>
     Sub CalendarioDelListadoPorClienteTomaLaFechaEscrita()
         Puesto()

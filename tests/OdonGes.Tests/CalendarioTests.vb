@@ -100,7 +100,7 @@ Public Class CalendarioTests
         End Using
     End Sub
 
-    ' S1: el horario cambiado en FrmAgendaSetup cambia la rejilla del día.
+    ' El horario cambiado en FrmAgendaSetup cambia la rejilla del día.
     <Fact>
     Sub HorarioCambiadoEnLaConfiguracionCambiaLaRejilla()
         Preparar()
@@ -142,7 +142,7 @@ Public Class CalendarioTests
         End Using
     End Sub
 
-    ' Issue 76 (6): en Festivos, hija del MDI con su código de arrastre, "Afecta a" elegido con un clic en su lista
+    ' En Festivos, hija del MDI con su código de arrastre, "Afecta a" elegido con un clic en su lista
     ' desplegada: la ventana se queda donde estaba y el festivo es de ese médico.
     <Fact>
     Sub FestivoDeUnMedicoElegidoConUnClicEnLaLista()
@@ -152,8 +152,8 @@ Public Class CalendarioTests
             Ctl(Of Button)(f, "BtnNuevo").PerformClick()
             Ctl(Of TextBox)(f, "TexMotivo").Text = "Congreso"
             Dim combo = Ctl(Of ComboBox)(f, "CmbNombre")
-            O9Tests.Clic(combo)                                                         ' la lista se abre debajo
-            O9Tests.Clic(combo, 20, combo.Height + combo.ItemHeight * 3 \ 2)           ' su segunda línea
+            TratamientosYMedicamentosTests.Clic(combo)                                                         ' la lista se abre debajo
+            TratamientosYMedicamentosTests.Clic(combo, 20, combo.Height + combo.ItemHeight * 3 \ 2)           ' su segunda línea
             Assert.Equal(donde, f.Location)
             Assert.Equal("1 - Doctor Uno", combo.Text)
             Ctl(Of Button)(f, "BtnAceptar").PerformClick()

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>S1: las formas que OdonGes comparte con MyConsulta (FrmAgendaBorrar, FrmTratamiento) desde los sitios de OdonGes.</summary>
+''' <summary>Las formas que OdonGes comparte con MyConsulta (FrmAgendaBorrar, FrmTratamiento) desde los sitios de OdonGes.</summary>
 Public Class CompartidosTests
     <Fact>
     Sub BorrarAgendaQuitaLasCitasAnterioresALaFecha()

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>O3: cada formulario del programa se crea y se muestra sin error de recursos.</summary>
+''' <summary>Cada formulario del programa se crea y se muestra sin error de recursos.</summary>
 Public Class FormulariosTests
     <Fact>
     Sub CadaFormularioSeCreaYSeMuestra()

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>A5: lo que OdonGes imprime sale por la impresora PDF (stubs/impresora-pdf.sh); y las plantillas de las recetas.</summary>
+''' <summary>Lo que OdonGes imprime sale por la impresora PDF (stubs/impresora-pdf.sh); y las plantillas de las recetas.</summary>
 Public Class ImpresionTests
     ' Las citas del día en una rejilla impresa con ClasePrintDGV: cada valor sale entero y dentro de la página.
     <Fact>
@@ -12,7 +12,7 @@ Public Class ImpresionTests
             Dim desde = Now.AddSeconds(-1)
             Dialogos.Contestar(Resultado(DialogResult.OK))      ' opciones de impresión, si el programa las tiene
             Ctl(Of Button)(cal, "BtnImprimir").PerformClick()
-            Dim palabras = O8Tests.PalabrasImpresas(desde, "Agenda citas de: 1-Doctor Uno")
+            Dim palabras = CalendarioEImagenesTests.PalabrasImpresas(desde, "Agenda citas de: 1-Doctor Uno")
             Dim texto = String.Join(" ", palabras.Select(Function(p) p.Item1))
             For Each valor In {"10:00 10:30 PEREZ ANA", "600111222", "Revisar la corona provisional del primer molar superior derecho antes de cementar"}
                 Assert.Contains(valor, texto)
@@ -34,13 +34,13 @@ Public Class ImpresionTests
             Dim desde = Now.AddSeconds(-1)
             Dialogos.Contestar()
             Ctl(Of Button)(receta, "BtnImprimir").PerformClick()
-            Dim delantera = O8Tests.PalabrasImpresas(desde, "AMOXICILINA 500 MG")
+            Dim delantera = CalendarioEImagenesTests.PalabrasImpresas(desde, "AMOXICILINA 500 MG")
             EnMilimetros(delantera.First(Function(p) p.Item1 = "PEREZ"), 35, 120)         ' mmX/mmY NOMBRE IMPRESORA RECETAS
             EnMilimetros(delantera.First(Function(p) p.Item1 = "AMOXICILINA"), 35, 60)    ' mmX/mmY MEDICAMENTOS IMPRESORA RECETAS
             Ctl(Of TextBox)(receta, "TextBox2").Text = "IBUPROFENO 600 MG: un comprimido cada ocho horas"
             desde = Now.AddSeconds(-1)
             Ctl(Of Button)(receta, "BtnImprimirTrasera").PerformClick()
-            Dim trasera = O8Tests.PalabrasImpresas(desde, "IBUPROFENO")   ' entera, desde su margen (20, 20) como la delantera
+            Dim trasera = CalendarioEImagenesTests.PalabrasImpresas(desde, "IBUPROFENO")   ' entera, desde su margen (20, 20) como la delantera
             Assert.Equal("IBUPROFENO 600 MG: un comprimido cada ocho horas", String.Join(" ", trasera.Select(Function(p) p.Item1)))
             EnMilimetros(trasera(0), 20, 20)
         End Using

@@ -25,7 +25,7 @@ Public Class ListadosTests
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM Agenda_Usuarios")))
     End Sub
 
-    ' A19 (issue 85, 2): F3 en la lista de usuarios, Nuevo, un nombre, dos casillas marcadas seguidas con el ratón en el mismo
+    ' F3 en la lista de usuarios, Nuevo, un nombre, dos casillas marcadas seguidas con el ratón en el mismo
     ' punto de cada una, un clic en el nombre y Ctrl+S: se guardan las dos (Mono daba el segundo clic por doble clic, que no
     ' da el foco, y la segunda casilla no pasaba su valor a la fila).
     <Fact>

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; Intro pasa a la caja siguiente; F1 y sus opciones (A12: elegida con un clic, sin mover la ficha); un paciente nuevo desde una cita.</summary>
+''' <summary>La ficha del paciente (FrmPaciente): abrir, cambiar y guardar al cerrar; Intro pasa a la caja siguiente; F1 y sus opciones (elegida con un clic, sin mover la ficha); un paciente nuevo desde una cita.</summary>
 Public Class PacienteTests
     ''' <summary>El paciente PEREZ GARCIA ANA, con DNI (sin él la ficha no se guarda), como paciente en pantalla.</summary>
     Private Shared Function PacienteConDni() As Long
@@ -37,38 +37,38 @@ Public Class PacienteTests
         Dim cp = PacienteConDni()
         Dialogos.Contestar()
         Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
-            O9Tests.Clic(Ctl(Of TextBox)(f, "TexNombre"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of TextBox)(f, "TexNombre"))
             Process.Start("xdotool", "key End type --delay 30 "" LUISA""").WaitForExit()
             Process.Start("xdotool", "key Return").WaitForExit()
             Esperar()
             Process.Start("xdotool", "type --delay 30 ""03-04-1975""").WaitForExit()
             Esperar()
-            O9Tests.Clic(Ctl(Of Button)(f, "BtnSalvarDatos"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnSalvarDatos"))
         End Using
         Assert.Empty(Dialogos.Vistos)
         Assert.Equal("PEREZ GARCIA ANA LUISA", CStr(Consulta("SELECT nombre FROM paciente WHERE cp=" & cp)))
         Assert.Equal(New Date(1975, 4, 3), CDate(Consulta("SELECT fechaN FROM paciente WHERE cp=" & cp)))
     End Sub
 
-    ' A21 (issue 91): en la ficha de un paciente guardado, con Localidad cambiada y sin salvar, un clic en Alertas abre las
+    ' En la ficha de un paciente guardado, con Localidad cambiada y sin salvar, un clic en Alertas abre las
     ' suyas sin guardar otra copia del paciente (con el cambio, Nuevo quedaba oculto y se tomaba por un paciente nuevo).
     <Fact>
     Sub AlertasDeUnPacienteCambiadoNoLoGuardanOtraVez()
         Dim cp = PacienteConDni()
         Dialogos.Contestar(Resultado(DialogResult.Cancel))
         Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
-            O9Tests.Clic(Ctl(Of TextBox)(f, "TexLocalidad"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of TextBox)(f, "TexLocalidad"))
             Process.Start("xdotool", "type --delay 30 ""Madrid""").WaitForExit()
-            O9Tests.Clic(Ctl(Of Label)(f, "LabAlertas"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Label)(f, "LabAlertas"))
             Assert.Equal(cp, pPaciente.CP)
-            O9Tests.Clic(Ctl(Of Button)(f, "BtnSalvarDatos"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnSalvarDatos"))
         End Using
         Assert.StartsWith("Alertas", Dialogos.Vistos(0))
         Assert.Equal(1, CInt(Consulta("SELECT count(*) FROM paciente WHERE nif='12345678Z'")))
         Assert.Equal("Madrid", CStr(Consulta("SELECT localidad FROM paciente WHERE cp=" & cp)))
     End Sub
 
-    ' A21 (issue 91, 1): un Ctrl+S guarda las alertas de la ficha y cierra su ventana; la S se suelta con el foco de X fuera del
+    ' Un Ctrl+S guarda las alertas de la ficha y cierra su ventana; la S se suelta con el foco de X fuera del
     ' programa (None, como el gestor de ventanas lo tiene entre ese cierre y la activación de la ficha), y Mono no lee ese
     ' soltar; el Ctrl, ya de vuelta. La S tecleada luego en Buscar otro Paciente llega: el filtro la tomaba por la del atajo.
     <Fact>
@@ -84,7 +84,7 @@ Public Class PacienteTests
                                     foco(EnUI(f, Function() contenedor.Handle.ToInt32))
                                     Process.Start("xdotool", "keyup ctrl").WaitForExit()
                                 End Sub)
-            O9Tests.Clic(Ctl(Of TextBox)(f, "TexBuscarPaciente"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of TextBox)(f, "TexBuscarPaciente"))
             Process.Start("xdotool", "type --delay 30 s1").WaitForExit()
             Esperar()
             Assert.Equal("s1", Ctl(Of TextBox)(f, "TexBuscarPaciente").Text)
@@ -92,7 +92,7 @@ Public Class PacienteTests
         Assert.Equal("ASMA", CStr(Consulta("SELECT alerta3 FROM paciente WHERE cp=" & cp)))
     End Sub
 
-    ' A22 (issue 94): con gestor de ventanas (openbox), el Ctrl+S que guarda las alertas, tenido más que el retardo de la
+    ' Con gestor de ventanas (openbox), el Ctrl+S que guarda las alertas, tenido más que el retardo de la
     ' repetición y soltado antes el Ctrl: las repeticiones de la S no llegan a Buscar otro Paciente, que tenía el foco.
     <Fact>
     Sub UnCtrlSTenidoSoltandoAntesElCtrlNoTecleaLaS()
@@ -100,7 +100,7 @@ Public Class PacienteTests
         Dim gestor = Process.Start("bash", "-c 'exec openbox 2>/dev/null'")
         Try
             Using contenedor = ContenedorDe(Of FrmPaciente)("BtnPacientes"), f = contenedor.MdiChildren.OfType(Of FrmPaciente).Single
-                O9Tests.Clic(Ctl(Of TextBox)(f, "TexBuscarPaciente"))
+                TratamientosYMedicamentosTests.Clic(Ctl(Of TextBox)(f, "TexBuscarPaciente"))
                 AsmaEnLasAlertas(f, Sub(alertas) Process.Start("xdotool", "keydown ctrl keydown s sleep 1 keyup ctrl sleep 0.3 keyup s").WaitForExit())
                 Esperar()
                 Assert.Equal("", Ctl(Of TextBox)(f, "TexBuscarPaciente").Text)
@@ -125,7 +125,7 @@ Public Class PacienteTests
                 Process.Start("xdotool", "type --delay 30 ASMA").WaitForExit()
                 teclas(alertas)
             End Sub)
-        O9Tests.Clic(Ctl(Of Label)(f, "LabAlertas"))
+        TratamientosYMedicamentosTests.Clic(Ctl(Of Label)(f, "LabAlertas"))
         Do Until hilo.IsCompleted : Esperar(100) : Loop
     End Sub
 
@@ -143,7 +143,7 @@ Public Class PacienteTests
                     If opciones IsNot Nothing Then f.Invoke(New MethodInvoker(Sub() If Not opciones.IsDisposed Then opciones.Close()))
                 End Try
             End Sub)
-        O9Tests.Clic(Ctl(Of TextBox)(f, "TexNotas"))
+        TratamientosYMedicamentosTests.Clic(Ctl(Of TextBox)(f, "TexNotas"))
         Process.Start("xdotool", "key F1").WaitForExit()
         Dim fin = Now.AddSeconds(90)
         Do Until hilo.IsCompleted OrElse Now > fin : Esperar(100) : Loop
@@ -161,7 +161,7 @@ Public Class PacienteTests
         Next
     End Sub
 
-    ' A11 (issue 61): F1 en las Notas de la ficha abre las opciones con Show y las espera con DoEvents (BtnLista). Con Editar,
+    ' F1 en las Notas de la ficha abre las opciones con Show y las espera con DoEvents (BtnLista). Con Editar,
     ' dos opciones escritas con xdotool, cada una acabada con Intro, quedan como dos (se juntaban en una).
     <Fact>
     Sub F1EnNotasDosOpcionesAcabadasConIntroQuedanSeparadas()
@@ -179,7 +179,7 @@ Public Class PacienteTests
         Assert.Equal("ALERGIA PENICILINA|HIPERTENSO", "" & Consulta(leer))
     End Sub
 
-    ' A14 (issue 70): mientras la ficha espera con DoEvents a sus opciones (F1 en Notas), en Medicamentos, abierto por su botón
+    ' Mientras la ficha espera con DoEvents a sus opciones (F1 en Notas), en Medicamentos, abierto por su botón
     ' de la ventana principal, dos medicamentos acabados con Intro quedan como dos al salvar (el DoEvents de Mono no pasaba
     ' Intro por PreProcessMessage en ninguna ventana: se juntaban en una celda).
     <Fact>
@@ -198,7 +198,7 @@ Public Class PacienteTests
         Assert.Equal("AMOXICILINA 500|IBUPROFENO 600", "" & Consulta("SELECT group_concat(medicamento, '|') FROM (SELECT medicamento FROM recetas ORDER BY medicamento)"))
     End Sub
 
-    ' A12 (issue 64): F1 en Notas y, con Editar sin marcar, un clic en una opción: va a Notas, y la ficha y la ventana principal
+    ' F1 en Notas y, con Editar sin marcar, un clic en una opción: va a Notas, y la ficha y la ventana principal
     ' siguen donde estaban (la ventana se cerraba con el botón aún pulsado, y el resto del clic arrastraba la de debajo).
     <Fact>
     Sub OpcionElegidaConUnClicNoMueveLaFicha()

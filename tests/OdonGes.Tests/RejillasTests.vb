@@ -2,7 +2,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Las rejillas de OdonGes bajo el DataGridView de Mono: elegir con doble clic, medicamentos y tratamientos escritos en la
-''' rejilla, la tecla Supr y los usuarios por su ficha (F3); el orden de los tratamientos de una pieza, en O9Tests.
+''' rejilla, la tecla Supr y los usuarios por su ficha (F3); el orden de los tratamientos de una pieza, en TratamientosYMedicamentosTests.
 ''' </summary>
 Public Class RejillasTests
     <Fact>

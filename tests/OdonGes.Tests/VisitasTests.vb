@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Formas escritas aquí o tomadas de otras partes (O4): FrmAmbito, FrmListaV con FrmVisita, las alertas en FrmVistaV.</summary>
+''' <summary>Formas escritas aquí o tomadas de otras partes: FrmAmbito, FrmListaV con FrmVisita, las alertas en FrmVistaV.</summary>
 Public Class VisitasTests
     ' Un tratamiento sin ámbito pregunta el suyo al elegirlo en el odontograma; queda en el catálogo.
     <Fact>

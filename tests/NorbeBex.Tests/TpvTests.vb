@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>N8 (issue 35, puntos 3 a 5): filas vacías en la rejilla de una venta, un gasto sin líneas, un total con medio céntimo; A12: una letra en la cantidad.</summary>
-Public Class N8TpvTests
+''' <summary>Filas vacías en la rejilla de una venta, un gasto sin líneas, un total con medio céntimo, una letra en la cantidad.</summary>
+Public Class TpvTests
     ''' <summary>Teclea (xdotool) el código en la caja Artículo y pulsa Intro.</summary>
     Friend Shared Sub Articulo(ByVal tpv As FrmTPV, ByVal codigo As String)
         Ctl(Of TextBox)(tpv, "TexCB").Focus()
@@ -24,7 +24,7 @@ Public Class N8TpvTests
         Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('A1', 'CONSULTA', 30, 0)")
         Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('B1', 'LIMPIEZA', 10, 0)")
         Dim ana = New ClaseCuenta().CrearNuevaCuenta("C", "ANA GARCIA", "1", "1", "", "", "", "", "")
-        Return N7Tests.NuevoDocumento("F", ana.ToString)
+        Return DocumentosTests.NuevoDocumento("F", ana.ToString)
     End Function
 
     ''' <summary>
@@ -37,7 +37,7 @@ Public Class N8TpvTests
         Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
         Articulo(tpv, "A1")
         ClicEnCelda(dgv, 0, "descripcion")
-        Process.Start("xdotool", "key Return key Return").WaitForExit()   ' dos líneas en blanco, cada una con su fila (N9)
+        Process.Start("xdotool", "key Return key Return").WaitForExit()   ' dos líneas en blanco, cada una con su fila
         Esperar(1000)
         Assert.Equal(3, CType(dgv.DataSource, DataTable).Rows.Count)
         Articulo(tpv, "B1")
@@ -55,7 +55,7 @@ Public Class N8TpvTests
     <Fact>
     Sub GastoSinLineasNoSeGuarda()
         Puesto()
-        Dim tpv = N7Tests.NuevoDocumento("G", "3")
+        Dim tpv = DocumentosTests.NuevoDocumento("G", "3")
         Dialogos.Contestar(Resultado(DialogResult.OK))
         Ctl(Of Button)(tpv, "BtnCobroPago").PerformClick()
         Assert.Equal({"NorbeBex: OK"}, Dialogos.Vistos)          ' el aviso (Mono no da su texto), no el panel de pago
@@ -71,7 +71,7 @@ Public Class N8TpvTests
     Sub TotalConMedioCentimoQuedaCobradoAlPagarLoPedido()
         Puesto()
         Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('B1', 'LIMPIEZA', 12.5, 7)")
-        Dim tpv = N7Tests.NuevoDocumento("F", "1")
+        Dim tpv = DocumentosTests.NuevoDocumento("F", "1")
         For i = 1 To 3 : Articulo(tpv, "B1") : Next
         Assert.Equal("Total: 40,13", Ctl(Of Label)(tpv, "LabTotalConIgic").Text)
         Dim pedido = ""
@@ -88,7 +88,7 @@ Public Class N8TpvTests
         tpv.Close()
     End Sub
 
-    ''' <summary>A12 (issue 64): una letra en CAN. da "Error en la cantidad" una vez (solo era un pitido); el número tecleado después se toma y el total lo sigue.</summary>
+    ''' <summary>Una letra en CAN. da "Error en la cantidad" una vez (solo era un pitido); el número tecleado después se toma y el total lo sigue.</summary>
     <Fact>
     Sub LetraEnLaCantidadAvisaUnaVezYElNumeroSeToma()
         Dim tpv = FacturaDeAna()

@@ -1,21 +1,21 @@
 Imports Xunit
 
-''' <summary>M10 (issue 46, puntos 3 y 4): tres pacientes escritos en la lista de espera, Medicina G. tras buscar el paciente.</summary>
-Public Class M10Tests
+''' <summary>Tres pacientes escritos en la lista de espera, Medicina G. tras buscar el paciente.</summary>
+Public Class ListaEsperaYMedicinaGeneralTests
     ' El programa de verdad: tres pacientes escritos uno tras otro en la fila vacía del final de la misma lista abierta quedan
     ' en tres filas, cada uno con sus cuatro datos, y ninguna fila vacía se guarda.
     <Fact>
     Sub TresPacientesEscritosUnoTrasOtroQuedanCadaUnoEnSuFila()
         Dim pacientes = {({"LOPEZ GIL EVA", "600555001", "20", "10:30"}), ({"SANZ MORA LUIS", "600555002", "21", "11:00"}), ({"ORTEGA PAZ ROSA", "600555003", "22", "12:00"})}
-        M9Tests.ConLaListaDelPrograma(Sub(p)
-                                          For i = 0 To 2                  ' la fila vacía, bajo los dos pacientes y los ya escritos
-                                              M9Tests.Escribir(p, 212 + 22 * i, pacientes(i)(0), pacientes(i)(1), pacientes(i)(2) & "/12/2026", pacientes(i)(3))
-                                          Next
-                                          Assert.Equal(5, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
-                                          For Each x In pacientes
-                                              Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='" & x(0) & "' AND motivoC='" & x(1) & "' AND fecha=#12/" & x(2) & "/2026# AND hora='" & x(3) & "'")))
-                                          Next
-                                      End Sub)
+        AgendaYListaEsperaTests.ConLaListaDelPrograma(Sub(p)
+                                                          For i = 0 To 2                  ' la fila vacía, bajo los dos pacientes y los ya escritos
+                                                              AgendaYListaEsperaTests.Escribir(p, 212 + 22 * i, pacientes(i)(0), pacientes(i)(1), pacientes(i)(2) & "/12/2026", pacientes(i)(3))
+                                                          Next
+                                                          Assert.Equal(5, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+                                                          For Each x In pacientes
+                                                              Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='" & x(0) & "' AND motivoC='" & x(1) & "' AND fecha=#12/" & x(2) & "/2026# AND hora='" & x(3) & "'")))
+                                                          Next
+                                                      End Sub)
     End Sub
 
     ' Medicina G. sin paciente en pantalla abre el buscador; el paciente escogido (su nombre y Intro) abre sus visitas.

@@ -1,8 +1,8 @@
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>N7: lo que un usuario nuevo hallaba roto en NorbeBex (issue 28).</summary>
-Public Class N7Tests
+''' <summary>Las ventas, compras, gastos, entregas y cierres de NorbeBex, y sus documentos impresos.</summary>
+Public Class DocumentosTests
     Private Shared Sub Pulsar(ByVal formulario As Form, ByVal manejador As String)
         formulario.GetType.GetMethod(manejador, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(formulario, {Nothing, EventArgs.Empty})
     End Sub

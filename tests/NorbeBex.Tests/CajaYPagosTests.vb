@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>N9 (issue 40, puntos 2 y 3): el signo de los pagos en el cierre de caja, lo que queda por debajo de un céntimo en las listas.</summary>
-Public Class N9CajaTests
+''' <summary>El signo de los pagos en el cierre de caja, lo que queda por debajo de un céntimo en las listas.</summary>
+Public Class CajaYPagosTests
     ''' <summary>Un clic del ratón de verdad (xdotool) en el centro del control.</summary>
     Private Shared Sub Clic(ByVal control As Control)
         ClicQueLlegue(control, control.Width \ 2, control.Height \ 2)
@@ -63,7 +63,7 @@ Public Class N9CajaTests
         Puesto()
         Factura("40,125", "40,12")
         Dim debe = Factura("40,125", "5")
-        Dim tpv = N7Tests.NuevoDocumento("F", "1")
+        Dim tpv = DocumentosTests.NuevoDocumento("F", "1")
         Esperar(1500)
         Dim aviso = Ctl(Of Label)(tpv, "LabOtrosPendientes")
         Assert.Equal("Tiene 1 documentos pendientes", aviso.Text)

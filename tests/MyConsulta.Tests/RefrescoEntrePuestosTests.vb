@@ -2,18 +2,18 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports Xunit
 
-''' <summary>M10: las órdenes de refresco entre puestos (FrmUDP, difusión UDP al puerto 59900): llegan a las ventanas abiertas y la agenda las manda, y el programa sale aunque sigan llegando.</summary>
-Public Class M10UdpTests
+''' <summary>Las órdenes de refresco entre puestos (FrmUDP, difusión UDP al puerto 59900): llegan a las ventanas abiertas y la agenda las manda, y el programa sale aunque sigan llegando.</summary>
+Public Class RefrescoEntrePuestosTests
     ' Otro puesto escribe en la lista de espera y en la agenda de hoy y manda sus órdenes, como FrmUDP: las dos ventanas
     ' abiertas recargan.
     <Fact>
     Sub LaOrdenDeOtroPuestoRecargaLaAgendaYLaListaAbiertas()
         Preparar()
-        Dim lista = M9Tests.AbrirLista()
-        Dim agenda = M9Tests.AbrirAgenda()
+        Dim lista = AgendaYListaEsperaTests.AbrirLista()
+        Dim agenda = AgendaYListaEsperaTests.AbrirAgenda()
         Try
             Consulta("INSERT INTO agenda_listaEspera (nombre, motivoC) VALUES ('GARCIA LOPEZ ANA', '600111222')")
-            M9Tests.Citar(Today, "12:00", "ROS VIDAL PIA")
+            AgendaYListaEsperaTests.Citar(Today, "12:00", "ROS VIDAL PIA")
             Using udp As New UdpClient With {.EnableBroadcast = True}
                 For Each orden In {"REFRESCAR|FRMLISTAESPERA|0|0;", "REFRESCAR|FRMAGENDA|1|1|" & agenda.FechaSeleccionada & ";"}
                     Dim datos = Text.Encoding.Default.GetBytes("CONSULTA;OTROPC;TODOS;" & orden)
@@ -33,7 +33,7 @@ Public Class M10UdpTests
     <Fact>
     Sub CitarYBorrarEnLaAgendaMandanSuOrden()
         Preparar()
-        Dim agenda = M9Tests.AbrirAgenda()
+        Dim agenda = AgendaYListaEsperaTests.AbrirAgenda()
         Dim oyente As New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
         Try
             oyente.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
@@ -41,13 +41,13 @@ Public Class M10UdpTests
             Dim orden = ";TODOS;REFRESCAR|FRMAGENDA|1|1|" & agenda.FechaSeleccionada & ";"
             Dim dgv = Ctl(Of DataGridView)(agenda, "DGV")
             Dim fila = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("hora").Value = "11:00").Index
-            M9Tests.ClicCasilla(dgv, "paciente", fila)
-            M9Tests.Xdotool("type --delay 30 ""PEREZ RUIZ LUIS""")
-            M9Tests.ClicCasilla(dgv, "paciente", fila + 2)         ' otra hora: la cita se guarda
+            AgendaYListaEsperaTests.ClicCasilla(dgv, "paciente", fila)
+            AgendaYListaEsperaTests.Xdotool("type --delay 30 ""PEREZ RUIZ LUIS""")
+            AgendaYListaEsperaTests.ClicCasilla(dgv, "paciente", fila + 2)         ' otra hora: la cita se guarda
             Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_citacion WHERE Nombre='PEREZ RUIZ LUIS' AND Year(fecha) > 1900")))
             Assert.Contains(orden, Oido(oyente))
             Dialogos.Contestar(Resultado(DialogResult.Yes))        ' ¿borrar la cita?
-            M9Tests.ClicCasilla(dgv, "borrar", fila)
+            AgendaYListaEsperaTests.ClicCasilla(dgv, "borrar", fila)
             Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM agenda_citacion WHERE Year(fecha) > 1900")))
             Assert.Contains(orden, Oido(oyente))
         Finally
@@ -73,26 +73,26 @@ Public Class M10UdpTests
     ' (antes: "Cannot access a disposed object 'MyConsulta.MDI'" y el programa seguía abierto).
     <Fact>
     Sub SalirMientrasLleganOrdenesDeOtroPuestoTerminaElPrograma()
-        M9Tests.ConLaListaDelPrograma(Sub(p)
-                                          Dim enviar = True
-                                          Dim otroPuesto As New Threading.Thread(Sub()
-                                                                                     Using udp As New UdpClient With {.EnableBroadcast = True}
-                                                                                         Dim datos = Text.Encoding.Default.GetBytes("CONSULTA;OTROPC;TODOS;REFRESCAR|FRMLISTAESPERA|0|0;")
-                                                                                         Do While enviar
-                                                                                             udp.Send(datos, datos.Length, New IPEndPoint(IPAddress.Broadcast, 59900))
-                                                                                             Threading.Thread.Sleep(1)
-                                                                                         Loop
-                                                                                     End Using
-                                                                                 End Sub)
-                                          otroPuesto.Start()
-                                          Try
-                                              p.Cerrar("^MyConsulta$")
-                                              Assert.True(p.EsperarVentana("^Confirmar$"), "¿salir del programa?")
-                                              p.Teclas("Return")
-                                              Assert.True(p.Terminado(), "fin al salir")
-                                          Finally
-                                              enviar = False : otroPuesto.Join()
-                                          End Try
-                                      End Sub)
+        AgendaYListaEsperaTests.ConLaListaDelPrograma(Sub(p)
+                                                          Dim enviar = True
+                                                          Dim otroPuesto As New Threading.Thread(Sub()
+                                                                                                     Using udp As New UdpClient With {.EnableBroadcast = True}
+                                                                                                         Dim datos = Text.Encoding.Default.GetBytes("CONSULTA;OTROPC;TODOS;REFRESCAR|FRMLISTAESPERA|0|0;")
+                                                                                                         Do While enviar
+                                                                                                             udp.Send(datos, datos.Length, New IPEndPoint(IPAddress.Broadcast, 59900))
+                                                                                                             Threading.Thread.Sleep(1)
+                                                                                                         Loop
+                                                                                                     End Using
+                                                                                                 End Sub)
+                                                          otroPuesto.Start()
+                                                          Try
+                                                              p.Cerrar("^MyConsulta$")
+                                                              Assert.True(p.EsperarVentana("^Confirmar$"), "¿salir del programa?")
+                                                              p.Teclas("Return")
+                                                              Assert.True(p.Terminado(), "fin al salir")
+                                                          Finally
+                                                              enviar = False : otroPuesto.Join()
+                                                          End Try
+                                                      End Sub)
     End Sub
 End Class

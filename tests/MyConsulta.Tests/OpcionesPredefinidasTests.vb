@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>A10 (issue 58) y A11 (issue 61): las opciones predefinidas escritas con Editar; A16 (issue 76): desde un modal.</summary>
-Public Class A10Tests
+''' <summary>Las opciones predefinidas escritas con Editar, también desde un modal.</summary>
+Public Class OpcionesPredefinidasTests
     Private agenda As Form
 
     ' Citar › el botón de Motivo consulta abre las opciones sin ShowDialog y las espera con DoEvents. Con Editar, dos opciones
@@ -16,7 +16,7 @@ Public Class A10Tests
         Assert.Equal("Confirmar borrado: Yes | No", Dialogos.Vistos.Last)
     End Sub
 
-    ' A16 (issue 76, 5): con gestor de ventanas (openbox), tras el aviso de Nueva Cita al guardarla sin nombre, las opciones
+    ' Con gestor de ventanas (openbox), tras el aviso de Nueva Cita al guardarla sin nombre, las opciones
     ' de Motivo consulta reciben lo tecleado, y Esc, Esc las cierra con Nueva Cita abierta.
     <Fact>
     Sub TrasUnAvisoDeNuevaCitaLasOpcionesRecibenTeclasYEsc()
@@ -31,7 +31,7 @@ Public Class A10Tests
         Assert.StartsWith("Datos incompletos", Dialogos.Vistos.Last)
     End Sub
 
-    ' A17 (issue 79, 2): con Editar, CONTROL, la primera opción de la lista (y de su grupo); sin Editar, CONTROL en Buscar con
+    ' Con Editar, CONTROL, la primera opción de la lista (y de su grupo); sin Editar, CONTROL en Buscar con
     ' Intro la encuentra (Buscar usaba la consulta de los grupos, y daba una línea en blanco).
     <Fact>
     Sub BuscarConIntroTrasLaPrimeraOpcionLaEncuentra()
@@ -40,7 +40,7 @@ Public Class A10Tests
         Assert.Equal({"CONTROL", "CONTROL"}, estados)
     End Sub
 
-    ' A19 (issue 85, 1): un Ctrl+S rápido guarda Nueva Cita y la cierra; la S que se teclea después, en la Nueva Cita de la
+    ' Un Ctrl+S rápido guarda Nueva Cita y la cierra; la S que se teclea después, en la Nueva Cita de la
     ' hora siguiente, llega (el filtro de teclas esperaba aún el WM_KEYUP de la S del atajo, que no llegó, y se la comía).
     <Fact>
     Sub LaSTrasUnCtrlSQueCierraNuevaCitaLlega()
@@ -53,7 +53,7 @@ Public Class A10Tests
     ' diálogos que abra después se contestan así.
     Private Sub Citar(ByVal usuario As Action, ParamArray respuestas() As Action(Of Form))
         Preparar()
-        agenda = M9Tests.AbrirAgenda()
+        agenda = AgendaYListaEsperaTests.AbrirAgenda()
         Dim dgv = Ctl(Of DataGridView)(agenda, "DGV")
         Dim fila = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) "" & r.Cells("hora").Value = "12:00").Index
         Dialogos.Contestar(New Action(Of Form)() {Sub(notas)
@@ -61,7 +61,7 @@ Public Class A10Tests
                                                   End Sub}.Concat(respuestas).ToArray)
         Dim hilo = Threading.Tasks.Task.Run(usuario)
         Try
-            M9Tests.ClicCasilla(dgv, "paciente", fila, 3)
+            AgendaYListaEsperaTests.ClicCasilla(dgv, "paciente", fila, 3)
             Dim citar = CType(agenda.GetType.GetProperty("MenCitarUno", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(agenda), ToolStripItem)
             Clic(citar.Owner, citar.Bounds.X + citar.Width \ 2, citar.Bounds.Y + citar.Height \ 2)
             Dim limite = Now.AddSeconds(90)

@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>Los caminos que N5 unió o enmendó (la factura de una cita de MyConsulta: ArranqueTests).</summary>
-Public Class MendadosN5Tests
+''' <summary>El editor de artículos, la copia de seguridad y los vales de devolución.</summary>
+Public Class ArticulosCopiaYValesTests
     <Fact>
     Sub EditorDeArticulosAbreYguardaUnArticuloEnSuAlmacen()
         Puesto()

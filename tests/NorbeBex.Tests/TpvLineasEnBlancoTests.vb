@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>N9 (issue 40, punto 1): la línea de más que dejaba Intro en la rejilla de una venta.</summary>
-Public Class N9TpvTests
+''' <summary>La línea de más que dejaba Intro en la rejilla de una venta.</summary>
+Public Class TpvLineasEnBlancoTests
     ''' <summary>
     ''' Intro dos veces en la rejilla de una factura desde su última línea: cada línea en blanco que deja tiene su fila de la
     ''' tabla; la B de la primera la marca sin error, "Portes envio" 6,50 tecleado en la última se guarda con Salvar (F9) como
@@ -9,23 +9,23 @@ Public Class N9TpvTests
     ''' </summary>
     <Fact>
     Sub IntroEnLaRejillaDeUnaVentaDejaLineasQueSeBorranYseTeclean()
-        Dim tpv = N8TpvTests.FacturaDeAna()
+        Dim tpv = TpvTests.FacturaDeAna()
         Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
-        N8TpvTests.Articulo(tpv, "A1")
-        N8TpvTests.Articulo(tpv, "B1")
-        N8TpvTests.ClicEnCelda(dgv, 1, "descripcion")
+        TpvTests.Articulo(tpv, "A1")
+        TpvTests.Articulo(tpv, "B1")
+        TpvTests.ClicEnCelda(dgv, 1, "descripcion")
         Process.Start("xdotool", "key Return key Return").WaitForExit()
         Esperar(1000)
         AddHandler Application.ThreadException, AddressOf Application_ThreadException   ' como MDI_Load: el error, en un MsgBox
         Dialogos.Contestar()
-        N8TpvTests.ClicEnCelda(dgv, 2, "ColumnaImgBorrar")
+        TpvTests.ClicEnCelda(dgv, 2, "ColumnaImgBorrar")
         Assert.Equal("SI", CType(dgv.DataSource, DataTable).Rows(2)("borrada"))
         Dim ultima = dgv.NewRowIndex - 1                     ' la línea en blanco de encima de la nueva
-        N8TpvTests.ClicEnCelda(dgv, ultima, "descripcion")
+        TpvTests.ClicEnCelda(dgv, ultima, "descripcion")
         Process.Start("xdotool", "type --delay 30 ""Portes envio""").WaitForExit()
-        N8TpvTests.ClicEnCelda(dgv, ultima, "precio")
+        TpvTests.ClicEnCelda(dgv, ultima, "precio")
         Process.Start("xdotool", "type --delay 30 6,50").WaitForExit()
-        N8TpvTests.ClicEnCelda(dgv, 0, "descripcion")
+        TpvTests.ClicEnCelda(dgv, 0, "descripcion")
         Process.Start("xdotool", "key F9").WaitForExit()    ' Salvar: guarda y abre el cobro (cancelado)
         Esperar(2000)
         RemoveHandler Application.ThreadException, AddressOf Application_ThreadException

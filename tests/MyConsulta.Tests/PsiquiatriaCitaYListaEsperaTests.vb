@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>M7: la lista de psiquiatría, la cita vinculada a su paciente y la lista de espera.</summary>
-Public Class M7Tests
+''' <summary>La lista de psiquiatría, la cita vinculada a su paciente y la lista de espera.</summary>
+Public Class PsiquiatriaCitaYListaEsperaTests
     Private Shared Function Menu(ByVal f As Form, ByVal nombre As String) As ToolStripItem
         Return CType(f.GetType.GetProperty(nombre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripItem)
     End Function

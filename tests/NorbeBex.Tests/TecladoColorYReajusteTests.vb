@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>Las clases que NorbeBex no traía: teclado numérico, color de la aplicación, reajuste de facturas.</summary>
-Public Class ClasesN4Tests
+''' <summary>El teclado numérico, el color de la aplicación y el reajuste de facturas.</summary>
+Public Class TecladoColorYReajusteTests
     Private Shared Function Pulsar(ParamArray teclas() As String) As Action(Of Form)
         Return Sub(f)
                    For Each t In teclas

@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>O11: la fase de un tratamiento cambiada en la lista del odontograma; BrinoLix abierto tras facturar y desde Crea Gestión mientras otros procesos nacen y acaban.</summary>
-Public Class O11Tests
+''' <summary>La fase de un tratamiento cambiada en la lista del odontograma; BrinoLix abierto tras facturar y desde Crea Gestión mientras otros procesos nacen y acaban.</summary>
+Public Class FasesYFacturacionTests
     ''' <summary>Un paciente con su cuenta en BrinoLix y un tratamiento (CO04) por cada "fase,pieza,día de enero de 2030".</summary>
     Private Shared Function PacienteConTratamientos(ParamArray tratamientos() As String) As Long
         Preparar()
@@ -26,14 +26,14 @@ Public Class O11Tests
                                 End Sub)
         Using f = OdontogramaTests.Odontograma(cp)
             Dialogos.Contestar(facturar, Resultado(DialogResult.Yes), Resultado(verDocumento))
-            O9Tests.Clic(Ctl(Of Button)(f, "BtnFacturar"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnFacturar"))
             Dialogos.NingunoSinCerrar()
             Assert.Equal(3, Dialogos.Vistos.Count)          ' la factura, una vez, y sus dos preguntas
         End Using
         LiberarModales()
     End Sub
 
-    ' O11.1: un clic en la celda F de la segunda y de la tercera fila muestra el panel de fases junto a esa fila; la fase
+    ' Un clic en la celda F de la segunda y de la tercera fila muestra el panel de fases junto a esa fila; la fase
     ' elegida queda guardada y a la vista, y el tratamiento pasado de la fase 1 a la 4 se factura en BrinoLix.
     <Fact>
     Sub FaseCambiadaEnLaListaYFacturada()
@@ -43,11 +43,11 @@ Public Class O11Tests
             Dim panel = Ctl(Of Panel)(f, "PanCambioFaseDGV")
             For Each cambio In {"1 BtnCambioF4", "2 BtnCambioF3"}
                 Dim fila = CInt(cambio.Split(" "c)(0))
-                O9Tests.ClicCelda(dgv, fila, "fase")
+                TratamientosYMedicamentosTests.ClicCelda(dgv, fila, "fase")
                 Dim r = dgv.GetRowDisplayRectangle(fila, False)
                 Assert.True(panel.Visible)
                 Assert.InRange(dgv.Top + r.Y + r.Height \ 2, panel.Top, panel.Bottom)
-                O9Tests.Clic(Ctl(Of Button)(f, cambio.Split(" "c)(1)))
+                TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, cambio.Split(" "c)(1)))
             Next
             Assert.Equal({"1", "4", "3"}, dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("fase").Value)).ToArray)
         End Using
@@ -58,7 +58,7 @@ Public Class O11Tests
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE id_documento>0")))
     End Sub
 
-    ' O11.2: con procesos cortos naciendo y acabando sin parar, "ver documento" abre cada vez NorbeBex con la factura, cuya
+    ' Con procesos cortos naciendo y acabando sin parar, "ver documento" abre cada vez NorbeBex con la factura, cuya
     ' ventana se cierra tras su única factura, y Crea Gestión abre NorbeBex cada vez.
     <Fact>
     Sub BrinoLixAbiertoMientrasOtrosProcesosAcaban()

@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>M8: el menú del botón derecho de la agenda y la tecla Supr en la lista de espera, con ratón y teclado de verdad.</summary>
-Public Class M8Tests
+''' <summary>El menú del botón derecho de la agenda y la tecla Supr en la lista de espera, con ratón y teclado de verdad.</summary>
+Public Class MenuDeAgendaYSuprTests
     ' Cortar, copiar, pegar y cada estado elegidos con el botón derecho quedan así tras pulsar en otra hora.
     <Fact>
     Sub ElMenuDelBotonDerechoNoDejaUnaEdicionQueLoDeshaga()

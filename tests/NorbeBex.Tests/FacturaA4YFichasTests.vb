@@ -1,8 +1,8 @@
 Imports Xunit
 
-''' <summary>N8: lo que un usuario nuevo hallaba roto en NorbeBex (issue 35): los datos de la empresa del A4, F3 en el último renglón.</summary>
-Public Class N8Tests
-    Private Const Mm As Single = N7Tests.Mm
+''' <summary>Los datos de la empresa del A4, F3 en el último renglón.</summary>
+Public Class FacturaA4YFichasTests
+    Private Const Mm As Single = DocumentosTests.Mm
 
     ''' <summary>
     ''' F11: la factura A4 lleva arriba, desde y0, los datos de la empresa (DATOS EMPRESA FACTURA DINA4), un renglón cada
@@ -11,10 +11,10 @@ Public Class N8Tests
     <Fact>
     Sub DocumentoA4LlevaLosDatosDeLaEmpresa()
         Dim linea As String = ""
-        Dim tpv = N7Tests.FacturaEnTPV(linea)        ' ORDEN1: CLINICA PRUEBA
+        Dim tpv = DocumentosTests.FacturaEnTPV(linea)        ' ORDEN1: CLINICA PRUEBA
         pConfiguracion.VerticalSet("ORDEN2", "DATOS EMPRESA FACTURA DINA4") = "CIF: B12345678"
         pConfiguracion.VerticalSet("ORDEN3", "DATOS EMPRESA FACTURA DINA4") = "928123456"
-        Dim palabras = N7Tests.DocumentoA4Impreso(tpv, linea)
+        Dim palabras = DocumentosTests.DocumentoA4Impreso(tpv, linea)
         Dim datos = {"CLINICA", "CIF:", "928123456"}.Select(Function(t) palabras.First(Function(w) w.Item1 = t)).ToList
         Assert.InRange(datos(0).Item3, 0, 1 * Mm)
         Assert.All(datos.Skip(1).Zip(datos, Function(w, anterior) w.Item3 - anterior.Item3), Sub(d) Assert.InRange(d, 3.5F * Mm, 6 * Mm))

@@ -1,14 +1,14 @@
 Imports Xunit
 
-''' <summary>N10 (issue 45): una línea tecleada en la línea "*" de la rejilla de una venta o compra, tras un clic en ella.</summary>
-Public Class N10TpvTests
+''' <summary>Una línea tecleada en la línea "*" de la rejilla de una venta o compra, tras un clic en ella.</summary>
+Public Class TpvLineaNuevaTests
     ''' <summary>Un clic en la descripción de esa línea, la descripción y el precio tecleados (xdotool), y un clic en la primera línea.</summary>
     Private Shared Sub Teclear(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal descripcion As String, ByVal precio As String)
-        N8TpvTests.ClicEnCelda(dgv, fila, "descripcion")
+        TpvTests.ClicEnCelda(dgv, fila, "descripcion")
         Process.Start("xdotool", "type --delay 30 """ & descripcion & """").WaitForExit()
-        N8TpvTests.ClicEnCelda(dgv, fila, "precio")
+        TpvTests.ClicEnCelda(dgv, fila, "precio")
         Process.Start("xdotool", "type --delay 30 " & precio).WaitForExit()
-        N8TpvTests.ClicEnCelda(dgv, 0, "cantidad")
+        TpvTests.ClicEnCelda(dgv, 0, "cantidad")
     End Sub
 
     Private Shared Function Lineas(ByVal dgv As DataGridView) As String
@@ -22,12 +22,12 @@ Public Class N10TpvTests
     ''' </summary>
     <Fact>
     Sub LineasTecleadasEnLaLineaNuevaDeUnaFacturaSeGuardan()
-        Dim tpv = N8TpvTests.FacturaDeAna()
+        Dim tpv = TpvTests.FacturaDeAna()
         Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('C1', 'EMPASTE', 50, 0)")
         Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
         Dim tabla = CType(dgv.DataSource, DataTable)
-        N8TpvTests.Articulo(tpv, "A1")
-        N8TpvTests.Articulo(tpv, "B1")
+        TpvTests.Articulo(tpv, "A1")
+        TpvTests.Articulo(tpv, "B1")
         AddHandler Application.ThreadException, AddressOf Application_ThreadException   ' como MDI_Load: el error, en un MsgBox
         Dialogos.Contestar()
         Teclear(dgv, dgv.NewRowIndex, "Bolsa regalo", "2,50")
@@ -35,11 +35,11 @@ Public Class N10TpvTests
         Assert.Empty(Dialogos.Vistos)
         Assert.Equal("Total: 46,50", Ctl(Of Label)(tpv, "LabTotalConIgic").Text)
         For Each fila In {2, 3}
-            N8TpvTests.ClicEnCelda(dgv, fila, "ColumnaImgBorrar")
+            TpvTests.ClicEnCelda(dgv, fila, "ColumnaImgBorrar")
             Assert.Equal({fila}, From r In tabla.Rows.Cast(Of DataRow) Where "" & r("borrada") = "SI" Select tabla.Rows.IndexOf(r))
-            N8TpvTests.ClicEnCelda(dgv, fila, "ColumnaImgBorrar")   ' desmarcada
+            TpvTests.ClicEnCelda(dgv, fila, "ColumnaImgBorrar")   ' desmarcada
         Next
-        N8TpvTests.Articulo(tpv, "C1")
+        TpvTests.Articulo(tpv, "C1")
         Process.Start("xdotool", "key F9").WaitForExit()      ' Salvar: guarda y abre el cobro (cancelado)
         Esperar(2000)
         RemoveHandler Application.ThreadException, AddressOf Application_ThreadException
@@ -55,9 +55,9 @@ Public Class N10TpvTests
     Sub LineaTecleadaEnUnaCompraVueltaAabrirSeGuarda()
         Puesto()
         Consulta("INSERT INTO articulos (codArt, descripcion, pc, igicCompra) VALUES ('A1', 'GUANTES', 9, 0), ('B1', 'MASCARILLAS', 5, 0)")
-        Dim tpv = N7Tests.NuevoDocumento("C", "2")
-        N8TpvTests.Articulo(tpv, "A1")
-        N8TpvTests.Articulo(tpv, "B1")
+        Dim tpv = DocumentosTests.NuevoDocumento("C", "2")
+        TpvTests.Articulo(tpv, "A1")
+        TpvTests.Articulo(tpv, "B1")
         Ctl(Of Button)(tpv, "BtnCobroPago").PerformClick()     ' guarda; el pago, cancelado
         tpv.Dispose()                                          ' cerrarla pediría pagar una compra del proveedor genérico
         tpv = New FrmTPV With {.Id_Operario = "1", .ModoTPV = False, .NumeroDocumento = CStr(Consulta("SELECT numdoc FROM documentos"))}
@@ -76,10 +76,10 @@ Public Class N10TpvTests
     ''' <summary>Tras Salvar (F9) y el cobro cancelado, lo tecleado tras un clic en la descripción y el precio de una línea entra en ella.</summary>
     <Fact>
     Sub TrasCancelarElCobroLaRejillaTomaLoTecleado()
-        Dim tpv = N8TpvTests.FacturaDeAna()
+        Dim tpv = TpvTests.FacturaDeAna()
         Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
-        N8TpvTests.Articulo(tpv, "A1")
-        N8TpvTests.Articulo(tpv, "B1")
+        TpvTests.Articulo(tpv, "A1")
+        TpvTests.Articulo(tpv, "B1")
         Dialogos.Contestar()
         Process.Start("xdotool", "key F9").WaitForExit()   ' Salvar: guarda y abre el cobro (cancelado)
         Esperar(2000)
@@ -94,13 +94,13 @@ Public Class N10TpvTests
     ''' </summary>
     <Fact>
     Sub TrasElAvisoDeSinLineasLaRejillaTomaLoTecleado()
-        Dim tpv = N8TpvTests.FacturaDeAna()
+        Dim tpv = TpvTests.FacturaDeAna()
         Dim dgv = Ctl(Of DataGridView)(tpv, "DGV")
         Dialogos.Contestar(Resultado(DialogResult.OK))
         Process.Start("xdotool", "key F9").WaitForExit()   ' "El documento no tiene lineas"
         Esperar(2000)
         Teclear(dgv, dgv.NewRowIndex, "Hola", "3")
-        N8TpvTests.Articulo(tpv, "A1")
+        TpvTests.Articulo(tpv, "A1")
         Dialogos.Contestar()
         Process.Start("xdotool", "key F9").WaitForExit()   ' guarda; el cobro, cancelado
         Esperar(2000)

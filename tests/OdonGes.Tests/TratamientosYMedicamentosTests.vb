@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>O9: el orden de los tratamientos de una pieza, el medicamento tecleado, el tratamiento tras el aviso del ámbito, el día impreso.</summary>
-Public Class O9Tests
+''' <summary>El orden de los tratamientos de una pieza, el medicamento tecleado, el tratamiento tras el aviso del ámbito, el día impreso.</summary>
+Public Class TratamientosYMedicamentosTests
     ''' <summary>Un clic del ratón de verdad (xdotool) en ese punto del control, o en su centro.</summary>
     Friend Shared Sub Clic(ByVal control As Control, Optional ByVal x As Integer = -1, Optional ByVal y As Integer = -1)
         Dim p = control.PointToScreen(If(x < 0, New Point(control.Width \ 2, control.Height \ 2), New Point(x, y)))
@@ -24,7 +24,7 @@ Public Class O9Tests
         Next
     End Sub
 
-    ' O9.1: un clic en la cabecera de la fila deja ver Subir/Bajar; Subir la pone antes y el orden queda guardado.
+    ' Un clic en la cabecera de la fila deja ver Subir/Bajar; Subir la pone antes y el orden queda guardado.
     <Fact>
     Sub TratamientoSubidoConElRaton()
         Preparar()
@@ -46,7 +46,7 @@ Public Class O9Tests
         Assert.Equal("CO01", CStr(Consulta("SELECT TOP 1 codigo FROM O_Tratamientos WHERE cp=" & cp & " ORDER BY fecha DESC")))
     End Sub
 
-    ' O9.2: un medicamento tecleado en la lista vacía y guardado sin cambiar de fila queda guardado con sus valores.
+    ' Un medicamento tecleado en la lista vacía y guardado sin cambiar de fila queda guardado con sus valores.
     <Fact>
     Sub MedicamentoTecleadoYGuardadoSinCambiarDeFila()
         Preparar()
@@ -61,7 +61,7 @@ Public Class O9Tests
         Assert.Equal("PARACETAMOL 1 G|6 h|1|1|1", CStr(Consulta("SELECT medicamento & '|' & pauta & '|' & numEnvases & '|' & unidades & '|' & ro FROM recetas")))
     End Sub
 
-    ' O9.3: un tratamiento nuevo guardado sin ámbito avisa; con el ámbito elegido después, se guarda.
+    ' Un tratamiento nuevo guardado sin ámbito avisa; con el ámbito elegido después, se guarda.
     <Fact>
     Sub TratamientoGuardadoTrasElAvisoDelAmbito()
         Preparar()

@@ -1,8 +1,8 @@
 Imports System.IO
 Imports Xunit
 
-''' <summary>O8: los ajustes de la agenda desde el calendario, la cita por número de historia, las imágenes de los tratamientos.</summary>
-Public Class O8Tests
+''' <summary>Los ajustes de la agenda desde el calendario, la cita por número de historia, las imágenes de los tratamientos.</summary>
+Public Class CalendarioEImagenesTests
     Private ReadOnly Dia As New Date(2030, 1, 16)
 
     ''' <summary>Las palabras (texto, x e y en puntos) de los PDF impresos desde ese momento que traen el texto buscado (pdftotext -bbox).</summary>
@@ -16,7 +16,7 @@ Public Class O8Tests
             First(Function(palabras) String.Join(" ", palabras.Select(Function(p) p.Item1)).Contains(buscar))
     End Function
 
-    ' O8.1: un clic derecho en la cabecera del calendario abre los ajustes de su agenda; el horario nuevo se ve al volver a abrirlo.
+    ' Un clic derecho en la cabecera del calendario abre los ajustes de su agenda; el horario nuevo se ve al volver a abrirlo.
     <Fact>
     Sub AjustesDeLaAgendaDesdeLaCabeceraDelCalendario()
         Preparar()
@@ -35,7 +35,7 @@ Public Class O8Tests
         End Using
     End Sub
 
-    ' O8.9: "HC:" y el número de historia en el nombre de la cita trae a ese paciente.
+    ' "HC:" y el número de historia en el nombre de la cita trae a ese paciente.
     <Fact>
     Sub PacienteDeLaCitaBuscadoPorSuHistoria()
         Preparar()
@@ -52,7 +52,7 @@ Public Class O8Tests
         End Using
     End Sub
 
-    ' O8.7 y A7.5: el catálogo guarda el nombre de la imagen en mayúsculas; el panel la muestra igual desde la carpeta del programa.
+    ' El catálogo guarda el nombre de la imagen en mayúsculas; el panel la muestra igual desde la carpeta del programa.
     <Fact>
     Sub ImagenDelTratamientoGuardadaEnMayusculas()
         Preparar()

@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>A9 (issue 54): el botón Borrar de Configuración Vertical.</summary>
-Public Class A9Tests
+''' <summary>El botón Borrar de Configuración Vertical.</summary>
+Public Class ConfiguracionVerticalTests
     ' Herramientas > Configuración > Configuración Vertical con clics de verdad; un clic en la cabecera de una clave y otro en
     ' Borrar preguntan "¿Borrar la clave …?" y, con Sí, la clave sale de la base de datos.
     <Fact>

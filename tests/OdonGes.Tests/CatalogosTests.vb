@@ -1,8 +1,8 @@
 Imports Xunit
 
-''' <summary>O10: medicamentos y grupos de tratamientos guardados uno tras otro; A11: dos medicamentos acabados con Intro; A12: un valor malo en ro; A13: un solo medicamento para la receta y las teclas tras el aviso; A15: Esc tras cancelar una edición cierra la ventana; el doble clic en la cabecera de una fila del selector de medicamentos; A17: Cancelar de subgrupos tecleados.</summary>
-Public Class O10Tests
-    ' O10.1: dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
+''' <summary>Medicamentos y grupos de tratamientos guardados uno tras otro; dos medicamentos acabados con Intro; un valor malo en ro; un solo medicamento para la receta y las teclas tras el aviso; Esc tras cancelar una edición cierra la ventana; el doble clic en la cabecera de una fila del selector de medicamentos; Cancelar de subgrupos tecleados.</summary>
+Public Class CatalogosTests
+    ' Dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
     <Fact>
     Sub MedicamentosGuardadosUnoTrasOtro()
         Preparar()
@@ -11,22 +11,22 @@ Public Class O10Tests
             Dim dgv = Ctl(Of DataGridView)(f, "DGV")
             Dim salvar = Ctl(Of Button)(f, "BtnSalvar")
             Dialogos.Contestar(Enumerable.Repeat(Resultado(DialogResult.OK), 6).ToArray)   ' el aviso con el nombre de cada medicamento guardado como nuevo
-            O9Tests.Teclear(dgv, 0, "medicamento|PARACETAMOL", "pauta|6 h")
-            O9Tests.Clic(salvar)
-            O9Tests.ClicCelda(dgv, 1, "medicamento")        ' el foco, que se quedó en Salvar, vuelve a la rejilla
-            O9Tests.Teclear(dgv, 1, "medicamento|IBUPROFENO", "pauta|8 h")
-            O9Tests.Clic(salvar)
-            O9Tests.ClicCelda(dgv, 0, "pauta")
-            O9Tests.Teclear(dgv, 0, "pauta|4 h")
-            O9Tests.ClicCelda(dgv, 0, "medicamento")
-            O9Tests.Clic(salvar)
+            TratamientosYMedicamentosTests.Teclear(dgv, 0, "medicamento|PARACETAMOL", "pauta|6 h")
+            TratamientosYMedicamentosTests.Clic(salvar)
+            TratamientosYMedicamentosTests.ClicCelda(dgv, 1, "medicamento")        ' el foco, que se quedó en Salvar, vuelve a la rejilla
+            TratamientosYMedicamentosTests.Teclear(dgv, 1, "medicamento|IBUPROFENO", "pauta|8 h")
+            TratamientosYMedicamentosTests.Clic(salvar)
+            TratamientosYMedicamentosTests.ClicCelda(dgv, 0, "pauta")
+            TratamientosYMedicamentosTests.Teclear(dgv, 0, "pauta|4 h")
+            TratamientosYMedicamentosTests.ClicCelda(dgv, 0, "medicamento")
+            TratamientosYMedicamentosTests.Clic(salvar)
             Assert.Equal(2, Dialogos.Vistos.Count)
         End Using
         Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM recetas")))
         Assert.Equal("4 h", CStr(Consulta("SELECT pauta FROM recetas WHERE medicamento='PARACETAMOL'")))
     End Sub
 
-    ' A11 (issue 61): en Medicamentos, abierto por su botón de la ventana principal, dos medicamentos tecleados uno tras otro
+    ' En Medicamentos, abierto por su botón de la ventana principal, dos medicamentos tecleados uno tras otro
     ' en la línea vacía, cada uno acabado con Intro, quedan los dos al salvar (el segundo se escribía sobre el primero).
     <Fact>
     Sub DosMedicamentosAcabadosConIntroQuedanAlSalvar()
@@ -35,25 +35,25 @@ Public Class O10Tests
         Using contenedor = ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900), f = contenedor.MdiChildren.OfType(Of FrmMedicamentos).Single
             Esperar()
             Dim dgv = Ctl(Of DataGridView)(f, "DGV")
-            O9Tests.ClicCelda(dgv, dgv.Rows.Count - 1, "medicamento")
+            TratamientosYMedicamentosTests.ClicCelda(dgv, dgv.Rows.Count - 1, "medicamento")
             For Each medicamento In {"IBUPROFENO 600", "AMOXICILINA 500"}
                 Process.Start("xdotool", "type --delay 30 """ & medicamento & """").WaitForExit()
                 Process.Start("xdotool", "key Return").WaitForExit()
                 Esperar()
             Next
-            O9Tests.Clic(Ctl(Of Button)(f, "BtnSalvar"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnSalvar"))
             f.Close()
         End Using
         Assert.Equal("AMOXICILINA 500|IBUPROFENO 600", CStr(Consulta("SELECT group_concat(medicamento, '|') FROM (SELECT medicamento FROM recetas ORDER BY medicamento)")))
     End Sub
 
-    ' A15 (issue 73): en Medicamentos, abierto por su botón de la ventana principal, Esc cancela lo tecleado en una celda y
+    ' En Medicamentos, abierto por su botón de la ventana principal, Esc cancela lo tecleado en una celda y
     ' otro Esc cierra la ventana (su CancelButton), como en Windows; en Mono el segundo no hacía nada.
     <Fact>
     Sub EscTrasCancelarLaEdicionCierraLaVentana()
         Preparar()
         Using contenedor = ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900), f = contenedor.MdiChildren.OfType(Of FrmMedicamentos).Single
-            O9Tests.Teclear(Ctl(Of DataGridView)(f, "DGV"), 0, "medicamento|IBUPROFENO")
+            TratamientosYMedicamentosTests.Teclear(Ctl(Of DataGridView)(f, "DGV"), 0, "medicamento|IBUPROFENO")
             Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()
             Assert.False(f.IsDisposed)
             Process.Start("xdotool", "key Escape").WaitForExit() : Esperar()
@@ -61,7 +61,7 @@ Public Class O10Tests
         End Using
     End Sub
 
-    ' A12 (issue 64): una letra en ro de Medicamentos, abierto por su botón de la ventana principal, acabada con Intro: un solo
+    ' Una letra en ro de Medicamentos, abierto por su botón de la ventana principal, acabada con Intro: un solo
     ' aviso aunque la ventana principal vuelva a activarse, como hace el gestor de ventanas al cerrarse el aviso (aquí
     ' Activate del contenedor, que lleva el foco a la hija como su WM_ACTIVATE; el valor malo volvía a guardarse y cada aviso
     ' traía otro); un 1 tecleado después en la misma celda queda al salvar.
@@ -73,20 +73,20 @@ Public Class O10Tests
         Using contenedor = ContenedorDe(Of FrmMedicamentos)("BtnMedicamentos", 900), f = contenedor.MdiChildren.OfType(Of FrmMedicamentos).Single
             Dim dgv = Ctl(Of DataGridView)(f, "DGV")
             For Each valor In {"x", "1"}
-                O9Tests.Teclear(dgv, 0, "ro|" & valor)
+                TratamientosYMedicamentosTests.Teclear(dgv, 0, "ro|" & valor)
                 Process.Start("xdotool", "key Return").WaitForExit()
                 Esperar()
                 contenedor.Activate()
                 Esperar()
             Next
-            O9Tests.Clic(Ctl(Of Button)(f, "BtnSalvar"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnSalvar"))
             f.Close()
         End Using
         Assert.Equal(1, Dialogos.Vistos.Count)
         Assert.Equal(1, CInt(Consulta("SELECT ro FROM recetas WHERE medicamento='NOLOTIL'")))
     End Sub
 
-    ' O10.2: un grupo nuevo guardado y renombrado después queda una vez, con su nombre nuevo, y la lista de tratamientos sigue a mano.
+    ' Un grupo nuevo guardado y renombrado después queda una vez, con su nombre nuevo, y la lista de tratamientos sigue a mano.
     <Fact>
     Sub GrupoGuardadoYRenombrado()
         Preparar()
@@ -96,19 +96,19 @@ Public Class O10Tests
             Dim nueva = grupos.Rows.Count - 1
             Dim salvar = Ctl(Of Button)(f, "BtnSalvarGrupo")
             Dialogos.Contestar()
-            O9Tests.Teclear(grupos, nueva, "c_Grupo|OR", "Grupo|ORTODONCIA")
-            O9Tests.ClicCelda(grupos, 0, "Grupo")
-            O9Tests.Clic(salvar)
-            O9Tests.Teclear(grupos, nueva, "Grupo|ORTODONCIA INFANTIL")
-            O9Tests.ClicCelda(grupos, 0, "Grupo")
-            O9Tests.Clic(salvar)
+            TratamientosYMedicamentosTests.Teclear(grupos, nueva, "c_Grupo|OR", "Grupo|ORTODONCIA")
+            TratamientosYMedicamentosTests.ClicCelda(grupos, 0, "Grupo")
+            TratamientosYMedicamentosTests.Clic(salvar)
+            TratamientosYMedicamentosTests.Teclear(grupos, nueva, "Grupo|ORTODONCIA INFANTIL")
+            TratamientosYMedicamentosTests.ClicCelda(grupos, 0, "Grupo")
+            TratamientosYMedicamentosTests.Clic(salvar)
             Assert.Empty(Dialogos.Vistos)
             Assert.True(Ctl(Of DataGridView)(f, "DGVsubGrupos").Enabled)
         End Using
         Assert.Equal("1 ORTODONCIA INFANTIL", CStr(Consulta("SELECT COUNT(*) & ' ' & MAX(grupo) FROM O_Tratamientos_Grupos WHERE c_grupo='OR'")))
     End Sub
 
-    ' O10.3: en el selector de medicamentos, abierto como lo abre la receta (BtnRecetas; la ventana principal, su madre,
+    ' En el selector de medicamentos, abierto como lo abre la receta (BtnRecetas; la ventana principal, su madre,
     ' no se muestra en las pruebas), el doble clic en la cabecera de la segunda fila elige esa fila.
     <Fact>
     Sub MedicamentoElegidoPorLaCabeceraDeSuFila()
@@ -127,7 +127,7 @@ Public Class O10Tests
         End Using
     End Sub
 
-    ' A13 (issue 67): con un solo medicamento en el catálogo, Seleccionar Medicamentos de la receta lo devuelve en cuanto se
+    ' Con un solo medicamento en el catálogo, Seleccionar Medicamentos de la receta lo devuelve en cuanto se
     ' abre (cerrada dentro de su Load, Mono lanzaba dos excepciones y la receta quedaba sin él) y la receta lo lleva.
     <Fact>
     Sub UnSoloMedicamentoPasaALaReceta()
@@ -150,8 +150,8 @@ Public Class O10Tests
         principal.Dispose()     ' las pruebas siguientes tendrán otra, sin mostrar
     End Sub
 
-    ' A13 (issue 67): tras el aviso de una letra en el Importe de un subgrupo de Tratamientos, abierto por su botón de la
-    ' ventana principal, y la principal activada otra vez como en A12, un número tecleado sin clic va a esa misma celda (iba
+    ' Tras el aviso de una letra en el Importe de un subgrupo de Tratamientos, abierto por su botón de la
+    ' ventana principal, y la principal activada otra vez como con la letra en ro, un número tecleado sin clic va a esa misma celda (iba
     ' a la primera rejilla, la de los grupos, y cambiaba el código del primero).
     <Fact>
     Sub NumeroTecleadoTrasElAvisoVaALaMismaCelda()
@@ -160,7 +160,7 @@ Public Class O10Tests
         Using contenedor = ContenedorDe(Of FrmPlantillasTratamientos)("BtnTratamientos", 900), f = contenedor.MdiChildren.OfType(Of FrmPlantillasTratamientos).Single
             Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos"), codigo = CStr(grupos.Rows(0).Cells("c_grupo").Value)
             Dim dgv = Ctl(Of DataGridView)(f, "DGVsubGrupos")
-            O9Tests.Teclear(dgv, 0, "importe|x")
+            TratamientosYMedicamentosTests.Teclear(dgv, 0, "importe|x")
             Process.Start("xdotool", "key Return").WaitForExit()
             Esperar()
             contenedor.Activate()
@@ -175,7 +175,7 @@ Public Class O10Tests
         End Using
     End Sub
 
-    ' A17 (issue 79): Cancelar tras dos subgrupos tecleados en la línea vacía, el segundo acabado con Intro, los quita sin
+    ' Cancelar tras dos subgrupos tecleados en la línea vacía, el segundo acabado con Intro, los quita sin
     ' aviso (la rejilla de Mono leía la fila de debajo de la que salía): queda una línea vacía y los grupos se pueden usar.
     <Fact>
     Sub CancelarSubgruposTecleadosLosQuitaSinAviso()
@@ -183,9 +183,9 @@ Public Class O10Tests
         Dialogos.Contestar()
         Using contenedor = ContenedorDe(Of FrmPlantillasTratamientos)("BtnTratamientos", 900), f = contenedor.MdiChildren.OfType(Of FrmPlantillasTratamientos).Single
             Dim dgv = Ctl(Of DataGridView)(f, "DGVsubGrupos"), filas = dgv.Rows.Count
-            O9Tests.Teclear(dgv, filas - 1, "c_SubGrupo|OR01")
+            TratamientosYMedicamentosTests.Teclear(dgv, filas - 1, "c_SubGrupo|OR01")
             Process.Start("xdotool", "key Return type --delay 30 OR02").WaitForExit()
-            O9Tests.Clic(Ctl(Of Button)(f, "BtnCancelarSubGrupo"))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnCancelarSubGrupo"))
             Assert.Empty(Dialogos.Vistos)
             Assert.Equal(filas, dgv.Rows.Count)
             Assert.True(Ctl(Of DataGridView)(f, "DGVgrupos").Enabled)

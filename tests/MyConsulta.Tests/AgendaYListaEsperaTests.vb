@@ -1,7 +1,7 @@
 Imports Xunit
 
-''' <summary>M9: el botón derecho en B/C/E de la agenda, sus teclas con la rejilla en edición y la fila nueva de la lista de espera.</summary>
-Public Class M9Tests
+''' <summary>El botón derecho en B/C/E de la agenda, sus teclas con la rejilla en edición y la fila nueva de la lista de espera.</summary>
+Public Class AgendaYListaEsperaTests
     Friend Shared Sub Xdotool(ByVal orden As String)
         Process.Start("xdotool", orden).WaitForExit()
         Esperar(800)
@@ -108,7 +108,7 @@ Public Class M9Tests
         End Try
     End Sub
 
-    ' A16 (issue 76, 2): en la lista de espera del programa, un clic en la línea vacía, otro (empieza la edición) y un clic
+    ' En la lista de espera del programa, un clic en la línea vacía, otro (empieza la edición) y un clic
     ' en otra fila, sin escribir nada, no guardan ningún paciente (Mono pone en la celda lo que da su caja vacía).
     <Fact>
     Sub LaLineaVaciaEntradaYDejadaSinEscribirNoSeGuarda()

@@ -1,8 +1,8 @@
 Imports System.IO
 Imports Xunit
 
-''' <summary>O10: el doble clic en la cabecera de una fila de los archivos asociados del paciente, con el ratón de verdad.</summary>
-Public Class O10Tests
+''' <summary>El doble clic en la cabecera de una fila de los archivos asociados del paciente, con el ratón de verdad.</summary>
+Public Class ArchivosAsociadosTests
     ' El doble clic en la cabecera de la segunda fila abre el archivo de esa fila (cada archivo, un guion que deja su marca).
     <Fact>
     Sub ArchivoAsociadoAbiertoPorLaCabeceraDeSuFila()
