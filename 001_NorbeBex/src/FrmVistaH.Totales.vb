@@ -209,7 +209,7 @@ Partial Public Class FrmVistaH
         Dim rect As Rectangle
         Dim l As Label
         Dim total As Long
-        Dim totalsingle As Decimal
+        Dim totaldecimal As Decimal
         Dim f As Font
 
         ' With no rows, the previous totals are removed and nothing is recalculated.
@@ -264,20 +264,20 @@ Partial Public Class FrmVistaH
                                 CamposTotalizadosValores(i) = l.Text
                             ' Fractional columns are added up in a Decimal.
                             Case "system.single", "system.double", "system.decimal"
-                                totalsingle = 0
+                                totaldecimal = 0
                                 For row = 0 To DGV.Rows.Count - 1
                                     If CBool(Not IsDBNull(DGV.Rows(row).Cells(col).Value)) Then
                                         Try
-                                            totalsingle += DGV.Rows(row).Cells(col).Value
+                                            totaldecimal += DGV.Rows(row).Cells(col).Value
                                         Catch ex As Exception
                                         End Try
                                     End If
                                 Next
-                                DGV.Columns(col).Tag = totalsingle
+                                DGV.Columns(col).Tag = totaldecimal
                                 rect = DGV.GetCellDisplayRectangle(col, 0, True)
                                 l = New Label
                                 l.Font = f
-                                l.Text = Format(totalsingle, DGV.Columns(col).DefaultCellStyle.Format)
+                                l.Text = Format(totaldecimal, DGV.Columns(col).DefaultCellStyle.Format)
                                 l.Top = 1
                                 l.Left = DGV.Left + rect.X
                                 l.AutoSize = False
@@ -300,7 +300,7 @@ Partial Public Class FrmVistaH
     Private Sub MenTotalizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenTotalizar.Click
         Dim row As Long
         Dim total As Long
-        Dim totalsingle As Decimal
+        Dim totaldecimal As Decimal
         ' LabColumna holds the column index from the last right-click in the grid (set in
         ' DGV_MouseUp).
         Dim col As Integer = LabColumna.Text
@@ -317,11 +317,11 @@ Partial Public Class FrmVistaH
                 Case "system.single", "system.double", "system.decimal"
                     For row = 0 To DGV.Rows.Count - 1
                         If IsNumeric(DGV.Rows(row).Cells(col).Value) Then
-                            totalsingle += DGV.Rows(row).Cells(col).Value
+                            totaldecimal += DGV.Rows(row).Cells(col).Value
                         End If
                     Next
                     ' N2 shows two decimals with group separators, following the current culture.
-                    MsgBox("Total " & DGV.Columns(col).Name & ": " & Format(totalsingle, "N2"), MsgBoxStyle.Information, "Totalización de columna")
+                    MsgBox("Total " & DGV.Columns(col).Name & ": " & Format(totaldecimal, "N2"), MsgBoxStyle.Information, "Totalización de columna")
                 Case Else
                     Beep()
                     MsgBox("Esta columna no es totalizable.(No se puede sumar)", MsgBoxStyle.Critical, "Error")

@@ -1267,7 +1267,7 @@ Public Class FrmVistaH
         Dim mColumnas() As String
         Dim Columna As String
         Dim totalLng As Long
-        Dim totalSng As Decimal
+        Dim totalDec As Decimal
         Dim Fila As Integer
         Dim Col As Integer
         Dim rect As Rectangle
@@ -1311,10 +1311,10 @@ Public Class FrmVistaH
 
                                 PanTotales.Controls.Add(Lab)
                             Case "system.single", "system.double", "system.decimal"
-                                totalSng = 0
+                                totalDec = 0
                                 For Fila = 0 To DGV.Rows.Count - 1
                                     Try
-                                        totalSng = totalSng + DGV.Rows(Fila).Cells(Col).Value
+                                        totalDec = totalDec + DGV.Rows(Fila).Cells(Col).Value
                                     Catch ex As Exception
                                     End Try
 
@@ -1322,7 +1322,7 @@ Public Class FrmVistaH
                                 rect = DGV.GetCellDisplayRectangle(Col, 0, False)
                                 Lab = New Label
                                 Lab.Font = fontB
-                                Lab.Text = Format(totalSng, DGV.Columns(Col).DefaultCellStyle.Format)
+                                Lab.Text = Format(totalDec, DGV.Columns(Col).DefaultCellStyle.Format)
                                 Lab.Top = 0
                                 Lab.Left = DGV.Left + rect.X
                                 Lab.AutoSize = False
