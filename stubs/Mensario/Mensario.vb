@@ -62,8 +62,8 @@ Module Servidor
 
     Sub Atender(ByVal ctx As HttpListenerContext)
         Dim resp As HttpListenerResponse = ctx.Response
-        If ctx.Request.Url.AbsolutePath <> Ruta Then resp.StatusCode = 404 : resp.Close() : Return
-        If ctx.Request.HttpMethod <> "POST" Then resp.StatusCode = 405 : resp.Close() : Return
+        If ctx.Request.Url.AbsolutePath <> Ruta Then resp.StatusCode = HttpStatusCode.NotFound : resp.Close() : Return
+        If ctx.Request.HttpMethod <> "POST" Then resp.StatusCode = HttpStatusCode.MethodNotAllowed : resp.Close() : Return
         Dim cuerpo As String
         Using sr As New StreamReader(ctx.Request.InputStream, Encoding.UTF8)
             cuerpo = sr.ReadToEnd()

@@ -26,8 +26,7 @@ Public Module Dialogos
     ''' <summary>Escribe en la primera caja de texto del diálogo (InputBox) y acepta.</summary>
     Public Function Escribir(ByVal texto As String) As Action(Of Form)
         Return Sub(f)
-                   Dim caja = Controles(f).OfType(Of TextBox).First
-                   caja.Text = texto
+                   Controles(f).OfType(Of TextBox).First.Text = texto
                    f.DialogResult = DialogResult.OK
                End Sub
     End Function
