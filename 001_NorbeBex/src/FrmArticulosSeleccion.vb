@@ -19,6 +19,7 @@ Public Class FrmArticulosSeleccion
     Public Descripcion As String
     Dim dt As New DataTable
     Private TextoBuscado As String
+    Private FilaConEnter As DataGridViewRow
 
     Private Sub FrmArticulos_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 
@@ -45,6 +46,8 @@ Public Class FrmArticulosSeleccion
         '''''''poner colores de fondo
         '''''''''''''''''''''''''''''''''''''''
         TexBuscar.Text = ""
+        ' The callers reuse one instance: an article picked on an earlier opening is not this one's.
+        filaDevuelta = Nothing
         Me.BackColor = pCOLOR_ALMACEN
         TexDetalle.BackColor = pCOLOR_ALMACEN
         CargarDatos()
@@ -149,6 +152,8 @@ Public Class FrmArticulosSeleccion
     End Sub
 
     Private Sub DGV_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGV.KeyDown
+        ' The grid moves down a row on Enter before KeyUp, which puts this row back.
+        If e.KeyCode = Keys.Return Then FilaConEnter = DGV.CurrentRow
     End Sub
 
     Private Sub DGV_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles DGV.RowPostPaint
@@ -275,7 +280,9 @@ Public Class FrmArticulosSeleccion
             CantidadDevuelta = 1
         End If
 
-        ' Taken through the bound view so it follows the sorted or filtered grid.
+        ' Taken through the bound view so it follows the sorted or filtered grid; with no row
+        ' there is nothing to take.
+        If DGV.CurrentRow Is Nothing Then Exit Sub
         filaDevuelta = CType(DGV.CurrentRow.DataBoundItem, DataRowView).Row
 
         Me.Close()
@@ -301,6 +308,8 @@ Public Class FrmArticulosSeleccion
             ' says.
             Case Keys.Return, Keys.Space
 
+                If FilaConEnter IsNot Nothing Then DGV.CurrentCell = FilaConEnter.Cells("descripcion")
+                FilaConEnter = Nothing
                 PanCantidad.Visible = True
                 TexCantidad.Text = ""
                 TexCantidad.Focus()

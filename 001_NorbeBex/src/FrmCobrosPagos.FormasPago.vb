@@ -310,6 +310,8 @@ Partial Public Class FrmCobrosPagos
                         ' Concatenating with "" turns a DBNull name into an empty string instead
                         ' of failing on assignment.
                         TexNotas.Text = "" & .FilaDevuelta.Cells("nombre1").Value
+                    Else
+                        Exit Sub
                     End If
 
                 End With

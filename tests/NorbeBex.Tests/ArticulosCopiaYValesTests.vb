@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>El editor de artículos, la copia de seguridad y los vales de devolución.</summary>
+''' <summary>El editor y la selección de artículos, la copia de seguridad y los vales de devolución.</summary>
 Public Class ArticulosCopiaYValesTests
     <Fact>
     Sub EditorDeArticulosAbreYguardaUnArticuloEnSuAlmacen()
@@ -112,5 +112,77 @@ Public Class ArticulosCopiaYValesTests
         Assert.True(sinTPV)
         Assert.Equal(0.0, CDbl(Consulta("SELECT consumido FROM vales_devoluciones")))
         cobro.Close()
+    End Sub
+
+    ''' <summary>
+    ''' La selección de artículos abierta, las teclas dadas (xdotool) sobre su rejilla y luego la cantidad 2 con Intro.
+    ''' </summary>
+    Private Shared Function SeleccionConIntro(ByVal orden As String, ByVal teclas As String) As FrmArticulosSeleccion
+        Dim seleccion As New FrmArticulosSeleccion With {.TipoDoc = "F", .sql = "SELECT Id_Articulo,CodArt,Descripcion,PVP,IGIC,Detalles,Similares,Id_grupo FROM V_ARTICULOS_ALTA WHERE id_grupo=0" & orden}
+        seleccion.Show() : Esperar(1000)
+        Dim dgv = Ctl(Of DataGridView)(seleccion, "DGV")
+        Dim centro = dgv.PointToScreen(New Point(dgv.Width \ 2, dgv.Height \ 2))
+        Process.Start("xdotool", "mousemove " & centro.X & " " & centro.Y & " " & teclas).WaitForExit()
+        Esperar(1000)
+        Process.Start("xdotool", "type 2").WaitForExit()
+        Process.Start("xdotool", "key Return").WaitForExit()
+        Esperar(1000)
+        Return seleccion
+    End Function
+
+    ''' <summary>
+    ''' En la selección de artículos, Intro sobre el primero de tres (la fila marcada al abrir) y una cantidad: vuelve ese
+    ''' artículo, no el de debajo.
+    ''' </summary>
+    <Fact>
+    Sub IntroEnLaSeleccionDeArticulosDaLaFilaMarcada()
+        Puesto()
+        For Each d In {"ALGODON", "GASA", "VENDA"}
+            Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('" & d & "', '" & d & "', 1, 0)")
+        Next
+        Dim seleccion = SeleccionConIntro(" ORDER BY descripcion", "key Return")
+        Assert.Equal("ALGODON", CStr(seleccion.filaDevuelta("descripcion")))
+        Assert.Equal(2, seleccion.CantidadDevuelta)
+    End Sub
+
+    ''' <summary>Una búsqueda sin artículos, la rejilla, Intro y una cantidad aceptada: la selección sigue abierta, sin artículo.</summary>
+    <Fact>
+    Sub IntroEnLaSeleccionDeArticulosSinResultadosNoFalla()
+        Puesto()
+        Dim seleccion = SeleccionConIntro("", "key Down key Return")
+        Assert.Null(seleccion.filaDevuelta)
+        Assert.True(seleccion.Visible)
+        seleccion.Close()
+    End Sub
+
+    ''' <summary>Un vale de devolución del cliente genérico, con la lista de clientes cerrada sin elegir: no se pide el importe.</summary>
+    <Fact>
+    Sub ValeDeDevolucionSinClienteElegidoNoSePide()
+        Puesto()
+        Dim cobro As New FrmCobrosPagos(Factura("-5"))
+        Dialogos.Contestar()
+        cobro.Show() : Application.DoEvents()
+        Dialogos.Contestar(Resultado(DialogResult.Cancel))   ' Selecione el cliente
+        Ctl(Of Button)(cobro, "BtnValeDevolucion").PerformClick()
+        Assert.Single(Dialogos.Vistos)
+        Assert.False(Ctl(Of Panel)(cobro, "PanForma").Visible)
+        cobro.Close()
+    End Sub
+
+    ''' <summary>
+    ''' La selección de artículos abierta otra vez (quien la llama usa siempre la misma) y cerrada sin elegir: no devuelve
+    ''' el artículo elegido la vez anterior.
+    ''' </summary>
+    <Fact>
+    Sub SeleccionDeArticulosCerradaSinElegirNoDevuelveLaDeAntes()
+        Puesto()
+        Consulta("INSERT INTO articulos (codArt, descripcion, pvp, igic) VALUES ('G1', 'GASA', 1, 0)")
+        Dim seleccion As New FrmArticulosSeleccion With {.TipoDoc = "F", .sql = "SELECT Id_Articulo,CodArt,Descripcion,PVP,IGIC,Detalles,Similares,Id_grupo FROM V_ARTICULOS_ALTA WHERE id_grupo=0"}
+        Dialogos.Contestar(Sub(f) Invocar(Ctl(Of DataGridView)(f, "DGV"), "OnCellClick", New DataGridViewCellEventArgs(1, 0)))
+        seleccion.ShowDialog()
+        Assert.Equal("GASA", CStr(seleccion.filaDevuelta("descripcion")))
+        Dialogos.Contestar(Sub(f) Ctl(Of Button)(f, "BtnCerrar").PerformClick())
+        seleccion.ShowDialog()
+        Assert.Null(seleccion.filaDevuelta)
     End Sub
 End Class
