@@ -5,8 +5,8 @@ Partial Public Class FrmCobrosPagos
 
     ''' <summary>
     ''' Runs before the grid drops the row and deletes its database records first. Declining the
-    ''' confirmation sets e.Cancel so the row stays. With numcaja set, the linked bank movements are
-    ''' deleted as well.
+    ''' confirmation, or a delete that fails, sets e.Cancel so the row stays. With numcaja set, the
+    ''' linked bank movements are deleted as well.
     ''' </summary>
     Private Sub DGV_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DGV.UserDeletingRow
 
@@ -17,9 +17,9 @@ Partial Public Class FrmCobrosPagos
         Comando.Connection = Conexion
         ' An empty numcaja takes the path without the cash-closing warning. The other path warns
         ' that the closing is done and also clears bank movements.
-        If IsDBNull(DGV.CurrentRow.Cells("numcaja").Value) Then
-            If MsgBox("¿Borrar el asiento: " & DGV.CurrentRow.Cells("fecha").Value & "  " & " Forma: " & DGV.CurrentRow.Cells("forma").Value & "  Importe: " & Format(DGV.CurrentRow.Cells("importe").Value, "N2") & " ?", vbYesNo + vbQuestion, "Confirmar") = vbYes Then
-                Comando.CommandText = "DELETE  FROM movimientos WHERE Id_movimiento=" & DGV.CurrentRow.Cells("id_movimiento").Value & ";"
+        If IsDBNull(e.Row.Cells("numcaja").Value) Then
+            If MsgBox("¿Borrar el asiento: " & e.Row.Cells("fecha").Value & "  " & " Forma: " & e.Row.Cells("forma").Value & "  Importe: " & Format(e.Row.Cells("importe").Value, "N2") & " ?", vbYesNo + vbQuestion, "Confirmar") = vbYes Then
+                Comando.CommandText = "DELETE  FROM movimientos WHERE Id_movimiento=" & e.Row.Cells("id_movimiento").Value & ";"
 
                 Conexion.Open()
                 Dim Tran As OleDbTransaction = Conexion.BeginTransaction
@@ -28,11 +28,11 @@ Partial Public Class FrmCobrosPagos
                     Comando.ExecuteNonQuery()
                     Dim ConEc As Boolean = False
                     'compruebo si tiene entrega a cuenta
-                    If InStr(DGV.CurrentRow.Cells("notas").Value, "E.C.") > 0 Then
+                    If InStr(e.Row.Cells("notas").Value, "E.C.") > 0 Then
                         ' The amount becomes a SQL literal with the decimal comma swapped for a
                         ' dot. The match is by document number and exact outflow amount, and TOP 1
                         ' removes only one entry when several share both.
-                        Comando.CommandText = "SELECT TOP 1 Id_entrega FROM entregas_a_cuenta WHERE numDoc = ? AND salida = " & Math.Abs(CDbl(DGV.CurrentRow.Cells("importe").Value)).ToString.Replace(",", ".")
+                        Comando.CommandText = "SELECT TOP 1 Id_entrega FROM entregas_a_cuenta WHERE numDoc = ? AND salida = " & Math.Abs(CDbl(e.Row.Cells("importe").Value)).ToString.Replace(",", ".")
                         Comando.Parameters.AddWithValue("@numDoc", ElDocumento.NumDoc & "")
                         Dim Eli As Long = Comando.ExecuteScalar
                         If IsNumeric(Eli) Then
@@ -57,6 +57,7 @@ Partial Public Class FrmCobrosPagos
                 Catch ex As Exception
                     Tran.Rollback()
                     Conexion.Close()
+                    e.Cancel = True
                     MsgBox(ex.Message)
                 End Try
 
@@ -72,20 +73,19 @@ Partial Public Class FrmCobrosPagos
                 Dim Tran As OleDbTransaction = Conexion.BeginTransaction
                 Comando.Transaction = Tran
                 Try
-                    Comando.CommandText = "DELETE  FROM movimientos WHERE Id_movimiento=" & DGV.CurrentRow.Cells("id_movimiento").Value & ";"
+                    Comando.CommandText = "DELETE  FROM movimientos WHERE Id_movimiento=" & e.Row.Cells("id_movimiento").Value & ";"
                     Comando.ExecuteNonQuery()
-                    ' Removes every bank movement whose documento contains the document number
-                    ' anywhere, so a number that is part of a longer one matches too.
-                    Comando.CommandText = "DELETE  FROM bancos_movimientos WHERE documento LIKE ?;"
-                    Comando.Parameters.AddWithValue("@documento", "%" & ElDocumento.NumDoc & "%")
+                    ' Removes every bank movement of this document number.
+                    Comando.CommandText = "DELETE  FROM bancos_movimientos WHERE documento = ?;"
+                    Comando.Parameters.AddWithValue("@documento", ElDocumento.NumDoc & "")
                     Comando.ExecuteNonQuery()
                     ' OleDb binds parameters by position to each ?, so leftovers must be cleared
                     ' before the next statement reuses the command.
                     Comando.Parameters.Clear()
                     Dim ConEC As Boolean = False
                     'compruebo si tiene entrega a cuenta
-                    If InStr(DGV.CurrentRow.Cells("notas").Value, "E.C.") > 0 Then
-                        Comando.CommandText = "SELECT TOP 1 Id_entrega FROM entregas_a_cuenta WHERE numDoc = ? AND salida = " & Math.Abs(CDbl(DGV.CurrentRow.Cells("importe").Value)).ToString.Replace(",", ".")
+                    If InStr(e.Row.Cells("notas").Value, "E.C.") > 0 Then
+                        Comando.CommandText = "SELECT TOP 1 Id_entrega FROM entregas_a_cuenta WHERE numDoc = ? AND salida = " & Math.Abs(CDbl(e.Row.Cells("importe").Value)).ToString.Replace(",", ".")
                         Comando.Parameters.AddWithValue("@numDoc", ElDocumento.NumDoc & "")
                         Dim Eli As Long = Comando.ExecuteScalar
                         If IsNumeric(Eli) Then
@@ -104,6 +104,7 @@ Partial Public Class FrmCobrosPagos
                 Catch ex As Exception
                     Tran.Rollback()
                     Conexion.Close()
+                    e.Cancel = True
                     MsgBox(ex.Message, 16)
                 End Try
             Else

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>El signo de los pagos en el cierre de caja, lo que queda por debajo de un céntimo en las listas.</summary>
+''' <summary>El signo de los pagos en el cierre de caja, lo que queda por debajo de un céntimo en las listas, el borrado de pagos.</summary>
 Public Class CajaYPagosTests
     ''' <summary>Un clic del ratón de verdad (xdotool) en el centro del control.</summary>
     Private Shared Sub Clic(ByVal control As Control)
@@ -160,5 +160,66 @@ Public Class CajaYPagosTests
         Ctl(Of Button)(traspaso, "BtnAceptar").PerformClick()
         Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM entregas_a_cuenta WHERE notas LIKE 'TRASP%'")))
         traspaso.Close()
+    End Sub
+
+    ''' <summary>Los cobros de la factura abiertos, con el primero como fila actual.</summary>
+    Private Shared Function Cobros(ByVal doc As ClaseDocumento) As FrmCobrosPagos
+        Dim cobro As New FrmCobrosPagos(doc)
+        Dialogos.Contestar()
+        cobro.Show() : Esperar()
+        Dim dgv = Ctl(Of DataGridView)(cobro, "DGV")
+        dgv.CurrentCell = dgv.Rows(0).Cells("importe")
+        Return cobro
+    End Function
+
+    ''' <summary>
+    ''' Dos cobros (10,00 y 20,00) de una factura; con el primero como fila actual se confirma el borrado del segundo (la
+    ''' rejilla de .NET avisa así por cada fila elegida): se borra el de 20,00.
+    ''' </summary>
+    <Fact>
+    Sub BorrarUnPagoQueNoEsLaFilaActualBorraEse()
+        Puesto()
+        Dim doc = Factura("30", "10")
+        doc.NuevoMovimiento("20", "EFEC", "", Now.ToString, 1, 1, 0)
+        Dim cobro = Cobros(doc)
+        Dim dgv = Ctl(Of DataGridView)(cobro, "DGV")
+        Dialogos.Contestar(Resultado(DialogResult.Yes))   ' ¿Borrar el asiento?
+        Invocar(dgv, "OnUserDeletingRow", New DataGridViewRowCancelEventArgs(dgv.Rows(1)))
+        Assert.Equal(10.0, CDbl(Consulta("SELECT SUM(importe) FROM movimientos")))
+        cobro.Close()
+    End Sub
+
+    ''' <summary>Un cobro sin notas borrado con Supr (y confirmado): el borrado falla y su fila se queda en la rejilla.</summary>
+    <Fact>
+    Sub BorradoDeUnPagoQueFallaDejaSuFila()
+        Puesto()
+        Dim doc = Factura("30", "10")
+        Consulta("UPDATE movimientos SET notas=NULL")
+        Dim cobro = Cobros(doc)
+        Dim dgv = Ctl(Of DataGridView)(cobro, "DGV")
+        Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.OK))   ' ¿Borrar el asiento?, el error
+        Invocar(dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM movimientos")))
+        Assert.Equal(1, dgv.Rows.Count)
+        cobro.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Con la caja ya cerrada, borrado (y confirmado) el cobro de la factura 100000: el apunte del banco de la factura
+    ''' 1000000 se queda.
+    ''' </summary>
+    <Fact>
+    Sub BorrarUnPagoCerradoDejaElBancoDeOtraFactura()
+        Puesto()
+        Dim facturas = FacturasConBanco()
+        Dim doc = facturas(0), otra = facturas(1)
+        Consulta("INSERT INTO cierres (id_banco, numcaja) VALUES (1, 1)")
+        Consulta("UPDATE movimientos SET id_cierre=(SELECT MAX(id_cierre) FROM cierres)")
+        Dim cobro = Cobros(doc)
+        Dim dgv = Ctl(Of DataGridView)(cobro, "DGV")
+        Dialogos.Contestar(Resultado(DialogResult.Yes))   ' Ya se ha hecho el cierre de caja… ¿Confirma borrado?
+        Invocar(dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Assert.Equal(otra.NumDoc, "" & Consulta("SELECT group_concat(documento) FROM bancos_movimientos"))
+        cobro.Close()
     End Sub
 End Class
