@@ -190,7 +190,7 @@ Partial Public Class FrmTPV
             L.DrawString(texto, ftCourierNegritaTar, Brushes.Black, 0, FA)
         End If
         Dim FECHA As String
-        If EsteDocumento.Fecha = Nothing Or Now.ToString() = "" Then
+        If EsteDocumento.Fecha <> Nothing Then
             FECHA = EsteDocumento.Fecha
         Else
             FECHA = Now.ToString()

@@ -362,9 +362,10 @@ Partial Public Class FrmVistaH
                             End If
                         Case "system.datetime"
                             If IsDate(fila.Cells(i).Value) Then
-                                ' Dates go in as quoted day/month/year text, not as a parameter. A
-                                ' cell that is not a date writes Null.
-                                ValDate = "'" & Format(fila.Cells(i).Value, "dd/MM/yyyy") & "'"
+                                ' Dates go in as a parameter, time included. A cell that is not a
+                                ' date writes Null.
+                                ValDate = "?"
+                                CM.Parameters.AddWithValue("@p" & i, CDate(fila.Cells(i).Value))
                             Else
                                 ValDate = "Null"
                             End If

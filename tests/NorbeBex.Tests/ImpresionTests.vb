@@ -44,6 +44,21 @@ Public Class ImpresionTests
         visor.Close() : tpv.Close()
     End Sub
 
+    ' El ticket de un documento de otro día, impreso de nuevo, lleva la fecha del documento.
+    <Fact>
+    Sub TicketReimpresoLlevaLaFechaDelDocumento()
+        Puesto()
+        Dim doc = Factura("30", "30")
+        Consulta("UPDATE documentos SET fecha=#1/10/2030 10:05:00# WHERE numdoc='" & doc.NumDoc & "'")
+        Dim tpv As New FrmTPV With {.NumeroDocumento = doc.NumDoc}
+        Dialogos.Contestar()
+        tpv.Show() : Application.DoEvents()
+        Dim desde = Now
+        Ctl(Of Button)(tpv, "BtnImprimirTicket").PerformClick()
+        Assert.Contains("10/01/2030 10:05:00", TextoImpreso(desde, "CONSULTA"))
+        tpv.Close()
+    End Sub
+
     ' La impresora de documentos del puesto no está en este equipo: el visor lo avisa.
     <Fact>
     Sub VisorAvisaDeUnaImpresoraQueNoExiste()

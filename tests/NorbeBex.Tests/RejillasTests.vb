@@ -67,19 +67,37 @@ Public Class RejillasTests
         f.Close()
     End Sub
 
+    Private Shared Function ListaDeVales() As FrmVistaH
+        Return New FrmVistaH With {.Titulo = "Vales", .SqlString = "SELECT * FROM VALES_DEVOLUCIONES", .NombreTabla = "VALES_DEVOLUCIONES", .CampoClave = "id_vale",
+                                   .PermitirAñadir = True, .PermitirModificar = True, .PermitirBorrar = True}
+    End Function
+
     ' Un vale escrito en su lista con la fecha vacía (la columna no tiene valor por defecto) se guarda con la fecha nula.
     <Fact>
     Sub ValeConFechaVaciaEscritoEnLaLista()
         Puesto()
         Consulta("INSERT INTO VALES_DEVOLUCIONES (id_cuenta, nombre, importe, fecha) VALUES (1, 'ANA GARCIA', 10, #1/10/2030#)")
-        Using f As New FrmVistaH With {.Titulo = "Vales", .SqlString = "SELECT * FROM VALES_DEVOLUCIONES", .NombreTabla = "VALES_DEVOLUCIONES", .CampoClave = "id_vale",
-                                        .PermitirAñadir = True, .PermitirModificar = True, .PermitirBorrar = True}
+        Using f = ListaDeVales()
             Dim dgv = Lista(f)
             Teclear(dgv, 1, "nombre", "LUIS PEREZ")
             Teclear(dgv, 1, "importe", "5")
             dgv.CurrentCell = dgv.Rows(0).Cells("nombre") : Esperar()
         End Using
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM VALES_DEVOLUCIONES WHERE nombre='LUIS PEREZ' AND fecha IS NULL")))
+    End Sub
+
+    ' Cambiado el nombre de un vale en su lista, la fecha y hora del vale siguen como estaban.
+    <Fact>
+    Sub ValeCambiadoEnLaListaGuardaSuHora()
+        Puesto()
+        Consulta("INSERT INTO VALES_DEVOLUCIONES (id_cuenta, nombre, importe, fecha) VALUES (1, 'ANA GARCIA', 10, #1/10/2030 10:05:00#)")
+        Using f = ListaDeVales()
+            Dim dgv = Lista(f)
+            Teclear(dgv, 0, "nombre", "ANA PEREZ")
+            dgv.CurrentCell = dgv.Rows(1).Cells("nombre") : Esperar()
+        End Using
+        Assert.Equal("ANA PEREZ", CStr(Consulta("SELECT nombre FROM VALES_DEVOLUCIONES")))
+        Assert.Equal(New Date(2030, 1, 10, 10, 5, 0), CDate(Consulta("SELECT fecha FROM VALES_DEVOLUCIONES")))
     End Sub
 
     ' Una clave de la configuración vertical borrada que no es la fila actual (la rejilla de .NET avisa así por cada fila
