@@ -186,9 +186,10 @@ Public Class ClasePaciente
         _conSQL.Open()
 
         Try
-            _dr = _cmd.ExecuteReader
+            _dr = _cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Catch ex As Exception
             SalvarError(ex, "_cargarPaciente")
+            _conSQL.Close()
             Exit Function
         End Try
 
@@ -216,6 +217,7 @@ Public Class ClasePaciente
             Else
                 _ID_cuenta = _dr.Item("ID_cuenta")
             End If
+            _dr.Close()
 
             Return True
         Else
@@ -225,6 +227,7 @@ Public Class ClasePaciente
             _Alertas = ""
             _Antecedentes = ""
             _CP = 0
+            _dr.Close()
             Return False
         End If
     End Function
@@ -245,8 +248,7 @@ Public Class ClasePaciente
         Select Case _tPacientesMismoNombre.Rows.Count
             Case 0
                 Return 0
-            ' This path sets no DNI or ID_cuenta. _CargarPaciente sets no phone, mobile or
-            ' address.
+            ' This path sets no DNI or ID_cuenta.
             Case 1
                 _CP = _tPacientesMismoNombre.Rows(0)("cp")
                 _Nombre = _tPacientesMismoNombre.Rows(0)("nombre")
@@ -257,9 +259,9 @@ Public Class ClasePaciente
                     _fechaN = "01/01/1900"
                 End Try
 
-                _Movil = _tPacientesMismoNombre.Rows(0)("movil")
-                _Telefono = _tPacientesMismoNombre.Rows(0)("telefono")
-                _Direccion = _tPacientesMismoNombre.Rows(0)("direccion")
+                _Movil = "" & _tPacientesMismoNombre.Rows(0)("movil")
+                _Telefono = "" & _tPacientesMismoNombre.Rows(0)("telefono")
+                _Direccion = "" & _tPacientesMismoNombre.Rows(0)("direccion")
                 _Alertas = "" & _tPacientesMismoNombre.Rows(0)("alerta1") & "@" & _tPacientesMismoNombre.Rows(0)("alerta2") & "@" & _tPacientesMismoNombre.Rows(0)("alerta3") & "@" & _tPacientesMismoNombre.Rows(0)("alerta4")
                 _Antecedentes = "" & _tPacientesMismoNombre.Rows(0)("antecedentes")
                 Return 1

@@ -382,4 +382,27 @@ Public Class PacienteTests
             Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM imagenes WHERE cp=" & cp)))
         Next
     End Sub
+
+    ' Cargar un paciente por su número (al elegirlo) cierra la conexión que abre: las abiertas sobre la base no crecen.
+    <Fact>
+    Sub PacienteCargadoNoDejaSuConexionAbierta()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Dim abiertas = GetType(BasOdonGes).Assembly.GetType("System.Data.OleDb.OleDbConnection").GetField("Abiertas", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim usos = Function() CType(abiertas.GetValue(Nothing), IDictionary).Values.Cast(Of Object).Sum(Function(c) CInt(c.GetType.GetField("Usos").GetValue(c)))
+        Dim antes = usos()
+        pPaciente.CP = cp
+        Assert.Equal("PEREZ ANA", pPaciente.Nombre)
+        Assert.Equal(antes, usos())
+    End Sub
+
+    ' Un solo paciente con ese nombre, sin dirección: se encuentra y se carga con su móvil.
+    <Fact>
+    Sub PacienteSinDireccionBuscadoPorSuNombre()
+        Preparar()
+        Dim cp = NuevoPaciente("PEREZ ANA")
+        Assert.Equal(1, pPaciente.BuscarPacientePorNombre("PEREZ ANA"))
+        Assert.Equal(cp, pPaciente.CP)
+        Assert.Equal("600111222", pPaciente.Movil)
+    End Sub
 End Class
