@@ -227,6 +227,8 @@ Public Class ClasePaciente
             _Antecedentes = "" & Registro("antecedentes")
             _DNI = "" & Registro("nif")
             _aseguradora = "" & Registro("aseguradora")
+            _Telefono = "" & Registro("telefono")
+            _Direccion = "" & Registro("direccion")
             Return True
         Else
             _Nombre = ""
@@ -235,6 +237,8 @@ Public Class ClasePaciente
             _Antecedentes = ""
             _DNI = ""
             _aseguradora = ""
+            _Telefono = ""
+            _Direccion = ""
             Return False
         End If
 
@@ -267,6 +271,7 @@ Public Class ClasePaciente
                     _fechaN = "01/01/1900"
                 End Try
 
+                _DNI = "" & _tPacientesMismoNombre.Rows.Item(0).Item("nif")
                 _Telefono = "" & _tPacientesMismoNombre.Rows.Item(0).Item("telefono")
                 _Direccion = "" & _tPacientesMismoNombre.Rows.Item(0).Item("direccion")
                 _Alertas = "" & _tPacientesMismoNombre.Rows.Item(0).Item("alerta1") & "@" & _tPacientesMismoNombre.Rows.Item(0).Item("alerta2") & "@" & _tPacientesMismoNombre.Rows.Item(0).Item("alerta3") & "@" & _tPacientesMismoNombre.Rows.Item(0).Item("alerta4")

@@ -444,6 +444,24 @@ Public Class AgendaTests
         End Using
     End Sub
 
+    ' Paciente en una cita con el nombre de un paciente que no tiene enlazado: la pregunta de si es él da su DNI.
+    <Fact>
+    Sub PacienteDeUnaCitaSinEnlazarPreguntaConSuDNI()
+        Preparar()
+        AgendaYListaEsperaTests.Citar(Viernes, "10:00", "AAAAAAA PACIENTE DE PRUEBAS")
+        Using f = AbrirAgenda()
+            Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "10:00").Cells("paciente")
+            Dim pregunta = ""
+            Dialogos.Contestar(Sub(d)                           ' ¿es él? Sí: su ficha
+                                   pregunta = CStr(d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d))
+                                   d.DialogResult = DialogResult.Yes
+                               End Sub)
+            Ctl(Of Button)(f, "BtnPaciente").PerformClick()
+            Application.OpenForms.OfType(Of FrmPaciente).Single.Close()
+            Assert.Contains("00000000T", pregunta)
+        End Using
+    End Sub
+
     ' El almanaque (FrmAlmanaque): tras pasar al año siguiente, el mes siguiente es febrero de ese año.
     <Fact>
     Sub AlmanaqueTrasCambiarDeAñoSigueDesdeEnero()
