@@ -165,7 +165,7 @@ Public Class FrmUDP
         Do
             SocketPuntoRemoto = New IPEndPoint(IPAddress.Any, 0)
             ClienteRemoto = SocketPuntoRemoto
-            ReDim DataGram(255)
+            ReDim DataGram(65535) ' el mayor datagrama UDP: un mensaje largo llega entero
             DatosRecibidos = "" 'Asegurar que esté limpio en cada llamada
             Try
                 Dim BytesRecibidos As Integer = ElSocket.ReceiveFrom(DataGram, DataGram.Length, SocketFlags.None, ClienteRemoto)
@@ -247,7 +247,10 @@ Public Class FrmUDP
                     Exit Sub
                 End If
                 If formatoAcciones.Length < 2 Then Exit Sub
-                Me.RichTextBox1.Text = Me.RichTextBox1.Text & vbCrLf & formato(1) & "> " & formatoAcciones(1)
+                ' El texto va del primer "|" al "|;" final de la orden: un ";" o "|" escrito en él es del texto.
+                Dim Texto As String = Split(ContenidoMensaje, "|", 2)(1)
+                If Texto.EndsWith("|;") Then Texto = Texto.Remove(Texto.Length - 2)
+                Me.RichTextBox1.Text = Me.RichTextBox1.Text & vbCrLf & formato(1) & "> " & Texto
                 ColoreaTextoRichTexBox()
 
                 If pConfiguracion.VerticalClave("MENSAJERIA EMERGENTE EN: " & SystemInformation.ComputerName.ToString.ToUpper, "1") Then

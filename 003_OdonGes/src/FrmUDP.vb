@@ -221,11 +221,11 @@ Public Class FrmUDP
         While Saliendo = False
             Dim Ep_Emisor_de_este_mensaje As IPEndPoint = New IPEndPoint(IPAddress.Any, 0)
             Ep = Ep_Emisor_de_este_mensaje
-            Dim Datos() As Byte = New Byte(255) {}
+            Dim Datos() As Byte = New Byte(65506) {}
             Dim Mensaje As String = ""
             Try
-                ElSocket.ReceiveFrom(Datos, Datos.Length, SocketFlags.None, Ep)
-                Mensaje = System.Text.Encoding.Default.GetString(Datos)
+                Dim Recibidos As Integer = ElSocket.ReceiveFrom(Datos, Datos.Length, SocketFlags.None, Ep)
+                Mensaje = System.Text.Encoding.Default.GetString(Datos, 0, Recibidos)
             Catch ex As SocketException
                 If ex.ErrorCode = 10040 Then
                     Mensaje = Mensaje & "[truncado]"
@@ -297,7 +297,10 @@ Public Class FrmUDP
                 If LISTA(1).Trim = "" OrElse mMensajeLISTA.Length < 2 Then
                     Exit Sub
                 End If
-                RichTextBox1.Text = RichTextBox1.Text & vbCrLf & LISTA(1) & "> " & mMensajeLISTA(1)
+                ' El texto va del "|" tras MENSAJERIAUDP al "|;" final, con los ";" y "|" que lleve.
+                Dim Texto As String = Split(ContenidoMensaje, "|", 2)(1)
+                If Texto.EndsWith("|;") Then Texto = Texto.Remove(Texto.Length - 2)
+                RichTextBox1.Text = RichTextBox1.Text & vbCrLf & LISTA(1) & "> " & Texto
                 ColoreaTextoRichTexBox()
                 Dim WindowCompleta As Boolean = pConfiguracion.VerticalClave("MENSAJERIA EMERGENTE EN: " & pConfiguracion.Horizontal("nombrePC").ToString.ToUpper, "1")
                 If WindowCompleta Then

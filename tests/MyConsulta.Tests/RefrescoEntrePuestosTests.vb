@@ -55,6 +55,31 @@ Public Class RefrescoEntrePuestosTests
         End Try
     End Sub
 
+    ' Un mensaje de otro puesto con ";" y "|" en su texto sale entero en la mensajería.
+    <Fact>
+    Sub ElMensajeConPuntoYComaYBarraSaleEntero()
+        Dim texto = "sala 2; paciente esperando | urgente"
+        Assert.Contains("OTROPC> " & texto, MensajeRecibido(texto))
+    End Sub
+
+    ' Un mensaje de otro puesto de más de 256 letras sale entero en la mensajería.
+    <Fact>
+    Sub ElMensajeLargoSaleEntero()
+        Dim texto = String.Join(" ", Enumerable.Repeat("la paciente de las diez espera en la sala dos", 8))
+        Assert.Contains("OTROPC> " & texto, MensajeRecibido(texto))
+    End Sub
+
+    ' La mensajería del programa tras recibir ese texto de otro puesto, mandado como FrmUDP.
+    Private Shared Function MensajeRecibido(ByVal texto As String) As String
+        PrincipalEnPantalla()
+        Using udp As New UdpClient With {.EnableBroadcast = True}
+            Dim datos = Text.Encoding.Default.GetBytes("CONSULTA;OTROPC;TODOS;MENSAJERIAUDP|" & texto & "|;")
+            udp.Send(datos, datos.Length, New IPEndPoint(IPAddress.Broadcast, 59900))
+        End Using
+        Esperar(1500)
+        Return Ctl(Of RichTextBox)(Predeterminado(Of FrmUDP), "RichTextBox1").Text
+    End Function
+
     ' Los textos de esa columna de la rejilla del formulario.
     Private Shared Function Textos(ByVal f As Form, ByVal columna As String) As IEnumerable(Of String)
         Return Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr("" & r.Cells(columna).Value))

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Las formas que OdonGes comparte con MyConsulta (FrmAgendaBorrar, FrmTratamiento) desde los sitios de OdonGes.</summary>
+''' <summary>Las formas que OdonGes comparte con MyConsulta (FrmAgendaBorrar, FrmTratamiento) desde los sitios de OdonGes; y su mensajería entre puestos (FrmUDP), que habla con la de MyConsulta.</summary>
 Public Class CompartidosTests
     <Fact>
     Sub BorrarAgendaQuitaLasCitasAnterioresALaFecha()
@@ -55,5 +55,29 @@ Public Class CompartidosTests
         Finally
             f.Dispose()
         End Try
+    End Sub
+
+    ' Dos mensajes de otro puesto a la mensajería (FrmUDP, puerto 59900) llegan enteros: uno de más de 256 bytes, otro con ";" y
+    ' "|" en su texto.
+    <Fact>
+    Sub MensajesDeOtroPuestoLleganEnteros()
+        Preparar()
+        Dialogos.Contestar()
+        Dim f As New FrmUDP
+        Try
+            f.Show() : Esperar()
+            Dim textos = {"Revisar " & String.Join(", ", Enumerable.Repeat("la corona provisional del primer molar", 8)) & " FIN", "Cita a las 10; traer la radiografia | urgente"}
+            Using udp As New Net.Sockets.UdpClient
+                For Each texto In textos
+                    Dim datos = Text.Encoding.Default.GetBytes(f.pGrupo & ";OTROPC;TODOS;MENSAJERIAUDP|" & texto & "|;")
+                    udp.Send(datos, datos.Length, New Net.IPEndPoint(Net.IPAddress.Loopback, 59900))
+                Next
+            End Using
+            Esperar(1500)
+            Assert.Equal({"", "OTROPC> " & textos(0), "OTROPC> " & textos(1)}, Ctl(Of RichTextBox)(f, "RichTextBox1").Text.Replace(vbCr, "").Split(CChar(vbLf)))
+        Finally
+            f.OrdenCierreMDI = True : f.Close()
+        End Try
+        Assert.Empty(Dialogos.Vistos)
     End Sub
 End Class
