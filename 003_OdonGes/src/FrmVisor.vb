@@ -41,8 +41,11 @@ Public Class FrmVisor
                 Exit For
             End If
         Next
+        ' Mono's PrintPreviewControl leaves the document printing to its preview: print to the printer.
+        PD.PrintController = New StandardPrintController
         ' Each PD.Print() runs the whole document again as a separate job, so case 1 sends three
-        ' full jobs. The title is set before each call.
+        ' full jobs. The title is set before each call, and drawn on each page.
+        AddHandler PD.PrintPage, AddressOf PrintDocument1_PrintPage
         Select Case indiceCopia
             Case 1
                 ' indica imprlmir original mas dos copias
@@ -67,6 +70,7 @@ Public Class FrmVisor
                 tituloOriginaOcopia = "COPIA"
                 PD.Print()
         End Select
+        RemoveHandler PD.PrintPage, AddressOf PrintDocument1_PrintPage
 
     End Sub
 
@@ -177,7 +181,9 @@ Public Class FrmVisor
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
-
+        ' The label goes in the top right corner, 150 mm from the left and 10 mm from the top.
+        e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        e.Graphics.DrawString(tituloOriginaOcopia, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 150, 10)
     End Sub
 
 End Class

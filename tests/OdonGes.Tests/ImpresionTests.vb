@@ -47,6 +47,26 @@ Public Class ImpresionTests
         Assert.Equal("AMOXICILINA 500 MG", CStr(Consulta("SELECT medicamento FROM medicamentos_recetados WHERE cp=" & pPaciente.CP)))
     End Sub
 
+    ' Un documento en el visor, impreso como original y una copia: cada hoja lleva su rótulo.
+    <Fact>
+    Sub DocumentoDelVisorImpresoConOriginalYCopia()
+        Preparar()
+        Dim documento As New Drawing.Printing.PrintDocument
+        AddHandler documento.PrintPage, Sub(o, e) e.Graphics.DrawString("IBUPROFENO 600 MG", New Font("Arial", 11), Brushes.Black, 100, 200)
+        Dim visor As New FrmVisor With {.PD = documento}
+        Try
+            visor.Show() : Esperar()
+            Ctl(Of RadioButton)(visor, "RadioButton2").Checked = True        ' original más una copia
+            Dim desde = Now.AddSeconds(-1)
+            Ctl(Of Button)(visor, "BtnImprimir").PerformClick()
+            Dim texto = TextoImpreso(desde, "COPIA")
+            Assert.Contains("ORIGINAL", texto)
+            Assert.Contains("IBUPROFENO", texto)
+        Finally
+            visor.Close()
+        End Try
+    End Sub
+
     ''' <summary>La palabra impresa (pdftotext -bbox, en puntos) empieza en (x, y) mm; su caja baja por el alto de la letra.</summary>
     Private Shared Sub EnMilimetros(ByVal palabra As Tuple(Of String, Single, Single), ByVal x As Single, ByVal y As Single)
         Assert.InRange(palabra.Item2 * 25.4F / 72, x, x + 1)
