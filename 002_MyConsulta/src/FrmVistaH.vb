@@ -667,7 +667,7 @@ Public Class FrmVistaH
                             End If
                         Case "system.datetime"
                             If IsDate(fila.Cells(i).Value) Then
-                                FechaF = "'" & Format(fila.Cells(i).Value, "dd/MM/yyyy") & "'"
+                                FechaF = "'" & Format(fila.Cells(i).Value, "dd/MM/yyyy HH:mm:ss") & "'"
                             Else
                                 FechaF = "Null"
                             End If

@@ -279,11 +279,10 @@ Partial Public Class FrmVistaH
                             End If
 
                         Case "system.datetime"
-                            ' Only the date part is stored, and anything that is not a date
-                            ' becomes Null.
+                            ' Anything that is not a date becomes Null.
                             If IsDate(fila.Cells(i).Value) Then
                                 ValorCampoString = "?"
-                                cmUpdate.Parameters.AddWithValue("?", CDate(fila.Cells(i).Value).Date)
+                                cmUpdate.Parameters.AddWithValue("?", CDate(fila.Cells(i).Value))
                             Else
                                 ValorCampoString = "Null"
                             End If

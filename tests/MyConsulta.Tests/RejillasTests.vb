@@ -91,4 +91,19 @@ Public Class RejillasTests
             Assert.Equal("123456,79", Ctl(Of Panel)(f, "PanTotales").Controls(0).Text)
         End Using
     End Sub
+
+    ' Una medida cambiada en su lista guarda la hora que tenía su fecha.
+    <Fact>
+    Sub MedidaCambiadaGuardaLaHoraDeSuFecha()
+        Preparar()
+        Consulta("INSERT INTO medidas (cp, fecha, medida) VALUES (1, #1/10/2030 10:30:00#, 5), (1, #1/11/2030#, 6)")
+        Using f As New FrmVistaH With {.Titulo = "Medidas", .SqlString = "SELECT * FROM medidas ORDER BY fecha", .NombreTabla = "medidas", .CampoClave = "id_Medida",
+                                       .PermitirAñadir = True, .PermitirModificar = True, .PermitirBorrar = True}
+            f.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+            Teclear(dgv, 0, "medida", "7")
+            dgv.CurrentCell = dgv.Rows(1).Cells("medida") : Esperar()
+        End Using
+        Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM medidas WHERE medida=7 AND fecha=#1/10/2030 10:30:00#")))
+    End Sub
 End Class

@@ -102,6 +102,21 @@ Public Class RejillasTests
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM medicamentos_recetados WHERE medicamento='IBUPROFENO 600 MG' AND fecha IS NULL")))
     End Sub
 
+    ' En una lista que deja cambiar, otro valor en una fila cuya fecha lleva hora: al dejar la fila, la fecha se guarda con su hora.
+    <Fact>
+    Sub FilaCambiadaGuardaLaHoraDeSuFecha()
+        Preparar()
+        Consulta("INSERT INTO medicamentos_recetados (cp, fecha, medicamento) VALUES (1, #1/10/2030 10:30:00#, 'NOLOTIL')")
+        Consulta("INSERT INTO medicamentos_recetados (cp, fecha, medicamento) VALUES (1, #1/11/2030#, 'AMOXICILINA 500 MG')")
+        Using lista As New FrmVistaH With {.Titulo = "Recetado", .SqlString = "SELECT * FROM medicamentos_recetados", .NombreTabla = "medicamentos_recetados", .CampoClave = "id", .PermitirModificar = True, .PermitirBorrar = True}
+            lista.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+            Teclear(dgv, 0, "medicamento", "IBUPROFENO 600 MG")
+            dgv.CurrentCell = dgv.Rows(1).Cells("medicamento") : Esperar()
+        End Using
+        Assert.Equal(New Date(2030, 1, 10, 10, 30, 0), CDate(Consulta("SELECT fecha FROM medicamentos_recetados WHERE medicamento='IBUPROFENO 600 MG'")))
+    End Sub
+
     ' Un borrado que la base rechaza (el nombre de la tabla lleva un espacio y el DELETE no lo pone entre corchetes): tras el
     ' aviso del error, la fila sigue en la lista como sigue en la tabla.
     <Fact>
