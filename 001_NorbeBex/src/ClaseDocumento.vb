@@ -1226,7 +1226,7 @@ Public Class ClaseDocumento
             cmd.ExecuteNonQuery()
             cmd.CommandText = "DELETE FROM entregas_a_cuenta WHERE numDoc='" & Me._NumDoc & "';"
             cmd.ExecuteNonQuery()
-            cmd.CommandText = "DELETE FROM bancos_movimientos WHERE documento='" & Me._NumDoc & "';"
+            cmd.CommandText = "DELETE FROM bancos_movimientos WHERE documento LIKE '%" & Me._NumDoc & "%';"
             cmd.ExecuteNonQuery()
             cmd.CommandText = "DELETE FROM documentos WHERE Id_documento=" & _Id_documento & ";"
             cmd.ExecuteNonQuery()

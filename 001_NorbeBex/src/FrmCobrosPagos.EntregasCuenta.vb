@@ -75,9 +75,10 @@ Partial Public Class FrmCobrosPagos
                 Try
                     Comando.CommandText = "DELETE  FROM movimientos WHERE Id_movimiento=" & e.Row.Cells("id_movimiento").Value & ";"
                     Comando.ExecuteNonQuery()
-                    ' Removes every bank movement of this document number.
-                    Comando.CommandText = "DELETE  FROM bancos_movimientos WHERE documento = ?;"
-                    Comando.Parameters.AddWithValue("@documento", ElDocumento.NumDoc & "")
+                    ' Removes every bank movement whose documento contains the document number
+                    ' anywhere, so a number that is part of a longer one matches too.
+                    Comando.CommandText = "DELETE  FROM bancos_movimientos WHERE documento LIKE ?;"
+                    Comando.Parameters.AddWithValue("@documento", "%" & ElDocumento.NumDoc & "%")
                     Comando.ExecuteNonQuery()
                     ' OleDb binds parameters by position to each ?, so leftovers must be cleared
                     ' before the next statement reuses the command.

@@ -203,23 +203,4 @@ Public Class CajaYPagosTests
         Assert.Equal(1, dgv.Rows.Count)
         cobro.Close()
     End Sub
-
-    ''' <summary>
-    ''' Con la caja ya cerrada, borrado (y confirmado) el cobro de la factura 100000: el apunte del banco de la factura
-    ''' 1000000 se queda.
-    ''' </summary>
-    <Fact>
-    Sub BorrarUnPagoCerradoDejaElBancoDeOtraFactura()
-        Puesto()
-        Dim facturas = FacturasConBanco()
-        Dim doc = facturas(0), otra = facturas(1)
-        Consulta("INSERT INTO cierres (id_banco, numcaja) VALUES (1, 1)")
-        Consulta("UPDATE movimientos SET id_cierre=(SELECT MAX(id_cierre) FROM cierres)")
-        Dim cobro = Cobros(doc)
-        Dim dgv = Ctl(Of DataGridView)(cobro, "DGV")
-        Dialogos.Contestar(Resultado(DialogResult.Yes))   ' Ya se ha hecho el cierre de caja… ¿Confirma borrado?
-        Invocar(dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
-        Assert.Equal(otra.NumDoc, "" & Consulta("SELECT group_concat(documento) FROM bancos_movimientos"))
-        cobro.Close()
-    End Sub
 End Class

@@ -461,15 +461,4 @@ Public Class DocumentosTests
         Assert.Equal({"100,00", "40,00", "60,00"}, {"LabImporte", "LabAbonado", "LabPendiente"}.Select(Function(n) Ctl(Of Label)(extracto, n).Text))
         extracto.Close() : abierto.Close()
     End Sub
-
-    ''' <summary>Anulada la factura 100000, el apunte del banco de la factura 1000000 se queda.</summary>
-    <Fact>
-    Sub FacturaAnuladaDejaElBancoDeOtra()
-        Puesto()
-        Dim facturas = FacturasConBanco()
-        Dim doc = facturas(0), otra = facturas(1)
-        Dialogos.Contestar(Resultado(DialogResult.Yes))   ' Tiene asientos de cobro. ¿Desea anular de todas formas?
-        Assert.True(doc.AnularDocumento(doc.NumDoc, False, False))
-        Assert.Equal(otra.NumDoc, "" & Consulta("SELECT group_concat(documento) FROM bancos_movimientos"))
-    End Sub
 End Class

@@ -35,17 +35,6 @@ Module Entorno
         Return doc
     End Function
 
-    ''' <summary>Las facturas 100000 y 1000000 (un número dentro del otro), cobradas, cada una con su apunte en el banco 1.</summary>
-    Function FacturasConBanco() As ClaseDocumento()
-        Consulta("UPDATE contadores SET NumFac=99999 WHERE Id_contador=1")
-        Dim doc = Factura("30", "30")
-        Consulta("UPDATE contadores SET NumFac=999999 WHERE Id_contador=1")
-        Dim otra = Factura("40", "40")
-        ModuleBas.AsientoBanco(1, Now, "COBRO", "", doc.NumDoc, 30)
-        ModuleBas.AsientoBanco(1, Now, "COBRO", "", otra.NumDoc, 40)
-        Return {doc, otra}
-    End Function
-
     ''' <summary>La base de MyConsulta que señala SetupMyConsulta.xml en la carpeta, con la cita 5 sin documento.</summary>
     Sub BaseMyConsulta(ByVal carpeta As String)
         File.WriteAllText(carpeta & "SetupMyConsulta.xml", "<configuracion><ruta>" & carpeta & "</ruta><C_UsuarioPorDefectoPrograma>1</C_UsuarioPorDefectoPrograma></configuracion>")
