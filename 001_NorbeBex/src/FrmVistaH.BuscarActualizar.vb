@@ -26,6 +26,7 @@ Partial Public Class FrmVistaH
                 Else
                     F2 = CDate(DateTimePicker2.Value).ToShortDateString
                 End If
+                If DateTimePicker2.Visible = False Then F2 = F1 ' un solo día: el "hasta" oculto no cuenta
                 ' Whole days are covered: 5 to 7 March gives 5 March 00:00:00 through 7 March
                 ' 23:59:59. The # delimiters are the Access date literal form.
                 SqlFechas = CampoFecha & " BETWEEN #" & F1 & " 00:00:00#" & " AND #" & F2 & " 23:59:59# "

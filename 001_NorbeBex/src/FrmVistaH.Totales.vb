@@ -428,6 +428,7 @@ Partial Public Class FrmVistaH
         ' When the date panel is shown, the title adds the date range searched.
         If PanFechas.Visible Then
             t = Titulo & " desde " & DateTimePicker1.Value.ToShortDateString & " hasta " & DateTimePicker2.Value.ToShortDateString
+            If Not DateTimePicker2.Visible Then t = Titulo & " dia " & DateTimePicker1.Value.ToShortDateString
         End If
         ClasePrintDGV.ImprimirDataGridView(DGV, t, True, "")
     End Sub

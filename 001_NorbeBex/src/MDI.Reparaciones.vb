@@ -132,6 +132,7 @@ Partial Public Class MDI
         Dim row As DataRow
 
         Dim stNumDoc As String
+        Dim convertidas As Integer = 0
 
         Cursor = Cursors.WaitCursor
         cnn = pFabrica.CreateConnection
@@ -160,12 +161,12 @@ Partial Public Class MDI
             If stNumDoc = "" Then Continue For ' ya tiene ocho caracteres (o no es de este formato): se deja como está
             ' Quotes are doubled so the value stays a valid SQL string literal.
             cmd.CommandText = "UPDATE documentos SET factura ='" & stNumDoc.Replace("'", "''") & "' WHERE id_documento = " & row("id_documento")
-            cmd.ExecuteNonQuery()
+            convertidas += cmd.ExecuteNonQuery()
         Next
         cnn.Close()
 
         Cursor = Cursors.Default
-        MsgBox(dtb.Rows.Count & " facturas convertidas a formato largo", MsgBoxStyle.OkOnly + MsgBoxStyle.Information)
+        MsgBox(convertidas & " facturas convertidas a formato largo", MsgBoxStyle.OkOnly + MsgBoxStyle.Information)
 
     End Sub
 
@@ -190,7 +191,7 @@ Partial Public Class MDI
         cmd.CommandText = "SELECT DOCUMENTOS.ID_Documento, DOCUMENTOS.Nombre, DOCUMENTOS_LINEAS.Descripcion"
         cmd.CommandText &= " FROM DOCUMENTOS INNER JOIN"
         cmd.CommandText &= " DOCUMENTOS_LINEAS ON DOCUMENTOS.ID_Documento = DOCUMENTOS_LINEAS.Id_Documento"
-        cmd.CommandText &= " WHERE DOCUMENTOS.Nombre = ''"
+        cmd.CommandText &= " WHERE DOCUMENTOS.Nombre = '' ORDER BY DOCUMENTOS.ID_Documento, DOCUMENTOS_LINEAS.Id_linea"
 
         dta = pFabrica.CreateDataAdapter
         dta.SelectCommand = cmd
@@ -234,13 +235,13 @@ Partial Public Class MDI
                     cmd.CommandText = "UPDATE Documentos SET nombre ='" & StNombre.Replace("'", "''") & "' WHERE id_documento=" & doc_id_Actual
                     cmd.ExecuteNonQuery()
                     introducido += 1
-                Else 'si encuentro un documento sin conceptos ...aqui lo actualizo con el nombre
-                    cmd.CommandText = "UPDATE Documentos SET nombre ='" & row("Descripcion").ToString.Replace("'", "''") & "' WHERE id_documento=" & doc_id_Actual
+                Else 'si encuentro un documento sin conceptos ...aqui lo actualizo con su nombre (vacío), no con el del siguiente
+                    cmd.CommandText = "UPDATE Documentos SET nombre ='' WHERE id_documento=" & doc_id_Actual
                     cmd.ExecuteNonQuery()
                     introducido += 1
                 End If
                 'aqui lo empiezo 
-                StNombre = row("Descripcion") & "+ "
+                StNombre = If(row("Descripcion").ToString.Trim <> "", row("Descripcion") & "+ ", "")
                 doc_id_Actual = row("id_documento")
             End If
 

@@ -146,6 +146,23 @@ Public Class DocumentosTests
         Assert.Equal({"CONSULTA", "CONSULTA", "RADIOGRAFIA"}, {dato("nombre", a), dato("nombre", b), dato("nombre", c)})
     End Sub
 
+    ' Primera línea como concepto: un documento de líneas en blanco no toma la del siguiente, una primera línea en blanco
+    ' no deja "+ " delante y una línea añadida más tarde (tras las de otro documento) no borra las primeras.
+    <Fact>
+    Sub PrimeraLineaComoConceptoTomaSoloLasLineasDeSuDocumento()
+        Puesto()
+        Dim a = Factura("10"), b = Factura("20"), c = Factura("30")
+        Consulta("UPDATE documentos SET nombre=''")
+        Consulta("UPDATE documentos_lineas SET descripcion='' WHERE id_documento IN (" & a.Id_Documento & "," & c.Id_Documento & ")")
+        Consulta("UPDATE documentos_lineas SET descripcion='RADIOGRAFIA' WHERE id_documento=" & b.Id_Documento)
+        Consulta("INSERT INTO documentos_lineas (id_documento, descripcion) VALUES (" & b.Id_Documento & ", 'EMPASTE')")
+        Consulta("INSERT INTO documentos_lineas (id_documento, descripcion) VALUES (" & c.Id_Documento & ", 'LIMPIEZA')")
+        Dialogos.Contestar(Resultado(DialogResult.OK))
+        Pulsar(New MDI, "PrimeraLineaFacturaComoConceptoToolStripMenuItem_Click")
+        Dim nombre = Function(d As ClaseDocumento) CStr(Consulta("SELECT nombre FROM documentos WHERE numdoc='" & d.NumDoc & "'"))
+        Assert.Equal({"", "RADIOGRAFIA+ EMPASTE", "LIMPIEZA"}, {nombre(a), nombre(b), nombre(c)})
+    End Sub
+
     ' La factura número 10000 del año guarda su número entero.
     <Fact>
     Sub FacturaDeCincoCifrasGuardaSuNumero()

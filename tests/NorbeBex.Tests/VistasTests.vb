@@ -306,6 +306,23 @@ Public Class VistasTests
         End Using
     End Sub
 
+    ' Con "Hasta" pulsado (su fecha oculta: un solo día), la búsqueda es de ese día, no hasta la fecha oculta.
+    <Fact>
+    Sub UnSoloDiaNoBuscaHastaLaFechaOculta()
+        Puesto()
+        Dim a = Factura("10"), b = Factura("20")
+        Consulta("UPDATE documentos SET fecha=#03/10/2025 10:00:00# WHERE id_documento=" & a.Id_Documento)
+        Consulta("UPDATE documentos SET fecha=#03/20/2025 10:00:00# WHERE id_documento=" & b.Id_Documento)
+        Dim lista As New FrmVistaH With {.SqlString = "SELECT * FROM V_facturas", .Titulo = "Facturas", .NombreTabla = "V_facturas", .CampoClave = "Id_documento",
+            .CamposOcultos = "id_documento;tipod;id_cuenta;id_maquina", .CampoFecha = "fecha", .PanelFechasVisibles = True, .FechaDesde = "10/03/2025", .FechaHasta = "20/03/2025"}
+        lista.Show() : Esperar(1000)
+        GetType(FrmVistaH).GetMethod("LabFecha2_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lista, {Nothing, EventArgs.Empty})
+        Ctl(Of Button)(lista, "BtnBuscar").PerformClick() : Esperar(1000)
+        Dim filas = Ctl(Of DataGridView)(lista, "DGV").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
+        Assert.Equal({a.NumDoc}, filas.Select(Function(r) CStr(r.Cells("numdoc").Value)))
+        lista.Close()
+    End Sub
+
     ' El calendario del listado por cliente (MDI.ExplotacionCliente) se abre en la fecha ya escrita en su caja, y Aceptar la deja.
     <Fact>
     Sub CalendarioDelListadoPorClienteTomaLaFechaEscrita()
