@@ -15,8 +15,8 @@ Partial Public Class FrmVistaH
         ' Se tiene que hacer antes del close, para que actue CloseQuery
         '-------------------------------------------------------------
         Dim f As Int32
-        ' DGV.ReadOnly is set from PermitirBorrar in Load, not from PermitirModificar, so changed
-        ' rows are saved on close only when PermitirBorrar was True.
+        ' DGV.ReadOnly is set in Load, so changed rows are saved on close only when both
+        ' PermitirBorrar and PermitirModificar were True.
         If DGV.ReadOnly Then Exit Sub
         ' The key field names the cell that tells new rows from stored ones. Without it nothing is
         ' saved.
@@ -347,10 +347,10 @@ Partial Public Class FrmVistaH
         If SqlStringVista <> "" Then Me.BtnVista.Image = Me.PicEditar.Image     ' El botón VISTA es para editar
 
 
-        ' PermitirBorrar decides whether the whole grid is editable. With it False the grid is
-        ' read-only, and FormClosing then skips saving.
+        ' PermitirBorrar and PermitirModificar decide whether the whole grid is editable. Without
+        ' both the grid is read-only, and FormClosing then skips saving.
         If Me.PermitirBorrar Then
-            DGV.ReadOnly = False
+            DGV.ReadOnly = Not PermitirModificar
             DGV.AllowUserToDeleteRows = True
             DGV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
             Me.BtnBorrar.Visible = True

@@ -314,7 +314,7 @@ Public Class FrmVistaH
         If SqlStringVista <> "" Then
         End If
         If PermitirBorrar = True Then
-            DGV.ReadOnly = False
+            DGV.ReadOnly = Not PermitirModificar
             DGV.AllowUserToDeleteRows = True
             BtnBorrar.Visible = True
             If NombreTablaParaDelete = "" Then NombreTablaParaDelete = NombreTabla
@@ -468,7 +468,7 @@ Public Class FrmVistaH
                 Catch ex As Exception
                     Fecha2 = CDate(DateTimePicker2.Value.ToShortDateString)
                 End Try
-                If DateTimePicker1.Visible = False Or (DateTimePicker1.Text = DateTimePicker2.Text) Then
+                If DateTimePicker2.Visible = False Or (DateTimePicker1.Text = DateTimePicker2.Text) Then
                     FiltroFecha = CampoFecha & "=#" & Fecha1 & "# "
                 Else
                     FiltroFecha = CampoFecha & " BETWEEN #" & Fecha1 & "# AND #" & Fecha2 & "# "

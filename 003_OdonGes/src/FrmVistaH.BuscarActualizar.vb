@@ -7,10 +7,10 @@ Partial Public Class FrmVistaH
         Dim Tiempo As Single
         If PanFechas.Visible Then
             If DateTimePicker1.Visible Then
-                ' Both pickers showing the same date give an equality filter on CampoFecha;
+                ' Both pickers showing the same date, or the second one hidden, give an equality filter on CampoFecha;
                 ' otherwise the filter is a BETWEEN, which includes both end dates. Dates go in as
                 ' quoted short-date text, so their format follows the current culture.
-                If Not DateTimePicker1.Visible Or DateTimePicker1.Text = DateTimePicker2.Text Then
+                If Not DateTimePicker2.Visible Or DateTimePicker1.Text = DateTimePicker2.Text Then
                     SqlCadenaFechas = CampoFecha + "= '" + DateTimePicker1.Value.ToShortDateString + "' "
                 Else
                     SqlCadenaFechas = _

@@ -356,10 +356,10 @@ Partial Public Class FrmVistaH
 
 
         ' PermitirBorrar also sets ReadOnly for the whole grid. Without delete permission the grid
-        ' is read-only even when PermitirModificar is true. Only column-level locks apply on top
-        ' of this.
+        ' is read-only even when PermitirModificar is true; with it, the grid takes typing only when
+        ' PermitirModificar is true. Only column-level locks apply on top of this.
         If PermitirBorrar Then
-            DGV.ReadOnly = False
+            DGV.ReadOnly = Not PermitirModificar
             DGV.AllowUserToDeleteRows = True
             BtnBorrar.Visible = True
             ' Deletes go to NombreTabla unless another table is named.

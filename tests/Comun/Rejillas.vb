@@ -6,6 +6,12 @@ Public Module Rejillas
         Esperar()
     End Sub
 
+    ''' <summary>Teclea en la celda actual de la rejilla de la ventana con ese título, con el teclado de X, y sale con Tab.</summary>
+    Public Sub TeclearEnLaVentana(ByVal titulo As String, ByVal texto As String)
+        Process.Start("xdotool", "search --name ^" & titulo & "$ windowfocus type " & texto).WaitForExit() : Esperar()
+        Process.Start("xdotool", "key Tab").WaitForExit() : Esperar()
+    End Sub
+
     ''' <summary>Escribe en una celda de la rejilla como el usuario y sale de ella con Tab.</summary>
     Public Sub Teclear(ByVal dgv As DataGridView, ByVal fila As Integer, ByVal columna As String, ByVal texto As String)
         dgv.CurrentCell = dgv.Rows(fila).Cells(columna)

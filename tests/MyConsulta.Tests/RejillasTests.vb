@@ -106,4 +106,34 @@ Public Class RejillasTests
         End Using
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM medidas WHERE medida=7 AND fecha=#1/10/2030 10:30:00#")))
     End Sub
+
+    ' Una lista que deja borrar pero no modificar: lo tecleado en una celda no se guarda, tampoco al cerrarla.
+    <Fact>
+    Sub ListaQueSoloDejaBorrarNoGuardaLoTecleado()
+        Preparar()
+        Consulta("INSERT INTO medidas (cp, fecha, medida) VALUES (1, #1/10/2030#, 5)")
+        Dim f As New FrmVistaH With {.Titulo = "Medidas", .SqlString = "SELECT * FROM medidas", .NombreTabla = "medidas", .CampoClave = "id_Medida", .PermitirBorrar = True}
+        f.Show() : Esperar()
+        Dim dgv = Ctl(Of DataGridView)(f, "DGV")
+        dgv.CurrentCell = dgv.Rows(0).Cells("medida") : dgv.Focus() : Esperar()
+        TeclearEnLaVentana("Medidas", "7")
+        f.Close()
+        Assert.Equal(5, CInt(Consulta("SELECT medida FROM medidas")))
+    End Sub
+
+    ' Menú › Agenda › Citas con el «Hasta» quitado (clic en su etiqueta): busca solo el día «Desde».
+    <Fact>
+    Sub CitasConElHastaQuitadoBuscanUnSoloDia()
+        Preparar()
+        Consulta("INSERT INTO agenda_citacion (fecha, hora, nombre) VALUES (#3/2/2030#, '10:00', 'ANA'), (#3/4/2030#, '10:00', 'LUIS')")
+        Using f As New FrmVistaH With {.Titulo = "Citas", .SqlString = "SELECT idcita, Fecha, Hora, Nombre,MotivoC,Aseguradora FROM agenda_citacion WHERE nombre <> '~~' ",
+                                       .NombreTabla = "agenda_citacion", .CampoClave = "idcita", .CamposOcultos = "idcita", .PanelFechasVisibles = True, .CampoFecha = "fecha",
+                                       .FechaDesde = "02/03/2030", .FechaHasta = "04/03/2030", .TextoAbuscar = ""}
+            f.Show() : Esperar()
+            Assert.Equal(2, Ctl(Of DataGridView)(f, "DGV").Rows.Count)
+            Evento(Ctl(Of Label)(f, "LabFecha2"), "Click", EventArgs.Empty)
+            Ctl(Of Button)(f, "BtnBuscar").PerformClick() : Esperar()
+            Assert.Equal({"ANA"}, Ctl(Of DataGridView)(f, "DGV").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("nombre").Value)))
+        End Using
+    End Sub
 End Class

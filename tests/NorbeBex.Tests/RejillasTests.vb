@@ -50,8 +50,7 @@ Public Class RejillasTests
         ' Las entregas a cuenta (MDIevent): No la deja, Sí la borra
         Consulta("INSERT INTO entregas_a_cuenta (fecha, entrada, id_cuenta, nombre, forma) VALUES (Now(), 50, 1, 'ANA', 'EFEC')")
         Consulta("INSERT INTO entregas_a_cuenta (fecha, entrada, id_cuenta, nombre, forma) VALUES (Now(), 70, 1, 'LUIS', 'EFEC')")
-        Dim f As New FrmVistaH With {.SqlString = "SELECT * FROM entregas_a_cuenta ", .SqlStringInicial = "SELECT * FROM entregas_a_cuenta  ORDER by id_entrega", .Titulo = "Estregas a cuenta",
-            .NombreTabla = "entregas_a_cuenta", .CampoClave = "id_entrega", .CamposOcultos = "id_entrega;id_cuenta;liberada", .CamposEnLosQueBuscar = "nombre", .PermitirBorrar = True}
+        Dim f = ListaDeEntregas()
         Dim rejilla = Lista(f)
         rejilla.CurrentCell = rejilla.Rows(1).Cells("nombre")
         Dialogos.Contestar(Resultado(DialogResult.No))
@@ -65,6 +64,25 @@ Public Class RejillasTests
         Assert.Equal("ANA", CStr(Consulta("SELECT nombre FROM entregas_a_cuenta")))
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM entregas_a_cuenta")))
         f.Close()
+    End Sub
+
+    ''' <summary>Las entregas a cuenta como las abre MDIevent: solo se pueden borrar.</summary>
+    Private Shared Function ListaDeEntregas() As FrmVistaH
+        Return New FrmVistaH With {.SqlString = "SELECT * FROM entregas_a_cuenta ", .SqlStringInicial = "SELECT * FROM entregas_a_cuenta  ORDER by id_entrega", .Titulo = "Estregas a cuenta",
+            .NombreTabla = "entregas_a_cuenta", .CampoClave = "id_entrega", .CamposOcultos = "id_entrega;id_cuenta;liberada", .CamposEnLosQueBuscar = "nombre", .PermitirBorrar = True}
+    End Function
+
+    ' Lo tecleado en una celda de las entregas a cuenta no se guarda, tampoco al cerrar la lista.
+    <Fact>
+    Sub EntregaTecleadaEnSuListaNoSeGuarda()
+        Puesto()
+        Consulta("INSERT INTO entregas_a_cuenta (fecha, entrada, id_cuenta, nombre, forma) VALUES (Now(), 50, 1, 'ANA', 'EFEC')")
+        Dim f = ListaDeEntregas()
+        Dim rejilla = Lista(f)
+        rejilla.CurrentCell = rejilla.Rows(0).Cells("nombre") : rejilla.Focus() : Esperar()
+        TeclearEnLaVentana("Estregas.a.cuenta", "X")
+        f.Close()
+        Assert.Equal("ANA", CStr(Consulta("SELECT nombre FROM entregas_a_cuenta")))
     End Sub
 
     Private Shared Function ListaDeVales() As FrmVistaH

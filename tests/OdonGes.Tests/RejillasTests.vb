@@ -136,6 +136,39 @@ Public Class RejillasTests
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM [T_LASER ALEJANDRITA]")))
     End Sub
 
+    ' Una lista que deja borrar pero no modificar: lo tecleado en una celda no se guarda, tampoco al cerrarla.
+    <Fact>
+    Sub ListaQueSoloDejaBorrarNoGuardaLoTecleado()
+        Preparar()
+        Consulta("INSERT INTO medicamentos_recetados (cp, fecha, medicamento) VALUES (1, #1/10/2030#, 'NOLOTIL')")
+        Dim lista As New FrmVistaH With {.Titulo = "Recetado", .SqlString = "SELECT * FROM medicamentos_recetados", .NombreTabla = "medicamentos_recetados", .CampoClave = "id", .PermitirBorrar = True}
+        lista.Show() : Esperar()
+        Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+        dgv.CurrentCell = dgv.Rows(0).Cells("cp") : dgv.Focus() : Esperar()
+        TeclearEnLaVentana("Recetado", "7")
+        lista.Close()
+        Assert.Equal(1, CInt(Consulta("SELECT cp FROM medicamentos_recetados")))
+    End Sub
+
+    ' Una lista con fechas y el «Hasta» quitado (clic en su etiqueta): busca solo el día «Desde».
+    <Fact>
+    Sub ListaConElHastaQuitadoBuscaUnSoloDia()
+        Preparar()
+        Consulta("INSERT INTO medicamentos_recetados (cp, fecha, medicamento) VALUES (1, #3/2/2030#, 'NOLOTIL'), (1, #3/4/2030#, 'IBUPROFENO 600 MG')")
+        Using lista As New FrmVistaH With {.Titulo = "Recetado", .SqlString = "SELECT * FROM medicamentos_recetados", .NombreTabla = "medicamentos_recetados", .CampoClave = "id",
+                                           .PanelFechasVisibles = True, .CampoFecha = "fecha"}
+            lista.Show() : Esperar()
+            Dim dgv = Ctl(Of DataGridView)(lista, "DGV")
+            Ctl(Of DateTimePicker)(lista, "DateTimePicker1").Value = New Date(2030, 3, 2)
+            Ctl(Of DateTimePicker)(lista, "DateTimePicker2").Value = New Date(2030, 3, 4)
+            Ctl(Of Button)(lista, "BtnBuscar").PerformClick() : Esperar()
+            Assert.Equal(2, dgv.Rows.Count)
+            Pulsar(Ctl(Of Label)(lista, "LabFecha2"))
+            Ctl(Of Button)(lista, "BtnBuscar").PerformClick() : Esperar()
+            Assert.Equal({"NOLOTIL"}, dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("medicamento").Value)))
+        End Using
+    End Sub
+
     ' Un medicamento borrado que no es la fila actual (la rejilla de .NET avisa así por cada fila elegida): se borra ese.
     <Fact>
     Sub MedicamentoBorradoQueNoEsLaFilaActual()
