@@ -30,13 +30,13 @@ Public Class ClasePaciente
         End Get
         Set(ByVal Value As Long)
 
-            'Nuevo CP no válido: ignorarlo
+            'Nuevo CP no válido: queda sin paciente (CP 0, datos vacíos)
             If Value <> _CP Then
                 'Cargar paciente
                 If _CargarPaciente(Value) Then
                     _CP = Value
                 Else
-                    'El nuevo CP es inválido, ignorarlo
+                    'El nuevo CP es inválido: _CargarPaciente ha dejado CP en 0
                 End If
 
             End If
@@ -210,6 +210,7 @@ Public Class ClasePaciente
             Registro = cmCons.ExecuteReader()
         Catch ex As Exception
             SalvarError(ex, "_cargarPaciente")
+            cn.Close()
             Return False
         End Try
         If Registro.HasRows Then
@@ -229,6 +230,8 @@ Public Class ClasePaciente
             _aseguradora = "" & Registro("aseguradora")
             _Telefono = "" & Registro("telefono")
             _Direccion = "" & Registro("direccion")
+            Registro.Close()
+            cn.Close()
             Return True
         Else
             _Nombre = ""
@@ -239,6 +242,9 @@ Public Class ClasePaciente
             _aseguradora = ""
             _Telefono = ""
             _Direccion = ""
+            _CP = 0
+            Registro.Close()
+            cn.Close()
             Return False
         End If
 

@@ -262,7 +262,7 @@ Public Class FrmListaEspera
             e.Cancel = True
         Else
             e.Row.Tag = "" ' borrada: DGV_RowLeave no la vuelve a guardar
-            _DeleteFila(e.Row.Cells("Id_ListaEspera").Value)
+            If Not IsDBNull(e.Row.Cells("Id_ListaEspera").Value) Then _DeleteFila(e.Row.Cells("Id_ListaEspera").Value) ' sin Id, nunca guardada
             FrmUDP.Orden_Refrescar_ListaEspera()
 
         End If

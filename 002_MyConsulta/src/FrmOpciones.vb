@@ -437,8 +437,8 @@ Public Class FrmOpciones
             e.Cancel = True
         Else
 
-            ' The database row is removed before the grid drops its row.
-            _DeleteFila(e.Row.Cells("Id").Value)
+            ' The database row is removed before the grid drops its row; a row never stored (no Id) has none.
+            If Not IsDBNull(e.Row.Cells("Id").Value) Then _DeleteFila(e.Row.Cells("Id").Value)
 
         End If
     End Sub

@@ -397,6 +397,7 @@ Public Class FrmPaciente
             sql = "SELECT MAX (cp) AS ultimo FROM paciente"
             cmdM = New OleDbCommand(sql, pConexion)
             CP = cmdM.ExecuteScalar
+            TexNombre.Tag = "" & CP
         End If
 
         ' Cleared so that FormClosing does not save a second time after a successful save.

@@ -158,6 +158,21 @@ Public Class ConsultasTests
         Assert.Equal("87654321X", CStr(Consulta("SELECT nif FROM paciente WHERE cp=" & cp)))
     End Sub
 
+    ' Borrar el paciente desde su ficha (dos veces Sí) deja la ventana principal sin paciente: CP 0, sin nombre.
+    <Fact>
+    Sub BorrarElPacienteDeSuFichaLoQuitaDePantalla()
+        Preparar()
+        Using ficha As New FrmPaciente With {.CP = 1}
+            ficha.Show()
+            Esperar()
+            Assert.Equal(1L, Predeterminado(Of MDI).mdiPaciente.CP)
+            Dialogos.Contestar(Resultado(DialogResult.Yes), Resultado(DialogResult.Yes), Resultado(DialogResult.OK))
+            CType(ficha.GetType.GetProperty("ToolStripButtonBorrarPaciente", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ficha), ToolStripItem).PerformClick()
+        End Using
+        Assert.Equal(0L, Predeterminado(Of MDI).mdiPaciente.CP)
+        Assert.Equal("", Predeterminado(Of MDI).mdiPaciente.Nombre)
+    End Sub
+
     ' El "Informe" de las consultas de ecografía, radiología y psiquiatría, cada una con su plantilla.
     <Fact>
     Sub InformesDeEcografiaRadiologiaYPsiquiatria()

@@ -40,6 +40,15 @@ Public Class OpcionesPredefinidasTests
         Assert.Equal({"CONTROL", "CONTROL"}, estados)
     End Sub
 
+    ' Con Editar, una opción que ya está escrita otra vez con Intro (no se guarda: queda sin Id); Borrar y Sí la quitan de
+    ' la rejilla, sin error, y la primera sigue en la tabla.
+    <Fact>
+    Sub BorrarUnaOpcionRepetidaSinGuardarLaQuita()
+        Dim estados As New List(Of String)
+        Citar(Sub() BorrarLaRepetida(estados), Resultado(DialogResult.Yes))      ' Sí a "¿Borrar …?"
+        Assert.Equal({"REVISION", "REVISION|"}, estados)
+    End Sub
+
     ' Un Ctrl+S rápido guarda Nueva Cita y la cierra; la S que se teclea después, en la Nueva Cita de la
     ' hora siguiente, llega (el filtro de teclas esperaba aún el WM_KEYUP de la S del atajo, que no llegó, y se la comía).
     <Fact>
@@ -165,6 +174,18 @@ Public Class OpcionesPredefinidasTests
                                         ClicDesdeHilo(dgv, 10, segunda.Y + segunda.Height \ 2)                ' su cabecera
                                         ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of Button)(opciones, "BtnBorrar")), 5, 5)
                                         Estado(estados, "REVISION")
+                                    End Sub)
+    End Sub
+
+    Private Sub BorrarLaRepetida(ByVal estados As List(Of String))
+        EnLaLineaVaciaDeLasOpciones(Sub(opciones, dgv)
+                                        TeclearConIntro("REVISION")
+                                        TeclearConIntro("REVISION")
+                                        Dim segunda = EnUI(agenda, Function() dgv.GetCellDisplayRectangle(dgv.Columns("descripcion").Index, 1, False))
+                                        ClicDesdeHilo(dgv, 10, segunda.Y + segunda.Height \ 2)                ' su cabecera
+                                        ClicDesdeHilo(EnUI(agenda, Function() Ctl(Of Button)(opciones, "BtnBorrar")), 5, 5)
+                                        Estado(estados, "REVISION")
+                                        estados.Add(EnUI(agenda, Function() String.Join("|", dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) "" & r.Cells("descripcion").Value))))
                                     End Sub)
     End Sub
 

@@ -22,4 +22,22 @@ Public Class SuprEnListaEsperaTests
                                                           Assert.Equal(2, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
                                                       End Sub)
     End Sub
+
+    ' Un paciente escrito en la fila vacía y aún sin guardar (sin Id): un clic en su cabecera, Supr y Sí lo quitan sin error
+    ' de conversión, y en la fila vacía que queda en su sitio se escribe otro.
+    <Fact>
+    Sub SuprEnUnPacienteSinGuardarLoQuita()
+        AgendaYListaEsperaTests.ConLaListaDelPrograma(Sub(p)
+                                                          AgendaYListaEsperaTests.Xdotool("mousemove 313 212 click 1")
+                                                          p.Escribir("GARCIA LOPEZ ANA")
+                                                          AgendaYListaEsperaTests.Xdotool("mousemove 162 212 click 1")      ' su cabecera
+                                                          p.Teclas("Delete")
+                                                          Assert.True(p.EsperarVentana("Confirmar borrado"), "¿Borrar GARCIA LOPEZ ANA?")
+                                                          p.Teclas("Return")                                ' Sí
+                                                          Threading.Thread.Sleep(1500)
+                                                          AgendaYListaEsperaTests.Escribir(p, 212, "PEREZ RUIZ LUIS", "600555666", "20/12/2026", "10:30")
+                                                          Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera WHERE nombre='PEREZ RUIZ LUIS'")))
+                                                          Assert.Equal(3, CInt(Consulta("SELECT COUNT(*) FROM agenda_listaEspera")))
+                                                      End Sub)
+    End Sub
 End Class
