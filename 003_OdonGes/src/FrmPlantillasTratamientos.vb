@@ -665,10 +665,9 @@ Public Class FrmPlantillasTratamientos
                                 DGVgrupos.CurrentRow.Cells("colorgrupo").Style.BackColor = ColorDialog1.Color
                                 DGVgrupos.CurrentRow.Cells("colorgrupo").Style.ForeColor = ColorDialog1.Color
                                 ' The colour is stored as a signed ARGB integer, so opaque colours
-                                ' are negative; for example Color.White.ToArgb is -1. The row
-                                ' index is used on dtGrupos directly, so grid order must match
-                                ' table order.
-                                dtGrupos.Rows(e.RowIndex)("colorgrupo") = ColorDialog1.Color.ToArgb
+                                ' are negative; for example Color.White.ToArgb is -1. The table
+                                ' row is the grid row's own, in whatever order a header sorted it.
+                                CType(DGVgrupos.Rows(e.RowIndex).DataBoundItem, DataRowView).Row("colorgrupo") = ColorDialog1.Color.ToArgb
 
                                 BtnSalvarGrupo.Enabled = True
                                 BtnCancelarGrupo.Enabled = True
@@ -857,9 +856,9 @@ Public Class FrmPlantillasTratamientos
         If IsNothing(dgvrow) Then Exit Sub
 
         If MsgBox("¿Borrar " & dgvrow.Cells("SubGrupo").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-        ' Deletes in the database at once, with no Save step. The grid row index is used as the
-        ' index into dtSubGrupos.Rows, so grid order must match table order.
-        If BorrarSubGrupos(dtSubGrupos.Rows(dgvrow.Cells(0).RowIndex)) Then
+        ' Deletes in the database at once, with no Save step. The table row is the grid row's own,
+        ' in whatever order a header sorted it.
+        If BorrarSubGrupos(CType(dgvrow.DataBoundItem, DataRowView).Row) Then
             If IsNothing(DGVgrupos.CurrentRow) Then
                 CargarSubGrupos(0)
             Else
@@ -874,8 +873,8 @@ Public Class FrmPlantillasTratamientos
         If IsNothing(dgvrow) Then Exit Sub
         If MsgBox("¿Borrar " & dgvrow.Cells("grupo").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         ' Deleting a group deletes its subgroups in the database at once, with no Save step. The
-        ' row is found by grid position in dtGrupos, so grid order must match table order.
-        If BorrarGrupos(dtGrupos.Rows(dgvrow.Cells(0).RowIndex)) Then
+        ' table row is the grid row's own, in whatever order a header sorted it.
+        If BorrarGrupos(CType(dgvrow.DataBoundItem, DataRowView).Row) Then
             CargarGrupos()
             CargarSubGrupos(DGVgrupos.CurrentRow.Cells("c_grupo").Value)
         End If
@@ -1263,7 +1262,7 @@ Public Class FrmPlantillasTratamientos
             cmd1 = pFabricaBrinoLix.CreateCommand()
             cmd1.Connection = pConexionBrinoLix
             cmd1.CommandText = sql
-            cmd1.ExecuteReader()
+            cmd1.ExecuteReader().Close()
             ' A 200 ms pause per treatment: 100 treatments take at least 20 seconds.
             Threading.Thread.Sleep(200)
         Next dr

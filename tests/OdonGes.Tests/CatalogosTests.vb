@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Medicamentos y grupos de tratamientos guardados uno tras otro; dos medicamentos acabados con Intro; un valor malo en ro; un solo medicamento para la receta y las teclas tras el aviso; Esc tras cancelar una edición cierra la ventana; el doble clic en la cabecera de una fila del selector de medicamentos; Cancelar de subgrupos tecleados.</summary>
+''' <summary>Medicamentos y grupos de tratamientos guardados uno tras otro; dos medicamentos acabados con Intro; un valor malo en ro; un solo medicamento para la receta y las teclas tras el aviso; Esc tras cancelar una edición cierra la ventana; el doble clic en la cabecera de una fila del selector de medicamentos; Cancelar de subgrupos tecleados; grupos y tratamientos ordenados por su cabecera.</summary>
 Public Class CatalogosTests
     ' Dos medicamentos tecleados y guardados uno tras otro quedan una vez cada uno; el primero, cambiado después, se actualiza.
     <Fact>
@@ -192,5 +192,57 @@ Public Class CatalogosTests
             f.Close()
         End Using
         Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos_SubGrupos WHERE C_SubGrupo LIKE 'OR%'")))
+    End Sub
+
+    ''' <summary>Dos clics, separados, en la cabecera de esa columna: la rejilla queda ordenada por ella de mayor a menor.</summary>
+    Private Shared Sub OrdenarDeLaZALaA(ByVal dgv As DataGridView, ByVal columna As String)
+        For i = 1 To 2
+            TratamientosYMedicamentosTests.Clic(dgv, dgv.GetColumnDisplayRectangle(dgv.Columns(columna).Index, False).X + 5, dgv.ColumnHeadersHeight \ 2)
+            Esperar(700)
+        Next
+    End Sub
+
+    ' Grupos ordenados por su nombre (dos clics en la cabecera: de la Z a la A): el color elegido en el primero (PROTESIS)
+    ' se guarda en él, y Borrar se lleva ese grupo y sus tratamientos (iban a la fila de la tabla en esa posición, CIRUGIA).
+    <Fact>
+    Sub GrupoOrdenadoPorSuNombreTomaSuColorYSeBorra()
+        Preparar()
+        Dim colorCI = CLng(Consulta("SELECT colorgrupo FROM O_Tratamientos_Grupos WHERE c_grupo='CI'")), colorPR = CLng(Consulta("SELECT colorgrupo FROM O_Tratamientos_Grupos WHERE c_grupo='PR'"))
+        Using f As New FrmPlantillasTratamientos
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos")
+            OrdenarDeLaZALaA(grupos, "Grupo")
+            Assert.Equal("PR", CStr(grupos.Rows(0).Cells("c_grupo").Value))
+            Dialogos.Contestar(Resultado(DialogResult.OK), Resultado(DialogResult.Yes))   ' el color; ¿Borrar PROTESIS?
+            TratamientosYMedicamentosTests.ClicCelda(grupos, 0, "colorGrupo")
+            f.Location = Point.Empty : Esperar()   ' el diálogo, contestado antes de soltar el botón, deja el resto de la pulsación al formulario, que se arrastra
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnSalvarGrupo"))
+            Assert.NotEqual(colorPR, CLng(Consulta("SELECT colorgrupo FROM O_Tratamientos_Grupos WHERE c_grupo='PR'")))
+            TratamientosYMedicamentosTests.ClicCelda(grupos, 0, "Grupo")
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnBorrarGrupo"))
+            Assert.Equal(2, Dialogos.Vistos.Count)
+        End Using
+        Assert.Equal("CI,CO,EN,PE", CStr(Consulta("SELECT group_concat(c_grupo) FROM (SELECT c_grupo FROM O_Tratamientos_Grupos ORDER BY c_grupo)")))
+        Assert.Equal(colorCI, CLng(Consulta("SELECT colorgrupo FROM O_Tratamientos_Grupos WHERE c_grupo='CI'")))
+        Assert.Equal(0, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos_SubGrupos WHERE c_grupo='PR'")))
+    End Sub
+
+    ' Tratamientos de un grupo ordenados por su nombre (de la Z a la A): Borrar en el primero (SELLADO) lo borra a él
+    ' (se borraba CARIES, el primero de la tabla).
+    <Fact>
+    Sub TratamientoOrdenadoPorSuNombreSeBorra()
+        Preparar()
+        Using f As New FrmPlantillasTratamientos
+            f.Show() : f.Location = Point.Empty : Esperar()
+            Dim grupos = Ctl(Of DataGridView)(f, "DGVgrupos"), dgv = Ctl(Of DataGridView)(f, "DGVsubGrupos")
+            TratamientosYMedicamentosTests.ClicCelda(grupos, 1, "Grupo")   ' CONSERVADORA
+            OrdenarDeLaZALaA(dgv, "SubGrupo")
+            Assert.Equal("CO03", CStr(dgv.Rows(0).Cells("c_SubGrupo").Value))
+            TratamientosYMedicamentosTests.ClicCelda(dgv, 0, "SubGrupo")
+            Dialogos.Contestar(Resultado(DialogResult.Yes))
+            TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnBorrarsubGrupo"))
+            Assert.Equal(1, Dialogos.Vistos.Count)
+        End Using
+        Assert.Equal("CO01,CO02,CO04", CStr(Consulta("SELECT group_concat(c_subgrupo) FROM (SELECT c_subgrupo FROM O_Tratamientos_SubGrupos WHERE c_grupo='CO' ORDER BY c_subgrupo)")))
     End Sub
 End Class
