@@ -248,7 +248,6 @@ Public Class ClasePaciente
         Select Case _tPacientesMismoNombre.Rows.Count
             Case 0
                 Return 0
-            ' This path sets no DNI or ID_cuenta.
             Case 1
                 _CP = _tPacientesMismoNombre.Rows(0)("cp")
                 _Nombre = _tPacientesMismoNombre.Rows(0)("nombre")
@@ -264,6 +263,8 @@ Public Class ClasePaciente
                 _Direccion = "" & _tPacientesMismoNombre.Rows(0)("direccion")
                 _Alertas = "" & _tPacientesMismoNombre.Rows(0)("alerta1") & "@" & _tPacientesMismoNombre.Rows(0)("alerta2") & "@" & _tPacientesMismoNombre.Rows(0)("alerta3") & "@" & _tPacientesMismoNombre.Rows(0)("alerta4")
                 _Antecedentes = "" & _tPacientesMismoNombre.Rows(0)("antecedentes")
+                _DNI = "" & _tPacientesMismoNombre.Rows(0)("nif")
+                _ID_cuenta = If(IsDBNull(_tPacientesMismoNombre.Rows(0)("ID_cuenta")), 0, _tPacientesMismoNombre.Rows(0)("ID_cuenta"))
                 Return 1
             Case Else
                 Return 2

@@ -203,7 +203,7 @@ Public Class FrmFacturar
                         ' Producto
                         AgregarParametro(commandCG, "P_DESCRIPCION", "" & Linea.Cells("concepto").Value & " (" & Linea.Cells("pieza").Value & ")")
                     End If
-                    AgregarParametro(commandCG, "P_DTO", CDbl(TexDto.Text))
+                    AgregarParametro(commandCG, "P_DTO", If(TexDto.Text = "", 0, CDbl(TexDto.Text)))
                     commandCG.ExecuteNonQuery()
 
                 Next
@@ -665,10 +665,11 @@ Public Class FrmFacturar
             ' Salir y avisar...
 
         End If
+        dr.Close()
         Dim Sql As String
         Sql = "SELECT dto FROM paciente WHERE cp=" & pPaciente.CP
         Dim cmdDto As New OleDbCommand(Sql, BasOdonGes.pConexion)
-        TexDto.Text = cmdDto.ExecuteScalar
+        TexDto.Text = "" & cmdDto.ExecuteScalar
 
 
     End Sub
@@ -729,7 +730,7 @@ Public Class FrmFacturar
             Next
 
             LabSubTotal.Text = total
-            labTotal.Text = total - ((total * CDbl(TexDto.Text)) / 100)
+            labTotal.Text = total - ((total * If(TexDto.Text = "", 0, CDbl(TexDto.Text))) / 100)
 
         Catch ex As Exception
 

@@ -183,7 +183,7 @@ Public Class FrmUDP
             If LabCaption.Text = "TODOS" Then
                 LabCaption.Text = ""
             End If
-            If InStr(LabCaption.Text, checkBoxActual.Text) = 0 Then
+            If Array.IndexOf(Split(LabCaption.Text, ";"), checkBoxActual.Text) < 0 Then
                 If LabCaption.Text = "" Then
                     LabCaption.Text = checkBoxActual.Text
                 Else

@@ -80,4 +80,23 @@ Public Class CompartidosTests
         End Try
         Assert.Empty(Dialogos.Vistos)
     End Sub
+
+    ' Marcado un puesto y luego otro cuyo nombre está dentro del primero: los dos quedan de destinatarios.
+    <Fact>
+    Sub PuestoConNombreDentroDeOtroEsDestinatario()
+        Preparar()
+        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('MENSAJERIA PUESTOS', 'NOMBRE PC 10', 'CONSULTA10')")
+        Consulta("INSERT INTO Confi_vertical (grupo, clave, valor1) VALUES ('MENSAJERIA PUESTOS', 'NOMBRE PC 1', 'CONSULTA1')")
+        pConfiguracion = New ClaseSetup
+        Dim f As New FrmUDP
+        Try
+            f.Show() : Esperar()
+            For Each puesto In {"CONSULTA10", "CONSULTA1"}
+                Dialogos.Controles(f).OfType(Of CheckBox).Single(Function(c) c.Text = puesto).Checked = True
+            Next
+            Assert.Equal("CONSULTA10;CONSULTA1", Ctl(Of Label)(f, "LabCaption").Text)
+        Finally
+            f.OrdenCierreMDI = True : f.Close()
+        End Try
+    End Sub
 End Class

@@ -15,9 +15,11 @@ Public Class FasesYFacturacionTests
         Return cp
     End Function
 
+    Private Shared Pregunta As String
+
     ''' <summary>
     ''' F (BtnFacturar) pulsado con el ratón en el odontograma del paciente, abierto de nuevo como lo abre su botón; en la
-    ''' factura, su botón Facturar con el ratón, Sí a facturar y esa respuesta a "¿Quiere ver el documento en BrinoLix?".
+    ''' factura, su botón Facturar con el ratón, Sí a facturar (su texto queda en Pregunta) y esa respuesta a "¿Quiere ver el documento en BrinoLix?".
     ''' </summary>
     Private Shared Sub Facturar(ByVal cp As Long, ByVal verDocumento As DialogResult)
         Dim facturar = Recordar(Sub(f)
@@ -25,7 +27,10 @@ Public Class FasesYFacturacionTests
                                     f.BeginInvoke(Sub() ClicQueLlegue(b, b.Width \ 2, b.Height \ 2))   ' fuera del temporizador: el clic pregunta
                                 End Sub)
         Using f = OdontogramaTests.Odontograma(cp)
-            Dialogos.Contestar(facturar, Resultado(DialogResult.Yes), Resultado(verDocumento))
+            Dialogos.Contestar(facturar, Sub(d)
+                                             Pregunta = CStr(d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d))
+                                             d.DialogResult = DialogResult.Yes
+                                         End Sub, Resultado(verDocumento))
             TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnFacturar"))
             Dialogos.NingunoSinCerrar()
             Assert.Equal(3, Dialogos.Vistos.Count)          ' la factura, una vez, y sus dos preguntas
@@ -56,6 +61,16 @@ Public Class FasesYFacturacionTests
         Dim factura = CLng(Consulta("SELECT Id_documento FROM documentos WHERE TipoD='F'", pCadenaConexionBrinoLix))
         Assert.Equal(factura, CLng(Consulta("SELECT id_documento FROM O_Tratamientos WHERE pieza=21")))
         Assert.Equal(1, CInt(Consulta("SELECT COUNT(*) FROM O_Tratamientos WHERE id_documento>0")))
+    End Sub
+
+    ' Un paciente sin descuento en su ficha (dto nulo): la factura se abre, pregunta por su importe entero y se graba.
+    <Fact>
+    Sub PacienteSinDescuentoFacturado()
+        Dim cp = PacienteConTratamientos("4,11,10")
+        Consulta("UPDATE paciente SET dto=NULL WHERE cp=" & cp)
+        Facturar(cp, DialogResult.No)
+        Assert.EndsWith("por un importe de 60?", Pregunta)
+        Assert.Equal(60.0, CDbl(Consulta("SELECT Importe FROM documentos WHERE TipoD='F'", pCadenaConexionBrinoLix)))
     End Sub
 
     ' Con procesos cortos naciendo y acabando sin parar, "ver documento" abre cada vez NorbeBex con la factura, cuya

@@ -405,4 +405,17 @@ Public Class PacienteTests
         Assert.Equal(cp, pPaciente.CP)
         Assert.Equal("600111222", pPaciente.Movil)
     End Sub
+
+    ' Cargado un paciente, otro buscado por su nombre (uno solo) trae su DNI y su cuenta, no los del primero.
+    <Fact>
+    Sub PacienteBuscadoPorSuNombreTraeSuDNIYSuCuenta()
+        Preparar()
+        Dim uno = NuevoPaciente("GOMEZ LUIS")
+        Consulta("UPDATE paciente SET nif='11111111H', ID_cuenta=7 WHERE cp=" & uno)
+        pPaciente.CP = uno
+        Consulta("UPDATE paciente SET nif='12345678Z', ID_cuenta=8 WHERE cp=" & NuevoPaciente("PEREZ ANA"))
+        Assert.Equal(1, pPaciente.BuscarPacientePorNombre("PEREZ ANA"))
+        Assert.Equal("12345678Z", pPaciente.DNI)
+        Assert.Equal(8L, pPaciente.ID_cuenta)
+    End Sub
 End Class

@@ -112,6 +112,29 @@ Public Class VisitasTests
         Assert.Equal("Si fiebre > 38 o < 36, avisar", xml.SelectSingleNode("//instruccionesalpaciente").InnerText)
     End Sub
 
+    ' La receta con "&" y "<" en sus textos: el archivo que deja para recetatorXML es un XML que los guarda tal cual.
+    <Fact>
+    Sub RecetaConSignosEnSusTextosParaRecetatorXML()
+        Preparar()
+        pPaciente.CP = NuevoPaciente("PEREZ & GOMEZ ANA")
+        Using receta As New FrmReceta
+            receta.Show()
+            Esperar()
+            Dim fila = Ctl(Of DataGridView)(receta, "DGV").Rows.Add()
+            Ctl(Of DataGridView)(receta, "DGV").Rows(fila).Cells("medicamento").Value = "Amoxicilina & clavulánico 875/125"
+            Ctl(Of DataGridView)(receta, "DGV").Rows(fila).Cells("instruccionesPaciente").Value = "Si fiebre > 38 o < 36, avisar"
+            Dialogos.Contestar(Resultado(DialogResult.OK))   ' recetatorXML.exe no arranca aquí
+            GetType(FrmReceta).GetMethod("ImprimirRecetatorXML", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(receta, Nothing)
+        End Using
+        Dim archivo = IO.Path.Combine(Application.StartupPath, "traspaso_recetator.xml")
+        Dim xml As New Xml.XmlDocument
+        xml.Load(archivo)
+        IO.File.Delete(archivo)
+        Assert.Equal("PEREZ & GOMEZ ANA", xml.SelectSingleNode("//nombrepaciente").InnerText)
+        Assert.Equal("Amoxicilina & clavulánico 875/125", xml.SelectSingleNode("//nombremedicamento").InnerText)
+        Assert.Equal("Si fiebre > 38 o < 36, avisar", xml.SelectSingleNode("//instruccionesalpaciente").InnerText)
+    End Sub
+
     ' Sin RecetatorUSB (ni su ruta ni una memoria USB con él) la receta oficial no se imprime ni se anota como recetada.
     <Fact>
     Sub RecetaOficialSinRecetatorNoSeAnota()
