@@ -40,6 +40,11 @@ Public Module Dialogos
         Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Controles(h)))
     End Function
 
+    ''' <summary>El texto de un MsgBox: el de Mono lo dibuja, no es un control.</summary>
+    Public Function TextoDelMensaje(ByVal f As Form) As String
+        Return CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+    End Function
+
     Private Function Textos(ByVal f As Form) As String
         Return f.Text & ": " & String.Join(" | ", Controles(f).Select(Function(c) c.Text).Where(Function(t) t <> ""))
     End Function

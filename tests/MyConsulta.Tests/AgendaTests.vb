@@ -453,7 +453,7 @@ Public Class AgendaTests
             Ctl(Of DataGridView)(f, "DGV").CurrentCell = Fila(f, "10:00").Cells("paciente")
             Dim pregunta = ""
             Dialogos.Contestar(Sub(d)                           ' ¿es él? Sí: su ficha
-                                   pregunta = CStr(d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d))
+                                   pregunta = TextoDelMensaje(d)
                                    d.DialogResult = DialogResult.Yes
                                End Sub)
             Ctl(Of Button)(f, "BtnPaciente").PerformClick()

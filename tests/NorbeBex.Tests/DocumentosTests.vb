@@ -3,7 +3,7 @@ Imports Xunit
 
 ''' <summary>Las ventas, compras, gastos, entregas y cierres de NorbeBex, y sus documentos impresos.</summary>
 Public Class DocumentosTests
-    Private Shared Sub Pulsar(ByVal formulario As Form, ByVal manejador As String)
+    Friend Shared Sub Pulsar(ByVal formulario As Form, ByVal manejador As String)
         formulario.GetType.GetMethod(manejador, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(formulario, {Nothing, EventArgs.Empty})
     End Sub
 

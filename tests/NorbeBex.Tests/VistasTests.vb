@@ -316,7 +316,7 @@ Public Class VistasTests
         Dim lista As New FrmVistaH With {.SqlString = "SELECT * FROM V_facturas", .Titulo = "Facturas", .NombreTabla = "V_facturas", .CampoClave = "Id_documento",
             .CamposOcultos = "id_documento;tipod;id_cuenta;id_maquina", .CampoFecha = "fecha", .PanelFechasVisibles = True, .FechaDesde = "10/03/2025", .FechaHasta = "20/03/2025"}
         lista.Show() : Esperar(1000)
-        GetType(FrmVistaH).GetMethod("LabFecha2_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lista, {Nothing, EventArgs.Empty})
+        DocumentosTests.Pulsar(lista, "LabFecha2_Click")
         Ctl(Of Button)(lista, "BtnBuscar").PerformClick() : Esperar(1000)
         Dim filas = Ctl(Of DataGridView)(lista, "DGV").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
         Assert.Equal({a.NumDoc}, filas.Select(Function(r) CStr(r.Cells("numdoc").Value)))

@@ -28,7 +28,7 @@ Public Class FasesYFacturacionTests
                                 End Sub)
         Using f = OdontogramaTests.Odontograma(cp)
             Dialogos.Contestar(facturar, Sub(d)
-                                             Pregunta = CStr(d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d))
+                                             Pregunta = TextoDelMensaje(d)
                                              d.DialogResult = DialogResult.Yes
                                          End Sub, Resultado(verDocumento))
             TratamientosYMedicamentosTests.Clic(Ctl(Of Button)(f, "BtnFacturar"))
