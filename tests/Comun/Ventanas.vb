@@ -18,6 +18,12 @@ Public Module Ventanas
         Do While Now < fin : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
     End Sub
 
+    ''' <summary>Espera, con la interfaz en marcha, a que se cumpla la condición, 10 s a lo sumo: en una máquina cargada las teclas de xdotool llegan tarde.</summary>
+    Public Sub EsperarA(ByVal condicion As Func(Of Boolean))
+        Dim limite = Now.AddSeconds(10)
+        Do Until condicion() OrElse Now > limite : Esperar(100) : Loop
+    End Sub
+
     ''' <summary>
     ''' Para un hilo aparte que hace de usuario mientras el programa espera en sus bucles (ShowDialog, DoEvents): f en el
     ''' hilo de la interfaz de esa ventana.

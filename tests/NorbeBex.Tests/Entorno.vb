@@ -4,6 +4,9 @@ Imports System.IO
 ''' <summary>Una carpeta nueva de trabajo con Setup_NorbeBex.xml apuntando a ella: la base de datos se crea ahí.</summary>
 Module Entorno
     Function NuevaInstalacion() As String
+        ' Sin las ventanas que dejó abiertas una prueba que falló a medias, ni sus preguntas al cerrar: otra que cierra las
+        ' suyas (Anular cierra los TPV) las haría, y nadie las contestaría.
+        For Each f In Application.OpenForms.Cast(Of Form).ToList : f.Dispose() : Next
         Dim carpeta As String = Path.Combine(Path.GetTempPath(), "norbebex_" & Guid.NewGuid.ToString("N")) & "/"
         Directory.CreateDirectory(carpeta)
         Directory.SetCurrentDirectory(carpeta)

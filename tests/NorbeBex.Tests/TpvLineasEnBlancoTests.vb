@@ -15,7 +15,7 @@ Public Class TpvLineasEnBlancoTests
         TpvTests.Articulo(tpv, "B1")
         TpvTests.ClicEnCelda(dgv, 1, "descripcion")
         Process.Start("xdotool", "key Return key Return").WaitForExit()
-        Esperar(1000)
+        EsperarA(Function() CType(dgv.DataSource, DataTable).Rows.Count = 4)
         AddHandler Application.ThreadException, AddressOf Application_ThreadException   ' como MDI_Load: el error, en un MsgBox
         Dialogos.Contestar()
         TpvTests.ClicEnCelda(dgv, 2, "ColumnaImgBorrar")

@@ -2,12 +2,18 @@ Imports Xunit
 
 ''' <summary>Filas vacías en la rejilla de una venta, un gasto sin líneas, un total con medio céntimo, una letra en la cantidad.</summary>
 Public Class TpvTests
-    ''' <summary>Teclea (xdotool) el código en la caja Artículo y pulsa Intro.</summary>
+    ''' <summary>
+    ''' Un clic en la caja Artículo (sin gestor de ventanas las teclas van a la ventana bajo el ratón), el código tecleado
+    ''' (xdotool) e Intro cuando ha llegado; espera a que la caja se vacíe (el artículo añadido).
+    ''' </summary>
     Friend Shared Sub Articulo(ByVal tpv As FrmTPV, ByVal codigo As String)
-        Ctl(Of TextBox)(tpv, "TexCB").Focus()
+        Dim caja = Ctl(Of TextBox)(tpv, "TexCB")
+        ClicQueLlegue(caja, caja.Width \ 2, caja.Height \ 2)
         Process.Start("xdotool", "type --delay 30 " & codigo).WaitForExit()
+        EsperarA(Function() caja.Text = codigo)
         Process.Start("xdotool", "key Return").WaitForExit()
-        Esperar(1000)
+        EsperarA(Function() caja.Text = "")
+        Esperar(500)
     End Sub
 
     ''' <summary>Un clic de ratón (xdotool) en el centro de esa celda de la rejilla.</summary>
@@ -38,7 +44,7 @@ Public Class TpvTests
         Articulo(tpv, "A1")
         ClicEnCelda(dgv, 0, "descripcion")
         Process.Start("xdotool", "key Return key Return").WaitForExit()   ' dos líneas en blanco, cada una con su fila
-        Esperar(1000)
+        EsperarA(Function() CType(dgv.DataSource, DataTable).Rows.Count = 3)
         Assert.Equal(3, CType(dgv.DataSource, DataTable).Rows.Count)
         Articulo(tpv, "B1")
         Assert.Equal("Total: 40,00", Ctl(Of Label)(tpv, "LabTotalConIgic").Text)
